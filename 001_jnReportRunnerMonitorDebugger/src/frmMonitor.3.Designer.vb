@@ -1,0 +1,51 @@
+Partial Class frmMonitor
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents TextBoxMissedRunsAndFailures As System.Windows.Forms.TextBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxUpcomingRuns As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxSchedulerAll As System.Windows.Forms.TextBox
+    Friend WithEvents JnButtonCopyProcessInfo As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents JnButtonCopyMissesAndFailures As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents JnButtonCopyUpcomingRuns As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents JnButtonCopyTaskSchedulerAll As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents SuperTabControlPanel5 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents LabelViewerLocation As System.Windows.Forms.Label
+    Friend WithEvents LabelBatchLocation As System.Windows.Forms.Label
+    Friend WithEvents JnButtonOpenBatchBackups As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents LabelBackgroundBackups As System.Windows.Forms.Label
+    Friend WithEvents SuperTabItemBackups As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents JnButtonOpenViewerBackups As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents JnButtonControl1 As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents LabelBatchAnalysisTitle As System.Windows.Forms.Label
+    Friend WithEvents LabelBatchLogFileDirectory As System.Windows.Forms.Label
+    Friend WithEvents JnButtonOpenBatchLogDirectory As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewX1 As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents DTAndType As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents FileName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Result As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LogFileName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents LabelViewerLogFileDirectory As System.Windows.Forms.Label
+    Friend WithEvents JnButtonOpenViewerLogDirectory As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents CheckBoxBatchNonZeroOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelPleaseWaitBatch As System.Windows.Forms.Label
+    Friend WithEvents JnButtonRefreshBatch As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents CheckBoxPreviousMonth As System.Windows.Forms.CheckBox
+    Friend WithEvents LabelPleaseWaitScheduler As System.Windows.Forms.Label
+    Friend WithEvents SuperTabControlPanel6 As DevComponents.DotNetBar.SuperTabControlPanel
+    Friend WithEvents SuperTabItemEventServer As DevComponents.DotNetBar.SuperTabItem
+    Friend WithEvents JnButtonRefreshEventServer As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents LabelPleaseWaitEventServer As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxEventServerNonZeroOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents DataGridViewX2EventServer As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents LabelStatusEventServer As System.Windows.Forms.Label
+    Friend WithEvents ProgressBarEventServer As System.Windows.Forms.ProgressBar
+End Class

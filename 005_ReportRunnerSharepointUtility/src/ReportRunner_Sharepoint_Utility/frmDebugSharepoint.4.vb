@@ -1,0 +1,180 @@
+Imports System.IO
+
+Namespace ReportRunner_Sharepoint_Utility
+Partial Public Class frmDebugSharepoint
+    Inherits Form
+
+#Region "Folders and Files"
+
+
+    ''' <summary>
+    ''' Needs an open session (bIsConnected). The trimmed combo text is the path for every call
+    ''' below. A zero return counts as success, and anything else reports LastError.
+    ''' </summary>
+    Private Sub ButtonListFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If bIsConnected = False Then
+            Dim result = MsgBox(strActionNotConnected, vbExclamation)
+        Else
+            SetBusy()
+            Try
+                jnWriteLine(Me, "Listing sharepoint files for path: " & Trim(cboPathOrFolderMain.Text))
+
+                objKKClassMSALTokenSharepoint.ConfirmGraphAPISession(Trim(cboPathOrFolderMain.Text))
+                Dim AR1 As ArrayList = New ArrayList
+                If objKKClassMSALTokenSharepoint.GetDefaultDriveRootChildren(Trim(cboPathOrFolderMain.Text), AR1) = 0 Then
+                    jnWriteLine(Me, "Files returned for [" & Trim(cboPathOrFolderMain.Text) & "]")
+                    ' An empty result is a warning, not an error.
+                    If AR1.Count = 0 Then
+                        jnWriteLine(Me, "No files returned at root")
+                        SetIdleWarning()
+                    Else
+                        For Each strThisFolder As String In AR1
+                            ' Entries with at least four "/" parts print parts 1 to 3 run
+                            ' together, with part 0 dropped. For example, "x/a/b/c" logs "Folder
+                            ' column:abc". Shorter entries are logged whole.
+                            Dim strParts1 As String() = strThisFolder.Split(New Char() {"/"c})
+                            If strParts1.Length >= 4 Then
+                                jnWriteLine(Me, "Folder column:" & strParts1(1) & strParts1(2) & strParts1(3))
+                            Else
+                                jnWriteLine(Me, "Web View Link" & ": " & strThisFolder)
+                            End If
+                        Next
+                        SetIdleOK()
+                    End If
+                Else
+                    jnWriteLine(Me, "Error returned" & ": " & objKKClassMSALTokenSharepoint.LastError)
+                    SetIdleError()
+                End If
+            Catch ex As Exception
+
+                jnWriteLine(Me, "Exception:" & ex.Message)
+                SetIdleError()
+            End Try
+        End If
+
+        ' This runs on every outcome, including the not-connected message. It adds a blank line
+        ' and scrolls the log to its end.
+        txtLog.Text = txtLog.Text & vbCrLf
+        txtLog.SelectionStart = Len(txtLog.Text)
+        txtLog.ScrollToCaret()
+
+    End Sub
+
+    Private Sub ButtonListFolders_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        If bIsConnected = False Then
+            Dim result = MsgBox(strActionNotConnected, vbExclamation)
+        Else
+            SetBusy()
+            Try
+                jnWriteLine(Me, "Listing sharepoint folders for path: " & Trim(cboPathOrFolderMain.Text))
+                Dim bIsOK As Boolean = objKKClassMSALTokenSharepoint.ConfirmGraphAPISession(Trim(cboPathOrFolderMain.Text))
+
+                Dim AR1 As ArrayList = New ArrayList
+                If objKKClassMSALTokenSharepoint.GetDefaultDriveFolders(Trim(cboPathOrFolderMain.Text), AR1, True) = 0 Then
+                    jnWriteLine(Me, "Folders returned for [" & Trim(cboPathOrFolderMain.Text) & "]")
+                    If AR1.Count = 0 Then
+                        jnWriteLine(Me, "No folders returned at root")
+                        SetIdleWarning()
+                    Else
+                        For Each strThisFolder As String In AR1
+                            jnWriteLine(Me, "Web View Link" & ": " & strThisFolder)
+                        Next
+                        SetIdleOK()
+                    End If
+                Else
+                    jnWriteLine(Me, "Error returned listing folders: " & objKKClassMSALTokenSharepoint.LastError)
+                    SetIdleError()
+                End If
+            Catch ex As Exception
+
+                jnWriteLine(Me, "Exception listing folders: " & ex.Message)
+                SetIdleError()
+            End Try
+        End If
+
+        txtLog.Text = txtLog.Text & vbCrLf
+        txtLog.SelectionStart = Len(txtLog.Text)
+        txtLog.ScrollToCaret()
+
+    End Sub
+
+#End Region
+
+
+    Private Sub ButtonUploadWithFolderCheck_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' The text is written back to the combo with backslashes turned to "/", so "Reports\Daily"
+        ' becomes "Reports/Daily" before the checks below.
+        cboUploadWithFolderFolder.Text = Replace(cboUploadWithFolderFolder.Text, "\", "/")
+        Dim lResult As MsgBoxResult = MsgBox(
+        "WARNING This function is for testing the CheckZero Script in DISA as it that script and will FAIL if run where zeros are not accepted." & vbCrLf & vbCrLf &
+         "Really continue?" _
+    , vbQuestion + vbYesNo, "Upload existing whole file with folder check.")
+        ' With Yes/No buttons, only Yes gets past this point.
+        If lResult <> vbNo Then
+            ' Each check logs, scrolls the log and exits. SetBusy comes only after all three pass,
+            ' so a failed check never leaves the screen busy.
+            If Trim(cboUploadWithFolderFolder.Text) = "" Then
+                SetIdleError()
+                jnWriteLine(Me, "Select the sharepoint folder to upload to.")
+                txtLog.SelectionStart = Len(txtLog.Text)
+                txtLog.ScrollToCaret()
+                Exit Sub
+            End If
+            If Trim(txtUploadWithFolderLocalFile.Text) = "" Then
+                SetIdleError()
+                jnWriteLine(Me, "Select source file to upload...")
+                txtLog.SelectionStart = Len(txtLog.Text)
+                txtLog.ScrollToCaret()
+                Exit Sub
+            End If
+            If Not File.Exists(Trim(txtUploadWithFolderLocalFile.Text)) Then
+                SetIdleError()
+                jnWriteLine(Me, "Source file does not exist.")
+                txtLog.SelectionStart = Len(txtLog.Text)
+                txtLog.ScrollToCaret()
+                Exit Sub
+            End If
+            SetBusy()
+            jnWriteLine(Me, "Uploading with Folder Check")
+            objKKClassMSALTokenSharepoint.UploadWithFolderCheck(True)
+            ClearProgressBar()
+            txtLog.SelectionStart = Len(txtLog.Text)
+            txtLog.ScrollToCaret()
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Text files go straight to the shell's default handler. Other links use Edge when it is found
+    ''' at either standard install path. Any exception is dropped without logging.
+    ''' </summary>
+    Private Sub jnOpenDebuggingURL(ByVal strURL As String, ByVal bIsTextFile As Boolean)
+        Try
+
+            If bIsTextFile = True Then
+                Dim proc = Process.Start(strURL)
+            Else
+                ' Edge first
+                If File.Exists("C:\Program Files (x86)\Microsoft\Edge\Application\msedge.exe") Or File.Exists("C:\Program Files\Microsoft\Edge\Application\msedge.exe") Then
+                    ' Try Edge
+                    Try
+                        Dim proc = Process.Start("msedge.exe", strURL)
+                        ' Exiting here stops a second window from opening. The default handler is
+                        ' used only if launching Edge throws.
+                        Exit Sub
+                    Catch ex As Exception
+                        Dim proc = Process.Start(strURL)
+                    End Try
+                Else
+                    Dim proc = Process.Start(strURL)
+                End If
+            End If
+
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+End Class
+End Namespace

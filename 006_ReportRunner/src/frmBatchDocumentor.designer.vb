@@ -1,0 +1,65 @@
+Partial Class frmBatchDocumentor
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer2 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem4 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem5 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem6 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem7 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents GalleryContainer1 As DevComponents.DotNetBar.GalleryContainer
+    Friend WithEvents labelItem8 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ButtonItem8 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem9 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem10 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem11 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer4 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem12 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem13 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents QatCustomizeItem1 As DevComponents.DotNetBar.QatCustomizeItem
+    Friend WithEvents ButtonItemMyReportWontRun As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemMicrosoftODBCError As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemAllKBs As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDebugOn As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDebugOff As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents jnStartButton As DevComponents.DotNetBar.Office2007StartButton
+    Friend WithEvents ItemContainer6 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer7 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer8 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem14 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem16 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem17 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem18 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem19 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem20 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents GalleryContainer2 As DevComponents.DotNetBar.GalleryContainer
+    Friend WithEvents LabelItem1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ButtonItem21 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem22 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem23 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem24 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer9 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem25 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem26 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ContextMenuStripForDataGridJobs As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ButtonItemViewLogFile As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemViewLogFileDirectory As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemSave As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemRun As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents CopyPathAndFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyPathOnlyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyFileNameOnlyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents QuickExportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents jnPanelExLeftSide As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents LabelRecordTotal As System.Windows.Forms.Label
+    Friend WithEvents CheckBoxHideSubReports As System.Windows.Forms.CheckBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents ButtonReset As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents ComboBoxExFieldNames As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents TextBoxXFilterFindValue As DevComponents.DotNetBar.Controls.TextBoxX
+
+End Class

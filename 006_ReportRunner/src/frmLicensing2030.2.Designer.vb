@@ -1,0 +1,4 @@
+Partial Class frmLicensing2030
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+End Class

@@ -1,0 +1,50 @@
+Partial Class frmMAINBatch
+    Inherits DevComponents.DotNetBar.Office2007RibbonForm
+
+    Friend WithEvents ButtonItemAllKBs As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarDebug As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemDebugging As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDebugOn As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDebugOff As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonPanel4 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonTabAbout As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents RibbonBarJobs As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemAddJob As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemEditJob As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDeleteJob As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarActions As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemSave As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemRun As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents PanelBackground As System.Windows.Forms.Panel
+    Friend WithEvents NotifyIconBatch As System.Windows.Forms.NotifyIcon
+    Friend WithEvents jnStartButton As DevComponents.DotNetBar.Office2007StartButton
+    Friend WithEvents ItemContainer6 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer7 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer8 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem14 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem16 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem17 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem18 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem19 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem20 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents GalleryContainer2 As DevComponents.DotNetBar.GalleryContainer
+    Friend WithEvents LabelItem1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ButtonItem21 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem22 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem23 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem24 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer9 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem25 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem26 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents jnProgressBarX1 As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents jnDataGridViewXBatchJobList As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents LabelXBatchFileNameHeader As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelSpacer1 As System.Windows.Forms.Label
+    Friend WithEvents ContextMenuStripForDataGridJobs As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents EditToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RunToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TurnJobOffToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StyleManagerBatch As DevComponents.DotNetBar.StyleManager
+End Class

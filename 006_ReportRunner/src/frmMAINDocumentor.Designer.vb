@@ -1,0 +1,54 @@
+Partial Class frmMAINDocumentor
+    Inherits DevComponents.DotNetBar.Office2007RibbonForm
+
+    Friend WithEvents RibbonControl1 As DevComponents.DotNetBar.RibbonControl
+    Friend WithEvents RibbonPanel2 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonBarHelp1 As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents RibbonPanel1 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonTabHOME As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents RibbonTabHelp As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents ItemContainer1 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer2 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ItemContainer3 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem2 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem3 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem4 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem5 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem6 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem7 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents GalleryContainer1 As DevComponents.DotNetBar.GalleryContainer
+    Friend WithEvents labelItem8 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ButtonItem8 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem9 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem10 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem11 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer4 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem12 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem13 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents QatCustomizeItem1 As DevComponents.DotNetBar.QatCustomizeItem
+    Friend WithEvents SuperTooltip1 As DevComponents.DotNetBar.SuperTooltip
+    Friend WithEvents barStatus As DevComponents.DotNetBar.Bar
+    Friend WithEvents lblBarStatus As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ItemContainer5 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents SliderItemDocumentor As DevComponents.DotNetBar.SliderItem
+    Friend WithEvents ColorPickerDropDownDocumentor As DevComponents.DotNetBar.ColorPickerDropDown
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents ButtonItemDocumentation As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemErrors As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemMyReportWontRun As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemMicrosoftODBCError As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarTechSupport As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemHelpDesk As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemKBForums As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemAllKBs As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarDebug As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemDebugging As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDebugOn As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDebugOff As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonPanel4 As DevComponents.DotNetBar.RibbonPanel
+    Friend WithEvents RibbonTabAbout As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents RibbonBarJobs As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemAddReports As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemRefreshReport As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDeleteReport As DevComponents.DotNetBar.ButtonItem
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmMAINViewer
+    Inherits DevComponents.DotNetBar.Office2007RibbonForm
+
+    Friend WithEvents ButtonItem18 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem19 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem20 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents GalleryContainer2 As DevComponents.DotNetBar.GalleryContainer
+    Friend WithEvents LabelItem1 As DevComponents.DotNetBar.LabelItem
+    Friend WithEvents ButtonItem21 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem22 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem23 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem24 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ItemContainer9 As DevComponents.DotNetBar.ItemContainer
+    Friend WithEvents ButtonItem25 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItem26 As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ContextMenuStripForReports As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ViewReportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents ContextMenuStripForLblStatus As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ShowPreviousToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowNextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HideToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ViewReportSavedDataToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RibbonTabExit As DevComponents.DotNetBar.RibbonTabItem
+    Friend WithEvents RibbonBarLicensing As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemLicensingManager As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarLinks As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemJNRRB As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemTwitterUpdates As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemOrderJNRRB As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemDownloads As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents RibbonBarCompany As DevComponents.DotNetBar.RibbonBar
+    Friend WithEvents ButtonItemCompanyInfo As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents DotNetBarManager1 As DevComponents.DotNetBar.DotNetBarManager
+    Friend WithEvents DockSite4 As DevComponents.DotNetBar.DockSite
+    Friend WithEvents DockSite1 As DevComponents.DotNetBar.DockSite
+    Friend WithEvents BarLeftBrowse As DevComponents.DotNetBar.Bar
+    Friend WithEvents PanelDockContainerLeft As DevComponents.DotNetBar.PanelDockContainer
+    Friend WithEvents DockContainerLeft As DevComponents.DotNetBar.DockContainerItem
+    Friend WithEvents PanelExMiddleReportList As DevComponents.DotNetBar.PanelEx
+    Friend WithEvents DockSite2 As DevComponents.DotNetBar.DockSite
+    Friend WithEvents BarRightDataConnection As DevComponents.DotNetBar.Bar
+    Friend WithEvents PanelDockContainerRight As DevComponents.DotNetBar.PanelDockContainer
+    Friend WithEvents DockContainerRight As DevComponents.DotNetBar.DockContainerItem
+    Friend WithEvents DockSite3 As DevComponents.DotNetBar.DockSite
+    Friend WithEvents DockSite5 As DevComponents.DotNetBar.DockSite
+    Friend WithEvents DockSite6 As DevComponents.DotNetBar.DockSite
+    Friend WithEvents DockSite7 As DevComponents.DotNetBar.DockSite
+    Friend WithEvents DockSite8 As DevComponents.DotNetBar.DockSite
+    Friend WithEvents CheckBoxNoSecurity As DevComponents.DotNetBar.Controls.CheckBoxX
+End Class

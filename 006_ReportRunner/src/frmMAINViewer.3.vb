@@ -1,0 +1,173 @@
+Imports Singletons
+
+Partial Public Class frmMAINViewer
+    Inherits DevComponents.DotNetBar.Office2007RibbonForm
+
+#Region "jnSaveViewerSettings"
+
+    ''' <summary>
+    ''' Saves settings under one of two sections. If the tag check matches, it uses the section from
+    ''' string 9703. If it doesn't and the formatted enterprise ID is empty, it uses string 7475.
+    ''' Otherwise only the start and end messages are logged.
+    ''' </summary>
+    Private Sub jnSaveViewerSettings()
+
+        ' When inactive, nothing is saved and the end message is never logged.
+        If Not SelfReferenceHolder25.IsActive() Then
+
+            Dim blnLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(325838))
+            Return
+        End If
+
+        Dim blnStartLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(325925))
+
+        If SelfHolder0193.Compare(strEnterpriseUserReportTags, StringResources.GetString(326000), IntConstants.GetFlag(75008) <> 0) = 0 Then
+
+
+            ' Only the folder/DSN save is guarded here. A failure there is logged, and the
+            ' profile, language and path saves below still run.
+            Try
+
+                'User-defined starting folder
+                If SelfHolder0193.Compare(InstanceHolder01320.Combine(strTreeStartingDirectory, IntConstants.GetFlag(75012)), StringResources.GetString(11536), IntConstants.GetFlag(75016) <> 0) <> 0 Then
+
+                    If jnCrystal.bSaveMultipleDSNDatabaseAndPaths Then
+
+                        ' Separate DSN's for separate users of same enterprise/project
+                        UmberSlot.Apply(SelfHolder0773.FormatValues(Token132.ToText(StaticHolder083.GetValue(FormAccessor.GetControl(Me)))))
+
+                    Else
+                        ' One DSN for one enterprise/project, all records saved at once under the same key name for each user of the enterprise/project
+
+                        SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(326023), SelfHolder0773.FormatValues(Token132.ToText(StaticHolder083.GetValue(FormAccessor.GetControl(Me)))))
+
+                    End If
+
+
+                Else
+
+                    ' The folder comparison matched, so the folder/DSN setting is left as it was
+                    ' and the skip is only logged.
+                    Dim blnSkipLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(326040))
+
+
+                End If
+
+
+            Catch ex As Exception
+                SingletonHolder078.LogException(ex)
+                Dim y As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(326143))
+                ' Reset runs after logging, so the log entry exists before any state is cleared.
+                InstanceHolder08711.Reset()
+            End Try
+
+
+            ' With several IDs, the profile goes to HistoryStack.Push instead of the shared key.
+            If jnCrystal.bSaveMultipleIDs Then
+
+                'Single user of multiple enterprise/projects (one per DSN)
+                HistoryStack.Push(Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+
+            Else
+                'Single user of one enterprise/project under the User_Report key
+                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(326277), Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+
+            End If
+
+            ' The same flag is tested again, so profile and language saves always take the same
+            ' mode.
+            If jnCrystal.bSaveMultipleIDs Then
+
+                'Single user, one database, and more than one Enterprise_ID on this instance of Report Runner.
+                InstanceHolder08318.Apply(SelfHolder0502.CountItems(SingletonHolder0555.GetControl(Me)))
+                SingletonHolder06511.Apply(SelfHolder0502.CountItems(InstanceHolder14513.GetControl(Me)))
+            Else
+                ' The first language is written even when the availability check below skips the
+                ' second.
+                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(5666), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(SingletonHolder0555.GetControl(Me))))
+
+                If SelfReferenceHolder125.IsAvailable() Then
+                    BriskIsland.Write(StringResources.GetString(9703), StringResources.GetString(9181), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder14513.GetControl(Me))), IntConstants.GetFlag(75020) <> 0)
+
+
+                End If
+
+
+            End If
+
+            ' This flag also picked the DSN mode above, so paths and DSN are saved the same way.
+            If jnCrystal.bSaveMultipleDSNDatabaseAndPaths Then
+
+                'Multiple users per one enterprise
+                FontMetrics.Apply(Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+                InstanceHolder03012.Apply(SelfHolder0773.FormatValues(SelfHolder068.GetSettings(SingletonHolder1073.GetControl(Me))))
+                InstanceHolder04815.Apply(Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+                Lumen.Apply(SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder11720.GetControl(Me))))
+            Else
+
+                'Control saving of settings when using multiple databases or separate user profiles
+
+                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(326312), Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(323787), SelfHolder0773.FormatValues(SelfHolder068.GetSettings(SingletonHolder1073.GetControl(Me))))
+                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(326333), Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(226848), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder11720.GetControl(Me))))
+
+            End If
+        ElseIf SelfHolder0193.Compare(SelfHolder0773.FormatValues(strEnterpriseID), "", IntConstants.GetFlag(75024) <> 0) = 0 Then
+
+
+            ' This branch writes under section 7475 regardless of either flag, and never saves the
+            ' folder or DSN.
+            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(326277), Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(5666), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(SingletonHolder0555.GetControl(Me))))
+
+            If SelfReferenceHolder125.IsAvailable() Then
+                BriskIsland.Write(StringResources.GetString(7475), StringResources.GetString(9181), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder14513.GetControl(Me))), IntConstants.GetFlag(75028) <> 0)
+            End If
+
+            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(326312), Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(323787), SelfHolder0773.FormatValues(SelfHolder068.GetSettings(SingletonHolder1073.GetControl(Me))))
+            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(326333), Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(226848), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder11720.GetControl(Me))))
+
+        End If
+
+        ' Every path except the inactive early return reaches this log.
+        Dim blnEndLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(326364))
+
+
+    End Sub
+
+#End Region
+
+#Region "frmMAINViewer_KeyDown"
+
+    ''' <summary>
+    ''' Exceptions are logged and swallowed, so a failed open never leaves this handler.
+    ''' </summary>
+    Private Sub frmMAINViewer_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+
+        Try
+
+            ' Only an exact match with the configured key value opens the file. Every other key is
+            ' ignored.
+            If CInt(SingletonHolder0416.GetKeyData(e)) = IntConstants.GetFlag(75032) Then
+
+                SingletonHolder018.OpenFile(StringResources.GetString(326457), IntConstants.GetFlag(75036) <> 0)
+
+            End If
+
+        Catch ex As Exception
+
+            SingletonHolder078.LogException(ex)
+            Dim y As Boolean = SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(202329), Bryony.GetMessage(ex)))
+            InstanceHolder08711.Reset()
+
+        End Try
+
+    End Sub
+
+#End Region
+
+
+End Class

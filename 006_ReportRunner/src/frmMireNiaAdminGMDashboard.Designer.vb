@@ -1,0 +1,56 @@
+Partial Class frmMireNiaAdminGMDashboard
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents ReflectionImage1 As DevComponents.DotNetBar.Controls.ReflectionImage
+    Friend WithEvents JnButtonCancel As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents GroupPanel2 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents LabelXReportsProcessedToday As DevComponents.DotNetBar.LabelX
+    Friend WithEvents GroupPanelReports As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents DataGridViewXReportList As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents GroupPanel3 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents LabelXReportsCurrentlyRunning As DevComponents.DotNetBar.LabelX
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents LabelXRed As DevComponents.DotNetBar.LabelX
+    Friend WithEvents SliderRed As DevComponents.DotNetBar.Controls.Slider
+    Friend WithEvents LabelXYellow As DevComponents.DotNetBar.LabelX
+    Friend WithEvents SliderYellow As DevComponents.DotNetBar.Controls.Slider
+    Friend WithEvents GroupPanel4 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents LabelXBatchesProcessedToday As DevComponents.DotNetBar.LabelX
+    Friend WithEvents GroupPanel5 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents LabelXReportsViewedToday As DevComponents.DotNetBar.LabelX
+    Friend WithEvents GroupPanel6 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents LabelXBatchesCurrentlyRunning As DevComponents.DotNetBar.LabelX
+    Friend WithEvents GroupPanelBatches As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents DataGridViewXBatchList As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents GroupPanel8 As DevComponents.DotNetBar.Controls.GroupPanel
+    Friend WithEvents LabelXUsersActive As DevComponents.DotNetBar.LabelX
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckBoxXBatches As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxXReports As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxXBoth As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents JnButtonRefresh As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents LabelXRefreshSeconds As DevComponents.DotNetBar.LabelX
+    Friend WithEvents SliderRefreshInterval As DevComponents.DotNetBar.Controls.Slider
+    Friend WithEvents ButtonClear As System.Windows.Forms.Button
+    Friend WithEvents ButtonTest As System.Windows.Forms.Button
+    Friend WithEvents LabelX1 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents MaskedTextBoxSMSPhone As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents LabelX2 As DevComponents.DotNetBar.LabelX
+    Friend WithEvents StatusImage As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents wrmReportFileName As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents wrmDateTimeStart As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents wrmDateTimeLastUpdated As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents wrmSessionID As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents wrmUserID As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents LogFile As DevComponents.DotNetBar.Controls.DataGridViewButtonXColumn
+    Friend WithEvents LogFileData As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents StatusImage2 As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents wrmBatchFileName As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents DataGridViewLabelXColumn3 As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents wrmDateTimeLastUpdated2 As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+    Friend WithEvents wrmSessionID2 As DevComponents.DotNetBar.Controls.DataGridViewLabelXColumn
+End Class

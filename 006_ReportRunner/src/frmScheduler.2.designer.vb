@@ -1,0 +1,50 @@
+Partial Class frmScheduler
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents SwitchButtonEnableDisable As DevComponents.DotNetBar.Controls.SwitchButton
+    Friend WithEvents ComboBoxHoursOrMinutes As DevComponents.DotNetBar.Controls.ComboBoxEx
+    Friend WithEvents LabelRepeatHowManyTimes As DevComponents.DotNetBar.LabelX
+    Friend WithEvents TimeEnd As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents TimeStart As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents DateEnd As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents DateStart As DevComponents.Editors.DateTimeAdv.DateTimeInput
+    Friend WithEvents ButtonAllMonths As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents TextBoxDays As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelDaysOfMonth As DevComponents.DotNetBar.LabelX
+    Friend WithEvents LabelMonths As DevComponents.DotNetBar.LabelX
+    Friend WithEvents CheckBoxDecember As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxNovember As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxOctober As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxSeptember As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxAugust As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxJuly As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxJune As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxMay As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxApril As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxMarch As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxFebruary As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxJanuary As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents ButtonAllDays As DevComponents.DotNetBar.ButtonX
+    Friend WithEvents LabelDays As DevComponents.DotNetBar.LabelX
+    Friend WithEvents CheckBoxSaturday As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxFriday As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxThursday As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxWednesday As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxTuesday As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxMonday As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxSunday As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents TextBoxPassword As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents JnLabelSchedIDPass As jnWindowsControlsLibrary.jnLabelControl
+    Friend WithEvents TextBoxID As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents JnLabelSchedLoginType As jnWindowsControlsLibrary.jnLabelControl
+    Friend WithEvents LabelWeeks As DevComponents.DotNetBar.LabelX
+    Friend WithEvents CheckBoxAllWeeks As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxFourthWeek As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxThirdWeek As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxSecondWeek As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxFirstWeek As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxStopDate As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents CheckBoxLastWeek As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents JnButtonShowTaskCalendar1Year As jnWindowsControlsLibrary.jnButtonControl
+    Friend WithEvents JnButtonShowSchedulerHelp As jnWindowsControlsLibrary.jnButtonControl
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmTextEditor
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+End Class
