@@ -41,7 +41,7 @@ namespace sollaDor
         public static extern int SetWindowTextA(IntPtr hWnd, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpString);
 
         [DllImport("user32", EntryPoint = "SetWindowPos", CharSet = CharSet.Ansi, SetLastError = true, ExactSpelling = true)]
-        public static extern long SetWindowPos(IntPtr hWnd, long hWndInsertAfter);
+        public static extern bool SetWindowPos(IntPtr hWnd, IntPtr hWndInsertAfter, int X, int Y, int cx, int cy, uint uFlags);
 
         private void oTimer_Tick(object sender, EventArgs e)
         {
@@ -78,7 +78,7 @@ namespace sollaDor
                         // title and focus.
                         if (bTopPositionSet == false)
                         {
-                            SetWindowPos((IntPtr)lngHWnd, 0L);
+                            SetWindowPos((IntPtr)lngHWnd, IntPtr.Zero, 0, 0, 0, 0, 0x0003); // HWND_TOP, SWP_NOSIZE | SWP_NOMOVE
                             bTopPositionSet = true;
                             bFound = false;
                         }
