@@ -64,4 +64,44 @@ Public Enum TokenError
     ''' An unexpected error occurred that doesn't fit other categories.
     ''' </summary>
     UnexpectedError = 11
+
+    ' The codes that kkClassTokens sets. NoError is None under the name the class uses; the
+    ' class starts at ErrorCodeNotSet until its constructor has finished.
+    ErrorCodeNotSet = -1
+    NoError = None
+    InvalidApplicationID = 12
+    InvalidTenantID = 13
+    InvalidRedirectURI = 14
+    InvalidParameters = 15
+    CannotConstructToken = 16
+    MSALCacheNotPresent = 17
+    MSALTypeLoadException = 18
+    MSALBadImageFormatException = 19
+    MSALBuilderFailure = 20
+    SetupTokenCacheCallbackException = 21
+    CannotGetWindowsUser = 22
+    UnableToTestNullJSONFile = 23
+    JSONContainerMissingAccessToken = 24
+    JSONContainerMissingTokenExpires = 25
+    JSONContainerMissingUserName = 26
+    JSONContainerTokenExpiresInvalidDateTimeOffset = 27
+    ObjectDisposed = 28
+    NoCurrentToken = 29
+    InvalidAccessToken = 30
+    UnknownAuthentication = 31
+    AccountUnavailable = 32
+    CannotCreateJSONFile = 33
+    MsalServiceException = 34
+    MsalClientException = 35
+    MsalUIRequiredException = 36
+    HttpRequestException = 37
+    ActionCanceledByUserException = 38
+    UnknownAuthException = 39
+    CannotRefreshToken = 40
+    JSONTokenFileDoesNotExist = 41
+    CannotRenewTokenUnauthorizedAccess = 42
+    TokenUserMismatch = 43
+    AuthenticatingUserNonExistent = 44
+    AcquireTokenSilentException = 45
+    CannotRenewToken = 46
 End Enum

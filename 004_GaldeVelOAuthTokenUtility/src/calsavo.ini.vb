@@ -1,4 +1,6 @@
-Module IniFile
+Namespace Global.System.Configuration
+' The INI module under the name that kkClassTokens_Create calls, System.Configuration.IniFileUtil.
+Module IniFileUtil
 
     Private Declare Unicode Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringW" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Private Declare Unicode Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringW" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
@@ -19,5 +21,15 @@ Module IniFile
         Return Left(sb, length)
     End Function
 
+    ' Read(section, key, INI file): the value, or "" where it is missing.
+    Public Function Read(Section As String, ParamName As String, IniFileName As String) As String
+        Return jnReadINI(IniFileName, Section, ParamName, "")
+    End Function
+
+    Public Sub Write(iniFileName As String, Section As String, ParamName As String, ParamVal As String)
+        jnWriteINI(iniFileName, Section, ParamName, ParamVal)
+    End Sub
+
 
 End Module
+End Namespace

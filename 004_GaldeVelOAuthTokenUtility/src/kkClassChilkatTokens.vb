@@ -165,6 +165,9 @@ Public Class kkClassChilkatTokens
         _LastValue = ""
         Dim JSON As Chilkat.JsonObject = New Chilkat.JsonObject()
         Dim allowBasicAuth2 As Boolean = JSON.Load(OAuth2Thing.AccessTokenResponse)
+        ' The parts that read the token file (005, 006) want access_token and expires_on; the provider
+        ' answers with expires_in (seconds), so the time it ends is added.
+        JSON.UpdateString("expires_on", DateTimeOffset.UtcNow.AddSeconds(Val(JSON.StringOf("expires_in"))).ToString("yyyy-MM-dd HH:mm:ss.fffZ"))
         JSON.EmitCompact = False
         _LastValue = String.Concat("Returned value is ", JSON.Emit().ToString)
         'Output whole JSON to file
@@ -230,6 +233,7 @@ Public Class kkClassChilkatTokens
 
         ' Store the new tokens in the JSON
         JSONObject1.UpdateString("access_token", OAuth2Thing.AccessToken)
+        JSONObject1.UpdateString("expires_on", DateTimeOffset.UtcNow.AddSeconds(Val(JSONObject1.StringOf("expires_in"))).ToString("yyyy-MM-dd HH:mm:ss.fffZ"))
         ' If the provider returns no new refresh token, the saved one is kept so later refreshes
         ' still work. Other fields in the file stay as they were.
         If OAuth2Thing.RefreshToken.Trim <> "" Then

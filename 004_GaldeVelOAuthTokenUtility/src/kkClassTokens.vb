@@ -293,7 +293,7 @@ Public Class kkClassTokens
         Me._LastError = ""
     End Sub
     ''' <summary>
-    ''' Key presence is checked before TryParse reads TokenExpires, so Item never throws
+    ''' Key presence is checked before TryParse reads expires_on, so Item never throws
     ''' KeyNotFoundException. "WindowsUser" is optional here.
     ''' </summary>
     Private Function ValidateTokenFile(ByVal tokenInfo As Dictionary(Of String, String)) As Boolean
@@ -301,17 +301,17 @@ Public Class kkClassTokens
         If tokenInfo Is Nothing Then
             Me.SetError(TokenError.UnableToTestNullJSONFile, "Unable to test invalid (null) JSON File")
             Return False
-        ElseIf Not (tokenInfo.ContainsKey("AccessToken")) Then
+        ElseIf Not (tokenInfo.ContainsKey("access_token")) Then
             Me.SetError(TokenError.JSONContainerMissingAccessToken, "JSON File Does not contain the Access Token")
             Return False
-        ElseIf Not (tokenInfo.ContainsKey("TokenExpires")) Then
+        ElseIf Not (tokenInfo.ContainsKey("expires_on")) Then
             Me.SetError(TokenError.JSONContainerMissingTokenExpires, "JSON File Does not contain the Token Expires Date/Time")
             Return False
         ElseIf Not (tokenInfo.ContainsKey("UserName")) Then
             Me.SetError(TokenError.JSONContainerMissingUserName, "JSON File Does not contain the user name")
             Return False
-        ElseIf Not (DateTimeOffset.TryParse(tokenInfo.Item("TokenExpires"), kkTokenExpires)) Then
-            Me.SetError(TokenError.JSONContainerTokenExpiresInvalidDateTimeOffset, "JSON File not valid: Token Expires Date/Time is invalid:" & tokenInfo.Item("TokenExpires"))
+        ElseIf Not (DateTimeOffset.TryParse(tokenInfo.Item("expires_on"), kkTokenExpires)) Then
+            Me.SetError(TokenError.JSONContainerTokenExpiresInvalidDateTimeOffset, "JSON File not valid: Token Expires Date/Time is invalid:" & tokenInfo.Item("expires_on"))
             Return False
         Else
             Return True

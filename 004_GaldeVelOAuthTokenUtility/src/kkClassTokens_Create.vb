@@ -53,10 +53,10 @@ Partial Public Class kkClassTokens
                             '   Create the original tokeninfo object and populate the original fields
                             '
                             Dim tokenInfo As New Dictionary(Of String, String)
-                            tokenInfo.Add("AccessToken", Me._authResult.AccessToken)
+                            tokenInfo.Add("access_token", Me._authResult.AccessToken)
                             ' "Z" is a literal character in this custom format, not derived from
                             ' the offset. ValidateTokenFile parses this text back.
-                            tokenInfo.Add("TokenExpires", Me._authResult.ExpiresOn.ToString("yyyy-MM-dd HH:mm:ss.fffZ"))
+                            tokenInfo.Add("expires_on", Me._authResult.ExpiresOn.ToString("yyyy-MM-dd HH:mm:ss.fffZ"))
                             ' kkRefreshToken passes this home account identifier to
                             ' GetAccountAsync to find the cached account.
                             tokenInfo.Add("UserName", Me._authResult.Account.HomeAccountId.Identifier)

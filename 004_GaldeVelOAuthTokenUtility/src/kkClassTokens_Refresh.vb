@@ -108,8 +108,8 @@ Partial Public Class kkClassTokens
                             ' Existing keys such as UserName, Scope and LoadedOn are kept. Item
                             ' assignment adds "RefreshedOn" and "WindowsUser" when they are
                             ' absent.
-                            _tokenInfo.Item("AccessToken") = Me._authResult.AccessToken
-                            _tokenInfo.Item("TokenExpires") = Me._authResult.ExpiresOn.ToString("yyyy-MM-dd HH:mm:ss.fffZ")
+                            _tokenInfo.Item("access_token") = Me._authResult.AccessToken
+                            _tokenInfo.Item("expires_on") = Me._authResult.ExpiresOn.ToString("yyyy-MM-dd HH:mm:ss.fffZ")
                             _tokenInfo.Item("WindowsUser") = Me.GetCurrentWindowsUser()
                             _tokenInfo.Item("RefreshedOn") = DateTimeOffset.UtcNow.ToString("yyyy-MM-dd HH:mm:ss.fffZ")
                             Dim strTokenInto As String = Newtonsoft.Json.JsonConvert.SerializeObject(_tokenInfo, Formatting.Indented)

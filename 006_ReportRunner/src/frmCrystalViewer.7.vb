@@ -59,7 +59,7 @@ Partial Public Class frmCrystalViewer
         If Trim(ReportRunner.vViewerCopyAndPaste) <> "" Then
             Dim jnS As String = Clipboard.GetText()
             Call AddNewKey(ReportRunner.vViewerCopyAndPaste, jnS)
-            Dim strTemp As String = frmMain.gTempFolderUnique & "\" & getLastItem(jnS) & " - Finding Keys" & ".txt"
+            Dim strTemp As String = gTempFolderUnique & "\" & getLastItem(jnS) & " - Finding Keys" & ".txt"
             Call writeStringToFiletxt(jnS, strTemp)
             Call jnRunProcessSynchronously(strTemp)
         Else
@@ -75,7 +75,7 @@ Partial Public Class frmCrystalViewer
             ' When the clipboard already holds text, the click is only logged (dev mode only) and
             ' no object name is captured.
             If Not Clipboard.GetText() = "" Then
-                If frmMain.gDeveloperAuthorized Then
+                If gDeveloperAuthorized Then
                     strClipboardFromPage = strClipboardFromPage.Replace(Clipboard.GetText, "")
                     writeDebug(CleanMessage("You clicked on a " & Clipboard.GetText & " object."))
                     Call WriteDebug(strClipboardFromPage)
@@ -147,7 +147,7 @@ Partial Public Class frmCrystalViewer
 
     Private Sub Panel1Bottom_DoubleClick(sender As System.Object, e As EventArgs)
         'get selected prompt
-        If Not frmMain.gbRunningCommandLine Then
+        If Not gbRunningCommandLine Then
             ' Command-line runs skip prompt selection so no dialog blocks them.
             Call selectPrompt(CStr(g_SelectedTab), Me, Nothing)
         End If

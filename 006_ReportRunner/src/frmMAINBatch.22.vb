@@ -82,13 +82,13 @@ Partial Public Class frmMAINBatch
         ' "ReportRunnerLicenseFile". If the wait times out, the dialog is not shown and the lock's
         ' own error text is displayed instead.
         If jnMutexManager.WaitOne(jnMutexJobHolder) Then
-            My.Forms.frmLicenseFile.LabelXLicenseFile.Text = ""
-            My.Forms.frmLicenseFile.LoadLicenseFile()
-            Dim drLicensing As DialogResult = My.Forms.frmLicensingManager.ShowDialog(Me)
+            My.Forms.frmLicensing2030.LabelXLicenseFile.Text = ""
+            My.Forms.frmLicensing2030.LoadLicenseFile()
+            Dim drLicensing As DialogResult = My.Forms.frmLicensing2030.ShowDialog(Me)
             ' The dialog is closed and disposed before the lock is released, so the lock covers
             ' the whole time the license file can be edited. Disposing the My.Forms default
             ' instance means the next open gets a new form with fresh state.
-            My.Forms.frmLicensingManager.Dispose()
+            My.Forms.frmLicensing2030.Dispose()
             jnMutexManager.ReleaseMutex(jnMutexJobHolder, SettingsReader.GetFlag(114540) <> 0)
         Else
             ReportRunner.jnMessageBox.ShowWarning(jnMutexJobHolder.GetErrorMessage)
@@ -143,13 +143,13 @@ Partial Public Class frmMAINBatch
             jnMutexJobHolder._WaitTimeInSeconds = SettingsReader.GetFlag(114564)
 
             If jnMutexManager.WaitOne(jnMutexJobHolder) Then
-                My.Forms.frmMailEventRules.Icon = My.Resources.MailEventRules
-                My.Forms.frmMailEventRules.PictureBoxHeader.Image = Me.ButtonItemMailEventRules.Image
-                My.Forms.frmMailEventRules.Text = ""
-                My.Forms.frmMailEventRules.ShowDialog()
+                My.Forms.frmEventsListMail.Icon = My.Resources.MailEventRules
+                My.Forms.frmEventsListMail.PictureBoxHeader.Image = Me.ButtonItemMailEventRules.Image
+                My.Forms.frmEventsListMail.Text = ""
+                My.Forms.frmEventsListMail.ShowDialog()
                 ' The form is disposed before the lock is released, and the next open creates a
                 ' new default instance.
-                My.Forms.frmMailEventRules.Dispose()
+                My.Forms.frmEventsListMail.Dispose()
 
                 jnMutexManager.ReleaseMutex(jnMutexJobHolder, SettingsReader.GetFlag(114568) <> 0)
             Else
@@ -168,13 +168,13 @@ Partial Public Class frmMAINBatch
             jnMutexJobHolder._WaitTimeInSeconds = SettingsReader.GetFlag(114576)
 
             If jnMutexManager.WaitOne(jnMutexJobHolder) Then
-                My.Forms.frmFileEventRules.Icon = My.Resources.FileEvents
-                My.Forms.frmFileEventRules.PictureBoxHeader.Image = Me.ButtonItemFileEvents.Image
-                My.Forms.frmFileEventRules.Text = ""
-                Dim drFileEvents As DialogResult = My.Forms.frmFileEventRules.ShowDialog()
+                My.Forms.frmEventsListFiles.Icon = My.Resources.FileEvents
+                My.Forms.frmEventsListFiles.PictureBoxHeader.Image = Me.ButtonItemFileEvents.Image
+                My.Forms.frmEventsListFiles.Text = ""
+                Dim drFileEvents As DialogResult = My.Forms.frmEventsListFiles.ShowDialog()
                 ' The form is disposed before the lock is released, and the next open creates a
                 ' new default instance.
-                My.Forms.frmFileEventRules.Dispose()
+                My.Forms.frmEventsListFiles.Dispose()
 
                 jnMutexManager.ReleaseMutex(jnMutexJobHolder, SettingsReader.GetFlag(114580) <> 0)
             Else
@@ -193,13 +193,13 @@ Partial Public Class frmMAINBatch
             jnMutexJobHolder._WaitTimeInSeconds = SettingsReader.GetFlag(114588)
 
             If jnMutexManager.WaitOne(jnMutexJobHolder) Then
-                My.Forms.frmSQLEventRules.Icon = My.Resources.SQLEvents
-                My.Forms.frmSQLEventRules.PictureBoxHeader.Image = Me.ButtonItemSQLEvents.Image
-                My.Forms.frmSQLEventRules.Text = ""
-                Dim drSQLEvents As DialogResult = My.Forms.frmSQLEventRules.ShowDialog()
+                My.Forms.frmEventsListSQL.Icon = My.Resources.SQLEvents
+                My.Forms.frmEventsListSQL.PictureBoxHeader.Image = Me.ButtonItemSQLEvents.Image
+                My.Forms.frmEventsListSQL.Text = ""
+                Dim drSQLEvents As DialogResult = My.Forms.frmEventsListSQL.ShowDialog()
                 ' The form is disposed before the lock is released, and the next open creates a
                 ' new default instance.
-                My.Forms.frmSQLEventRules.Dispose()
+                My.Forms.frmEventsListSQL.Dispose()
 
                 jnMutexManager.ReleaseMutex(jnMutexJobHolder, SettingsReader.GetFlag(114592) <> 0)
             Else
@@ -277,14 +277,14 @@ Partial Public Class frmMAINBatch
     End Sub
 
     Private Sub ButtonItemAnalyzeFindReplace_Click(sender As Object, e As EventArgs)
-        My.Forms.frmFindReplace.Icon = My.Resources.FindReplace
-        My.Forms.frmFindReplace.PictureBoxHeader.Image = Me.ButtonItemAnalyzeFindReplace.Image
+        My.Forms.frmAnalyzeFindReplace.Icon = My.Resources.FindReplace
+        My.Forms.frmAnalyzeFindReplace.PictureBoxHeader.Image = Me.ButtonItemAnalyzeFindReplace.Image
 
         ' The find and replace form is shown modally over this window and disposed afterwards, so
         ' each open starts fresh.
-        Dim dr As DialogResult = My.Forms.frmFindReplace.ShowDialog(Me)
+        Dim dr As DialogResult = My.Forms.frmAnalyzeFindReplace.ShowDialog(Me)
 
-        My.Forms.frmFindReplace.Dispose()
+        My.Forms.frmAnalyzeFindReplace.Dispose()
     End Sub
 
     ''' <summary>

@@ -65,7 +65,7 @@ Partial Public Class frmMAINDocumentor
     Private Sub ButtonItemLicensingManager_Click(sender As Object, e As EventArgs)
         If IO.Directory.Exists(gCustomerName) Then
             Dim bFileExist As Boolean = IO.File.Exists(gReportRunner2030LicensingFileName)
-            Dim oMutexLicensingManager As New jn.Classes.jnClassMutex()
+            Dim oMutexLicensingManager As New jnClassMutex()
             ' The "Global\" prefix puts the mutex in the machine-wide namespace, so only one
             ' licensing manager can hold it across all user sessions.
             oMutexLicensingManager._MutexName = "Global\" & jnm.LicensingManager_UniqueLicensingKey
@@ -195,7 +195,7 @@ Partial Public Class frmMAINDocumentor
 
             Dim dgvr As System.Windows.Forms.DataGridViewRow = jnDataGridViewXMainGrid.CurrentRow
             ' If there is no current row, this throws and is handled by the Catch below.
-            My.Forms.frmReportOptions.strSingleReportKey = CStr(jnDataGridViewXMainGrid.Rows(dgvr.Index).Cells(CATEGORY_REPORT_DEFINITION_TABLESCHEMA_TABLENAME & ".ReportName").Value)
+            My.Forms.frmJNRRDReportsAssistant.strSingleReportKey = CStr(jnDataGridViewXMainGrid.Rows(dgvr.Index).Cells(CATEGORY_REPORT_DEFINITION_TABLESCHEMA_TABLENAME & ".ReportName").Value)
 
             Dim strFilteredReportsKeys As String = CStr(jnDataGridViewXMainGrid.Rows(0).Cells(REPORT_SCHEDULE_CONDITIONS_TABLESCHEMA_TABLENAME & ".FilterValue").Value)
 
@@ -207,25 +207,25 @@ Partial Public Class frmMAINDocumentor
             Next idx
 
 
-            Dim rbReportPassThroughSql As System.Windows.Forms.RadioButton = My.Forms.frmReportOptions.rbReportPassThroughSql
+            Dim rbReportPassThroughSql As System.Windows.Forms.RadioButton = My.Forms.frmJNRRDReportsAssistant.rbReportPassThroughSql
             Dim strPassThroughSqlStatement As String = GetTextForDisplay("3000-210")
             ' This count is the grid's row count, so it reflects any filter applied to the grid.
             Dim DX As Integer = jnDataGridViewXMainGrid.RowCount
             rbReportPassThroughSql.Text = strPassThroughSqlStatement & DX.ToString() & ""
 
-            My.Forms.frmReportOptions.strFilteredReportsKeys = strFilteredReportsKeys
-            Dim rbReportPassThroughSqlFilteredByFilterValuesInListOfPrimaryKeys As System.Windows.Forms.RadioButton = My.Forms.frmReportOptions.rbReportPassThroughSqlFilteredByFilterValuesInListOfPrimaryKeys
+            My.Forms.frmJNRRDReportsAssistant.strFilteredReportsKeys = strFilteredReportsKeys
+            Dim rbReportPassThroughSqlFilteredByFilterValuesInListOfPrimaryKeys As System.Windows.Forms.RadioButton = My.Forms.frmJNRRDReportsAssistant.rbReportPassThroughSqlFilteredByFilterValuesInListOfPrimaryKeys
             Dim strPassThroughSqlStatementFilteredByFilterValuesInListOfPrimaryKeys As String = GetTextForDisplay("3000-210")
             ' DataTable.Rows.Count ignores DefaultView.RowFilter, so this is the unfiltered total.
             DX = oCurrentDataTable.Rows.Count
 
             rbReportPassThroughSqlFilteredByFilterValuesInListOfPrimaryKeys.Text = strPassThroughSqlStatementFilteredByFilterValuesInListOfPrimaryKeys & DX.ToString() & ""
 
-            Dim odialogResult As System.Windows.Forms.DialogResult = My.Forms.frmReportOptions.ShowDialog()
+            Dim odialogResult As System.Windows.Forms.DialogResult = My.Forms.frmJNRRDReportsAssistant.ShowDialog()
 
             ' Disposing the My.Forms default instance makes the next access create a new dialog
             ' with fresh fields.
-            My.Forms.frmReportOptions.Dispose()
+            My.Forms.frmJNRRDReportsAssistant.Dispose()
 
         Catch ex As Exception
 

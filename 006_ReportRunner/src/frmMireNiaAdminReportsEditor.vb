@@ -34,7 +34,7 @@ Public Class frmMireNiaAdminReportsEditor
 
     Private Sub frmMireNiaAdminReportsEditor_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If Not My.Forms.frmMain.gbViewerEnterpriseUsesActiveDirectory Then
+        If Not gbViewerEnterpriseUsesActiveDirectory Then
             ' not using active directory
             Me.JnButtonChooseActiveDirectoryGroups.Enabled = False
         End If
@@ -43,26 +43,26 @@ Public Class frmMireNiaAdminReportsEditor
         Me.ComboBoxTypes.Items.Clear()
         Dim iTypesIndex As Integer
         ' Replaces the designer's fixed items with the report list's current types.
-        For iTypesIndex = 0 To My.Forms.frmMireNiaAdminReports.aArrayListTypes.Count - 1
-            Me.ComboBoxTypes.Items.Add(My.Forms.frmMireNiaAdminReports.aArrayListTypes.Item(iTypesIndex).ToString)
+        For iTypesIndex = 0 To My.Forms.frmMireNiaAdminReportsList.aArrayListTypes.Count - 1
+            Me.ComboBoxTypes.Items.Add(My.Forms.frmMireNiaAdminReportsList.aArrayListTypes.Item(iTypesIndex).ToString)
         Next
 
         ' fill 'tags' combo
         Me.ComboBoxReportTagsLookup.Items.Clear()
         Dim iTagsIndex As Integer
-        For iTagsIndex = 0 To My.Forms.frmMireNiaAdminReports.aArrayListReportTags.Count - 1
-            Me.ComboBoxReportTagsLookup.Items.Add(My.Forms.frmMireNiaAdminReports.aArrayListReportTags.Item(iTagsIndex).ToString)
+        For iTagsIndex = 0 To My.Forms.frmMireNiaAdminReportsList.aArrayListReportTags.Count - 1
+            Me.ComboBoxReportTagsLookup.Items.Add(My.Forms.frmMireNiaAdminReportsList.aArrayListReportTags.Item(iTagsIndex).ToString)
         Next
 
         ' new report: use the last saved values
         If Trim(Me.TextBoxFileName.Text.ToString) = "" Then
 
             If Trim(Me.ComboBoxTypes.Text.ToString) = "" Then
-                Me.ComboBoxTypes.Text = My.Forms.frmMireNiaAdminReports.strSaveType
+                Me.ComboBoxTypes.Text = My.Forms.frmMireNiaAdminReportsList.strSaveType
             End If
 
             If Trim(Me.TextBoxReportTags.Text.ToString) = "" Then
-                Me.TextBoxReportTags.Text = My.Forms.frmMireNiaAdminReports.strSaveReportTags
+                Me.TextBoxReportTags.Text = My.Forms.frmMireNiaAdminReportsList.strSaveReportTags
             End If
         End If
 
@@ -125,26 +125,26 @@ Public Class frmMireNiaAdminReportsEditor
         ' make sure we can save this data
         If ValidateReportData() Then
 
-            My.Forms.frmMireNiaAdminReports.dtDateAndTime = Now
-            My.Forms.frmMireNiaAdminReports.strFileName = Trim(Me.TextBoxFileName.Text.ToString)
-            My.Forms.frmMireNiaAdminReports.strName = Trim(Me.TextBoxName.Text.ToString)
-            My.Forms.frmMireNiaAdminReports.strDescription = Trim(Me.TextBoxDescription.Text.ToString)
-            My.Forms.frmMireNiaAdminReports.strType = Trim(Me.ComboBoxTypes.Text.ToString)
-            My.Forms.frmMireNiaAdminReports.strReportTags = Trim(Me.TextBoxReportTags.Text.ToString)
+            My.Forms.frmMireNiaAdminReportsList.dtDateAndTime = Now
+            My.Forms.frmMireNiaAdminReportsList.strFileName = Trim(Me.TextBoxFileName.Text.ToString)
+            My.Forms.frmMireNiaAdminReportsList.strName = Trim(Me.TextBoxName.Text.ToString)
+            My.Forms.frmMireNiaAdminReportsList.strDescription = Trim(Me.TextBoxDescription.Text.ToString)
+            My.Forms.frmMireNiaAdminReportsList.strType = Trim(Me.ComboBoxTypes.Text.ToString)
+            My.Forms.frmMireNiaAdminReportsList.strReportTags = Trim(Me.TextBoxReportTags.Text.ToString)
             ' This directory becomes the browse dialog's starting folder when the file box gives
             ' none.
-            My.Forms.frmMireNiaAdminReports.strSaveDirectory = Path.GetDirectoryName(Me.TextBoxFileName.Text)
+            My.Forms.frmMireNiaAdminReportsList.strSaveDirectory = Path.GetDirectoryName(Me.TextBoxFileName.Text)
             ' These saved values seed the type and tags of the next new report in the Load
             ' handler.
-            My.Forms.frmMireNiaAdminReports.strSaveType = Trim(Me.ComboBoxTypes.Text.ToString)
-            My.Forms.frmMireNiaAdminReports.strSaveReportTags = Trim(Me.TextBoxReportTags.Text.ToString)
+            My.Forms.frmMireNiaAdminReportsList.strSaveType = Trim(Me.ComboBoxTypes.Text.ToString)
+            My.Forms.frmMireNiaAdminReportsList.strSaveReportTags = Trim(Me.TextBoxReportTags.Text.ToString)
 
-            Dim TopIndex As Integer = My.Forms.frmMireNiaAdminReports.aArrayListTypes.IndexOf(Trim(Me.ComboBoxTypes.Text))
-            Dim TopIndex2 As Integer = My.Forms.frmMireNiaAdminReports.aArrayListReportTags.IndexOf(Trim(Me.TextBoxReportTags.Text))
+            Dim TopIndex As Integer = My.Forms.frmMireNiaAdminReportsList.aArrayListTypes.IndexOf(Trim(Me.ComboBoxTypes.Text))
+            Dim TopIndex2 As Integer = My.Forms.frmMireNiaAdminReportsList.aArrayListReportTags.IndexOf(Trim(Me.TextBoxReportTags.Text))
 
             ' remove old un-used names
-            My.Forms.frmMireNiaAdminReports.aArrayListReportTags = fReportRemoveUnused(My.Forms.frmMireNiaAdminReports.aArrayListReportTags, False)
-            My.Forms.frmMireNiaAdminReports.aArrayListTypes = fReportRemoveUnused(My.Forms.frmMireNiaAdminReports.aArrayListTypes, False)
+            My.Forms.frmMireNiaAdminReportsList.aArrayListReportTags = fReportRemoveUnused(My.Forms.frmMireNiaAdminReportsList.aArrayListReportTags, False)
+            My.Forms.frmMireNiaAdminReportsList.aArrayListTypes = fReportRemoveUnused(My.Forms.frmMireNiaAdminReportsList.aArrayListTypes, False)
 
             Call Me.Close()
         End If
@@ -160,7 +160,7 @@ Public Class frmMireNiaAdminReportsEditor
         If Trim(Me.TextBoxFileName.Text) <> "" AndAlso Directory.Exists(Path.GetDirectoryName(Me.TextBoxFileName.Text)) Then
             OpenFileDialog1.InitialDirectory = Path.GetDirectoryName(Me.TextBoxFileName.Text)
         Else
-            OpenFileDialog1.InitialDirectory = My.Forms.frmMireNiaAdminReports.strSaveDirectory
+            OpenFileDialog1.InitialDirectory = My.Forms.frmMireNiaAdminReportsList.strSaveDirectory
         End If
 
         OpenFileDialog1.FileName = Me.TextBoxFileName.Text
@@ -204,7 +204,7 @@ Public Class frmMireNiaAdminReportsEditor
 
     Private Sub JnButtonChooseActiveDirectoryGroups_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonChooseActiveDirectoryGroups.Click
         My.Forms.frmActiveDirectoryGroups.ListValuesAlreadySelected = Me.TextBoxReportTags.Text
-        My.Forms.frmActiveDirectoryGroups.BindList(My.Forms.frmMireNiaAdminReports.aArrayListADGroups)
+        My.Forms.frmActiveDirectoryGroups.BindList(My.Forms.frmMireNiaAdminReportsList.aArrayListADGroups)
         My.Forms.frmActiveDirectoryGroups.CheckedListBox1.SelectionMode = SelectionMode.One
         Dim iReply As DialogResult = My.Forms.frmActiveDirectoryGroups.ShowDialog()
         ' "[]" and "" both mean no group was chosen, so the existing tags are kept.

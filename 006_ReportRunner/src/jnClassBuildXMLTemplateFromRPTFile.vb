@@ -18,7 +18,7 @@ Partial Public Class jnClassBuildXMLTemplateFromRPTFile
         ' Backend pass. Dispatch is by exact type-name text, so a control whose name matches none
         ' of the branches below is skipped without error. Its column keeps whatever it held,
         ' unless the clearing loop at the end reaches it.
-        For Each ctrl As Control In My.Forms.frmMain.BackendGroupbox.Controls
+        For Each ctrl As Control In frmMain.BackendGroupbox.Controls
             Dim ControlType As String = jnControlPropertyType(ctrl.ToString, 1, "")
 
             If ControlType = "jnWindowsControlLibrary.ctrlParmBoolean" Then
@@ -446,7 +446,7 @@ Partial Public Class jnClassBuildXMLTemplateFromRPTFile
 
         ' Frontend parameters are written after backend ones. When both panels hold the same
         ' intParameterID, the frontend value is the one left in the row.
-        For Each ctrl As Control In My.Forms.frmMain.FrontendGroupbox.Controls
+        For Each ctrl As Control In frmMain.FrontendGroupbox.Controls
             Dim ControlType As String = jnControlPropertyType(ctrl.ToString, 1, "")
 
             ' Same steps as the backend pass above. The column key, caption write and last-writer
@@ -818,7 +818,7 @@ Partial Public Class jnClassBuildXMLTemplateFromRPTFile
 
         ' This counts every child of both group boxes, parameter control or not. Each extra
         ' non-parameter child moves the first cleared column up by one.
-        Dim iParameterCount As Integer = My.Forms.frmMain.BackendGroupbox.Controls.Count + My.Forms.frmMain.FrontendGroupbox.Controls.Count
+        Dim iParameterCount As Integer = frmMain.BackendGroupbox.Controls.Count + frmMain.FrontendGroupbox.Controls.Count
 
         If bUpdateXMLRecord Then
             ' Only when bUpdateXMLRecord is True, columns iParameterCount through gParmMax

@@ -12,7 +12,7 @@ Partial Public Class jnClassKKLicensingManager2030
         Dim success As Boolean
 
         'Any string automatically begins a fully-functional 30-day trial 
-        success = http.UnlockComponent(frmMain.gChilkatUnlockCode)
+        success = http.UnlockComponent(gChilkatUnlockCode)
 
         If Not String.IsNullOrEmpty(strProxyDomain) Then
             WriteToScreenAndLogFile("gblnProxyIsMissing = FALSE.")
@@ -80,7 +80,7 @@ Partial Public Class jnClassKKLicensingManager2030
 
         Dim success As Boolean
         'Any string automatically begins a fully-functional 30-day trial 
-        success = http.UnlockComponent(frmMain.gChilkatUnlockCode)
+        success = http.UnlockComponent(gChilkatUnlockCode)
 
         If Not String.IsNullOrEmpty(strProxyDomain) Then
             WriteToScreenAndLogFile("gblnProxyIsMissing = FALSE.")
@@ -150,7 +150,7 @@ Partial Public Class jnClassKKLicensingManager2030
         Dim success As Boolean
 
         'Any string automatically begins a fully-functional 30-day trial 
-        success = http.UnlockComponent(frmMain.gChilkatUnlockCode)
+        success = http.UnlockComponent(gChilkatUnlockCode)
 
         If Not String.IsNullOrEmpty(strProxyDomain) Then
             WriteToScreenAndLogFile("gblnProxyIsMissing = FALSE.")

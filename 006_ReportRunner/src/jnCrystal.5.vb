@@ -108,27 +108,27 @@ Partial Module jnCrystal
                     ' Form visibility and the settings save are each wrapped on their own, so
                     ' a missing or disposed main form does not stop the check.
                     Try
-                        My.Forms.frmMain.Visible = IntConstants.GetFlag(135392) <> 0
+                        frmMain.Visible = IntConstants.GetFlag(135392) <> 0
                         jnGlobals.SaveGlobalSettings()
                     Catch ex As Exception
                     End Try
                     jnDebugMessageAdd(StringResources.GetString(547836) & strResults & StringResources.GetString(548032))
                     If jnMsgbox(StringResources.GetString(547836) & strResults & StringResources.GetString(548414)) = IntConstants.GetFlag(135396) Then
                         Try
-                            My.Forms.frmMain.Visible = IntConstants.GetFlag(135400) <> 0
+                            frmMain.Visible = IntConstants.GetFlag(135400) <> 0
                         Catch ex As Exception
                         End Try
                         Try
-                            My.Forms.frmMain.lblStatus.Text = StringResources.GetString(548802)
-                            My.Forms.frmMain.Show()
+                            frmMain.lblStatus.Text = StringResources.GetString(548802)
+                            frmMain.Show()
                         Catch ex As Exception
                         End Try
                         ' The two pauses keep each status text on screen before the registry
                         ' is rewritten to this machine.
                         jnPauseForSeconds(IntConstants.GetFloat(135404))
                         Try
-                            My.Forms.frmMain.lblStatus.Text = StringResources.GetString(333066)
-                            My.Forms.frmMain.Show()
+                            frmMain.lblStatus.Text = StringResources.GetString(333066)
+                            frmMain.Show()
                         Catch ex As Exception
                         End Try
                         jnPauseForSeconds(IntConstants.GetFloat(135408))
@@ -525,14 +525,14 @@ SkipLogon:
                 If CrReportDocument.ParameterFields.Count > IntConstants.GetFlag(135744) Then
                     If jnGlobals.gDeveloperAuthorized Then
                         If LCase(jnRegistryGetReg(StringResources.GetString(48858), StringResources.GetString(544462))) <> StringResources.GetString(205504) Then
-                            My.Forms.frmMain.Visible = IntConstants.GetFlag(135752) <> 0
+                            frmMain.Visible = IntConstants.GetFlag(135752) <> 0
                             frmViewer.Show()
                             ' For these two product names the main form is not shown again.
                             ' The same two names also get a modeless viewer on the command
                             ' line below.
                             If Not (LCase(jnGlobals.gProductShortName) = StringResources.GetString(4261) Or LCase(jnGlobals.gProductShortName) = StringResources.GetString(428)) Then
-                                My.Forms.frmMain.Show()
-                                My.Forms.frmMain.Visible = IntConstants.GetFlag(135772) <> 0
+                                frmMain.Show()
+                                frmMain.Visible = IntConstants.GetFlag(135772) <> 0
                             End If
                             Application.DoEvents()
                         Else
@@ -540,10 +540,10 @@ SkipLogon:
                             frmViewer.Show()
                         End If
                     Else
-                        My.Forms.frmMain.Visible = IntConstants.GetFlag(135776) <> 0
+                        frmMain.Visible = IntConstants.GetFlag(135776) <> 0
                         frmViewer.Show()
-                        My.Forms.frmMain.Show()
-                        My.Forms.frmMain.Visible = IntConstants.GetFlag(135780) <> 0
+                        frmMain.Show()
+                        frmMain.Visible = IntConstants.GetFlag(135780) <> 0
                         Application.DoEvents()
                     End If
                 End If
@@ -613,8 +613,8 @@ SkipLogon:
                         My.Forms.frmReportStatus.ShowReportStatus(IntConstants.GetFlag(135936) <> 0, strReportMessage)
                         GoTo JustClean
                     End If
-                    My.Forms.frmMain.Close()
-                    My.Forms.frmMain.Dispose()
+                    frmMain.Close()
+                    frmMain.Dispose()
                     GoTo JustClean
                 End If
                 jnDebugMessageAdd(StringResources.GetString(550676))
@@ -624,8 +624,8 @@ SkipLogon:
                     If Not jnGlobals.gbRunningCommandLine Then
                         My.Forms.frmReportStatus.ShowReportStatus(IntConstants.GetFlag(135948) <> 0, strReportMessage)
                     ElseIf LCase(jnGlobals.gProductShortName) <> StringResources.GetString(4261) And LCase(jnGlobals.gProductShortName) <> StringResources.GetString(428) Then
-                        My.Forms.frmMain.Close()
-                        My.Forms.frmMain.Dispose()
+                        frmMain.Close()
+                        frmMain.Dispose()
                     End If
                     Application.DoEvents()
                     strjnLoginMessages = StringResources.GetString(550739)
@@ -679,8 +679,8 @@ SkipLogon:
                         frmViewer.Visible = IntConstants.GetFlag(136028) <> 0
                         frmViewer.SetViewerZoom(IntConstants.GetIntFactor(136032))
                         If Not (LCase(jnGlobals.gProductShortName) = StringResources.GetString(4261) Or LCase(jnGlobals.gProductShortName) = StringResources.GetString(428)) Then
-                            My.Forms.frmMain.Close()
-                            My.Forms.frmMain.Dispose()
+                            frmMain.Close()
+                            frmMain.Dispose()
                         End If
                         If frmViewer.intEnableAutoCloseViewerWindowsAtHowManyMinutes <> 0 Then
                             jnDebugMessageAdd(StringResources.GetString(550946))
@@ -729,8 +729,8 @@ SkipLogon:
                 Else
                     frmViewer.Visible = IntConstants.GetFlag(136092) <> 0
                     frmViewer.SetViewerZoom(IntConstants.GetIntFactor(136096))
-                    My.Forms.frmMain.Close()
-                    My.Forms.frmMain.Dispose()
+                    frmMain.Close()
+                    frmMain.Dispose()
                     If frmViewer.intEnableAutoCloseViewerWindowsAtHowManyMinutes <> 0 Then
                         jnDebugMessageAdd(StringResources.GetString(550946))
                         frmViewer.tmrAutoClose.Start()
@@ -748,8 +748,8 @@ SkipLogon:
             ' value. The missing file is still reported through WriteReturnMessage.
             My.Forms.frmReportStatus.ShowReportStatus(IntConstants.GetFlag(136104) <> 0, pCrystalFileName & StringResources.GetString(3880))
         Else
-            My.Forms.frmMain.Close()
-            My.Forms.frmMain.Dispose()
+            frmMain.Close()
+            frmMain.Dispose()
         End If
         WriteReturnMessage(pCrystalFileName & StringResources.GetString(3880))
         GoTo AllDone

@@ -18,9 +18,9 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
             If My.Application.bShowForm Then
-                Me.MainForm = My.Forms.frmMain
+                Me.MainForm = My.Forms.frmDebugTokens
             Else
-                Me.MainForm = My.Forms.frmKKToken
+                Me.MainForm = My.Forms.frmDebugTokens
             End If
         End Sub
     End Class

@@ -4,7 +4,7 @@ Namespace My
     Partial Friend Class MyApplication
 
         ''' <summary>
-        ''' OnCreateMainForm reads this to choose frmMain or frmKKToken as the main form.
+        ''' OnCreateMainForm reads this; both of its choices open frmDebugTokens, the program's one window.
         ''' </summary>
         Public bShowForm As Boolean = True
 
@@ -85,8 +85,8 @@ Namespace My
                     kkutil.ConfigAddToLogFile(strLogFileName, "")
                     ' These values are set on the default form instance before it is shown, so the
                     ' form starts with the passed config and log path.
-                    My.Forms.frmMain.txtConfigJson.Text = strOptionalArg
-                    My.Forms.frmMain.strLogFileName = strLogFileName
+                    My.Forms.frmDebugTokens.txtConfigJson.Text = strOptionalArg
+                    My.Forms.frmDebugTokens.strLogFileName = strLogFileName
                 ElseIf strRetValCode = "" Then
                     ' get an access token
                     kkutil.ConfigAddToLogFile(strLogFileName, "")

@@ -2749,5 +2749,1011 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property AnimationDone() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("AnimationDone", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property AnimationFailed() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("AnimationFailed", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property AnimationRunning() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("AnimationRunning", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property Arrow_Right_Small() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Arrow_Right_Small", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property AssistantLogo() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("AssistantLogo", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_gReport_Runner_Testing_Repor4124() As String
+            Get
+                Return ResourceManager.GetString("au_gReport_Runner_Testing_Repor4124", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_gReport_Runner_Testing_Repor888() As String
+            Get
+                Return ResourceManager.GetString("au_gReport_Runner_Testing_Repor888", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_If_you_are_receiving_this_t396() As String
+            Get
+                Return ResourceManager.GetString("au_If_you_are_receiving_this_t396", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_If_you_are_receiving_this_t400() As String
+            Get
+                Return ResourceManager.GetString("au_If_you_are_receiving_this_t400", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Mail_successfully_sent_1() As String
+            Get
+                Return ResourceManager.GetString("au_Mail_successfully_sent_1", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Microsoft_365_Cloud_Email_v3310() As String
+            Get
+                Return ResourceManager.GetString("au_Microsoft_365_Cloud_Email_v3310", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Note_Error_1029() As String
+            Get
+                Return ResourceManager.GetString("au_Note_Error_1029", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Please_refer_to_the_help_for36584() As String
+            Get
+                Return ResourceManager.GetString("au_Please_refer_to_the_help_for36584", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_RecipientSuffix1() As String
+            Get
+                Return ResourceManager.GetString("au_RecipientSuffix1", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_RecipientSuffix2() As String
+            Get
+                Return ResourceManager.GetString("au_RecipientSuffix2", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Replacements() As String
+            Get
+                Return ResourceManager.GetString("au_Replacements", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_ReportRunner() As String
+            Get
+                Return ResourceManager.GetString("au_ReportRunner", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Sending_test_mail() As String
+            Get
+                Return ResourceManager.GetString("au_Sending_test_mail", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Sending_test_mail_to() As String
+            Get
+                Return ResourceManager.GetString("au_Sending_test_mail_to", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Test_Mail_Account_Incom23082() As String
+            Get
+                Return ResourceManager.GetString("au_Test_Mail_Account_Incom23082", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Test_mail_failed() As String
+            Get
+                Return ResourceManager.GetString("au_Test_mail_failed", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Test_mail_sent() As String
+            Get
+                Return ResourceManager.GetString("au_Test_mail_sent", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property au_Test_mail_started() As String
+            Get
+                Return ResourceManager.GetString("au_Test_mail_started", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property BATCH_ID() As String
+            Get
+                Return ResourceManager.GetString("BATCH_ID", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property Burst() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Burst", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property cancel() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("cancel", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property chilkat_not_unlocked_error_message() As String
+            Get
+                Return ResourceManager.GetString("chilkat_not_unlocked_error_message", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property ConstantsIcon() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("ConstantsIcon", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property dyncfg() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("dyncfg", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property End_of_Get_Alerts() As String
+            Get
+                Return ResourceManager.GetString("End_of_Get_Alerts", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property ExpressionsIcon() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("ExpressionsIcon", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property FileEvents() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("FileEvents", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property FindReplace() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("FindReplace", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property Function_jnSetRegistryLOVSettings_Crystal() As String
+            Get
+                Return ResourceManager.GetString("Function_jnSetRegistryLOVSettings_Crystal", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property GlobalMonitoring() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("GlobalMonitoring", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property green_Documentation_24x24() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("green_Documentation_24x24", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property HeaderImage() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("HeaderImage", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property icon_Shocked_Person() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("icon_Shocked_Person", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property IconGlobalOptions() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("IconGlobalOptions", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property iconLiveData() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("iconLiveData", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property iconSavedData() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("iconSavedData", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property II5() As String
+            Get
+                Return ResourceManager.GetString("II5", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property II8() As String
+            Get
+                Return ResourceManager.GetString("II8", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property lblBatch_ID() As String
+            Get
+                Return ResourceManager.GetString("lblBatch_ID", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property Logo() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Logo", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property MailEventRules() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("MailEventRules", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property MenuImage() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("MenuImage", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property msgNoHelpFile() As String
+            Get
+                Return ResourceManager.GetString("msgNoHelpFile", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property nine() As String
+            Get
+                Return ResourceManager.GetString("nine", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property Open() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Open", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property ProductCodeText() As String
+            Get
+                Return ResourceManager.GetString("ProductCodeText", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property Project() As String
+            Get
+                Return ResourceManager.GetString("Project", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property Proxy() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Proxy", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property red_Documentation_24x24() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("red_Documentation_24x24", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property RegKey7() As String
+            Get
+                Return ResourceManager.GetString("RegKey7", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property Report_ID() As String
+            Get
+                Return ResourceManager.GetString("Report_ID", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property Report_Name() As String
+            Get
+                Return ResourceManager.GetString("Report_Name", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property report_runner_diamond_orange_small() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("report_runner_diamond_orange_small", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property REPORT_RUNNERS_Date_Time_Last_Sent() As String
+            Get
+                Return ResourceManager.GetString("REPORT_RUNNERS_Date_Time_Last_Sent", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property ReportTypeName() As String
+            Get
+                Return ResourceManager.GetString("ReportTypeName", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property Secure6464x64() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Secure6464x64", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property select_by_query() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("select_by_query", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property send_system_logs() As String
+            Get
+                Return ResourceManager.GetString("send_system_logs", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property send_test_email() As String
+            Get
+                Return ResourceManager.GetString("send_test_email", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property setup1() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("setup1", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property SplashBatch() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("SplashBatch", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property SplashScreen() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("SplashScreen", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Public ReadOnly Property SQLEvents() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("SQLEvents", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property StatusReady() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("StatusReady", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strAppMode() As String
+            Get
+                Return ResourceManager.GetString("strAppMode", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strAppVersionLabel() As String
+            Get
+                Return ResourceManager.GetString("strAppVersionLabel", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strColon() As String
+            Get
+                Return ResourceManager.GetString("strColon", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strDebugLogAlreadyOnMessage() As String
+            Get
+                Return ResourceManager.GetString("strDebugLogAlreadyOnMessage", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strDebugLogOffMessage() As String
+            Get
+                Return ResourceManager.GetString("strDebugLogOffMessage", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strDebugLogOffValue() As String
+            Get
+                Return ResourceManager.GetString("strDebugLogOffValue", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strDebugLogOnFinishedMessage() As String
+            Get
+                Return ResourceManager.GetString("strDebugLogOnFinishedMessage", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strDebugLogOnMessage() As String
+            Get
+                Return ResourceManager.GetString("strDebugLogOnMessage", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strDebugLogValueName() As String
+            Get
+                Return ResourceManager.GetString("strDebugLogValueName", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Bitmap.
+        '''</summary>
+        Public ReadOnly Property StretchyYellow2() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("StretchyYellow2", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strFlagJobAction() As String
+            Get
+                Return ResourceManager.GetString("strFlagJobAction", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String402() As String
+            Get
+                Return ResourceManager.GetString("String402", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String405() As String
+            Get
+                Return ResourceManager.GetString("String405", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String408() As String
+            Get
+                Return ResourceManager.GetString("String408", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String409() As String
+            Get
+                Return ResourceManager.GetString("String409", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String410() As String
+            Get
+                Return ResourceManager.GetString("String410", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String411() As String
+            Get
+                Return ResourceManager.GetString("String411", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String412() As String
+            Get
+                Return ResourceManager.GetString("String412", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String413() As String
+            Get
+                Return ResourceManager.GetString("String413", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String414() As String
+            Get
+                Return ResourceManager.GetString("String414", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String415() As String
+            Get
+                Return ResourceManager.GetString("String415", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String416() As String
+            Get
+                Return ResourceManager.GetString("String416", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String417() As String
+            Get
+                Return ResourceManager.GetString("String417", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property String646() As String
+            Get
+                Return ResourceManager.GetString("String646", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strLinkPrefix() As String
+            Get
+                Return ResourceManager.GetString("strLinkPrefix", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strListOfLogFiles() As String
+            Get
+                Return ResourceManager.GetString("strListOfLogFiles", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strMachineLabel() As String
+            Get
+                Return ResourceManager.GetString("strMachineLabel", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strNoteJobAction() As String
+            Get
+                Return ResourceManager.GetString("strNoteJobAction", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strProduct_SASR() As String
+            Get
+                Return ResourceManager.GetString("strProduct_SASR", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strProgressSeparator() As String
+            Get
+                Return ResourceManager.GetString("strProgressSeparator", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strProgressSuffix() As String
+            Get
+                Return ResourceManager.GetString("strProgressSuffix", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strRunJobKeyAction() As String
+            Get
+                Return ResourceManager.GetString("strRunJobKeyAction", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strRunJobMenuAction() As String
+            Get
+                Return ResourceManager.GetString("strRunJobMenuAction", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strRuntimeVersionLabel() As String
+            Get
+                Return ResourceManager.GetString("strRuntimeVersionLabel", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strStatusTagType1() As String
+            Get
+                Return ResourceManager.GetString("strStatusTagType1", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strStatusTagType2() As String
+            Get
+                Return ResourceManager.GetString("strStatusTagType2", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strTagDelimiter() As String
+            Get
+                Return ResourceManager.GetString("strTagDelimiter", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strTurnJobOffAction() As String
+            Get
+                Return ResourceManager.GetString("strTurnJobOffAction", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized string.
+        '''</summary>
+        Public ReadOnly Property strTurnJobOnAction() As String
+            Get
+                Return ResourceManager.GetString("strTurnJobOnAction", resourceCulture)
+            End Get
+        End Property
     End Module
 End Namespace

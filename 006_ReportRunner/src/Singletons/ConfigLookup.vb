@@ -1,0 +1,11 @@
+' Call proxy: forwards to the project's field parser, jnParseField (1-based field of a delimited string).
+Namespace ComponentRegistry
+    Public NotInheritable Class ConfigLookup
+        Public Shared Function GetPart(text As String, fieldNumber As Integer, delimiter As String) As String
+            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
+        End Function
+        Public Shared Function Run(text As String, fieldNumber As Integer, delimiter As String) As String
+            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,17 @@
+' Call proxy: sets a control's Enabled.
+Namespace Global.Singletons
+    Public NotInheritable Class ControlEnabler2
+        Public Shared Sub Apply(control As Object, value As Boolean)
+            control.Enabled = value
+        End Sub
+        Public Shared Sub Run(control As Object, value As Boolean)
+            control.Enabled = value
+        End Sub
+        Public Shared Sub SetEnabled(control As Object, value As Boolean)
+            control.Enabled = value
+        End Sub
+        Public Shared Sub Invoke(control As Object, value As Boolean)
+            control.Enabled = value
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,11 @@
+' Call proxy: reads a control's Text.
+Namespace Global.Singletons
+    Public NotInheritable Class Holder030
+        Public Shared Function GetValue(control As Object) As String
+            Return control.Text
+        End Function
+        Public Shared Function GetText(control As Object) As String
+            Return control.Text
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,14 @@
+' Call proxy: reads a field of a data row view (row(name)).
+Namespace Global.Singletons
+    Public NotInheritable Class InstanceHolder0739
+        Public Shared Function GetField(row As Object, field As Object) As Object
+            Return row(field)
+        End Function
+        Public Shared Function GetItem(row As Object, field As Object) As Object
+            Return row(field)
+        End Function
+        Public Shared Function GetValue(row As Object, field As Object) As Object
+            Return row(field)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,11 @@
+' Call proxy: sets a control's Text.
+Namespace Global.Singletons
+    Public NotInheritable Class InstanceHolder13117
+        Public Shared Sub SetText(control As Object, value As String)
+            control.Text = value
+        End Sub
+        Public Shared Sub Apply(control As Object, value As String)
+            control.Text = value
+        End Sub
+    End Class
+End Namespace

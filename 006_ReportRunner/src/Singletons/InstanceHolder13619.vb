@@ -1,0 +1,14 @@
+' Call proxy: sets a control's Text.
+Namespace Global.Singletons
+    Public NotInheritable Class InstanceHolder13619
+        Public Shared Sub Apply(control As Object, value As String)
+            control.Text = value
+        End Sub
+        Public Shared Sub SetText(control As Object, value As String)
+            control.Text = value
+        End Sub
+        Public Shared Sub Invoke(control As Object, value As String)
+            control.Text = value
+        End Sub
+    End Class
+End Namespace

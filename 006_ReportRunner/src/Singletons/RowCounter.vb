@@ -1,0 +1,14 @@
+' Call proxy: forwards to Count.
+Namespace Global.Singletons
+    Public NotInheritable Class RowCounter
+        Public Shared Function Count(items As ICollection) As Integer
+            Return items.Count
+        End Function
+        Public Shared Function GetCount(items As ICollection) As Integer
+            Return items.Count
+        End Function
+        Public Shared Function Apply(items As ICollection) As Integer
+            Return items.Count
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,11 @@
+' Call proxy: forwards to Sort.
+Namespace Global.Singletons
+    Public NotInheritable Class Sentinel045
+        Public Shared Sub Sort(list As Object)
+            list.Sort()
+        End Sub
+        Public Shared Sub Apply(list As Object)
+            list.Sort()
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,11 @@
+' Call proxy: forwards to Strings.Len.
+Namespace Global.Singletons
+    Public NotInheritable Class SharedHolder079
+        Public Shared Function GetLength(value As String) As Integer
+            Return Strings.Len(value)
+        End Function
+        Public Shared Function Invoke(value As String) As Integer
+            Return Strings.Len(value)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,14 @@
+' Call proxy: reads a list's Items.
+Namespace Global.Singletons
+    Public NotInheritable Class WrenSlot
+        Public Shared Function GetItems(control As Object) As Object
+            Return control.Items
+        End Function
+        Public Shared Function Invoke(control As Object) As Object
+            Return control.Items
+        End Function
+        Public Shared Function GetValue(control As Object) As Object
+            Return control.Items
+        End Function
+    End Class
+End Namespace

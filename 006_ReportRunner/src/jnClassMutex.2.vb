@@ -1,0 +1,201 @@
+' The rest of jnClassMutex for part 006. The class itself is 005's (005_ReportRunnerSharepointUtility/src/
+' ReportRunner_Sharepoint_Utility/jnClassMutex.vb, compiled into 006 as a linked file); 006's callers take, release
+' and close the lock under other member names, and each of those forwards here to the one lock of that class.
+Namespace ReportRunner_Sharepoint_Utility
+    Partial Public Class jnClassMutex
+        Implements IDisposable
+
+        ' Set by the callers: whether this holder got the lock, whether the guarded work is done or still locked,
+        ' and whether to show the busy message. An empty strErrorMessage means the lock attempt itself ran.
+        Friend bGotLock As Boolean = False
+        Friend _Completed As Boolean = False
+        Friend _Locked As Boolean = False
+        Friend ShowBusyMessage As Boolean = True
+        Friend strErrorMessage As String = ""
+        Dim bHeld As Boolean = False
+
+        Friend Shared Function GetInstance() As jnClassMutex
+            Return New jnClassMutex
+        End Function
+
+        ' Takes the lock named by _MutexName, waiting up to _WaitTimeInSeconds. With no name there is no mutex to
+        ' name, and jnGetLock grants the lock at once.
+        Private Function TakeLock() As Boolean
+            If _MutexName.Trim() <> "" Then jnSetFullMutexName()
+            bHeld = jnGetLock()
+            _Locked = bHeld
+            Return bHeld
+        End Function
+
+        ' Releases the lock if this holder has it; the callers release on every path, also when the wait failed. With no
+        ' _MutexName no mutex was made, so there is nothing to release.
+        Private Sub FreeLock(bClearINIOfLock As Boolean)
+            If bHeld AndAlso jnMutex IsNot Nothing Then
+                bHeld = False
+                jnReleaseLock(bClearINIOfLock)
+            End If
+        End Sub
+
+        Private Sub CloseLock()
+            FreeLock(False)
+            If jnMutex IsNot Nothing Then jnClose()
+        End Sub
+
+        Friend Function RequestOwnership() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function GetMutexSuccess() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function GetMutex() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function _SetMutex() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function _GoMutex() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function Wait() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function WaitOne() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function WaitForMutex() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function ConfirmMutex() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function AcquireMutex() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function jnStart() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function jnGlobalNamedMutexTryLock() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Function Wait_QuietMutexLocks(bShowMessage As Boolean) As Boolean
+            Return TakeLock()
+        End Function
+        Friend Sub jnLockMutex()
+            bGotLock = TakeLock()
+        End Sub
+        Friend Sub mCreateMutex()
+            If _MutexName.Trim() <> "" Then jnSetFullMutexName()
+        End Sub
+        Friend Function mWaitForMutex() As Boolean
+            Return TakeLock()
+        End Function
+        Friend Sub mLockMutex()
+            bGotLock = bHeld
+        End Sub
+
+        Friend Sub ReleaseOwnership(bClearINIOfLock As Boolean)
+            FreeLock(bClearINIOfLock)
+        End Sub
+        Friend Sub ReleaseTheMutex(bClearINIOfLock As Boolean)
+            FreeLock(bClearINIOfLock)
+        End Sub
+        Friend Sub ReleaseMutex(Optional bClearINIOfLock As Boolean = False)
+            FreeLock(bClearINIOfLock)
+        End Sub
+        Friend Sub _ReleaseMutex(bClearINIOfLock As Boolean)
+            FreeLock(bClearINIOfLock)
+        End Sub
+        Friend Sub jnStop(Optional bClearINIOfLock As Boolean = False)
+            FreeLock(bClearINIOfLock)
+        End Sub
+        Friend Sub _FreeMutex()
+            FreeLock(False)
+        End Sub
+        Friend Sub jnGlobalNamedMutexUnlock()
+            FreeLock(False)
+        End Sub
+        Friend Sub jnUnLockMutex()
+            FreeLock(False)
+        End Sub
+        Friend Sub Release_All_Mutex_Locks()
+            FreeLock(False)
+        End Sub
+
+        Friend Sub jnCloseMutex()
+            CloseLock()
+        End Sub
+        Friend Sub ResetObject()
+            CloseLock()
+        End Sub
+        Friend Sub cleanup()
+            CloseLock()
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            CloseLock()
+        End Sub
+
+        ' Who holds the lock, shown when it could not be taken.
+        Friend ReadOnly Property strLockMessage As String
+            Get
+                Return jnGetLockMessage()
+            End Get
+        End Property
+        Friend ReadOnly Property sErrStr As String
+            Get
+                Return jnGetLockMessage()
+            End Get
+        End Property
+        Friend ReadOnly Property _GetError As String
+            Get
+                Return jnGetLockMessage()
+            End Get
+        End Property
+        Friend ReadOnly Property GetErrorMessage As String
+            Get
+                Return jnGetLockMessage()
+            End Get
+        End Property
+        Friend ReadOnly Property BusyMessage As String
+            Get
+                Return jnGetLockMessage()
+            End Get
+        End Property
+        Friend ReadOnly Property _ExclusiveHolder As String
+            Get
+                Return jnGetLockMessage()
+            End Get
+        End Property
+        Friend ReadOnly Property GetAcquireMutexError As String
+            Get
+                Return jnGetLockMessage()
+            End Get
+        End Property
+        Friend ReadOnly Property _NowLocked As String
+            Get
+                Return jnGetLockMessage()
+            End Get
+        End Property
+    End Class
+End Namespace
+
+' The same lock taken and released through helper classes.
+Friend NotInheritable Class jnMutexManager
+    Friend Shared Function WaitOne(oMutex As jnClassMutex) As Boolean
+        Return oMutex.WaitOne()
+    End Function
+    Friend Shared Sub ReleaseMutex(oMutex As jnClassMutex, bClearINIOfLock As Boolean)
+        oMutex.ReleaseMutex(bClearINIOfLock)
+    End Sub
+    Friend Shared Sub CleanUp(oMutex As jnClassMutex)
+        oMutex.Dispose()
+    End Sub
+End Class
+
+Friend NotInheritable Class jnClassMutexes
+    Friend Shared Function jnMutexWaitOne(oMutex As jnClassMutex) As Boolean
+        Return oMutex.WaitOne()
+    End Function
+    Friend Shared Sub jnMutexReleaseMutex(oMutex As jnClassMutex)
+        oMutex.ReleaseMutex()
+    End Sub
+End Class

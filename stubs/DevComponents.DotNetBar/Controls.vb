@@ -1,0 +1,228 @@
+' Stands in for the DotNetBar controls: labels, buttons, panels and splitters, each a plain WinForms control that
+' shows and holds what the code sets.
+Imports System.ComponentModel
+
+Namespace DevComponents.DotNetBar
+
+    ''' <summary>A label with a background style and a string alignment.</summary>
+    Public Class LabelX
+        Inherits Label
+
+        Private ReadOnly _backgroundStyle As New ElementStyle()
+        Private _textAlignment As StringAlignment = StringAlignment.Near
+        Private _textLineAlignment As StringAlignment = StringAlignment.Center
+
+        Public Sub New()
+            TextAlign = ContentAlignment.MiddleLeft
+        End Sub
+
+        Public ReadOnly Property BackgroundStyle As ElementStyle
+            Get
+                Return _backgroundStyle
+            End Get
+        End Property
+
+        Public Property Style As eDotNetBarStyle
+        Public Property WordWrap As Boolean
+        Public Property AnimationTimeSpan As TimeSpan
+        Public Property BorderSide As eBorderSide
+
+        Public Property TextAlignment As StringAlignment
+            Get
+                Return _textAlignment
+            End Get
+            Set(value As StringAlignment)
+                _textAlignment = value
+                TextAlign = ToContentAlignment(_textAlignment, _textLineAlignment)
+            End Set
+        End Property
+
+        Public Property TextLineAlignment As StringAlignment
+            Get
+                Return _textLineAlignment
+            End Get
+            Set(value As StringAlignment)
+                _textLineAlignment = value
+                TextAlign = ToContentAlignment(_textAlignment, _textLineAlignment)
+            End Set
+        End Property
+
+        Friend Shared Function ToContentAlignment(horizontal As StringAlignment, vertical As StringAlignment) As ContentAlignment
+            Dim row As Integer = If(vertical = StringAlignment.Near, 0, If(vertical = StringAlignment.Center, 1, 2))
+            Dim column As Integer = If(horizontal = StringAlignment.Near, 0, If(horizontal = StringAlignment.Center, 1, 2))
+            Dim table As ContentAlignment(,) = {
+                {ContentAlignment.TopLeft, ContentAlignment.TopCenter, ContentAlignment.TopRight},
+                {ContentAlignment.MiddleLeft, ContentAlignment.MiddleCenter, ContentAlignment.MiddleRight},
+                {ContentAlignment.BottomLeft, ContentAlignment.BottomCenter, ContentAlignment.BottomRight}}
+            Return table(row, column)
+        End Function
+    End Class
+
+    ''' <summary>A button; its sub-items, where it has any, open as a menu under it.</summary>
+    Public Class ButtonX
+        Inherits Button
+
+        Private _subItems As SubItemsCollection
+        Private _imagePosition As eImagePosition = eImagePosition.Left
+
+        Public Property ColorTable As eButtonColor
+        Public Property Style As eDotNetBarStyle
+        Public Property Tooltip As String
+
+        Public Sub New()
+            TextImageRelation = TextImageRelation.ImageBeforeText
+        End Sub
+
+        ''' <summary>Items that open as a menu when the button is clicked.</summary>
+        Public ReadOnly Property SubItems As SubItemsCollection
+            Get
+                If _subItems Is Nothing Then _subItems = New SubItemsCollection(New ButtonItem())
+                Return _subItems
+            End Get
+        End Property
+
+        Public Property ImagePosition As eImagePosition
+            Get
+                Return _imagePosition
+            End Get
+            Set(value As eImagePosition)
+                _imagePosition = value
+                Select Case value
+                    Case eImagePosition.Top : TextImageRelation = TextImageRelation.ImageAboveText
+                    Case eImagePosition.Bottom : TextImageRelation = TextImageRelation.TextAboveImage
+                    Case eImagePosition.Right : TextImageRelation = TextImageRelation.TextBeforeImage
+                    Case Else : TextImageRelation = TextImageRelation.ImageBeforeText
+                End Select
+            End Set
+        End Property
+
+        Protected Overrides Sub OnClick(e As EventArgs)
+            MyBase.OnClick(e)
+            If _subItems IsNot Nothing AndAlso _subItems.Count > 0 Then
+                BaseItem.MakeMenu(_subItems).Show(Me, New Point(0, Height))
+            End If
+        End Sub
+    End Class
+
+    ''' <summary>A panel with a style; draws its text as the style aligns it.</summary>
+    Public Class PanelEx
+        Inherits Panel
+
+        Private ReadOnly _style As New ItemStyle()
+        Private ReadOnly _styleMouseOver As New ItemStyle()
+        Private ReadOnly _styleMouseDown As New ItemStyle()
+
+        Public Sub New()
+            SetStyle(ControlStyles.ResizeRedraw, True)
+        End Sub
+
+        Public ReadOnly Property Style As ItemStyle
+            Get
+                Return _style
+            End Get
+        End Property
+
+        Public ReadOnly Property StyleMouseOver As ItemStyle
+            Get
+                Return _styleMouseOver
+            End Get
+        End Property
+
+        Public ReadOnly Property StyleMouseDown As ItemStyle
+            Get
+                Return _styleMouseDown
+            End Get
+        End Property
+
+        Public Property CanvasColor As Color
+        Public Property ColorSchemeStyle As eDotNetBarStyle
+        Public Property DisabledBackColor As Color
+        Public Property DrawTitleBox As Boolean
+
+        <Browsable(True), EditorBrowsable(EditorBrowsableState.Always)>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = value
+                Invalidate()
+            End Set
+        End Property
+
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            MyBase.OnPaint(e)
+            If String.IsNullOrEmpty(Text) Then Return
+            Using format As New StringFormat() With {.Alignment = _style.Alignment, .LineAlignment = _style.LineAlignment}
+                Dim color As Color = If(_style.ForeColor.Color.IsEmpty, ForeColor, _style.ForeColor.Color)
+                Using brush As New SolidBrush(color)
+                    e.Graphics.DrawString(Text, Font, brush, ClientRectangle, format)
+                End Using
+            End Using
+        End Sub
+    End Class
+
+    ''' <summary>A splitter; here a plain one.</summary>
+    Public Class ExpandableSplitter
+        Inherits Splitter
+
+        Public Property ExpandableControl As Control
+        Public Property Expandable As Boolean = True
+        Public Property AnimationLength As Integer
+        Public Property Expanded As Boolean = True
+        Public Property Style As eSplitterStyle
+        Public Property GripDarkColor As Color
+        Public Property GripLightColor As Color
+        Public Property BackColor2 As Color
+        Public Property ExpandFillColor As Color
+        Public Property ExpandLineColor As Color
+        Public Property HotBackColor As Color
+        Public Property HotBackColor2 As Color
+        Public Property HotExpandFillColor As Color
+        Public Property HotExpandLineColor As Color
+        Public Property HotGripDarkColor As Color
+        Public Property HotGripLightColor As Color
+        Public Property BackColorSchemePart As eColorSchemePart
+        Public Property BackColor2SchemePart As eColorSchemePart
+        Public Property ExpandFillColorSchemePart As eColorSchemePart
+        Public Property ExpandLineColorSchemePart As eColorSchemePart
+        Public Property GripDarkColorSchemePart As eColorSchemePart
+        Public Property GripLightColorSchemePart As eColorSchemePart
+        Public Property HotBackColorSchemePart As eColorSchemePart
+        Public Property HotBackColor2SchemePart As eColorSchemePart
+        Public Property HotExpandFillColorSchemePart As eColorSchemePart
+        Public Property HotExpandLineColorSchemePart As eColorSchemePart
+        Public Property HotGripDarkColorSchemePart As eColorSchemePart
+        Public Property HotGripLightColorSchemePart As eColorSchemePart
+    End Class
+
+    ''' <summary>A button item that lets the user pick a colour (through the colour dialog).</summary>
+    Public Class ColorPickerDropDown
+        Inherits ButtonItem
+
+        Private _selectedColor As Color
+
+        Public Event SelectedColorChanged As EventHandler
+
+        Public Property SelectedColor As Color
+            Get
+                Return _selectedColor
+            End Get
+            Set(value As Color)
+                If _selectedColor = value Then Return
+                _selectedColor = value
+                RaiseEvent SelectedColorChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Property DisplayMoreColors As Boolean = True
+
+        Protected Friend Overrides Sub OnViewClick()
+            MyBase.OnViewClick()
+            Using dialog As New ColorDialog() With {.Color = _selectedColor, .FullOpen = DisplayMoreColors}
+                If dialog.ShowDialog() = DialogResult.OK Then SelectedColor = dialog.Color
+            End Using
+        End Sub
+    End Class
+
+End Namespace

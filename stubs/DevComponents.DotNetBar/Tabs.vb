@@ -1,0 +1,581 @@
+' Stands in for the DotNetBar controls: the tab controls (SuperTabControl, TabControl, TabStrip) and their tabs and
+' pages. The tabs are shown as buttons in a plain WinForms ToolStrip across the top; a click shows the tab's page.
+Imports System.ComponentModel
+
+Namespace DevComponents.DotNetBar
+
+    ' ================= SuperTabControl =================
+
+    ''' <summary>Tabs across the top, the chosen tab's page (a SuperTabControlPanel) under them.</summary>
+    Public Class SuperTabControl
+        Inherits ContainerControl
+        Implements IItemHost, ISupportInitialize
+
+        Private ReadOnly _tabs As SubItemsCollection
+        Private ReadOnly _header As New ItemToolStrip() With {.Dock = DockStyle.None, .ImageScalingSize = New Size(16, 16)}
+        Private _selectedIndex As Integer = -1
+        Private _selected As SuperTabItem
+
+        Public Event SelectedTabChanged As EventHandler(Of SuperTabStripSelectedTabChangedEventArgs)
+        Public Event SelectedTabChanging As EventHandler(Of SuperTabStripSelectedTabChangingEventArgs)
+
+        Public Sub New()
+            _tabs = New SubItemsCollection(Me)
+            Controls.Add(_header)
+        End Sub
+
+        Public ReadOnly Property Tabs As SubItemsCollection
+            Get
+                Return _tabs
+            End Get
+        End Property
+
+        Public Property TabStyle As eSuperTabStyle
+        Public Property CanReorderTabs As Boolean
+        Public Property ActiveTabIndex As Integer
+
+        Private ReadOnly _colorScheme As New TabColorScheme()
+        Public ReadOnly Property ColorScheme As TabColorScheme
+            Get
+                Return _colorScheme
+            End Get
+        End Property
+        Public Property TabAlignment As eTabStripAlignment
+        Public Property TabFont As Font
+        Public Property SelectedTabFont As Font
+        Public Property FixedTabSize As Size
+        Public Property CloseButtonOnTabsVisible As Boolean
+        Public Property ReorderTabsEnabled As Boolean
+
+        ''' <summary>The chosen tab; Nothing while there is none.</summary>
+        Public Property SelectedTab As SuperTabItem
+            Get
+                If _selected IsNot Nothing AndAlso _tabs.Contains(_selected) Then Return _selected
+                If _selectedIndex >= 0 AndAlso _selectedIndex < _tabs.Count Then Return TryCast(_tabs(_selectedIndex), SuperTabItem)
+                Return Nothing
+            End Get
+            Set(value As SuperTabItem)
+                SelectTab(value, eEventSource.Code)
+            End Set
+        End Property
+
+        Public Property SelectedTabIndex As Integer
+            Get
+                Dim tab As SuperTabItem = SelectedTab
+                Return If(tab Is Nothing, _selectedIndex, _tabs.IndexOf(tab))
+            End Get
+            Set(value As Integer)
+                If value >= 0 AndAlso value < _tabs.Count Then
+                    SelectTab(TryCast(_tabs(value), SuperTabItem), eEventSource.Code)
+                Else
+                    _selectedIndex = value
+                End If
+            End Set
+        End Property
+
+        Friend Sub SelectTab(tab As SuperTabItem, source As eEventSource)
+            Dim old As SuperTabItem = SelectedTab
+            If tab Is old Then Return
+            Dim changing As New SuperTabStripSelectedTabChangingEventArgs(old, tab, source)
+            RaiseEvent SelectedTabChanging(Me, changing)
+            If changing.Cancel Then Return
+            _selected = tab
+            _selectedIndex = If(tab Is Nothing, -1, _tabs.IndexOf(tab))
+            UpdateTabs()
+            RaiseEvent SelectedTabChanged(Me, New SuperTabStripSelectedTabChangedEventArgs(old, tab, source))
+        End Sub
+
+        Public Sub SelectNextTab()
+            Dim visible As List(Of BaseItem) = _tabs.Where(Function(t) t.Visible).ToList()
+            If visible.Count = 0 Then Return
+            Dim index As Integer = visible.IndexOf(SelectedTab)
+            SelectTab(TryCast(visible((index + 1) Mod visible.Count), SuperTabItem), eEventSource.Code)
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            RefreshItems()
+        End Sub
+
+        Public Sub RecalcLayout()
+            RefreshItems()
+        End Sub
+
+        Friend Sub RefreshItems() Implements IItemHost.RefreshItems
+            _header.ShowItems(_tabs)
+            UpdateTabs()
+        End Sub
+
+        Private Sub UpdateTabs()
+            Dim tab As SuperTabItem = SelectedTab
+            For Each item As SuperTabItem In _tabs.OfType(Of SuperTabItem)()
+                item.IsSelectedState = (item Is tab)
+            Next
+            PerformLayout()
+        End Sub
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            Dim tab As SuperTabItem = SelectedTab
+            TabPageLayout.Arrange(Me, _header, Controls.OfType(Of SuperTabControlPanel)(), If(tab Is Nothing, Nothing, tab.AttachedControl))
+        End Sub
+
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(300, 200)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>A tab of a SuperTabControl; a click shows its page.</summary>
+    Public Class SuperTabItem
+        Inherits BaseItem
+
+        Private _attachedControl As Control
+        Private _image As Image
+        Private _selected As Boolean
+
+        Public Property Icon As Icon
+        Public Property TabColor As eTabItemColor
+        Public Property PredefinedColor As eTabItemColor
+
+        Public Property Image As Image
+            Get
+                Return _image
+            End Get
+            Set(value As Image)
+                _image = value
+                UpdateView()
+            End Set
+        End Property
+
+        Public Property AttachedControl As Control
+            Get
+                Return _attachedControl
+            End Get
+            Set(value As Control)
+                _attachedControl = value
+                Dim panel As SuperTabControlPanel = TryCast(value, SuperTabControlPanel)
+                If panel IsNot Nothing AndAlso panel.TabItem Is Nothing Then panel.TabItem = Me
+            End Set
+        End Property
+
+        Public ReadOnly Property IsSelected As Boolean
+            Get
+                Return _selected
+            End Get
+        End Property
+
+        Friend Property IsSelectedState As Boolean
+            Get
+                Return _selected
+            End Get
+            Set(value As Boolean)
+                _selected = value
+                UpdateView()
+            End Set
+        End Property
+
+        Protected Friend Overrides Sub UpdateView()
+            If Not HasView Then Return
+            MyBase.UpdateView()
+            Dim view As ToolStripMenuItem = CType(Me.View, ToolStripMenuItem)
+            view.Checked = _selected
+            view.Image = If(_image, If(Icon Is Nothing, Nothing, Icon.ToBitmap()))
+        End Sub
+
+        Protected Friend Overrides Sub OnViewClick()
+            Dim control As SuperTabControl = TryCast(Host, SuperTabControl)
+            If control IsNot Nothing Then control.SelectTab(Me, eEventSource.Mouse)
+            MyBase.OnViewClick()
+        End Sub
+    End Class
+
+    ''' <summary>The page of a SuperTabItem.</summary>
+    Public Class SuperTabControlPanel
+        Inherits Panel
+
+        Public Property TabItem As SuperTabItem
+    End Class
+
+    Public Class SuperTabStripSelectedTabChangedEventArgs
+        Inherits EventArgs
+
+        Public Sub New(oldValue As BaseItem, newValue As BaseItem, source As eEventSource)
+            Me.OldValue = oldValue
+            Me.NewValue = newValue
+            Me.EventSource = source
+        End Sub
+
+        Public ReadOnly Property OldValue As BaseItem
+        Public ReadOnly Property NewValue As BaseItem
+        Public ReadOnly Property EventSource As eEventSource
+    End Class
+
+    Public Class SuperTabStripSelectedTabChangingEventArgs
+        Inherits SuperTabStripSelectedTabChangedEventArgs
+
+        Public Sub New(oldValue As BaseItem, newValue As BaseItem, source As eEventSource)
+            MyBase.New(oldValue, newValue, source)
+        End Sub
+
+        Public Property Cancel As Boolean
+    End Class
+
+    ' ================= TabControl, TabStrip =================
+
+    ''' <summary>The tabs of a TabControl or TabStrip.</summary>
+    Public Class TabsCollection
+        Inherits System.Collections.ObjectModel.Collection(Of TabItem)
+
+        Private ReadOnly _owner As TabStrip
+
+        Friend Sub New(owner As TabStrip)
+            _owner = owner
+        End Sub
+
+        Default Public Overloads ReadOnly Property Item(name As String) As TabItem
+            Get
+                Return Me.FirstOrDefault(Function(t) String.Equals(t.Name, name, StringComparison.OrdinalIgnoreCase))
+            End Get
+        End Property
+
+        Public Sub AddRange(tabs As TabItem())
+            For Each tab As TabItem In tabs
+                Add(tab)
+            Next
+        End Sub
+
+        Protected Overrides Sub InsertItem(index As Integer, item As TabItem)
+            MyBase.InsertItem(index, item)
+            item.Strip = _owner
+            _owner.RefreshTabs()
+        End Sub
+
+        Protected Overrides Sub SetItem(index As Integer, item As TabItem)
+            MyBase.SetItem(index, item)
+            item.Strip = _owner
+            _owner.RefreshTabs()
+        End Sub
+
+        Protected Overrides Sub RemoveItem(index As Integer)
+            MyBase.RemoveItem(index)
+            _owner.RefreshTabs()
+        End Sub
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            _owner.RefreshTabs()
+        End Sub
+    End Class
+
+    ''' <summary>A tab of a TabControl or TabStrip; a click makes it the chosen one.</summary>
+    <ToolboxItem(False), DesignTimeVisible(False)>
+    Public Class TabItem
+        Inherits Component
+
+        Private _text As String = ""
+        Private _visible As Boolean = True
+        Private _attachedControl As Control
+        Private _image As Image
+        Friend Strip As TabStrip
+        Friend ReadOnly View As New ToolStripMenuItem()
+
+        Public Event Click As EventHandler
+
+        Public Sub New()
+            AddHandler View.Click, Sub(sender, e)
+                                       If Strip IsNot Nothing Then Strip.SelectTab(Me, eEventSource.Mouse)
+                                       RaiseEvent Click(Me, e)
+                                   End Sub
+        End Sub
+
+        Public Sub New(container As IContainer)
+            Me.New()
+            container.Add(Me)
+        End Sub
+
+        Public Property Name As String = ""
+        Public Property Tag As Object
+        Public Property Icon As Icon
+        Public Property PredefinedColor As eTabItemColor
+
+        Public Property Text As String
+            Get
+                Return _text
+            End Get
+            Set(value As String)
+                _text = If(value, "")
+                View.Text = _text
+            End Set
+        End Property
+
+        Public Property Tooltip As String
+            Get
+                Return View.ToolTipText
+            End Get
+            Set(value As String)
+                View.ToolTipText = value
+            End Set
+        End Property
+
+        Public Property Image As Image
+            Get
+                Return _image
+            End Get
+            Set(value As Image)
+                _image = value
+                View.Image = value
+            End Set
+        End Property
+
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value
+                View.Available = value
+            End Set
+        End Property
+
+        Public Property AttachedControl As Control
+            Get
+                Return _attachedControl
+            End Get
+            Set(value As Control)
+                _attachedControl = value
+                Dim panel As TabControlPanel = TryCast(value, TabControlPanel)
+                If panel IsNot Nothing AndAlso panel.TabItem Is Nothing Then panel.TabItem = Me
+                If Strip IsNot Nothing Then Strip.OnTabsChanged()
+            End Set
+        End Property
+
+        Public Property Enabled As Boolean
+            Get
+                Return View.Enabled
+            End Get
+            Set(value As Boolean)
+                View.Enabled = value
+            End Set
+        End Property
+
+        Public Overrides Function ToString() As String
+            Return _text
+        End Function
+    End Class
+
+    ''' <summary>A row of tabs; one of them is the chosen one.</summary>
+    Public Class TabStrip
+        Inherits Control
+
+        Private ReadOnly _tabs As TabsCollection
+        Friend ReadOnly Header As New ItemToolStrip() With {.ImageScalingSize = New Size(16, 16)}
+        Private _selected As TabItem
+        Private _selectedIndexWanted As Integer = -1
+
+        Public Event SelectedTabChanged As TabStrip.SelectedTabChangedEventHandler
+        Public Event SelectedTabChanging As TabStrip.SelectedTabChangingEventHandler
+
+        Public Delegate Sub SelectedTabChangedEventHandler(sender As Object, e As TabStripTabChangedEventArgs)
+        Public Delegate Sub SelectedTabChangingEventHandler(sender As Object, e As TabStripTabChangingEventArgs)
+
+        Public Sub New()
+            _tabs = New TabsCollection(Me)
+            Controls.Add(Header)
+        End Sub
+
+        Public ReadOnly Property Tabs As TabsCollection
+            Get
+                Return _tabs
+            End Get
+        End Property
+
+        Public Property Style As eTabStripStyle
+        Public Property TabAlignment As eTabStripAlignment
+        Public Property SelectedTabFont As Font
+        Public Property FixedTabSize As Size
+        Public Property ImageList As ImageList
+        Public Property CanReorderTabs As Boolean
+        Public Property CloseButtonVisible As Boolean
+
+        Public Property SelectedTab As TabItem
+            Get
+                If _selected IsNot Nothing AndAlso _tabs.Contains(_selected) Then Return _selected
+                If _selectedIndexWanted >= 0 AndAlso _selectedIndexWanted < _tabs.Count Then Return _tabs(_selectedIndexWanted)
+                Return _tabs.FirstOrDefault(Function(t) t.Visible)
+            End Get
+            Set(value As TabItem)
+                SelectTab(value, eEventSource.Code)
+            End Set
+        End Property
+
+        Public Property SelectedTabIndex As Integer
+            Get
+                Return _tabs.IndexOf(SelectedTab)
+            End Get
+            Set(value As Integer)
+                If value >= 0 AndAlso value < _tabs.Count Then
+                    SelectTab(_tabs(value), eEventSource.Code)
+                Else
+                    _selectedIndexWanted = value
+                End If
+            End Set
+        End Property
+
+        Friend Sub SelectTab(tab As TabItem, source As eEventSource)
+            Dim old As TabItem = SelectedTab
+            If tab Is old AndAlso _selected IsNot Nothing Then Return
+            Dim changing As New TabStripTabChangingEventArgs(old, tab, source)
+            RaiseEvent SelectedTabChanging(Me, changing)
+            If changing.Cancel Then Return
+            _selected = tab
+            _selectedIndexWanted = -1
+            OnTabsChanged()
+            RaiseEvent SelectedTabChanged(Me, New TabStripTabChangedEventArgs(old, tab, source))
+        End Sub
+
+        Friend Sub RefreshTabs()
+            Header.SuspendLayout()
+            Header.Items.Clear()
+            For Each tab As TabItem In _tabs
+                Header.Items.Add(tab.View)
+            Next
+            Header.ResumeLayout(True)
+            OnTabsChanged()
+        End Sub
+
+        ''' <summary>Marks the chosen tab; a TabControl shows its page.</summary>
+        Friend Overridable Sub OnTabsChanged()
+            Dim current As TabItem = SelectedTab
+            For Each tab As TabItem In _tabs
+                tab.View.Checked = (tab Is current)
+            Next
+        End Sub
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            Header.Dock = DockStyle.Fill
+            MyBase.OnLayout(e)
+        End Sub
+    End Class
+
+    ''' <summary>Tabs across the top, the chosen tab's page (a TabControlPanel) under them.</summary>
+    Public Class TabControl
+        Inherits TabStrip
+        Implements ISupportInitialize
+
+        Private ReadOnly _colorScheme As New TabColorScheme()
+
+        Public ReadOnly Property ColorScheme As TabColorScheme
+            Get
+                Return _colorScheme
+            End Get
+        End Property
+
+        Public Property TabLayoutType As eTabLayoutType
+        Public Property ThemeAware As Boolean
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            RefreshTabs()
+        End Sub
+
+        Friend Overrides Sub OnTabsChanged()
+            MyBase.OnTabsChanged()
+            PerformLayout()
+        End Sub
+
+        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+            Dim tab As TabItem = SelectedTab
+            Header.Dock = DockStyle.None
+            TabPageLayout.Arrange(Me, Header, Controls.OfType(Of TabControlPanel)(), If(tab Is Nothing, Nothing, tab.AttachedControl))
+        End Sub
+
+        Protected Overrides ReadOnly Property DefaultSize As Size
+            Get
+                Return New Size(300, 200)
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The page of a TabItem.</summary>
+    Public Class TabControlPanel
+        Inherits Panel
+
+        Private ReadOnly _style As New ItemStyle()
+        Private ReadOnly _styleMouseOver As New ItemStyle()
+
+        Public Property TabItem As TabItem
+
+        Public ReadOnly Property Style As ItemStyle
+            Get
+                Return _style
+            End Get
+        End Property
+
+        Public ReadOnly Property StyleMouseOver As ItemStyle
+            Get
+                Return _styleMouseOver
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>The tab colours of a TabControl, held only.</summary>
+    Public Class TabColorScheme
+        Public Property TabBackground As Color
+        Public Property TabBackground2 As Color
+        Public Property TabItemBackground As Color
+        Public Property TabItemBackground2 As Color
+        Public Property TabItemSelectedBackground As Color
+        Public Property TabItemSelectedBackground2 As Color
+        Public Property TabBorder As Color
+    End Class
+
+    Public Class TabStripTabChangedEventArgs
+        Inherits EventArgs
+
+        Public Sub New(oldTab As TabItem, newTab As TabItem, source As eEventSource)
+            Me.OldTab = oldTab
+            Me.NewTab = newTab
+            Me.EventSource = source
+        End Sub
+
+        Public ReadOnly Property OldTab As TabItem
+        Public ReadOnly Property NewTab As TabItem
+        Public ReadOnly Property EventSource As eEventSource
+    End Class
+
+    Public Class TabStripTabChangingEventArgs
+        Inherits TabStripTabChangedEventArgs
+
+        Public Sub New(oldTab As TabItem, newTab As TabItem, source As eEventSource)
+            MyBase.New(oldTab, newTab, source)
+        End Sub
+
+        Public Property Cancel As Boolean
+    End Class
+
+    Public Enum eSuperTabStyle
+        Office2007
+        Office2010BackstageBlue
+        WinMediaPlayer12
+        VisualStudio2008Document
+    End Enum
+
+    Public Enum eTabItemColor
+        [Default]
+        Blue
+        Orange
+        Green
+    End Enum
+
+    Public Enum eTabLayoutType
+        FixedWithNavigationBox
+        FitContainer
+        MultiLine
+    End Enum
+
+End Namespace
