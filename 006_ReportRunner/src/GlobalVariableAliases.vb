@@ -119,6 +119,21 @@ Friend Module GlobalVariableAliases
             Return My.Application.ApplicationContext.MainForm
         End Get
     End Property
+    Friend ReadOnly Property jnGlobals As My.MyApplication
+        Get
+            Return My.Application
+        End Get
+    End Property
+    Friend ReadOnly Property gREPORT_RUNNER_ENVIRONMENT_SETTINGS As My.MyApplication
+        Get
+            Return My.Application
+        End Get
+    End Property
+    Friend ReadOnly Property FMain As Object
+        Get
+            Return My.Application.ApplicationContext.MainForm
+        End Get
+    End Property
 End Module
 
 Friend NotInheritable Class GlobalDataClass

@@ -617,4 +617,17 @@ Friend Module GlobalVariables
             My.Application.gReportRunnerViewerAuthorizedBecauseUserHasABatchLicense = value
         End Set
     End Property
+    ' The folders and file kind the text-file reader of jnFunctions tells apart: files in the data folder or the
+    ' archive are read under the local-data lock, and plain text files are read as text.
+    Friend ReadOnly Property LOCAL_DATA_FOLDER As String
+        Get
+            Return My.Application.gAppDataFolder
+        End Get
+    End Property
+    Friend ReadOnly Property gBackupLocalDataLocation As String
+        Get
+            Return My.Application.gArchiveFolder
+        End Get
+    End Property
+    Friend Const NETSUITE_TEXT_FILE_EXTENSION As String = ".txt"
 End Module

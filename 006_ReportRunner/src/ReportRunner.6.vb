@@ -1,28 +1,4 @@
 Partial Module ReportRunner
-    Friend vUser2 As String
-    Friend vUser3 As String
-    Friend vUser4 As String
-    Friend vUser5 As String
-    Friend vUser7 As String
-    Friend vUser8 As String
-    Friend vUser9 As String
-    Friend vUser10 As String
-    Friend vUser12 As String
-    Friend vUser13 As String
-    Friend vUser14 As String
-    Friend vUser15 As String
-    Friend vUser17 As String
-    Friend vUser18 As String
-    Friend vUser19 As String
-    Friend vUser20 As String
-    Friend vUser22 As String
-    Friend vUser23 As String
-    Friend vUser24 As String
-    Friend vUser25 As String
-    Friend vUser27 As String
-    Friend vUser28 As String
-    Friend vUser29 As String
-    Friend vUser30 As String
 
     ''' <summary>
     ''' Returns the value of the named switch, or an empty string when the name does not occur

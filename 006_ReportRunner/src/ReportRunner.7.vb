@@ -15,8 +15,6 @@ Partial Module ReportRunner
 
 
     'File and email DateTimeStamps
-    Public jnstrMailDateTimeStamp As String
-    Public jnstrFTPDateTimeStamp As String
 
     'Flags used in jnMailReportFile
 
@@ -111,7 +109,7 @@ Partial Module ReportRunner
     ''' setting, or end of batch each give a fixed result. Otherwise the current row is compared
     ''' with a later row.
     ''' </summary>
-    Private Function jnrrCheckToSeeIfMailNeedsToBeSent(pXMLCurrentDataTable As DataTable, iRecordNumber As Integer, bEndOfBatch As Boolean) As Boolean
+    Friend Function jnrrCheckToSeeIfMailNeedsToBeSent(pXMLCurrentDataTable As DataTable, iRecordNumber As Integer, bEndOfBatch As Boolean) As Boolean
         Dim bSendMail As Boolean = IntConstants.GetFlag(160216) <> 0
         If Not bThereIsMailToSend Then
             bSendMail = IntConstants.GetFlag(160220) <> 0

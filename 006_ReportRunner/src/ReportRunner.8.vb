@@ -11,8 +11,6 @@ Partial Module ReportRunner
 #End Region
 
 #Region "Parameters"
-    Friend vParm1, vParm2, vParm3, vParm4, vParm5, vParm6, vParm7, vParm8, vParm9, vParm10, vParm11, vParm12, vParm13, vParm14, vParm15, _
-        vParm16, vParm17, vParm18, vParm19, vParm20, vParm21, vParm22, vParm23, vParm24, vParm25, vParm26, vParm27, vParm28, vParm29, vParm30 As String
 #End Region
 
 #End Region

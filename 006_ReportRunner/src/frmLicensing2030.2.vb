@@ -13,7 +13,7 @@ Partial Public Class frmLicensing2030
     Private Sub JnButtonControlRefreshLicensingInformation_Click(sender As Object, e As EventArgs)
         ' Set before loading so the load sees it; nothing here sets it back, so it stays True
         ' after every click, whether or not the load succeeds.
-        Form.LicensingData.gbLicenseKeyFileMayBeReadOnly = True
+        My.Application.gbLicenseKeyFileMayBeReadOnly = True
         Try
             Call LoadLicensingInformation(Me)
         Catch ex As Exception

@@ -12,7 +12,7 @@ Partial Public Class jnClassKKLicensingManager2030
         gCustomerRenewalDate = CharDate(ExpirationDate)
         ' Compare uses <= 0, so a license whose expiration date is today already counts as
         ' expired.
-        If Date.Compare(gCustomerRenewalDate.Date, Today) <= 0 Then
+        If Date.Compare(CDate(gCustomerRenewalDate).Date, Today) <= 0 Then
             Dim bLogged As Boolean = AppendToErrorLog(String.Format("License expired on {0}.", gCustomerRenewalDate))
             gLicenseCanRunBatchesOrViewReports = False
             gLicenseErrorMessage = "Your Report Runner license expired on " & FormatDateLong(gCustomerRenewalDate) & "."

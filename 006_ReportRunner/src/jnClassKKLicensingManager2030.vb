@@ -121,6 +121,9 @@ Partial Public Class jnClassKKLicensingManager2030
 
         End If
 
+        ' The licensing server is the one the setting names: on this machine, the stand-in that refuses every request.
+        If My.Settings.LicensingServerURL <> "" Then strAPIURL = My.Settings.LicensingServerURL
+
         ' The folder path is kept in encoded form and must be decoded before it is used.
         Dim strMireNiaFolder As String = MyApp.DecryptSettingsSimple(gMireNiaFolder, "KeyMosey")
 

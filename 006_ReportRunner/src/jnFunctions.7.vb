@@ -123,12 +123,12 @@ StartOver:
         Else
             intSecondsToWait = 1
         End If
-        Dim sngStart As Single = Timer
-        Dim sngEnd As Single = Timer
+        Dim sngStart As Single = DateAndTime.Timer
+        Dim sngEnd As Single = DateAndTime.Timer
         ' Zero or negative waits last one second; the short sleeps and DoEvents keep the screen
         ' responsive.
         Do Until sngEnd - sngStart >= intSecondsToWait
-            sngEnd = Timer
+            sngEnd = DateAndTime.Timer
             My.Application.DoEvents()
             If intSecondsToWait >= 1 Then
                 Threading.Thread.Sleep(100)

@@ -87,4 +87,9 @@ Module jnLicensing
         End Select
     End Sub
 
+    ''' <summary>The tooltip of the licence in the status bar: its expiration date.</summary>
+    Private Function jnGetExpirationText(ByVal datExpiration As Date) As String
+        Return "The license expires on " & datExpiration.ToLongDateString() & "."
+    End Function
+
 End Module

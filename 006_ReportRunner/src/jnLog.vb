@@ -98,4 +98,8 @@ Partial Module jnFunctions
         Return ReportRunner.jnJNRRLogFileUpdate(CStr(errorInfo))
     End Function
 
+    Friend Function LogIt(message As String) As Boolean
+        Return ReportRunner.jnJNRRLogFileUpdate(message)
+    End Function
+
 End Module

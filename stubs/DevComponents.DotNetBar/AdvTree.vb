@@ -42,11 +42,8 @@ Namespace DevComponents.AdvTree
         End Sub
 
         Public Property Text As String = ""
-        Public Property Tag As Object
-        Public Property Name As String = ""
         Public Property StyleNormal As ElementStyle
         Public Property StyleName As String
-        Public Property Images As Object
 
         Friend Owner As Node
     End Class
@@ -103,8 +100,6 @@ Namespace DevComponents.AdvTree
         Public Property ImageExpanded As Image
         Public Property ImageAlignment As eImageAlignment
         Public Property NodeSize As Size
-        Public Property DataKey As Object
-        Public Property Style As ElementStyle
 
         Public Property Expanded As Boolean
             Get
@@ -143,15 +138,6 @@ Namespace DevComponents.AdvTree
             End Get
         End Property
 
-        Public ReadOnly Property TreeControl As AdvTree
-            Get
-                Return TryCast(TreeView, AdvTree)
-            End Get
-        End Property
-
-        Public Sub SetSelectedCell(cell As Cell, action As eTreeAction)
-            If TreeView IsNot Nothing Then TreeView.SelectedNode = Me
-        End Sub
     End Class
 
     ''' <summary>A column header of the tree; its width places the cells of that column.</summary>
@@ -168,18 +154,13 @@ Namespace DevComponents.AdvTree
 
         Public Property Text As String = ""
         Public Property Name As String = ""
-        Public Property Tag As Object
-        Public Property DataFieldName As String
         Public Property Width As New ColumnWidth()
-        Public Property StyleNormal As String
-        Public Property SortingEnabled As Boolean = True
     End Class
 
     ''' <summary>The width of a column header.</summary>
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class ColumnWidth
         Public Property Absolute As Integer = 120
-        Public Property Relative As Integer
     End Class
 
     Public Class ColumnHeaderCollection
@@ -231,7 +212,6 @@ Namespace DevComponents.AdvTree
 
     ''' <summary>The selected nodes (one at a time here).</summary>
     Public Class SelectedNodesCollection
-        Implements IEnumerable(Of Node)
 
         Private ReadOnly _tree As AdvTree
 
@@ -239,36 +219,9 @@ Namespace DevComponents.AdvTree
             _tree = tree
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return If(_tree.SelectedNode Is Nothing, 0, 1)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As Node
-            Get
-                If index <> 0 OrElse _tree.SelectedNode Is Nothing Then Throw New ArgumentOutOfRangeException(NameOf(index))
-                Return _tree.SelectedNode
-            End Get
-        End Property
-
         Public Sub Clear()
             _tree.SelectedNode = Nothing
         End Sub
-
-        Public Sub Add(node As Node)
-            _tree.SelectedNode = node
-        End Sub
-
-        Public Function GetEnumerator() As IEnumerator(Of Node) Implements IEnumerable(Of Node).GetEnumerator
-            Dim list As New List(Of Node)
-            If _tree.SelectedNode IsNot Nothing Then list.Add(_tree.SelectedNode)
-            Return list.GetEnumerator()
-        End Function
-
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>The tree: nodes with cells in columns; raises the node events of the styled tree.</summary>
@@ -285,11 +238,8 @@ Namespace DevComponents.AdvTree
         Public Shadows Event AfterExpand As AdvTreeNodeEventHandler
         Public Shadows Event AfterCollapse As AdvTreeNodeEventHandler
         Public Shadows Event BeforeExpand As AdvTreeNodeCancelEventHandler
-        Public Shadows Event BeforeCollapse As AdvTreeNodeCancelEventHandler
         Public Event AfterNodeSelect As AdvTreeNodeEventHandler
-        Public Event BeforeNodeSelect As AdvTreeNodeCancelEventHandler
         Public Event NodeClick As TreeNodeMouseEventHandler
-        Public Event NodeDoubleClick As TreeNodeMouseEventHandler
 
         Public Sub New()
             _selectedNodes = New SelectedNodesCollection(Me)
@@ -330,12 +280,7 @@ Namespace DevComponents.AdvTree
             End Set
         End Property
 
-        Public Property NodeStyle As ElementStyle
         Public Property DragDropEnabled As Boolean
-        Public Property ExpandButtonType As Object
-        Public Property GridRowLines As Boolean
-        Public Property ColumnsVisible As Boolean = True
-        Public Property MultiSelect As Boolean
 
         ''' <summary>Selects a node and says who did it (code, mouse, keyboard).</summary>
         Public Sub SelectNode(node As Node, action As eTreeAction)
@@ -363,13 +308,6 @@ Namespace DevComponents.AdvTree
             End Select
         End Function
 
-        Protected Overrides Sub OnBeforeSelect(e As TreeViewCancelEventArgs)
-            MyBase.OnBeforeSelect(e)
-            Dim args As New AdvTreeNodeCancelEventArgs(ToAction(e.Action, _action), TryCast(e.Node, Node))
-            RaiseEvent BeforeNodeSelect(Me, args)
-            If args.Cancel Then e.Cancel = True
-        End Sub
-
         Protected Overrides Sub OnAfterSelect(e As TreeViewEventArgs)
             MyBase.OnAfterSelect(e)
             RaiseEvent AfterNodeSelect(Me, New AdvTreeNodeEventArgs(ToAction(e.Action, _action), TryCast(e.Node, Node)))
@@ -391,13 +329,6 @@ Namespace DevComponents.AdvTree
             RaiseEvent AfterExpand(Me, New AdvTreeNodeEventArgs(eTreeAction.Expand, TryCast(e.Node, Node)))
         End Sub
 
-        Protected Overrides Sub OnBeforeCollapse(e As TreeViewCancelEventArgs)
-            MyBase.OnBeforeCollapse(e)
-            Dim args As New AdvTreeNodeCancelEventArgs(eTreeAction.Collapse, TryCast(e.Node, Node))
-            RaiseEvent BeforeCollapse(Me, args)
-            If args.Cancel Then e.Cancel = True
-        End Sub
-
         Protected Overrides Sub OnAfterCollapse(e As TreeViewEventArgs)
             MyBase.OnAfterCollapse(e)
             RaiseEvent AfterCollapse(Me, New AdvTreeNodeEventArgs(eTreeAction.Collapse, TryCast(e.Node, Node)))
@@ -406,11 +337,6 @@ Namespace DevComponents.AdvTree
         Protected Overrides Sub OnNodeMouseClick(e As TreeNodeMouseClickEventArgs)
             MyBase.OnNodeMouseClick(e)
             RaiseEvent NodeClick(Me, New TreeNodeMouseEventArgs(TryCast(e.Node, Node), e.Button, e.Clicks, e.Delta, e.X, e.Y))
-        End Sub
-
-        Protected Overrides Sub OnNodeMouseDoubleClick(e As TreeNodeMouseClickEventArgs)
-            MyBase.OnNodeMouseDoubleClick(e)
-            RaiseEvent NodeDoubleClick(Me, New TreeNodeMouseEventArgs(TryCast(e.Node, Node), e.Button, e.Clicks, e.Delta, e.X, e.Y))
         End Sub
 
         ''' <summary>Draws the node's text and then each cell's text in its column.</summary>

@@ -36,6 +36,7 @@ Namespace DevComponents.DotNetBar
 
         Public Sub New()
             _items = New SubItemsCollection(Me)
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Controls.Add(Strip)
         End Sub
 
@@ -57,25 +58,10 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        ''' <summary>The index of the dock-container item whose control is shown.</summary>
-        Public Property SelectedDockTab As Integer
-            Get
-                Return _selectedDockTab
-            End Get
-            Set(value As Integer)
-                _selectedDockTab = value
-                PerformLayout()
-            End Set
-        End Property
-
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            RefreshItems()
-        End Sub
-
-        Public Sub RecalcLayout()
             RefreshItems()
         End Sub
 
@@ -113,7 +99,9 @@ Namespace DevComponents.DotNetBar
 
         Friend Sub SelectDockItem(item As DockContainerItem)
             Dim index As Integer = DockItems.IndexOf(item)
-            If index >= 0 Then SelectedDockTab = index
+            If index < 0 Then Return
+            _selectedDockTab = index
+            PerformLayout()
         End Sub
 
         Protected Overrides ReadOnly Property DefaultSize As Size
@@ -133,16 +121,13 @@ Namespace DevComponents.DotNetBar
         Private ReadOnly _title As New Label() With {.Dock = DockStyle.Bottom, .Height = 16, .TextAlign = ContentAlignment.MiddleCenter, .AutoEllipsis = True}
         Private ReadOnly _backgroundStyle As New ElementStyle()
         Private ReadOnly _titleStyle As New ElementStyle()
-        Private ReadOnly _titleStyleMouseOver As New ElementStyle()
-
-        Public Event LaunchDialog As EventHandler
 
         Public Sub New()
             _items = New SubItemsCollection(Me)
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Strip.BackColor = Color.Transparent
             Controls.Add(Strip)
             Controls.Add(_title)
-            AddHandler _title.Click, Sub(sender, e) RaiseEvent LaunchDialog(Me, e)
         End Sub
 
         Public ReadOnly Property Items As SubItemsCollection
@@ -163,12 +148,6 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public ReadOnly Property TitleStyleMouseOver As ElementStyle
-            Get
-                Return _titleStyleMouseOver
-            End Get
-        End Property
-
         Public Property Style As eDotNetBarStyle
         Public Property ContainerControlProcessDialogKey As Boolean
 
@@ -182,12 +161,13 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
+        ''' <summary>Shows the items; a bar docked at a side grows to show them all.</summary>
         Friend Sub RefreshItems() Implements IItemHost.RefreshItems
             Strip.ShowItems(_items)
-        End Sub
-
-        Public Sub RecalcLayout()
-            RefreshItems()
+            If Dock = DockStyle.Left OrElse Dock = DockStyle.Right OrElse Dock = DockStyle.None Then
+                Dim wanted As Integer = Strip.GetPreferredSize(Size.Empty).Width + 4
+                If wanted > Width Then Width = wanted
+            End If
         End Sub
 
         Protected Overrides ReadOnly Property DefaultSize As Size
@@ -197,27 +177,13 @@ Namespace DevComponents.DotNetBar
         End Property
     End Class
 
-    ''' <summary>Holds menus (buttons with sub-items) that pop up on controls; it isn't shown itself.</summary>
+    ''' <summary>Holds menus (buttons with sub-items) for controls; it isn't shown itself.</summary>
     Public Class ContextMenuBar
         Inherits Bar
-
-        Private ReadOnly _menus As New Dictionary(Of Control, BaseItem)
 
         Public Sub New()
             Visible = False
         End Sub
-
-        ''' <summary>The control opens the sub-items of the given item on a right click.</summary>
-        Public Sub SetContextMenuEx(control As Control, item As BaseItem)
-            _menus(control) = item
-            control.ContextMenuStrip = If(item Is Nothing, Nothing, BaseItem.MakeMenu(item.SubItems))
-        End Sub
-
-        Public Function GetContextMenuEx(control As Control) As BaseItem
-            Dim item As BaseItem = Nothing
-            _menus.TryGetValue(control, item)
-            Return item
-        End Function
     End Class
 
     ''' <summary>A docking area at a side of a form; holds the bars docked there.</summary>
@@ -231,8 +197,6 @@ Namespace DevComponents.DotNetBar
 
     ''' <summary>The layout of bars in a dock site, held only.</summary>
     Public Class DocumentDockContainer
-        Public Sub New()
-        End Sub
     End Class
 
     ''' <summary>A tab of a docking bar whose page is a control.</summary>
@@ -250,7 +214,6 @@ Namespace DevComponents.DotNetBar
                 NotifyOwner()
             End Set
         End Property
-
 
         Protected Friend Overrides Sub OnViewClick()
             Dim bar As Bar = TryCast(Host, Bar)
@@ -290,15 +253,6 @@ Namespace DevComponents.DotNetBar
         Public Property ParentForm As Form
         Public Property Style As eDotNetBarStyle
         Public Property ThemeAware As Boolean
-        Public Property BottomDockSite As DockSite
-        Public Property TopDockSite As DockSite
-        Public Property LeftDockSite As DockSite
-        Public Property RightDockSite As DockSite
-        Public Property ToolbarBottomDockSite As DockSite
-        Public Property ToolbarTopDockSite As DockSite
-        Public Property ToolbarLeftDockSite As DockSite
-        Public Property ToolbarRightDockSite As DockSite
-        Public Property FillDockSite As DockSite
 
         Public ReadOnly Property Images As ImageList
             Get

@@ -67,7 +67,6 @@ Namespace DevComponents.DotNetBar
 
         Public Property ColorTable As eButtonColor
         Public Property Style As eDotNetBarStyle
-        Public Property Tooltip As String
 
         Public Sub New()
             TextImageRelation = TextImageRelation.ImageBeforeText
@@ -169,7 +168,6 @@ Namespace DevComponents.DotNetBar
         Public Property ExpandableControl As Control
         Public Property Expandable As Boolean = True
         Public Property AnimationLength As Integer
-        Public Property Expanded As Boolean = True
         Public Property Style As eSplitterStyle
         Public Property GripDarkColor As Color
         Public Property GripLightColor As Color
@@ -182,18 +180,6 @@ Namespace DevComponents.DotNetBar
         Public Property HotExpandLineColor As Color
         Public Property HotGripDarkColor As Color
         Public Property HotGripLightColor As Color
-        Public Property BackColorSchemePart As eColorSchemePart
-        Public Property BackColor2SchemePart As eColorSchemePart
-        Public Property ExpandFillColorSchemePart As eColorSchemePart
-        Public Property ExpandLineColorSchemePart As eColorSchemePart
-        Public Property GripDarkColorSchemePart As eColorSchemePart
-        Public Property GripLightColorSchemePart As eColorSchemePart
-        Public Property HotBackColorSchemePart As eColorSchemePart
-        Public Property HotBackColor2SchemePart As eColorSchemePart
-        Public Property HotExpandFillColorSchemePart As eColorSchemePart
-        Public Property HotExpandLineColorSchemePart As eColorSchemePart
-        Public Property HotGripDarkColorSchemePart As eColorSchemePart
-        Public Property HotGripLightColorSchemePart As eColorSchemePart
     End Class
 
     ''' <summary>A button item that lets the user pick a colour (through the colour dialog).</summary>
@@ -215,11 +201,10 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
-        Public Property DisplayMoreColors As Boolean = True
-
         Protected Friend Overrides Sub OnViewClick()
             MyBase.OnViewClick()
-            Using dialog As New ColorDialog() With {.Color = _selectedColor, .FullOpen = DisplayMoreColors}
+            OnPopupOpening()
+            Using dialog As New ColorDialog() With {.Color = _selectedColor}
                 If dialog.ShowDialog() = DialogResult.OK Then SelectedColor = dialog.Color
             End Using
         End Sub

@@ -8,10 +8,6 @@ Namespace DevComponents.DotNetBar.Controls
     ''' <summary>A data grid.</summary>
     Public Class DataGridViewX
         Inherits DataGridView
-
-        Public Property PaintEnhancedSelection As Boolean = True
-        Public Property SelectAllSignVisible As Boolean = True
-        Public Property HighlightSelectedColumnHeaders As Boolean = True
     End Class
 
     Public Delegate Sub BeforeCellPaintEventHandler(sender As Object, e As BeforeCellPaintEventArgs)
@@ -139,7 +135,6 @@ Namespace DevComponents.DotNetBar.Controls
 
         Public Property Minimum As Integer = 0
         Public Property Maximum As Integer = 100
-        Public Property ColorTable As eProgressBarItemColor
         Public Property TextVisible As Boolean = True
 
         Friend Sub OnBeforeCellPaint(rowIndex As Integer, columnIndex As Integer)

@@ -10,22 +10,9 @@ Namespace DevComponents.Editors
     Public Class ComboItem
         Inherits Component
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(text As String)
-            Me.Text = text
-        End Sub
-
         Public Property Text As String = ""
         Public Property Image As Image
-        Public Property Tag As Object
-        Public Property Value As Object
         Public Property Visible As Boolean = True
-        Public Property ForeColor As Color
-        Public Property FontStyle As FontStyle
-        Public Property TextAlignment As StringAlignment
-        Public Property TextLineAlignment As StringAlignment
 
         Public Overrides Function ToString() As String
             Return Text
@@ -35,56 +22,19 @@ Namespace DevComponents.Editors
     Public Enum eDateTimePickerFormat
         [Long]
         [Short]
-        ShortTime
-        LongTime
-        Custom
     End Enum
 
-    ''' <summary>The small button that a text box can show at its right; its click raises the control's button event.</summary>
+    ''' <summary>The settings of a small button that an input control can show at its right (held only).</summary>
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class InputButtonSettings
-
-        Private _visible As Boolean
-        Private _text As String = ""
-        Private _image As Image
-        Friend Changed As Action
-
+        Public Property Visible As Boolean
+        Public Property Text As String = ""
+        Public Property Image As Image
+        Public Property Tooltip As String = ""
         Public Property Shortcut As eShortcut
         Public Property Symbol As String = ""
         Public Property Anchor As AnchorStyles
-        Public Property Tooltip As String = ""
-
-        Public Property Visible As Boolean
-            Get
-                Return _visible
-            End Get
-            Set(value As Boolean)
-                _visible = value
-                If Changed IsNot Nothing Then Changed()
-            End Set
-        End Property
-
-        Public Property Text As String
-            Get
-                Return _text
-            End Get
-            Set(value As String)
-                _text = If(value, "")
-                If Changed IsNot Nothing Then Changed()
-            End Set
-        End Property
-
-        Public Property Image As Image
-            Get
-                Return _image
-            End Get
-            Set(value As Image)
-                _image = value
-                If Changed IsNot Nothing Then Changed()
-            End Set
-        End Property
     End Class
-
 
 End Namespace
 
@@ -100,7 +50,6 @@ Namespace DevComponents.Editors.DateTimeAdv
         Public Property DisplayMonth As Date
         Public ReadOnly Property BackgroundStyle As New ElementStyle()
         Public ReadOnly Property NavigationBackgroundStyle As New ElementStyle()
-        Public ReadOnly Property CommandsBackgroundStyle As New ElementStyle()
     End Class
 
     ''' <summary>A date and time input: a date picker with the settings of the styled one.</summary>
@@ -108,7 +57,7 @@ Namespace DevComponents.Editors.DateTimeAdv
         Inherits DateTimePicker
 
         Private ReadOnly _backgroundStyle As New ElementStyle()
-        Private ReadOnly _buttonDropDown As New InputButtonSettings() With {.Visible = True}
+        Private ReadOnly _buttonDropDown As New InputButtonSettings()
         Private ReadOnly _monthCalendar As New MonthCalendarItem()
         Private _format As eDateTimePickerFormat = eDateTimePickerFormat.Short
 
@@ -131,7 +80,6 @@ Namespace DevComponents.Editors.DateTimeAdv
         End Property
 
         Public Property IsPopupCalendarOpen As Boolean
-        Public Property Style As eDotNetBarStyle
 
         Public Shadows Property Format As eDateTimePickerFormat
             Get
@@ -139,15 +87,7 @@ Namespace DevComponents.Editors.DateTimeAdv
             End Get
             Set(value As eDateTimePickerFormat)
                 _format = value
-                Select Case value
-                    Case eDateTimePickerFormat.Long : MyBase.Format = DateTimePickerFormat.Long
-                    Case eDateTimePickerFormat.Short : MyBase.Format = DateTimePickerFormat.Short
-                    Case eDateTimePickerFormat.Custom : MyBase.Format = DateTimePickerFormat.Custom
-                    Case eDateTimePickerFormat.ShortTime
-                        MyBase.Format = DateTimePickerFormat.Custom
-                        CustomFormat = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortTimePattern
-                    Case Else : MyBase.Format = DateTimePickerFormat.Time
-                End Select
+                MyBase.Format = If(value = eDateTimePickerFormat.Long, DateTimePickerFormat.Long, DateTimePickerFormat.Short)
             End Set
         End Property
     End Class

@@ -37,29 +37,6 @@ Namespace DevComponents.DotNetBar
             OnChanged()
         End Sub
 
-        Default Public Overloads ReadOnly Property Item(name As String) As BaseItem
-            Get
-                Dim index As Integer = IndexOf(name)
-                Return If(index < 0, Nothing, Me(index))
-            End Get
-        End Property
-
-        Public Overloads Function Contains(name As String) As Boolean
-            Return IndexOf(name) >= 0
-        End Function
-
-        Public Overloads Function IndexOf(name As String) As Integer
-            For i As Integer = 0 To Count - 1
-                If String.Equals(Me(i).Name, name, StringComparison.OrdinalIgnoreCase) Then Return i
-            Next
-            Return -1
-        End Function
-
-        Public Overloads Sub Remove(name As String)
-            Dim index As Integer = IndexOf(name)
-            If index >= 0 Then RemoveAt(index)
-        End Sub
-
         Protected Overrides Sub InsertItem(index As Integer, item As BaseItem)
             MyBase.InsertItem(index, item)
             Attach(item)
@@ -124,11 +101,7 @@ Namespace DevComponents.DotNetBar
         Friend Host As IItemHost
 
         Public Event Click As EventHandler
-        Public Event TextChanged As EventHandler
-        Public Event VisibleChanged As EventHandler
-        Public Event EnabledChanged As EventHandler
         Public Event MouseUp As MouseEventHandler
-        Public Event MouseDown As MouseEventHandler
 
         Public Property Name As String
             Get
@@ -140,15 +113,13 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
-        Public Overridable Property Text As String
+        Public Property Text As String
             Get
                 Return _text
             End Get
             Set(value As String)
-                If String.Equals(_text, value) Then Return
                 _text = If(value, "")
                 UpdateView()
-                RaiseEvent TextChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -166,11 +137,6 @@ Namespace DevComponents.DotNetBar
 
         Public Property GlobalItem As Boolean
 
-
-
-
-
-
         Public Property Enabled As Boolean
             Get
                 Return _enabled
@@ -179,7 +145,6 @@ Namespace DevComponents.DotNetBar
                 If _enabled = value Then Return
                 _enabled = value
                 UpdateView()
-                RaiseEvent EnabledChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -191,7 +156,6 @@ Namespace DevComponents.DotNetBar
                 If _visible = value Then Return
                 _visible = value
                 If IsContainer Then NotifyOwner() Else UpdateView()
-                RaiseEvent VisibleChanged(Me, EventArgs.Empty)
             End Set
         End Property
 
@@ -214,36 +178,7 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public ReadOnly Property Parent As BaseItem
-            Get
-                Return ParentItem
-            End Get
-        End Property
-
-        ''' <summary>The control that shows the item.</summary>
-        Public ReadOnly Property ContainerControl As Object
-            Get
-                Dim item As BaseItem = Me
-                Do While item.ParentItem IsNot Nothing
-                    item = item.ParentItem
-                Loop
-                If item.Host IsNot Nothing Then Return item.Host
-                If _view IsNot Nothing Then Return _view.Owner
-                Return Nothing
-            End Get
-        End Property
-
-        Public ReadOnly Property Displayed As Boolean
-            Get
-                Return _view IsNot Nothing AndAlso _view.Owner IsNot Nothing AndAlso _view.Owner.Visible AndAlso _view.Available
-            End Get
-        End Property
-
         ''' <summary>Raises the Click event as a click of the user does.</summary>
-        Public Sub RaiseClick()
-            OnClick(EventArgs.Empty)
-        End Sub
-
         Public Sub PerformClick()
             OnClick(EventArgs.Empty)
         End Sub
@@ -278,7 +213,6 @@ Namespace DevComponents.DotNetBar
                     _view.Name = _name
                     AddHandler _view.Click, AddressOf View_Click
                     AddHandler _view.MouseUp, Sub(sender, e) RaiseEvent MouseUp(Me, e)
-                    AddHandler _view.MouseDown, Sub(sender, e) RaiseEvent MouseDown(Me, e)
                     UpdateView()
                 End If
                 Return _view
@@ -339,6 +273,7 @@ Namespace DevComponents.DotNetBar
                     If item.Visible Then FillViews(target, item.SubItems)
                 Else
                     target.Add(item.View)
+                    item.UpdateView()
                 End If
             Next
         End Sub
@@ -358,14 +293,13 @@ Namespace DevComponents.DotNetBar
         Private _image As Image
         Private _checked As Boolean
         Private _imagePosition As eImagePosition = eImagePosition.Left
-        Private _buttonStyle As eButtonStyle = eButtonStyle.Default
         Private _fontBold As Boolean
         Private _fontSize As Single
+        Private _fontSet As Boolean
 
         Public Event CheckedChanged As EventHandler
         Public Event PopupOpen As PopupOpenEventHandler
-        Public Event PopupClose As EventHandler
-        Public Event ExpandChange As EventHandler
+        Public Event PopupShowing As EventHandler
 
         Public Sub New()
         End Sub
@@ -392,28 +326,12 @@ Namespace DevComponents.DotNetBar
         Public Property ImagePaddingHorizontal As Integer
         Public Property ImagePaddingVertical As Integer
 
-        ''' <summary>A click checks or unchecks the button.</summary>
-        Public Property AutoCheckOnClick As Boolean
-
-        ''' <summary>Buttons of one group under one parent are checked one at a time.</summary>
-        Public Property OptionGroup As String = ""
-
         Public Property ImagePosition As eImagePosition
             Get
                 Return _imagePosition
             End Get
             Set(value As eImagePosition)
                 _imagePosition = value
-                UpdateView()
-            End Set
-        End Property
-
-        Public Property ButtonStyle As eButtonStyle
-            Get
-                Return _buttonStyle
-            End Get
-            Set(value As eButtonStyle)
-                _buttonStyle = value
                 UpdateView()
             End Set
         End Property
@@ -445,59 +363,25 @@ Namespace DevComponents.DotNetBar
             Set(value As Boolean)
                 If _checked = value Then Return
                 _checked = value
-                If value AndAlso OptionGroup <> "" Then UncheckGroup()
                 UpdateView()
                 OnCheckedChanged(EventArgs.Empty)
             End Set
-        End Property
-
-        Public ReadOnly Property Expanded As Boolean
-            Get
-                Dim dropDown As ToolStripDropDownItem = TryCast(If(HasView, View, Nothing), ToolStripDropDownItem)
-                Return dropDown IsNot Nothing AndAlso dropDown.DropDown.Visible
-            End Get
         End Property
 
         Protected Overridable Sub OnCheckedChanged(e As EventArgs)
             RaiseEvent CheckedChanged(Me, e)
         End Sub
 
-        Private Sub UncheckGroup()
-            Dim siblings As IEnumerable(Of BaseItem) = Nothing
-            If ParentItem IsNot Nothing Then siblings = ParentItem.SubItems
-            If siblings Is Nothing Then
-                Dim bar As Bar = TryCast(Host, Bar)
-                If bar IsNot Nothing Then siblings = bar.Items
-            End If
-            If siblings Is Nothing Then Return
-            For Each other As ButtonItem In siblings.OfType(Of ButtonItem)()
-                If other IsNot Me AndAlso other.OptionGroup = OptionGroup Then other.Checked = False
-            Next
-        End Sub
-
-        ''' <summary>Opens the sub-items as a menu at a point of the screen.</summary>
-        Public Sub Popup(location As Point)
-            If SubItems.Count = 0 Then Return
-            Dim menu As ContextMenuStrip = MakeMenu(SubItems)
+        ''' <summary>Tells that the button's pop-up (its sub-items, or a picker's dialog) is about to show.</summary>
+        Protected Sub OnPopupOpening()
+            RaiseEvent PopupShowing(Me, EventArgs.Empty)
             RaiseEvent PopupOpen(Me, New PopupOpenEventArgs())
-            menu.Show(location)
-        End Sub
-
-        Public Sub Popup(x As Integer, y As Integer)
-            Popup(New Point(x, y))
         End Sub
 
         Protected Friend Overrides Function CreateView() As ToolStripItem
             Dim view As New ToolStripMenuItem()
             view.ImageScaling = ToolStripItemImageScaling.None
-            AddHandler view.DropDownOpening, Sub(sender, e)
-                                                 RaiseEvent PopupOpen(Me, New PopupOpenEventArgs())
-                                                 RaiseEvent ExpandChange(Me, EventArgs.Empty)
-                                             End Sub
-            AddHandler view.DropDownClosed, Sub(sender, e)
-                                                RaiseEvent PopupClose(Me, EventArgs.Empty)
-                                                RaiseEvent ExpandChange(Me, EventArgs.Empty)
-                                            End Sub
+            AddHandler view.DropDownOpening, Sub(sender, e) OnPopupOpening()
             Return view
         End Function
 
@@ -507,25 +391,18 @@ Namespace DevComponents.DotNetBar
             Dim view As ToolStripMenuItem = TryCast(Me.View, ToolStripMenuItem)
             If view Is Nothing Then Return
             view.Checked = _checked
-            view.Image = If(_buttonStyle = eButtonStyle.TextOnlyAlways, Nothing, _image)
-            view.DisplayStyle = If(_buttonStyle = eButtonStyle.Default OrElse _buttonStyle = eButtonStyle.ImageAndText OrElse view.Image Is Nothing,
-                                   ToolStripItemDisplayStyle.ImageAndText,
-                                   If(String.IsNullOrEmpty(Text), ToolStripItemDisplayStyle.Image, ToolStripItemDisplayStyle.ImageAndText))
+            view.Image = _image
             Select Case _imagePosition
                 Case eImagePosition.Top : view.TextImageRelation = TextImageRelation.ImageAboveText
                 Case eImagePosition.Bottom : view.TextImageRelation = TextImageRelation.TextAboveImage
                 Case eImagePosition.Right : view.TextImageRelation = TextImageRelation.TextBeforeImage
                 Case Else : view.TextImageRelation = TextImageRelation.ImageBeforeText
             End Select
-            If _fontBold OrElse _fontSize > 0 Then
-                Dim baseFont As Font = If(view.Owner IsNot Nothing, view.Owner.Font, Control.DefaultFont)
-                view.Font = New Font(baseFont.FontFamily, If(_fontSize > 0, _fontSize, baseFont.Size), If(_fontBold, FontStyle.Bold, FontStyle.Regular))
+            ' A checked button (a chosen tab too) shows in bold; the font is set once the view stands in its strip.
+            If view.Owner IsNot Nothing AndAlso (_fontBold OrElse _checked OrElse _fontSize > 0 OrElse _fontSet) Then
+                view.Font = New Font(view.Font.FontFamily, If(_fontSize > 0, _fontSize, view.Font.Size), If(_fontBold OrElse _checked, FontStyle.Bold, FontStyle.Regular))
+                _fontSet = True
             End If
-        End Sub
-
-        Protected Friend Overrides Sub OnViewClick()
-            If AutoCheckOnClick Then Checked = If(OptionGroup <> "", True, Not Checked)
-            MyBase.OnViewClick()
         End Sub
     End Class
 
@@ -575,8 +452,8 @@ Namespace DevComponents.DotNetBar
     Public Class ItemContainer
         Inherits BaseItem
 
+        Private ReadOnly _backgroundStyle As New ElementStyle()
 
-        Private _backgroundStyle As New ElementStyle()
         Public ReadOnly Property BackgroundStyle As ElementStyle
             Get
                 Return _backgroundStyle
@@ -593,206 +470,6 @@ Namespace DevComponents.DotNetBar
     ''' <summary>A gallery of buttons; shown as its items in its place.</summary>
     Public Class GalleryContainer
         Inherits ItemContainer
-
-    End Class
-
-    ''' <summary>A check box among items.</summary>
-    Public Class CheckBoxItem
-        Inherits BaseItem
-
-        Private _checked As Boolean
-        Private _updating As Boolean
-
-        Public Event CheckedChanged As CheckBoxChangeEventHandler
-        Public Event CheckedChanging As CheckBoxChangeEventHandler
-
-
-        Public Property Checked As Boolean
-            Get
-                Return _checked
-            End Get
-            Set(value As Boolean)
-                If _checked = value Then Return
-                _checked = value
-                If HasView Then
-                    _updating = True
-                    CType(CType(View, ToolStripControlHost).Control, CheckBox).Checked = value
-                    _updating = False
-                End If
-                RaiseEvent CheckedChanged(Me, New CheckBoxChangeEventArgs(value, eEventSource.Code))
-            End Set
-        End Property
-
-        Public Property CheckState As CheckState
-            Get
-                Return If(_checked, CheckState.Checked, CheckState.Unchecked)
-            End Get
-            Set(value As CheckState)
-                Checked = (value <> CheckState.Unchecked)
-            End Set
-        End Property
-
-        Protected Friend Overrides Function CreateView() As ToolStripItem
-            Dim box As New CheckBox() With {.AutoSize = True, .BackColor = Color.Transparent, .Checked = _checked}
-            AddHandler box.CheckedChanged, Sub(sender, e)
-                                               If _updating Then Return
-                                               _checked = box.Checked
-                                               RaiseEvent CheckedChanged(Me, New CheckBoxChangeEventArgs(_checked, eEventSource.Mouse))
-                                           End Sub
-            Return New ToolStripControlHost(box)
-        End Function
-
-        Protected Friend Overrides Sub UpdateView()
-            If Not HasView Then Return
-            MyBase.UpdateView()
-            CType(View, ToolStripControlHost).Control.Text = Text
-        End Sub
-    End Class
-
-    Public Delegate Sub CheckBoxChangeEventHandler(sender As Object, e As CheckBoxChangeEventArgs)
-
-    Public Class CheckBoxChangeEventArgs
-        Inherits EventArgs
-        Public Sub New(newChecked As Boolean, source As eEventSource)
-            Me.NewChecked = newChecked
-            Me.EventSource = source
-        End Sub
-        Public ReadOnly Property NewChecked As Boolean
-        Public ReadOnly Property EventSource As eEventSource
-        Public Property Cancel As Boolean
-    End Class
-
-    ''' <summary>A drop-down list among items.</summary>
-    Public Class ComboBoxItem
-        Inherits BaseItem
-
-        Private ReadOnly _comboBox As New Controls.ComboBoxEx()
-
-        Public Event SelectedIndexChanged As EventHandler
-        Public Event ComboBoxTextChanged As EventHandler
-
-        Public Sub New()
-            _comboBox.DropDownStyle = ComboBoxStyle.DropDownList
-            AddHandler _comboBox.SelectedIndexChanged, Sub(sender, e) RaiseEvent SelectedIndexChanged(Me, e)
-            AddHandler _comboBox.TextChanged, Sub(sender, e) RaiseEvent ComboBoxTextChanged(Me, e)
-        End Sub
-
-        Public ReadOnly Property ComboBoxEx As Controls.ComboBoxEx
-            Get
-                Return _comboBox
-            End Get
-        End Property
-
-        Public ReadOnly Property Items As ComboBox.ObjectCollection
-            Get
-                Return _comboBox.Items
-            End Get
-        End Property
-
-        Public Property SelectedIndex As Integer
-            Get
-                Return _comboBox.SelectedIndex
-            End Get
-            Set(value As Integer)
-                _comboBox.SelectedIndex = value
-            End Set
-        End Property
-
-        Public Property SelectedItem As Object
-            Get
-                Return _comboBox.SelectedItem
-            End Get
-            Set(value As Object)
-                _comboBox.SelectedItem = value
-            End Set
-        End Property
-
-        Public Property ComboWidth As Integer
-            Get
-                Return _comboBox.Width
-            End Get
-            Set(value As Integer)
-                _comboBox.Width = value
-            End Set
-        End Property
-
-        Public Property DropDownStyle As ComboBoxStyle
-            Get
-                Return _comboBox.DropDownStyle
-            End Get
-            Set(value As ComboBoxStyle)
-                _comboBox.DropDownStyle = value
-            End Set
-        End Property
-
-
-        Protected Friend Overrides Function CreateView() As ToolStripItem
-            Return New ToolStripControlHost(_comboBox)
-        End Function
-
-        Protected Friend Overrides Sub UpdateView()
-            If Not HasView Then Return
-            View.ToolTipText = Tooltip
-            View.Enabled = Enabled
-            View.Available = Visible
-        End Sub
-    End Class
-
-    ''' <summary>A text box among items.</summary>
-    Public Class TextBoxItem
-        Inherits BaseItem
-
-        Private ReadOnly _textBox As New Controls.TextBoxX()
-
-        Public Event InputTextChanged As EventHandler
-
-        Public Sub New()
-            AddHandler _textBox.TextChanged, Sub(sender, e) RaiseEvent InputTextChanged(Me, e)
-        End Sub
-
-        Public ReadOnly Property TextBox As Controls.TextBoxX
-            Get
-                Return _textBox
-            End Get
-        End Property
-
-        Public Property ControlText As String
-            Get
-                Return _textBox.Text
-            End Get
-            Set(value As String)
-                _textBox.Text = value
-            End Set
-        End Property
-
-        Public Property TextBoxWidth As Integer
-            Get
-                Return _textBox.Width
-            End Get
-            Set(value As Integer)
-                _textBox.Width = value
-            End Set
-        End Property
-
-        Public Property WatermarkText As String
-            Get
-                Return _textBox.WatermarkText
-            End Get
-            Set(value As String)
-                _textBox.WatermarkText = value
-            End Set
-        End Property
-
-        Protected Friend Overrides Function CreateView() As ToolStripItem
-            Return New ToolStripControlHost(_textBox)
-        End Function
-
-        Protected Friend Overrides Sub UpdateView()
-            If Not HasView Then Return
-            View.ToolTipText = Tooltip
-            View.Enabled = Enabled
-            View.Available = Visible
-        End Sub
     End Class
 
     ''' <summary>A slider among items.</summary>
@@ -800,11 +477,8 @@ Namespace DevComponents.DotNetBar
         Inherits BaseItem
 
         Private ReadOnly _trackBar As New TrackBar() With {.AutoSize = False, .Height = 24, .TickStyle = TickStyle.None}
-        Private _label As String = ""
 
         Public Event ValueChanged As EventHandler
-        Public Event IncreaseButtonClick As EventHandler
-        Public Event DecreaseButtonClick As EventHandler
 
         Public Sub New()
             AddHandler _trackBar.ValueChanged, Sub(sender, e) RaiseEvent ValueChanged(Me, e)
@@ -837,25 +511,6 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
-        Public Property [Step] As Integer
-            Get
-                Return _trackBar.SmallChange
-            End Get
-            Set(value As Integer)
-                _trackBar.SmallChange = value
-            End Set
-        End Property
-
-        Public Property Width As Integer
-            Get
-                Return _trackBar.Width
-            End Get
-            Set(value As Integer)
-                _trackBar.Width = value
-            End Set
-        End Property
-
-
         Protected Friend Overrides Function CreateView() As ToolStripItem
             Return New ToolStripControlHost(_trackBar)
         End Function
@@ -872,29 +527,13 @@ Namespace DevComponents.DotNetBar
     Public Class ControlContainerItem
         Inherits BaseItem
 
-        Private _control As Control
-
         Public Property AllowItemResize As Boolean
 
-
+        ''' <summary>The control shown; set it before the item is shown.</summary>
         Public Property Control As Control
-            Get
-                Return _control
-            End Get
-            Set(value As Control)
-                _control = value
-                NotifyOwner()
-            End Set
-        End Property
-
-        Friend Overrides ReadOnly Property IsContainer As Boolean
-            Get
-                Return False
-            End Get
-        End Property
 
         Protected Friend Overrides Function CreateView() As ToolStripItem
-            Return New ToolStripControlHost(If(_control, New Control()))
+            Return New ToolStripControlHost(If(Control, New Control()))
         End Function
     End Class
 
@@ -903,15 +542,13 @@ Namespace DevComponents.DotNetBar
         Inherits BaseItem
 
         Protected Friend Overrides Function CreateView() As ToolStripItem
-            Dim view As New ToolStripLabel()
-            Return view
+            Return New ToolStripLabel()
         End Function
     End Class
 
     ''' <summary>The application button of a ribbon: a button whose sub-items are the application menu.</summary>
     Public Class Office2007StartButton
         Inherits ButtonItem
-
     End Class
 
 End Namespace

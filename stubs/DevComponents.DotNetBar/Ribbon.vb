@@ -31,14 +31,11 @@ Namespace DevComponents.DotNetBar
         Private ReadOnly _header As New ItemToolStrip() With {.Dock = DockStyle.None, .ImageScalingSize = New Size(16, 16)}
         Private ReadOnly _backgroundStyle As New ElementStyle()
         Private _selected As RibbonTabItem
-        Private _expanded As Boolean = True
-
-        Public Event SelectedRibbonTabChanged As EventHandler
-        Public Event ExpandedChanged As EventHandler
 
         Public Sub New()
             _items = New SubItemsCollection(Me)
             _quickToolbarItems = New SubItemsCollection(Me)
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Controls.Add(_header)
         End Sub
 
@@ -73,38 +70,12 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        ''' <summary>The tab whose panel is shown.</summary>
-        Public Property SelectedRibbonTabItem As RibbonTabItem
-            Get
-                Return CurrentTab()
-            End Get
-            Set(value As RibbonTabItem)
-                If value IsNot Nothing Then value.Checked = True
-            End Set
-        End Property
-
-        ''' <summary>With Expanded off only the tabs show.</summary>
-        Public Property Expanded As Boolean
-            Get
-                Return _expanded
-            End Get
-            Set(value As Boolean)
-                If _expanded = value Then Return
-                _expanded = value
-                PerformLayout()
-                RaiseEvent ExpandedChanged(Me, EventArgs.Empty)
-            End Set
-        End Property
-
-        Public Sub RecalcLayout()
-            RefreshItems()
-        End Sub
-
         Friend Sub RefreshItems() Implements IItemHost.RefreshItems
             Dim all As New List(Of BaseItem)(_quickToolbarItems)
             all.AddRange(_items)
             _header.ShowItems(all)
-            PerformLayout()
+            Dim tab As RibbonTabItem = CurrentTab()
+            If tab IsNot Nothing Then OnTabChecked(tab) Else PerformLayout()
         End Sub
 
         Private Function CurrentTab() As RibbonTabItem
@@ -116,19 +87,17 @@ Namespace DevComponents.DotNetBar
 
         ''' <summary>A tab was checked: it becomes the chosen one and the others are unchecked.</summary>
         Friend Sub OnTabChecked(tab As RibbonTabItem)
-            Dim changed As Boolean = tab IsNot _selected
             _selected = tab
             For Each other As RibbonTabItem In _items.OfType(Of RibbonTabItem)()
                 If other IsNot tab Then other.Checked = False
             Next
             PerformLayout()
-            If changed Then RaiseEvent SelectedRibbonTabChanged(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             Dim tab As RibbonTabItem = CurrentTab()
             Dim pages As IEnumerable(Of Control) = Controls.OfType(Of RibbonPanel)()
-            TabPageLayout.Arrange(Me, _header, pages, If(_expanded AndAlso tab IsNot Nothing, tab.Panel, Nothing))
+            TabPageLayout.Arrange(Me, _header, pages, If(tab Is Nothing, Nothing, tab.Panel))
         End Sub
 
         Protected Overrides ReadOnly Property DefaultSize As Size
@@ -169,7 +138,6 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
-
         Protected Overrides Sub OnCheckedChanged(e As EventArgs)
             Dim ribbon As RibbonControl = TryCast(Host, RibbonControl)
             If Checked AndAlso ribbon IsNot Nothing Then ribbon.OnTabChecked(Me)
@@ -180,6 +148,7 @@ Namespace DevComponents.DotNetBar
             Checked = True
             MyBase.OnViewClick()
         End Sub
+
     End Class
 
     ''' <summary>The page of a ribbon tab; holds its ribbon bars.</summary>

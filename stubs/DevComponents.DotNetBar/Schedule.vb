@@ -3,10 +3,7 @@ Namespace DevComponents.DotNetBar.Schedule
 
     Public Enum eCalendarView
         None
-        Day
-        Week
         Month
-        Year
     End Enum
 
     ''' <summary>A calendar of appointments; shows a month calendar and holds the chosen view.</summary>

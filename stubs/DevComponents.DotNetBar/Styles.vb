@@ -10,8 +10,6 @@ Namespace DevComponents.DotNetBar
         VS2005
         Office2007
         Office2010
-        Windows7
-        Metro
         StyleManagerControlled
     End Enum
 
@@ -93,12 +91,6 @@ Namespace DevComponents.DotNetBar
         Bottom
     End Enum
 
-    Public Enum eButtonStyle
-        [Default]
-        ImageAndText
-        TextOnlyAlways
-    End Enum
-
     Public Enum eColorSchemePart
         None
         BarDockedBorder
@@ -116,9 +108,6 @@ Namespace DevComponents.DotNetBar
 
     Public Enum eTabStripAlignment
         Top
-        Bottom
-        Left
-        Right
     End Enum
 
     Public Enum eStyleBackgroundImage
@@ -131,23 +120,11 @@ Namespace DevComponents.DotNetBar
 
     Public Enum eDockSite
         None
-        Left
-        Right
-        Top
         Bottom
-        Fill
-    End Enum
-
-    Public Enum eEventSource
-        Code
-        Mouse
-        Keyboard
     End Enum
 
     Public Enum eImageAlignment
         Near
-        Center
-        Far
     End Enum
 
     ''' <summary>How a control or item looks: colours, border, corners, text alignment. Held only.</summary>
@@ -184,7 +161,6 @@ Namespace DevComponents.DotNetBar
         Public Property CornerType As eCornerType
         Public Property CornerDiameter As Integer
         Public Property TextAlignment As eStyleTextAlignment
-        Public Property TextLineAlignment As eStyleTextAlignment
         Public Property PaddingLeft As Integer
         Public Property PaddingRight As Integer
         Public Property PaddingTop As Integer
@@ -195,8 +171,6 @@ Namespace DevComponents.DotNetBar
     <TypeConverter(GetType(ExpandableObjectConverter))>
     Public Class ColorEx
         Public Property Color As Color
-        Public Property ColorSchemePart As eColorSchemePart
-        Public Property Alpha As Integer = 255
     End Class
 
     ''' <summary>The style of a panel (PanelEx, TabControlPanel), held only.</summary>
@@ -230,8 +204,6 @@ Namespace DevComponents.DotNetBar
         Public Property CornerType As eCornerType
         Public Property CornerDiameter As Integer
         Public Property TextAlignment As eStyleTextAlignment
-        Public Property BackgroundImagePosition As eStyleBackgroundImage
-        Public Property GradientType As eGradientType
         Public Property WordWrap As Boolean
     End Class
 

@@ -16,11 +16,9 @@ Namespace DevComponents.DotNetBar
         Private _selectedIndex As Integer = -1
         Private _selected As SuperTabItem
 
-        Public Event SelectedTabChanged As EventHandler(Of SuperTabStripSelectedTabChangedEventArgs)
-        Public Event SelectedTabChanging As EventHandler(Of SuperTabStripSelectedTabChangingEventArgs)
-
         Public Sub New()
             _tabs = New SubItemsCollection(Me)
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Controls.Add(_header)
         End Sub
 
@@ -30,7 +28,6 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public Property TabStyle As eSuperTabStyle
         Public Property CanReorderTabs As Boolean
         Public Property ActiveTabIndex As Integer
 
@@ -40,11 +37,10 @@ Namespace DevComponents.DotNetBar
                 Return _colorScheme
             End Get
         End Property
-        Public Property TabAlignment As eTabStripAlignment
+
         Public Property TabFont As Font
         Public Property SelectedTabFont As Font
         Public Property FixedTabSize As Size
-        Public Property CloseButtonOnTabsVisible As Boolean
         Public Property ReorderTabsEnabled As Boolean
 
         ''' <summary>The chosen tab; Nothing while there is none.</summary>
@@ -55,7 +51,7 @@ Namespace DevComponents.DotNetBar
                 Return Nothing
             End Get
             Set(value As SuperTabItem)
-                SelectTab(value, eEventSource.Code)
+                SelectTab(value)
             End Set
         End Property
 
@@ -66,40 +62,25 @@ Namespace DevComponents.DotNetBar
             End Get
             Set(value As Integer)
                 If value >= 0 AndAlso value < _tabs.Count Then
-                    SelectTab(TryCast(_tabs(value), SuperTabItem), eEventSource.Code)
+                    SelectTab(TryCast(_tabs(value), SuperTabItem))
                 Else
                     _selectedIndex = value
                 End If
             End Set
         End Property
 
-        Friend Sub SelectTab(tab As SuperTabItem, source As eEventSource)
+        Friend Sub SelectTab(tab As SuperTabItem)
             Dim old As SuperTabItem = SelectedTab
             If tab Is old Then Return
-            Dim changing As New SuperTabStripSelectedTabChangingEventArgs(old, tab, source)
-            RaiseEvent SelectedTabChanging(Me, changing)
-            If changing.Cancel Then Return
             _selected = tab
             _selectedIndex = If(tab Is Nothing, -1, _tabs.IndexOf(tab))
             UpdateTabs()
-            RaiseEvent SelectedTabChanged(Me, New SuperTabStripSelectedTabChangedEventArgs(old, tab, source))
-        End Sub
-
-        Public Sub SelectNextTab()
-            Dim visible As List(Of BaseItem) = _tabs.Where(Function(t) t.Visible).ToList()
-            If visible.Count = 0 Then Return
-            Dim index As Integer = visible.IndexOf(SelectedTab)
-            SelectTab(TryCast(visible((index + 1) Mod visible.Count), SuperTabItem), eEventSource.Code)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            RefreshItems()
-        End Sub
-
-        Public Sub RecalcLayout()
             RefreshItems()
         End Sub
 
@@ -137,8 +118,6 @@ Namespace DevComponents.DotNetBar
         Private _selected As Boolean
 
         Public Property Icon As Icon
-        Public Property TabColor As eTabItemColor
-        Public Property PredefinedColor As eTabItemColor
 
         Public Property Image As Image
             Get
@@ -161,12 +140,6 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
-        Public ReadOnly Property IsSelected As Boolean
-            Get
-                Return _selected
-            End Get
-        End Property
-
         Friend Property IsSelectedState As Boolean
             Get
                 Return _selected
@@ -182,12 +155,13 @@ Namespace DevComponents.DotNetBar
             MyBase.UpdateView()
             Dim view As ToolStripMenuItem = CType(Me.View, ToolStripMenuItem)
             view.Checked = _selected
+            view.Font = New Font(view.Font, If(_selected, FontStyle.Bold, FontStyle.Regular))
             view.Image = If(_image, If(Icon Is Nothing, Nothing, Icon.ToBitmap()))
         End Sub
 
         Protected Friend Overrides Sub OnViewClick()
             Dim control As SuperTabControl = TryCast(Host, SuperTabControl)
-            If control IsNot Nothing Then control.SelectTab(Me, eEventSource.Mouse)
+            If control IsNot Nothing Then control.SelectTab(Me)
             MyBase.OnViewClick()
         End Sub
     End Class
@@ -197,30 +171,6 @@ Namespace DevComponents.DotNetBar
         Inherits Panel
 
         Public Property TabItem As SuperTabItem
-    End Class
-
-    Public Class SuperTabStripSelectedTabChangedEventArgs
-        Inherits EventArgs
-
-        Public Sub New(oldValue As BaseItem, newValue As BaseItem, source As eEventSource)
-            Me.OldValue = oldValue
-            Me.NewValue = newValue
-            Me.EventSource = source
-        End Sub
-
-        Public ReadOnly Property OldValue As BaseItem
-        Public ReadOnly Property NewValue As BaseItem
-        Public ReadOnly Property EventSource As eEventSource
-    End Class
-
-    Public Class SuperTabStripSelectedTabChangingEventArgs
-        Inherits SuperTabStripSelectedTabChangedEventArgs
-
-        Public Sub New(oldValue As BaseItem, newValue As BaseItem, source As eEventSource)
-            MyBase.New(oldValue, newValue, source)
-        End Sub
-
-        Public Property Cancel As Boolean
     End Class
 
     ' ================= TabControl, TabStrip =================
@@ -234,12 +184,6 @@ Namespace DevComponents.DotNetBar
         Friend Sub New(owner As TabStrip)
             _owner = owner
         End Sub
-
-        Default Public Overloads ReadOnly Property Item(name As String) As TabItem
-            Get
-                Return Me.FirstOrDefault(Function(t) String.Equals(t.Name, name, StringComparison.OrdinalIgnoreCase))
-            End Get
-        End Property
 
         Public Sub AddRange(tabs As TabItem())
             For Each tab As TabItem In tabs
@@ -278,7 +222,6 @@ Namespace DevComponents.DotNetBar
         Private _text As String = ""
         Private _visible As Boolean = True
         Private _attachedControl As Control
-        Private _image As Image
         Friend Strip As TabStrip
         Friend ReadOnly View As New ToolStripMenuItem()
 
@@ -286,7 +229,7 @@ Namespace DevComponents.DotNetBar
 
         Public Sub New()
             AddHandler View.Click, Sub(sender, e)
-                                       If Strip IsNot Nothing Then Strip.SelectTab(Me, eEventSource.Mouse)
+                                       If Strip IsNot Nothing Then Strip.SelectTab(Me)
                                        RaiseEvent Click(Me, e)
                                    End Sub
         End Sub
@@ -297,9 +240,6 @@ Namespace DevComponents.DotNetBar
         End Sub
 
         Public Property Name As String = ""
-        Public Property Tag As Object
-        Public Property Icon As Icon
-        Public Property PredefinedColor As eTabItemColor
 
         Public Property Text As String
             Get
@@ -308,25 +248,6 @@ Namespace DevComponents.DotNetBar
             Set(value As String)
                 _text = If(value, "")
                 View.Text = _text
-            End Set
-        End Property
-
-        Public Property Tooltip As String
-            Get
-                Return View.ToolTipText
-            End Get
-            Set(value As String)
-                View.ToolTipText = value
-            End Set
-        End Property
-
-        Public Property Image As Image
-            Get
-                Return _image
-            End Get
-            Set(value As Image)
-                _image = value
-                View.Image = value
             End Set
         End Property
 
@@ -352,15 +273,6 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
-        Public Property Enabled As Boolean
-            Get
-                Return View.Enabled
-            End Get
-            Set(value As Boolean)
-                View.Enabled = value
-            End Set
-        End Property
-
         Public Overrides Function ToString() As String
             Return _text
         End Function
@@ -375,14 +287,10 @@ Namespace DevComponents.DotNetBar
         Private _selected As TabItem
         Private _selectedIndexWanted As Integer = -1
 
-        Public Event SelectedTabChanged As TabStrip.SelectedTabChangedEventHandler
-        Public Event SelectedTabChanging As TabStrip.SelectedTabChangingEventHandler
-
-        Public Delegate Sub SelectedTabChangedEventHandler(sender As Object, e As TabStripTabChangedEventArgs)
-        Public Delegate Sub SelectedTabChangingEventHandler(sender As Object, e As TabStripTabChangingEventArgs)
-
         Public Sub New()
             _tabs = New TabsCollection(Me)
+            SetStyle(ControlStyles.SupportsTransparentBackColor, True)
+            Header.Dock = DockStyle.Fill
             Controls.Add(Header)
         End Sub
 
@@ -398,7 +306,6 @@ Namespace DevComponents.DotNetBar
         Public Property FixedTabSize As Size
         Public Property ImageList As ImageList
         Public Property CanReorderTabs As Boolean
-        Public Property CloseButtonVisible As Boolean
 
         Public Property SelectedTab As TabItem
             Get
@@ -407,7 +314,7 @@ Namespace DevComponents.DotNetBar
                 Return _tabs.FirstOrDefault(Function(t) t.Visible)
             End Get
             Set(value As TabItem)
-                SelectTab(value, eEventSource.Code)
+                SelectTab(value)
             End Set
         End Property
 
@@ -417,23 +324,19 @@ Namespace DevComponents.DotNetBar
             End Get
             Set(value As Integer)
                 If value >= 0 AndAlso value < _tabs.Count Then
-                    SelectTab(_tabs(value), eEventSource.Code)
+                    SelectTab(_tabs(value))
                 Else
                     _selectedIndexWanted = value
                 End If
             End Set
         End Property
 
-        Friend Sub SelectTab(tab As TabItem, source As eEventSource)
+        Friend Sub SelectTab(tab As TabItem)
             Dim old As TabItem = SelectedTab
             If tab Is old AndAlso _selected IsNot Nothing Then Return
-            Dim changing As New TabStripTabChangingEventArgs(old, tab, source)
-            RaiseEvent SelectedTabChanging(Me, changing)
-            If changing.Cancel Then Return
             _selected = tab
             _selectedIndexWanted = -1
             OnTabsChanged()
-            RaiseEvent SelectedTabChanged(Me, New TabStripTabChangedEventArgs(old, tab, source))
         End Sub
 
         Friend Sub RefreshTabs()
@@ -451,12 +354,8 @@ Namespace DevComponents.DotNetBar
             Dim current As TabItem = SelectedTab
             For Each tab As TabItem In _tabs
                 tab.View.Checked = (tab Is current)
+                tab.View.Font = New Font(tab.View.Font, If(tab Is current, FontStyle.Bold, FontStyle.Regular))
             Next
-        End Sub
-
-        Protected Overrides Sub OnLayout(e As LayoutEventArgs)
-            Header.Dock = DockStyle.Fill
-            MyBase.OnLayout(e)
         End Sub
     End Class
 
@@ -473,8 +372,11 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public Property TabLayoutType As eTabLayoutType
         Public Property ThemeAware As Boolean
+
+        Public Sub New()
+            Header.Dock = DockStyle.None
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -490,7 +392,6 @@ Namespace DevComponents.DotNetBar
 
         Protected Overrides Sub OnLayout(e As LayoutEventArgs)
             Dim tab As TabItem = SelectedTab
-            Header.Dock = DockStyle.None
             TabPageLayout.Arrange(Me, Header, Controls.OfType(Of TabControlPanel)(), If(tab Is Nothing, Nothing, tab.AttachedControl))
         End Sub
 
@@ -525,57 +426,9 @@ Namespace DevComponents.DotNetBar
 
     ''' <summary>The tab colours of a TabControl, held only.</summary>
     Public Class TabColorScheme
-        Public Property TabBackground As Color
         Public Property TabBackground2 As Color
         Public Property TabItemBackground As Color
         Public Property TabItemBackground2 As Color
-        Public Property TabItemSelectedBackground As Color
-        Public Property TabItemSelectedBackground2 As Color
-        Public Property TabBorder As Color
     End Class
-
-    Public Class TabStripTabChangedEventArgs
-        Inherits EventArgs
-
-        Public Sub New(oldTab As TabItem, newTab As TabItem, source As eEventSource)
-            Me.OldTab = oldTab
-            Me.NewTab = newTab
-            Me.EventSource = source
-        End Sub
-
-        Public ReadOnly Property OldTab As TabItem
-        Public ReadOnly Property NewTab As TabItem
-        Public ReadOnly Property EventSource As eEventSource
-    End Class
-
-    Public Class TabStripTabChangingEventArgs
-        Inherits TabStripTabChangedEventArgs
-
-        Public Sub New(oldTab As TabItem, newTab As TabItem, source As eEventSource)
-            MyBase.New(oldTab, newTab, source)
-        End Sub
-
-        Public Property Cancel As Boolean
-    End Class
-
-    Public Enum eSuperTabStyle
-        Office2007
-        Office2010BackstageBlue
-        WinMediaPlayer12
-        VisualStudio2008Document
-    End Enum
-
-    Public Enum eTabItemColor
-        [Default]
-        Blue
-        Orange
-        Green
-    End Enum
-
-    Public Enum eTabLayoutType
-        FixedWithNavigationBox
-        FitContainer
-        MultiLine
-    End Enum
 
 End Namespace

@@ -7,7 +7,6 @@ Namespace DevComponents.Tree
     Public Enum eTreeSelectionStyle
         HighlightCells
         FullRowSelect
-        NodeMarker
     End Enum
 
     ''' <summary>How a node or the tree looks; held only.</summary>

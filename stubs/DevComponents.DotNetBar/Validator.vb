@@ -11,14 +11,12 @@ Namespace DevComponents.DotNetBar.Validator
         Red
         Blue
         Green
-        Orange
         Yellow
     End Enum
 
     Public Enum eValidationType
         Manual
         ValidatingEventPerControl
-        ValidatingEventOnContainer
     End Enum
 
     Public Enum eStyleRef
@@ -32,8 +30,6 @@ Namespace DevComponents.DotNetBar.Validator
 
         Public Property ErrorMessage As String = ""
         Public Property HighlightColor As eHighlightColor = eHighlightColor.Red
-        Public Property Enabled As Boolean = True
-        Public Property DisplayError As Boolean = True
 
         ''' <summary>True where the control's value passes.</summary>
         Public MustOverride Function Validate(input As Control) As Boolean
@@ -54,13 +50,6 @@ Namespace DevComponents.DotNetBar.Validator
     Public Class RequiredFieldValidator
         Inherits ValidatorBase
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(errorMessage As String)
-            Me.ErrorMessage = errorMessage
-        End Sub
-
         Public Overrides Function Validate(input As Control) As Boolean
             Dim value As Object = ValueOf(input)
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return False
@@ -73,20 +62,10 @@ Namespace DevComponents.DotNetBar.Validator
     Public Class RegularExpressionValidator
         Inherits ValidatorBase
 
-        Public Sub New()
-        End Sub
-
-        Public Sub New(errorMessage As String, validationExpression As String)
-            Me.ErrorMessage = errorMessage
-            Me.ValidationExpression = validationExpression
-        End Sub
-
         Public Property ValidationExpression As String = ""
-        Public Property EmptyValueIsValid As Boolean
 
         Public Overrides Function Validate(input As Control) As Boolean
             Dim text As String = Convert.ToString(ValueOf(input))
-            If text = "" AndAlso EmptyValueIsValid Then Return True
             If String.IsNullOrEmpty(ValidationExpression) Then Return True
             Return Regex.IsMatch(text, "^(?:" & ValidationExpression & ")$")
         End Function
@@ -122,16 +101,11 @@ Namespace DevComponents.DotNetBar.Validator
     End Class
 
     ''' <summary>Validates the controls it is given, each with its validators; shows the failures.</summary>
-    <ProvideProperty("Validator1", GetType(Control))>
     Public Class SuperValidator
         Inherits Component
-        Implements IExtenderProvider
 
-        Private ReadOnly _validators As New Dictionary(Of Control, List(Of ValidatorBase))
+        Private ReadOnly _validators As New Dictionary(Of Control, ValidatorBase)
         Private ReadOnly _ownErrorProvider As New ErrorProvider()
-        Private _validationType As eValidationType = eValidationType.Manual
-
-        Public Event ValidatorDisplayError As EventHandler
 
         Public Sub New()
         End Sub
@@ -146,101 +120,39 @@ Namespace DevComponents.DotNetBar.Validator
         Public Property LicenseKey As String
         Public Property Enabled As Boolean = True
 
+        ''' <summary>With ValidatingEventPerControl a control is checked as the focus leaves it.</summary>
         Public Property ValidationType As eValidationType
-            Get
-                Return _validationType
-            End Get
-            Set(value As eValidationType)
-                _validationType = value
-            End Set
-        End Property
 
-        Public Function CanExtend(extendee As Object) As Boolean Implements IExtenderProvider.CanExtend
-            Return TypeOf extendee Is Control
-        End Function
-
-        Public Function GetValidator1(control As Control) As ValidatorBase
-            Dim list As List(Of ValidatorBase) = Nothing
-            If _validators.TryGetValue(control, list) AndAlso list.Count > 0 Then Return list(0)
-            Return Nothing
-        End Function
-
+        ''' <summary>Gives the control its (first) validator.</summary>
         Public Sub SetValidator1(control As Control, validator As ValidatorBase)
-            SetValidator(control, validator, 0)
-        End Sub
-
-        Public Sub SetValidator2(control As Control, validator As ValidatorBase)
-            SetValidator(control, validator, 1)
-        End Sub
-
-        Public Sub SetValidator3(control As Control, validator As ValidatorBase)
-            SetValidator(control, validator, 2)
-        End Sub
-
-        Private Sub SetValidator(control As Control, validator As ValidatorBase, slot As Integer)
-            Dim list As List(Of ValidatorBase) = Nothing
-            If Not _validators.TryGetValue(control, list) Then
-                list = New List(Of ValidatorBase)
-                _validators(control) = list
-                AddHandler control.Validating, AddressOf Control_Validating
-            End If
-            Do While list.Count <= slot
-                list.Add(Nothing)
-            Loop
-            list(slot) = validator
+            If Not _validators.ContainsKey(control) Then AddHandler control.Validating, AddressOf Control_Validating
+            _validators(control) = validator
         End Sub
 
         Private Sub Control_Validating(sender As Object, e As CancelEventArgs)
-            If _validationType = eValidationType.ValidatingEventPerControl Then Validate(CType(sender, Control))
+            If ValidationType = eValidationType.ValidatingEventPerControl Then Validate(CType(sender, Control))
         End Sub
 
-        ''' <summary>Validates every control; True where all pass.</summary>
-        Public Function Validate() As Boolean
-            Dim allValid As Boolean = True
-            For Each control As Control In _validators.Keys.ToList()
-                If Not Validate(control) Then allValid = False
-            Next
-            Return allValid
-        End Function
-
-        ''' <summary>Validates one control with its validators and shows or clears its error.</summary>
-        Public Function Validate(control As Control) As Boolean
+        ''' <summary>Validates one control with its validator and shows or clears its error.</summary>
+        Private Function Validate(control As Control) As Boolean
             If Not Enabled Then Return True
-            Dim list As List(Of ValidatorBase) = Nothing
-            If Not _validators.TryGetValue(control, list) Then Return True
-            For Each validator As ValidatorBase In list
-                If validator Is Nothing OrElse Not validator.Enabled Then Continue For
-                If Not validator.Validate(control) Then
-                    ShowError(control, validator)
-                    Return False
-                End If
-            Next
-            ClearError(control)
+            Dim validator As ValidatorBase = Nothing
+            If Not _validators.TryGetValue(control, validator) OrElse validator Is Nothing Then Return True
+            If Not validator.Validate(control) Then
+                Provider.SetError(control, validator.ErrorMessage)
+                If Highlighter IsNot Nothing Then Highlighter.SetHighlightColor(control, validator.HighlightColor)
+                Return False
+            End If
+            Provider.SetError(control, "")
+            If Highlighter IsNot Nothing Then Highlighter.SetHighlightColor(control, eHighlightColor.None)
             Return True
         End Function
-
-        Public Sub ClearFailedValidations()
-            For Each control As Control In _validators.Keys
-                ClearError(control)
-            Next
-        End Sub
 
         Private ReadOnly Property Provider As ErrorProvider
             Get
                 Return If(ErrorProvider, _ownErrorProvider)
             End Get
         End Property
-
-        Private Sub ShowError(control As Control, validator As ValidatorBase)
-            If validator.DisplayError Then Provider.SetError(control, validator.ErrorMessage)
-            If Highlighter IsNot Nothing Then Highlighter.SetHighlightColor(control, validator.HighlightColor)
-            RaiseEvent ValidatorDisplayError(control, EventArgs.Empty)
-        End Sub
-
-        Private Sub ClearError(control As Control)
-            Provider.SetError(control, "")
-            If Highlighter IsNot Nothing Then Highlighter.SetHighlightColor(control, eHighlightColor.None)
-        End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing Then _ownErrorProvider.Dispose()
@@ -249,10 +161,8 @@ Namespace DevComponents.DotNetBar.Validator
     End Class
 
     ''' <summary>Colours controls: a highlight while they have the focus, a colour that marks a failed check.</summary>
-    <ProvideProperty("HighlightOnFocus", GetType(Control))>
     Public Class Highlighter
         Inherits Component
-        Implements IExtenderProvider
 
         Private ReadOnly _focusControls As New HashSet(Of Control)
         Private ReadOnly _marked As New Dictionary(Of Control, eHighlightColor)
@@ -271,14 +181,6 @@ Namespace DevComponents.DotNetBar.Validator
         Public Property ContainerControlProcessDialogKey As Boolean
         Public Property DefaultValidator As ValidatorBase
 
-        Public Function CanExtend(extendee As Object) As Boolean Implements IExtenderProvider.CanExtend
-            Return TypeOf extendee Is Control
-        End Function
-
-        Public Function GetHighlightOnFocus(control As Control) As Boolean
-            Return _focusControls.Contains(control)
-        End Function
-
         Public Sub SetHighlightOnFocus(control As Control, value As Boolean)
             If value AndAlso _focusControls.Add(control) Then
                 AddHandler control.Enter, AddressOf Control_Enter
@@ -289,14 +191,8 @@ Namespace DevComponents.DotNetBar.Validator
             End If
         End Sub
 
-        Public Function GetHighlightColor(control As Control) As eHighlightColor
-            Dim color As eHighlightColor = eHighlightColor.None
-            _marked.TryGetValue(control, color)
-            Return color
-        End Function
-
         ''' <summary>Marks a control with a colour (None takes the mark away).</summary>
-        Public Sub SetHighlightColor(control As Control, color As eHighlightColor)
+        Friend Sub SetHighlightColor(control As Control, color As eHighlightColor)
             If color = eHighlightColor.None Then
                 _marked.Remove(control)
             Else
@@ -315,7 +211,8 @@ Namespace DevComponents.DotNetBar.Validator
 
         ''' <summary>Gives the control the background of its mark, of the focus colour, or back its own.</summary>
         Private Sub Paint(control As Control, Optional focusColor As eHighlightColor = eHighlightColor.None)
-            Dim mark As eHighlightColor = GetHighlightColor(control)
+            Dim mark As eHighlightColor = eHighlightColor.None
+            _marked.TryGetValue(control, mark)
             Dim wanted As eHighlightColor = If(mark <> eHighlightColor.None, mark, focusColor)
             If wanted = eHighlightColor.None Then
                 Dim original As Color
@@ -333,7 +230,6 @@ Namespace DevComponents.DotNetBar.Validator
             Select Case highlight
                 Case eHighlightColor.Red : Return Color.FromArgb(255, 220, 220)
                 Case eHighlightColor.Green : Return Color.FromArgb(220, 255, 220)
-                Case eHighlightColor.Orange : Return Color.FromArgb(255, 235, 205)
                 Case eHighlightColor.Yellow : Return Color.FromArgb(255, 255, 205)
                 Case Else : Return Color.FromArgb(220, 232, 255)
             End Select

@@ -46,17 +46,27 @@ Namespace System.Speech.Synthesis
                 ' Pty Language Age/Gender VoiceName File [Other Languages]
                 Dim fields As String() = line.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
                 If fields.Length < 5 OrElse Not IsNumeric(fields(0)) Then Continue For
-                Dim voiceCulture As CultureInfo
-                Try
-                    voiceCulture = CultureInfo.GetCultureInfo(fields(1))
-                Catch ex As CultureNotFoundException
-                    Continue For
-                End Try
+                Dim voiceCulture As CultureInfo = CultureOf(fields(1))
+                If voiceCulture Is Nothing Then Continue For
                 If culture Is Nothing OrElse voiceCulture.TwoLetterISOLanguageName = culture.TwoLetterISOLanguageName Then
                     voices.Add(New InstalledVoice(New VoiceInfo(fields(1), voiceCulture)))
                 End If
             Next
             Return New ReadOnlyCollection(Of InstalledVoice)(voices)
+        End Function
+
+        ''' <summary>The culture of an espeak-ng language name, else of its longest known prefix ("en-gb-scotland": en-GB).</summary>
+        Private Shared Function CultureOf(language As String) As CultureInfo
+            Dim name As String = language
+            While name <> ""
+                Try
+                    Return CultureInfo.GetCultureInfo(name)
+                Catch ex As CultureNotFoundException
+                    Dim dash As Integer = name.LastIndexOf("-"c)
+                    name = If(dash < 0, "", name.Substring(0, dash))
+                End Try
+            End While
+            Return Nothing
         End Function
 
         Public Sub SetOutputToDefaultAudioDevice()

@@ -484,12 +484,16 @@ Namespace Microsoft.Win32.TaskScheduler
         Friend Iterator Function BaseTimes(last As DateTime) As IEnumerable(Of DateTime)
             If StartBoundary > last Then Return
             Dim day As DateTime = StartBoundary.Date
+            Dim lastHit As DateTime = day
             While day <= last.Date
                 If FiresOn(day) Then
+                    lastHit = day
                     Dim runTime As DateTime = day + StartBoundary.TimeOfDay
                     If runTime >= StartBoundary AndAlso runTime <= last Then Yield runTime
                 End If
-                If day = DateTime.MaxValue.Date Then Return
+                ' Every schedule repeats within eight years (leap days included): one that has not fired for
+                ' longer never fires again.
+                If (day - lastHit).TotalDays > 8 * 366 OrElse day = DateTime.MaxValue.Date Then Return
                 day = day.AddDays(1)
             End While
         End Function
@@ -579,7 +583,7 @@ Namespace Microsoft.Win32.TaskScheduler
 
         Protected Overrides Sub ReadSchedule(element As XElement)
             DaysOfWeek = CType(CInt(element.Attribute("DaysOfWeek")), DaysOfTheWeek)
-            WeeksInterval = CShort(element.Attribute("WeeksInterval"))
+            WeeksInterval = CShort(CInt(element.Attribute("WeeksInterval")))
         End Sub
     End Class
 

@@ -10,7 +10,7 @@ Partial Friend Class MyApplication
     ''' Sets the application-wide licence globals in a fixed order: readme cleanup, key-file count,
     ''' licence load, edition and unlimited-use flags, minimum-version check, then expiry warnings.
     ''' </summary>
-    Private Sub KK_Do_Licensing()
+    Friend Sub KK_Do_Licensing()
 
         Dim m_LicenseManager As jnClassKKLicensingManager2030
         Dim licensingFile As String

@@ -2,7 +2,7 @@ Imports Microsoft.VisualBasic.ApplicationServices
 Namespace My
     Partial Friend Class MyApplication
 
-        Private Sub jnShowSplashScreen()
+        Friend Sub jnShowSplashScreen()
             '--- If the splash screen is disabled for this product then don't show it.
             ' IMPORTANT this flag must have been set before calling this routine
             Dim strProdId As String
@@ -52,7 +52,7 @@ Namespace My
         ''' Every step is wrapped or ordered so that the process still reaches End, even when the
         ''' failure came from the busy form, the splash screen or the log.
         ''' </summary>
-        Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs)
+        Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
 
             ' Cleared before any step that can throw, so it stays False even if the handler stops
             ' early.

@@ -11,7 +11,7 @@ Namespace My
         ''' gProductShortName and gAppFolder feed the folder, INI and backup steps, so reordering
         ''' sections breaks the paths built after them.
         ''' </summary>
-        Private Sub jnInitialize_FoldersAndSettings()
+        Friend Sub jnInitialize_FoldersAndSettings()
 
             '************************************************************************************************
             '*** MireNia Folder

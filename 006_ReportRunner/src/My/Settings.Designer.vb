@@ -442,6 +442,19 @@ Namespace My
             End Get
         End Property
         
+        ' The licensing server the licensing manager posts to (jnClassKKLicensingManager2030.vb): the local stand-in.
+        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/api/")>  _
+        Public Property LicensingServerURL() As String
+            Get
+                Return CType(Me("LicensingServerURL"),String)
+            End Get
+            Set
+                Me("LicensingServerURL") = value
+            End Set
+        End Property
+        
         ' Globals of My.Application read here as settings: each forwards to its one field there.
         Public ReadOnly Property gAppSettingsFolder() As String
             Get

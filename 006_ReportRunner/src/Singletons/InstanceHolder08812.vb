@@ -1,0 +1,8 @@
+' Call proxy: forwards to DateTime.Now.
+Namespace Global.Singletons
+    Public NotInheritable Class InstanceHolder08812
+        Public Shared Function Invoke() As Date
+            Return DateTime.Now
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,13 @@
+' Call proxy: reads a burst group file (an XML table) into a DataTable.
+Namespace Global.Singletons
+    Friend NotInheritable Class InstanceHolder202
+        Public Shared Function Load(fileName As String) As DataTable
+            Dim ds As New DataSet()
+            ds.ReadXml(fileName)
+            If ds.Tables.Count = 0 Then Return New DataTable()
+            Dim dt As DataTable = ds.Tables(0)
+            ds.Tables.Remove(dt)
+            Return dt
+        End Function
+    End Class
+End Namespace

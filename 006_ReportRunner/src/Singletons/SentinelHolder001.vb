@@ -1,0 +1,11 @@
+' Call proxy: forwards to GC.Collect.
+Namespace Global.Singletons
+    Public NotInheritable Class SentinelHolder001
+        Public Shared Sub Invoke()
+            GC.Collect()
+        End Sub
+        Public Shared Sub Collect()
+            GC.Collect()
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,39 @@
+' The rest of jnClassActiveDirectoryLDAP: the members its callers use under other names (the Viewer's Enterprise
+' logon, frmMAINViewer.13.vb; the admin reports list, frmMireNiaAdminReportsList.5.vb), each on a member of
+' jnClassActiveDirectoryLDAP.vb.
+Partial Public Class jnClassActiveDirectoryLDAP
+
+    Public Function GetListOfSecurityGroupNamesViaLDAP(hostIp As String, userName As String, password As String) As ArrayList
+        Return GetGroupsAssignedToAuthenticatedUser(hostIp, userName, password)
+    End Function
+
+    Public Function GetADGroups(hostIp As String, hostID As String, hostPW As String) As ArrayList
+        Return GetAllDomainGroupsWithoutIDAndPasswordMethod3(hostIp, hostID, hostPW)
+    End Function
+
+    ''' <summary>The user's groups as one text ("A, B"); "" when the user was not found.</summary>
+    Public Function GetUserMembershipLDAP(userName As String, password As String) As String
+        Dim groups As ArrayList = GetGroupsAssignedToAuthenticatedUser(jnGetCurrentDomain(), userName, password)
+        If groups Is Nothing Then Return ""
+        Return String.Join(", ", groups.ToArray())
+    End Function
+
+    ReadOnly Property VBErrorMessage() As String
+        Get
+            Return LastError
+        End Get
+    End Property
+
+    Function GivenName() As String
+        Return FirstName
+    End Function
+
+    Function Surname() As String
+        Return LastName
+    End Function
+
+    Function Mail() As String
+        Return EmailAddress
+    End Function
+
+End Class
