@@ -17,10 +17,10 @@ Module jnFunctions
         Dim strJNParmContent As String
         jnParseCommandLineParm = ""
         'ONLY PARSE COMMAND LINE IF COMMAND LINE EXISTS
-        If jnInString(strCommandLineIn, strJNParmName) Then
+        If jnIsStringFoundInAnotherString(strCommandLineIn, strJNParmName) Then
             strJNParmContent = jnGetDelimitedWordCaseIgnoreCase(strCommandLineIn, 2, strJNParmName)
             'LOOK FOR A SPACE, IF FOUND, PARSE TO "SPACE" IF NOT FOUND, ASSUME LAST PARAM
-            If jnInString(strJNParmContent, " ") Then
+            If jnIsStringFoundInAnotherString(strJNParmContent, " ") Then
                 jnParseCommandLineParm = jnGetDelimitedWordCaseIgnoreCase(strJNParmContent, 1, " ")
             Else
                 jnParseCommandLineParm = strJNParmContent
@@ -55,7 +55,7 @@ Module jnFunctions
                                 ByVal lngIndex As Integer,
                                 ByVal chrDelimit As String) As String
         Dim aWords() As String
-        If (jnInString(strStringIn, chrDelimit) = 0 And lngIndex > 0) Then
+        If (jnIsStringFoundInAnotherString(strStringIn, chrDelimit) = 0 And lngIndex > 0) Then
             Return ""
         End If
         lngIndex = lngIndex - 1
@@ -73,7 +73,7 @@ Module jnFunctions
         Dim aWords() As String
         Dim ioRegex As System.Text.RegularExpressions.Regex
         ioRegex = New System.Text.RegularExpressions.Regex(chrDelimit, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-        If (jnInString(strStringIn, chrDelimit) = 0 And lngIndex > 0) Then
+        If (jnIsStringFoundInAnotherString(strStringIn, chrDelimit) = 0 And lngIndex > 0) Then
             Return ""
         End If
         lngIndex = lngIndex - 1
@@ -207,7 +207,7 @@ Module jnFunctions
         'SPLITS STRINGS IN THE FORM STRING - STRING - STRING TO AN ARRAY LIST
         Dim aWords() As String
         Dim lngLoop As Long '---------------------------------> Variable for Loop
-        If jnInString(strStringIn, chrDelimit) = False Then
+        If jnIsStringFoundInAnotherString(strStringIn, chrDelimit) = False Then
             Call aArrayList.Add(strStringIn)
             Exit Sub
         End If

@@ -5,6 +5,15 @@
 ' are declared here.
 Partial Public Class frmTextEditor
 
+    Friend WithEvents ShowProgressYESToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ShowProgressNOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FetchOutputVariablesYESToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Insert3rdPartyAddOnGroupHeaderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripBrowsePDF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PDFBurstMergeNOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DTStampFTPOnOrOffToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DTStampFTPOnOrOffOFFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private barSyntax As DevComponents.DotNetBar.Bar
 
     Public Sub New()
         InitializeComponent()
@@ -281,19 +290,6 @@ Partial Public Class frmTextEditor
         Me.ToolStripSeparator41 = New ToolStripSeparator
         Me.ToolStripSeparator42 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripMenuItemBurstTabsYes = New System.Windows.Forms.ToolStripMenuItem
-        Me.JnButtonControl1 = New jnWindowsControlsLibrary.jnButtonControl
-        Me.ShowProgressYESToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ShowProgressNOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.FetchOutputVariablesYESToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.UndoToolStripMenuItemB = New System.Windows.Forms.ToolStripMenuItem
-        Me.CutToolStripMenuItemB = New System.Windows.Forms.ToolStripMenuItem
-        Me.Insert3rdPartyAddOnGroupHeaderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.ToolStripBrowsePDF = New System.Windows.Forms.ToolStripMenuItem
-        Me.PDFBurstMergeNOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.CopyToolStripMenuItemB = New System.Windows.Forms.ToolStripMenuItem
-        Me.PasteToolStripMenuItemB = New System.Windows.Forms.ToolStripMenuItem
-        Me.DTStampFTPOnOrOffToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.DTStampFTPOnOrOffOFFToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.Panel1 = New System.Windows.Forms.Panel
         Me.ReflectionImage1 = New DevComponents.DotNetBar.Controls.ReflectionImage
         Me.JnButtonCancel = New jnWindowsControlsLibrary.jnButtonControl
@@ -401,6 +397,14 @@ Partial Public Class frmTextEditor
         Me.ToolStripSeparator19 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripMenuItemPDFDeleteAllSubBookmarks = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItemALL = New System.Windows.Forms.ToolStripMenuItem
+        Me.ShowProgressYESToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ShowProgressNOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.FetchOutputVariablesYESToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.Insert3rdPartyAddOnGroupHeaderToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ToolStripBrowsePDF = New System.Windows.Forms.ToolStripMenuItem
+        Me.PDFBurstMergeNOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.DTStampFTPOnOrOffToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.DTStampFTPOnOrOffOFFToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.DTStampOnOrOffOFFToolStripMenuItem.Name = "DTStampOnOrOffOFFToolStripMenuItem"
         Me.DTStampOnOrOffOFFToolStripMenuItem.Text = "DTStampOnOrOffOFF"
         Me.DTStampSubtractXDaysToolStripMenuItem.Name = "DTStampSubtractXDaysToolStripMenuItem"
@@ -855,30 +859,6 @@ Partial Public Class frmTextEditor
         Me.MakeJNUserXVarsGlobalInThisBatchYESToolStripMenuItem18.Text = "MakeJNUserXVarsGlobalInThisBatchYES"
         Me.ToolStripMenuItemBurstTabsYes.Name = "ToolStripMenuItemBurstTabsYes"
         Me.ToolStripMenuItemBurstTabsYes.Text = "BurstTabsYes"
-        Me.ShowProgressYESToolStripMenuItem.Name = "ShowProgressYESToolStripMenuItem"
-        Me.ShowProgressYESToolStripMenuItem.Text = "ShowProgressYES"
-        Me.ShowProgressNOToolStripMenuItem.Name = "ShowProgressNOToolStripMenuItem"
-        Me.ShowProgressNOToolStripMenuItem.Text = "ShowProgressNO"
-        Me.FetchOutputVariablesYESToolStripMenuItem.Name = "FetchOutputVariablesYESToolStripMenuItem"
-        Me.FetchOutputVariablesYESToolStripMenuItem.Text = "FetchOutputVariablesYES"
-        Me.UndoToolStripMenuItemB.Name = "UndoToolStripMenuItemB"
-        Me.UndoToolStripMenuItemB.Text = "UndoB"
-        Me.CutToolStripMenuItemB.Name = "CutToolStripMenuItemB"
-        Me.CutToolStripMenuItemB.Text = "CutB"
-        Me.Insert3rdPartyAddOnGroupHeaderToolStripMenuItem.Name = "Insert3rdPartyAddOnGroupHeaderToolStripMenuItem"
-        Me.Insert3rdPartyAddOnGroupHeaderToolStripMenuItem.Text = "Insert3rdPartyAddOnGroupHeader"
-        Me.ToolStripBrowsePDF.Name = "ToolStripBrowsePDF"
-        Me.ToolStripBrowsePDF.Text = "ToolStripBrowsePDF"
-        Me.PDFBurstMergeNOToolStripMenuItem.Name = "PDFBurstMergeNOToolStripMenuItem"
-        Me.PDFBurstMergeNOToolStripMenuItem.Text = "PDFBurstMergeNO"
-        Me.CopyToolStripMenuItemB.Name = "CopyToolStripMenuItemB"
-        Me.CopyToolStripMenuItemB.Text = "CopyB"
-        Me.PasteToolStripMenuItemB.Name = "PasteToolStripMenuItemB"
-        Me.PasteToolStripMenuItemB.Text = "PasteB"
-        Me.DTStampFTPOnOrOffToolStripMenuItem1.Name = "DTStampFTPOnOrOffToolStripMenuItem1"
-        Me.DTStampFTPOnOrOffToolStripMenuItem1.Text = "DTStampFTPOnOrOff"
-        Me.DTStampFTPOnOrOffOFFToolStripMenuItem.Name = "DTStampFTPOnOrOffOFFToolStripMenuItem"
-        Me.DTStampFTPOnOrOffOFFToolStripMenuItem.Text = "DTStampFTPOnOrOffOFF"
         Me.PDFToolStripMenuItem.Name = "PDFToolStripMenuItem"
         Me.PDFToolStripMenuItem.Text = "PDF"
         Me.InsertOptionsToolStripMenuItem.Name = "InsertOptionsToolStripMenuItem"
@@ -1045,6 +1025,22 @@ Partial Public Class frmTextEditor
         Me.ToolStripMenuItemPDFDeleteAllSubBookmarks.Text = "PDFDeleteAllSubBookmarks"
         Me.ToolStripMenuItemALL.Name = "ToolStripMenuItemALL"
         Me.ToolStripMenuItemALL.Text = "ALL"
+        Me.ShowProgressYESToolStripMenuItem.Name = "ShowProgressYESToolStripMenuItem"
+        Me.ShowProgressYESToolStripMenuItem.Text = "ShowProgressYES"
+        Me.ShowProgressNOToolStripMenuItem.Name = "ShowProgressNOToolStripMenuItem"
+        Me.ShowProgressNOToolStripMenuItem.Text = "ShowProgressNO"
+        Me.FetchOutputVariablesYESToolStripMenuItem.Name = "FetchOutputVariablesYESToolStripMenuItem"
+        Me.FetchOutputVariablesYESToolStripMenuItem.Text = "FetchOutputVariablesYES"
+        Me.Insert3rdPartyAddOnGroupHeaderToolStripMenuItem.Name = "Insert3rdPartyAddOnGroupHeaderToolStripMenuItem"
+        Me.Insert3rdPartyAddOnGroupHeaderToolStripMenuItem.Text = "Insert3rdPartyAddOnGroupHeader"
+        Me.ToolStripBrowsePDF.Name = "ToolStripBrowsePDF"
+        Me.ToolStripBrowsePDF.Text = "ToolStripBrowsePDF"
+        Me.PDFBurstMergeNOToolStripMenuItem.Name = "PDFBurstMergeNOToolStripMenuItem"
+        Me.PDFBurstMergeNOToolStripMenuItem.Text = "PDFBurstMergeNO"
+        Me.DTStampFTPOnOrOffToolStripMenuItem1.Name = "DTStampFTPOnOrOffToolStripMenuItem1"
+        Me.DTStampFTPOnOrOffToolStripMenuItem1.Text = "DTStampFTPOnOrOff"
+        Me.DTStampFTPOnOrOffOFFToolStripMenuItem.Name = "DTStampFTPOnOrOffOFFToolStripMenuItem"
+        Me.DTStampFTPOnOrOffOFFToolStripMenuItem.Text = "DTStampFTPOnOrOffOFF"
         Me.ContextMenuStripINISettings.Items.Add(Me.DTStampOnOrOffOFFToolStripMenuItem)
         Me.ContextMenuStripINISettings.Items.Add(Me.DTStampSubtractXDaysToolStripMenuItem)
         Me.ContextMenuStripINISettings.Items.Add(Me.ZipOnToolStripMenuItem)
@@ -1272,18 +1268,6 @@ Partial Public Class frmTextEditor
         Me.ContextMenuStripINISettings.Items.Add(Me.JnUser30ToolStripMenuItem)
         Me.ContextMenuStripINISettings.Items.Add(Me.MakeJNUserXVarsGlobalInThisBatchYESToolStripMenuItem18)
         Me.ContextMenuStripINISettings.Items.Add(Me.ToolStripMenuItemBurstTabsYes)
-        Me.ContextMenuStripINISettings.Items.Add(Me.ShowProgressYESToolStripMenuItem)
-        Me.ContextMenuStripINISettings.Items.Add(Me.ShowProgressNOToolStripMenuItem)
-        Me.ContextMenuStripINISettings.Items.Add(Me.FetchOutputVariablesYESToolStripMenuItem)
-        Me.UndoToolStripMenuItem.DropDownItems.Add(Me.UndoToolStripMenuItemB)
-        Me.ContextMenuStripINISettings.Items.Add(Me.CutToolStripMenuItemB)
-        Me.ContextMenuStripINISettings.Items.Add(Me.Insert3rdPartyAddOnGroupHeaderToolStripMenuItem)
-        Me.ContextMenuStripINISettings.Items.Add(Me.ToolStripBrowsePDF)
-        Me.ContextMenuStripINISettings.Items.Add(Me.PDFBurstMergeNOToolStripMenuItem)
-        Me.CopyToolStripMenuItem.DropDownItems.Add(Me.CopyToolStripMenuItemB)
-        Me.PasteToolStripMenuItem.DropDownItems.Add(Me.PasteToolStripMenuItemB)
-        Me.ContextMenuStripINISettings.Items.Add(Me.DTStampFTPOnOrOffToolStripMenuItem1)
-        Me.DTStampFTPOnOrOffToolStripMenuItem2.DropDownItems.Add(Me.DTStampFTPOnOrOffOFFToolStripMenuItem)
         Me.ContextMenuStripINISettings.Items.Add(Me.PDFToolStripMenuItem)
         Me.ContextMenuStripINISettings.Items.Add(Me.InsertOptionsToolStripMenuItem)
         Me.ContextMenuStripINISettings.Items.Add(Me.OtherSettingsUnderOptionsToolStripMenuItem)
@@ -1367,6 +1351,15 @@ Partial Public Class frmTextEditor
         Me.ContextMenuStripINISettings.Items.Add(Me.ToolStripMenuItemPDF10)
         Me.ContextMenuStripINISettings.Items.Add(Me.ToolStripMenuItemPDFDeleteAllSubBookmarks)
         Me.ContextMenuStripINISettings.Items.Add(Me.ToolStripMenuItemALL)
+        Me.ContextMenuStripINISettings.Items.Add(Me.ShowProgressYESToolStripMenuItem)
+        Me.ContextMenuStripINISettings.Items.Add(Me.ShowProgressNOToolStripMenuItem)
+        Me.ContextMenuStripINISettings.Items.Add(Me.FetchOutputVariablesYESToolStripMenuItem)
+        Me.ContextMenuStripINISettings.Items.Add(Me.Insert3rdPartyAddOnGroupHeaderToolStripMenuItem)
+        Me.ContextMenuStripINISettings.Items.Add(Me.ToolStripBrowsePDF)
+        Me.ContextMenuStripINISettings.Items.Add(Me.PDFBurstMergeNOToolStripMenuItem)
+        Me.ContextMenuStripINISettings.Items.Add(Me.DTStampFTPOnOrOffToolStripMenuItem1)
+        Me.DTStampFTPOnOrOffToolStripMenuItem2.DropDownItems.Add(Me.DTStampFTPOnOrOffOFFToolStripMenuItem)
+        Me.barSyntax = New DevComponents.DotNetBar.Bar
         Me.SuspendLayout()
         Me.Text = "Text Editor"
         Me.ClientSize = New System.Drawing.Size(900, 600)
@@ -1385,11 +1378,16 @@ Partial Public Class frmTextEditor
         Me.JnButtonDeleteIt.SetBounds(728, 6, 52, 26)
         Me.JnButtonRefreshSyntaxColoring.Text = "Colour"
         Me.JnButtonRefreshSyntaxColoring.SetBounds(782, 6, 52, 26)
-        Me.JnButtonControl1.Text = "Script"
-        Me.JnButtonControl1.SetBounds(836, 6, 52, 26)
+        Me.JnButtonHTMLPreviewOrEditFormScript.Text = "Script"
+        Me.JnButtonHTMLPreviewOrEditFormScript.SetBounds(836, 6, 52, 26)
         Me.LabelRightClickNote.Text = "Right-click the text to insert settings."
         Me.LabelRightClickNote.SetBounds(8, 38, 400, 20)
-        Me.Panel1.Controls.AddRange(New Control() {Me.JnLabelEditorFileName, Me.TextBoxFileName, Me.JnButtonEditorSave, Me.JnButtonCancel, Me.JnButtonDeleteIt, Me.JnButtonRefreshSyntaxColoring, Me.JnButtonControl1, Me.LabelRightClickNote})
+        Me.Panel1.Controls.AddRange(New Control() {Me.JnLabelEditorFileName, Me.TextBoxFileName, Me.JnButtonEditorSave, Me.JnButtonCancel, Me.JnButtonDeleteIt, Me.JnButtonRefreshSyntaxColoring, Me.JnButtonHTMLPreviewOrEditFormScript, Me.LabelRightClickNote})
+        Me.SliderItem1.Maximum = 6
+        Me.menuLableSyntax.Text = "Syntax colours"
+        Me.barSyntax.SetBounds(620, 34, 270, 28)
+        Me.barSyntax.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.menuLableSyntax, Me.SliderItem1})
+        Me.Panel1.Controls.Add(Me.barSyntax)
         Me.TextBoxFileContents.Dock = DockStyle.Fill
         Me.TextBoxFileContents.AcceptsTab = True
         Me.TextBoxFileContents.WordWrap = False
@@ -1397,7 +1395,7 @@ Partial Public Class frmTextEditor
         Me.Panel2.Controls.Add(Me.TextBoxFileContents)
         Me.Controls.Add(Me.Panel2)
         Me.Controls.Add(Me.Panel1)
-        AddHandler Me.JnButtonControl1.Click, AddressOf JnButtonControl1_Click
+        AddHandler Me.JnButtonHTMLPreviewOrEditFormScript.Click, AddressOf JnButtonControl1_Click
         AddHandler Me.MailFormatHTMLToolStripMenuItem.Click, AddressOf MailFormatHTMLToolStripMenuItem_Click
         AddHandler Me.MailFormatTEXTToolStripMenuItem.Click, AddressOf MailFormatTEXTToolStripMenuItem_Click
         AddHandler Me.BoldbToolStripMenuItem.Click, AddressOf BoldbToolStripMenuItem_Click
@@ -1504,8 +1502,8 @@ Partial Public Class frmTextEditor
         AddHandler Me.PriorityHIGHToolStripMenuItem.Click, AddressOf PriorityHIGHToolStripMenuItem_Click
         AddHandler Me.PriorityLOWToolStripMenuItem.Click, AddressOf PriorityLOWToolStripMenuItem_Click
         AddHandler Me.ReplyToToolStripMenuItem.Click, AddressOf ReplyToToolStripMenuItem_Click
-        AddHandler Me.UndoToolStripMenuItemB.Click, AddressOf UndoToolStripMenuItemB_Click
-        AddHandler Me.CutToolStripMenuItemB.Click, AddressOf CutToolStripMenuItemB_Click
+        AddHandler Me.UndoToolStripMenuItem1.Click, AddressOf UndoToolStripMenuItemB_Click
+        AddHandler Me.CutToolStripMenuItem1.Click, AddressOf CutToolStripMenuItemB_Click
         AddHandler Me.IfBadRunTriggerThisBatchToolStripMenuItem.Click, AddressOf IfBadRunTriggerThisBatchToolStripMenuItem_Click
         AddHandler Me.ToolStripMenuItemSuperBatch.Click, AddressOf ToolStripMenuItemSuperBatch_Click
         AddHandler Me.BrowseAndInsertBatchXMLFileNameToolStripMenuItem.Click, AddressOf BrowseAndInsertBatchXMLFileNameToolStripMenuItem_Click
@@ -1581,8 +1579,8 @@ Partial Public Class frmTextEditor
         AddHandler Me.BrowseAndSetFileToolStripMenuItem.Click, AddressOf BrowseAndSetFileToolStripMenuItem_Click
         AddHandler Me.BrowseAndSetFilePathAndNameToolStripMenuItem.Click, AddressOf BrowseAndSetFilePathAndNameToolStripMenuItem_Click
         AddHandler Me.NeeviaPDFCompressPDFCUSTOMToolStripMenuItem.Click, AddressOf NeeviaPDFCompressPDFCUSTOMToolStripMenuItem_Click
-        AddHandler Me.CopyToolStripMenuItemB.Click, AddressOf CopyToolStripMenuItemB_Click
-        AddHandler Me.PasteToolStripMenuItemB.Click, AddressOf PasteToolStripMenuItemB_Click
+        AddHandler Me.CopyToolStripMenuItem1.Click, AddressOf CopyToolStripMenuItemB_Click
+        AddHandler Me.PasteToolStripMenuItem1.Click, AddressOf PasteToolStripMenuItemB_Click
         AddHandler Me.UndoToolStripMenuItem.Click, AddressOf UndoToolStripMenuItem_Click
         AddHandler Me.CutToolStripMenuItem.Click, AddressOf CutToolStripMenuItem_Click
         AddHandler Me.CopyToolStripMenuItem.Click, AddressOf CopyToolStripMenuItem_Click

@@ -44,7 +44,7 @@ Namespace My
                 Dim sFields As String = jncService.jnGetValue(sCommandLine, "FIELDS")
                 Dim sFile As String = jncService.jnGetValue(sCommandLine, "LOGFILE")
                 frmDebug.add(sFile, ".*Creating sharepoint object...")
-                Dim sSharepoint2018 As New jnClassSharepoint2018()
+                Dim sSharepoint2018 As New ReportRunner_Sharepoint_Utility.kkClassMSALTokenSharepoint()
                 sSharepoint2018.sUserID = sProfile
                 sSharepoint2018.sPassword = sPassword
                 sSharepoint2018.sURL = sURL
@@ -85,14 +85,14 @@ Namespace My
                             frmDebug.add(sFile, ".....Reading sharepoint list - complete.  Processing results...  " & sFields)
                             Dim bFieldError As Boolean = False
                             Dim sArrayFields As New ArrayList
-                            jnArray(sFields, ";", sArrayFields)
+                            jnSplitStringToArrayListPassed(sFields, ";", sArrayFields)
                             ' Only runs when FIELDS splits into at least two entries; a single
                             ' entry without ";" is not applied.
                             If sArrayFields.Count > 1 Then
                                 For iField As Integer = 0 To sArrayFields.Count - 1
                                     ' The item path joins the list and the file name, e.g. "Docs"
                                     ' and "C:\out\report.pdf" give "Docs/report.pdf".
-                                    If sSharepoint2018.jnSharepoint_setIsDownloaded(sList & "/" & IO.Path.GetFileName(sUploadFile), ReplaceString(CStr(sArrayFields(iField)), 1, "|"), ReplaceString(CStr(sArrayFields(iField)), 2, "|")) Then
+                                    If sSharepoint2018.jnSharepoint_setIsDownloaded(sList & "/" & IO.Path.GetFileName(sUploadFile), jnGetDelimitedWord(CStr(sArrayFields(iField)), 1, "|"), jnGetDelimitedWord(CStr(sArrayFields(iField)), 2, "|")) Then
                                         frmDebug.add(sFile, ".....Processing sharepoint list - " & CStr(sArrayFields(iField)) & " - complete")
                                     Else
                                         bFieldError = True

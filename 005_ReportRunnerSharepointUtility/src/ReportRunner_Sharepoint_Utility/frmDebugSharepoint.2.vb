@@ -6,7 +6,7 @@ Namespace ReportRunner_Sharepoint_Utility
 Partial Public Class frmDebugSharepoint
     Inherits System.Windows.Forms.Form
 
-    Private Sub ButtonAuthenticate_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonAuthenticate_Click(sender As Object, e As EventArgs) Handles ButtonAuthenticate.Click
         ' Both user names are required. Because Or evaluates both sides, an empty value in either
         ' box ends the attempt before anything is saved.
         If TextboxUserNameSharepointSite.Text() = "" Or TextboxUserNameSharepointDrive.Text() = "" Then

@@ -78,7 +78,7 @@ Partial Public Class frmDebugSharepoint
         TextBoxDebug.ScrollToCaret()
     End Sub
 
-    Private Sub ButtonClearDebug_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonClearDebug_Click(sender As Object, e As EventArgs) Handles ButtonClearDebug.Click
         TextBoxDebug.Text = ""
     End Sub
 
@@ -87,11 +87,11 @@ Partial Public Class frmDebugSharepoint
     ''' other handlers can run in the middle of an upload.
     ''' </summary>
     Private Sub ShowDebugInfo(strMessage As String)
-        TextBoxDebug.Text = TextBoxDebug.Text & "" & strMessage
+        TextBoxDebug.Text = TextBoxDebug.Text & vbCrLf & strMessage
         My.Application.DoEvents()
     End Sub
 
-    Private Sub ButtonBrowseLocalFile_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonBrowseLocalFile_Click(sender As Object, e As EventArgs) Handles ButtonBrowseLocalFile.Click
         ' Resetting the name makes a cancelled dialog return "", which leaves the current path
         ' untouched below.
         OpenFileDialog.FileName = ""
@@ -113,13 +113,13 @@ Partial Public Class frmDebugSharepoint
         End If
     End Sub
 
-    Private Sub ButtonOpenSharepointURL_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonOpenSharepointURL_Click(sender As Object, e As EventArgs) Handles ButtonOpenSharepointURL.Click
         If Not Trim(TextBoxSharePointURL.Text) = "" Then
-            Call openURL(Me, Trim(TextBoxSharePointURL.Text), False)
+            Call jnOpenDebuggingURL(Trim(TextBoxSharePointURL.Text), False)
         End If
     End Sub
 
-    Private Sub ButtonListDrives_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonListDrives_Click(sender As Object, e As EventArgs) Handles ButtonListDrives.Click
         ' Checks the cached flag rather than querying the connection.
         If Not bIsConnected Then
             Call MsgBox(Resources.MSG_TITLE_NOT_CONNECTED_TO_SHAREPOINT, MsgBoxStyle.Exclamation)

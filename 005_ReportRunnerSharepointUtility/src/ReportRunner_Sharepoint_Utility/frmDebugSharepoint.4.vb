@@ -11,22 +11,22 @@ Partial Public Class frmDebugSharepoint
     ''' Needs an open session (bIsConnected). The trimmed combo text is the path for every call
     ''' below. A zero return counts as success, and anything else reports LastError.
     ''' </summary>
-    Private Sub ButtonListFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonListFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonListFiles.Click
         If bIsConnected = False Then
             Dim result = MsgBox(strActionNotConnected, vbExclamation)
         Else
-            SetBusy()
+            ShowBusy()
             Try
-                jnWriteLine(Me, "Listing sharepoint files for path: " & Trim(cboPathOrFolderMain.Text))
+                ShowDebugInfo("Listing sharepoint files for path: " & Trim(cboPathOrFolderMain.Text))
 
                 objKKClassMSALTokenSharepoint.ConfirmGraphAPISession(Trim(cboPathOrFolderMain.Text))
                 Dim AR1 As ArrayList = New ArrayList
                 If objKKClassMSALTokenSharepoint.GetDefaultDriveRootChildren(Trim(cboPathOrFolderMain.Text), AR1) = 0 Then
-                    jnWriteLine(Me, "Files returned for [" & Trim(cboPathOrFolderMain.Text) & "]")
+                    ShowDebugInfo("Files returned for [" & Trim(cboPathOrFolderMain.Text) & "]")
                     ' An empty result is a warning, not an error.
                     If AR1.Count = 0 Then
-                        jnWriteLine(Me, "No files returned at root")
-                        SetIdleWarning()
+                        ShowDebugInfo("No files returned at root")
+                        ShowWarning()
                     Else
                         For Each strThisFolder As String In AR1
                             ' Entries with at least four "/" parts print parts 1 to 3 run
@@ -34,21 +34,21 @@ Partial Public Class frmDebugSharepoint
                             ' column:abc". Shorter entries are logged whole.
                             Dim strParts1 As String() = strThisFolder.Split(New Char() {"/"c})
                             If strParts1.Length >= 4 Then
-                                jnWriteLine(Me, "Folder column:" & strParts1(1) & strParts1(2) & strParts1(3))
+                                ShowDebugInfo("Folder column:" & strParts1(1) & strParts1(2) & strParts1(3))
                             Else
-                                jnWriteLine(Me, "Web View Link" & ": " & strThisFolder)
+                                ShowDebugInfo("Web View Link" & ": " & strThisFolder)
                             End If
                         Next
-                        SetIdleOK()
+                        ShowSuccess()
                     End If
                 Else
-                    jnWriteLine(Me, "Error returned" & ": " & objKKClassMSALTokenSharepoint.LastError)
-                    SetIdleError()
+                    ShowDebugInfo("Error returned" & ": " & objKKClassMSALTokenSharepoint.LastError)
+                    ShowError()
                 End If
             Catch ex As Exception
 
-                jnWriteLine(Me, "Exception:" & ex.Message)
-                SetIdleError()
+                ShowDebugInfo("Exception:" & ex.Message)
+                ShowError()
             End Try
         End If
 
@@ -60,36 +60,36 @@ Partial Public Class frmDebugSharepoint
 
     End Sub
 
-    Private Sub ButtonListFolders_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonListFolders_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonListFolders.Click
 
         If bIsConnected = False Then
             Dim result = MsgBox(strActionNotConnected, vbExclamation)
         Else
-            SetBusy()
+            ShowBusy()
             Try
-                jnWriteLine(Me, "Listing sharepoint folders for path: " & Trim(cboPathOrFolderMain.Text))
+                ShowDebugInfo("Listing sharepoint folders for path: " & Trim(cboPathOrFolderMain.Text))
                 Dim bIsOK As Boolean = objKKClassMSALTokenSharepoint.ConfirmGraphAPISession(Trim(cboPathOrFolderMain.Text))
 
                 Dim AR1 As ArrayList = New ArrayList
                 If objKKClassMSALTokenSharepoint.GetDefaultDriveFolders(Trim(cboPathOrFolderMain.Text), AR1, True) = 0 Then
-                    jnWriteLine(Me, "Folders returned for [" & Trim(cboPathOrFolderMain.Text) & "]")
+                    ShowDebugInfo("Folders returned for [" & Trim(cboPathOrFolderMain.Text) & "]")
                     If AR1.Count = 0 Then
-                        jnWriteLine(Me, "No folders returned at root")
-                        SetIdleWarning()
+                        ShowDebugInfo("No folders returned at root")
+                        ShowWarning()
                     Else
                         For Each strThisFolder As String In AR1
-                            jnWriteLine(Me, "Web View Link" & ": " & strThisFolder)
+                            ShowDebugInfo("Web View Link" & ": " & strThisFolder)
                         Next
-                        SetIdleOK()
+                        ShowSuccess()
                     End If
                 Else
-                    jnWriteLine(Me, "Error returned listing folders: " & objKKClassMSALTokenSharepoint.LastError)
-                    SetIdleError()
+                    ShowDebugInfo("Error returned listing folders: " & objKKClassMSALTokenSharepoint.LastError)
+                    ShowError()
                 End If
             Catch ex As Exception
 
-                jnWriteLine(Me, "Exception listing folders: " & ex.Message)
-                SetIdleError()
+                ShowDebugInfo("Exception listing folders: " & ex.Message)
+                ShowError()
             End Try
         End If
 
@@ -102,7 +102,7 @@ Partial Public Class frmDebugSharepoint
 #End Region
 
 
-    Private Sub ButtonUploadWithFolderCheck_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ButtonUploadWithFolderCheck_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ButtonUploadWithFolderCheck.Click
         ' The text is written back to the combo with backslashes turned to "/", so "Reports\Daily"
         ' becomes "Reports/Daily" before the checks below.
         cboUploadWithFolderFolder.Text = Replace(cboUploadWithFolderFolder.Text, "\", "/")
@@ -115,28 +115,29 @@ Partial Public Class frmDebugSharepoint
             ' Each check logs, scrolls the log and exits. SetBusy comes only after all three pass,
             ' so a failed check never leaves the screen busy.
             If Trim(cboUploadWithFolderFolder.Text) = "" Then
-                SetIdleError()
-                jnWriteLine(Me, "Select the sharepoint folder to upload to.")
+                ShowError()
+                ShowDebugInfo("Select the sharepoint folder to upload to.")
                 txtLog.SelectionStart = Len(txtLog.Text)
                 txtLog.ScrollToCaret()
                 Exit Sub
             End If
             If Trim(txtUploadWithFolderLocalFile.Text) = "" Then
-                SetIdleError()
-                jnWriteLine(Me, "Select source file to upload...")
+                ShowError()
+                ShowDebugInfo("Select source file to upload...")
                 txtLog.SelectionStart = Len(txtLog.Text)
                 txtLog.ScrollToCaret()
                 Exit Sub
             End If
             If Not File.Exists(Trim(txtUploadWithFolderLocalFile.Text)) Then
-                SetIdleError()
-                jnWriteLine(Me, "Source file does not exist.")
+                ShowError()
+                ShowDebugInfo("Source file does not exist.")
                 txtLog.SelectionStart = Len(txtLog.Text)
                 txtLog.ScrollToCaret()
                 Exit Sub
             End If
-            SetBusy()
-            jnWriteLine(Me, "Uploading with Folder Check")
+            ShowBusy()
+            ShowDebugInfo("Uploading with Folder Check")
+            Call SetObjKKClassMSAToken(TextboxUserNameSharepointSite.Text())
             objKKClassMSALTokenSharepoint.UploadWithFolderCheck(True)
             ClearProgressBar()
             txtLog.SelectionStart = Len(txtLog.Text)

@@ -4,7 +4,7 @@ Namespace ReportRunner_Sharepoint_Utility
 Partial Public Class frmDebugSharepoint
     Inherits System.Windows.Forms.Form
 
-    Private Sub frmDebugSharepoint_Load(sender As Object, e As EventArgs)
+    Private Sub frmDebugSharepoint_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Try
             ' INI files are only read when the saved directory setting is blank.
@@ -39,7 +39,7 @@ Partial Public Class frmDebugSharepoint
         PanelMain.Top = (Me.Height - PanelTop.Height - PanelMain.Height * 2) \ 2
     End Sub
 
-    Private Sub ButtonClose_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonClose_Click(sender As Object, e As EventArgs) Handles ButtonClose.Click
         ' Hiding first removes the window from view while the token object is disposed; Finally
         ' still closes it if Dispose throws.
         Me.Hide()
@@ -54,23 +54,24 @@ Partial Public Class frmDebugSharepoint
         End Try
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles ButtonCopyFrom2.Click
         TextBoxDestinationFolder.Text = Trim(TextBoxSiteFolder.Text)
     End Sub
 
-    Private Sub ButtonUploadOnly_Click(sender As Object, e As EventArgs)
-        ShowProgress()
+    Private Sub ButtonUploadOnly_Click(sender As Object, e As EventArgs) Handles ButtonUploadOnly.Click
+        ShowBusy()
+        Call SetObjKKClassMSAToken(TextboxUserNameSharepointSite.Text())
         kkClassMSALTokenSharepoint.UploadFile(objKKClassMSALTokenSharepoint, False)
 
-        CloseProgress()
+        ClearProgressBar()
     End Sub
 
     Private Sub SaveBatchJobSettings()
         If strJNSharepointUtilityINILocation <> "" Then
             Try
                 If CheckBoxSaveSettings.Checked Then
-                    ' Settings are written to the "SharepointLocationsUPLOAD" section, not the
-                    ' section read on load.
+                    ' Settings are written to the "SharepointLocationsUPLOAD" section
+                    ' (C_INI_SHAREPOINT_LOCATION), the section read on load.
                     WriteINI(strJNSharepointUtilityINILocation, "SharepointLocationsUPLOAD", C_SITE_FRIENDLY_NAME, Trim(TextBoxFriendlySiteName.Text))
                     WriteINI(strJNSharepointUtilityINILocation, "SharepointLocationsUPLOAD", C_LIBRARY_NAME, Trim(TextBoxLibrary.Text))
                     WriteINI(strJNSharepointUtilityINILocation, "SharepointLocationsUPLOAD", "SiteFolder", Trim(TextBoxSiteFolder.Text))
@@ -80,11 +81,11 @@ Partial Public Class frmDebugSharepoint
         End If
     End Sub
 
-    Private Sub TextBoxSiteFolder_TextChanged(sender As Object, e As EventArgs)
+    Private Sub TextBoxSiteFolder_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSiteFolder.TextChanged
         TextBoxSiteFolder.Text = Trim(TextBoxSiteFolder.Text)
     End Sub
 
-    Private Sub ButtonBrowseJSONTokens_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonBrowseJSONTokens_Click(sender As Object, e As EventArgs) Handles ButtonBrowseJSONTokens.Click
 
         dlgBradavik.InitialPath = ""
         dlgBradavik.Caption = 1918
@@ -98,38 +99,38 @@ Partial Public Class frmDebugSharepoint
             ' Keeps the folder that holds the token file, e.g. "C:\cache\tokens.json" becomes
             ' "C:\cache". Replace compares case-sensitively by default, so "Tokens.json" stays in
             ' the path.
-            TextBoxLibrary.Text = Replace(strTemp, "\tokens.json", "")
+            TextBoxJSONTokenFile.Text = Replace(strTemp, "\tokens.json", "")
         End If
     End Sub
 
-    Private Sub ButtonListFoldersRecursively_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonListFoldersRecursively_Click(sender As Object, e As EventArgs) Handles ButtonListFoldersRecursively.Click
         If bIsConnected = False Then
             Dim Result = MsgBox(C_Message_4184, MsgBoxStyle.Exclamation)
         Else
-            ShowProgress()
+            ShowBusy()
             Try
-                AddLogLine(String.Format(C_STR_START, Trim(TextBoxSiteFolder.Text)))
+                ShowDebugInfo(String.Format(C_STR_START, Trim(TextBoxSiteFolder.Text)))
                 kkClassMSALTokenSharepoint.GetSharepointSubFoldersOnly(objKKClassMSALTokenSharepoint, Trim(TextBoxSiteFolder.Text))
                 Dim aryListFolder As ArrayList = New ArrayList
                 ' A False return leads to the folder listing; True leads to the error branch.
                 If kkClassMSALTokenSharepoint.ListChildrenOfASharepointFolder(objKKClassMSALTokenSharepoint, Trim(TextBoxSiteFolder.Text), aryListFolder, True) = False Then
-                    AddLogLine(kkClassLogging.LogMessageProcess(3541, Trim(TextBoxSiteFolder.Text), C_STR_BRADAVIK_MANAGER))
+                    ShowDebugInfo(kkClassLogging.LogMessageProcess(3541, Trim(TextBoxSiteFolder.Text), C_STR_BRADAVIK_MANAGER))
                     If aryListFolder.Count = 0 Then
-                        AddLogLine(C_STR_NO_DATA)
+                        ShowDebugInfo(C_STR_NO_DATA)
                         ' Forces a repaint because this work runs on the UI thread.
                         Me.Refresh()
                     Else
                         For Each strFolder As String In aryListFolder
-                            AddLogLine(String.Format("  {0}", strFolder))
+                            ShowDebugInfo(String.Format("  {0}", strFolder))
                         Next
                         Me.Refresh()
                     End If
                 Else
-                    AddLogLine("Error: " & kkClassMSALTokenSharepoint.GetMessageOfLastSharepointCall(objKKClassMSALTokenSharepoint))
+                    ShowDebugInfo("Error: " & kkClassMSALTokenSharepoint.GetMessageOfLastSharepointCall(objKKClassMSALTokenSharepoint))
                     Me.Refresh()
                 End If
             Catch ex As Exception
-                AddLogLine("Exception: " & ex.ToString)
+                ShowDebugInfo("Exception: " & ex.ToString)
                 Me.Refresh()
             End Try
         End If

@@ -36,6 +36,8 @@ Namespace ReportRunner_Sharepoint_Utility
             ' Every request helper clears the headers and sets User-Agent again, so this value is
             ' restored on each call.
             _webClient.Headers("User-Agent") = _GALDEVEL_USER_AGENT
+            ' The setting points the back end at another Graph address (such as a local stand-in); empty keeps the default.
+            GraphApiBase = My.Settings.GraphApiBase
             ClearError()
         End Sub
 

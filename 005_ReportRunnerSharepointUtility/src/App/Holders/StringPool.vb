@@ -19,6 +19,8 @@ Friend NotInheritable Class StringPool
   ''' bytes are decoded from offset+1.
   ''' </summary>
   Friend Shared Function ReadString(ByVal offset As Int32) As String
+    ' The table is not in the repo (see StreamDecoder): the text is the stable token of its offset.
+    If Data Is Nothing Then Return "s" & offset.ToString()
     Dim length As Int32 = 0
     If (CInt(Data(offset)) And 128) = 0 Then
       length = CInt(Data(offset))
