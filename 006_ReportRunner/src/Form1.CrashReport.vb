@@ -1,5 +1,6 @@
-' The crash report's parts of Form1 (jnFunctions.jnMsgCatastrophic): the report mail being composed (cwEmailFile), the
-' file the report is also kept in (cwEmailError) and the catalog of its texts (cwTextCatalog). Form1 is Partial: other
+' The parts of Form1 that jnFunctions and NewsXmlLoader read: the crash report's (jnFunctions.jnMsgCatastrophic) mail
+' being composed (cwEmailFile), the file the report is also kept in (cwEmailError) and the catalog of its texts
+' (cwTextCatalog); and the batch window (Batch1). Form1 is Partial: other
 ' parts of the program read further members of it.
 Imports System.IO
 
@@ -7,6 +8,13 @@ Partial Friend NotInheritable Class Form1
     Friend Shared ReadOnly cwEmailFile As New cwEmailMessage
     Friend Shared ReadOnly cwEmailError As New cwEmailMessage
     Friend Shared ReadOnly cwTextCatalog As New cwTextCatalogReader
+
+    ''' <summary>The batch window (NewsXmlLoader marks its batch as one to be saved).</summary>
+    Friend Shared ReadOnly Property Batch1 As frmMAINBatch
+        Get
+            Return My.Forms.frmMAINBatch
+        End Get
+    End Property
 End Class
 
 ''' <summary>A mail composed from its parts. Sending puts it, as a mail file, in the program's outbox folder (POP\ beside

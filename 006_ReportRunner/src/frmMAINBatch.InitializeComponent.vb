@@ -389,18 +389,19 @@ Partial Class frmMAINBatch
         Me.StartPosition = FormStartPosition.CenterScreen
 
         ' Handlers.
-        AddHandler Me.ButtonItemNew.Click, AddressOf Me.ButtonItemNew_Click
+        AddHandler Me.ButtonItemNew.Click, AddressOf Me.jnNewBatchButton_Click
         AddHandler Me.ButtonItemOpen.Click, AddressOf Me.ButtonItemOpen_Click
-        AddHandler Me.ButtonItemSave.Click, AddressOf Me.ButtonItemSave_Click
+        AddHandler Me.ButtonItemSave.Click, AddressOf Me.jnSaveBatchButton_Click
         AddHandler Me.ButtonItemUtilitiesSaveAs.Click, AddressOf Me.ButtonItemUtilitiesSaveAs_Click
         AddHandler Me.ButtonItemClose.Click, AddressOf Me.btnBatchClose_Click
         AddHandler Me.ButtonResetBatch.Click, AddressOf Me.Reset_Click
         AddHandler Me.ButtonItemAddJob.Click, AddressOf Me.ButtonItemAddJob_Click
         AddHandler Me.ButtonItemEditJob.Click, AddressOf Me.ButtonItemEditJob_Click
-        AddHandler Me.ButtonItemDeleteJob.Click, AddressOf Me.ButtonItemDeleteJob_Click
+        AddHandler Me.ButtonItemDeleteJob.Click, AddressOf Me.jnDeleteJobButton_Click
         AddHandler Me.ButtonItemRun.Click, Sub(sender As Object, e As EventArgs) Me.ButtonItemRun_Click(sender, e)
         AddHandler Me.ButtonItemScheduler.Click, AddressOf Me.ButtonItemScheduler_Click
         AddHandler Me.ButtonItemConstant.Click, AddressOf Me.ButtonItemConstant_Click
+        AddHandler Me.ButtonItemExpression.Click, AddressOf Me.jnExpressionsButton_Click
         AddHandler Me.ButtonItemGlobalOptions.Click, AddressOf Me.ButtonItemGlobalOptions_Click
         AddHandler Me.ButtonItemGenerateCommandLine.Click, AddressOf Me.ButtonItemGenerateCommandLine_Click_1
         AddHandler Me.ButtonItemGenerateDesktopShortcut.Click, AddressOf Me.ButtonItemGenerateDesktopShortcut_Click

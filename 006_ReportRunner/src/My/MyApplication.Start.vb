@@ -59,8 +59,6 @@ Namespace My
                 Case jnEditionWindow.PassedBatch
                     ' The unattended run of a passed batch (@...\Batches\x.xml) shows only the batch status window.
                     Me.MainForm = My.Forms.frmSplashScreenBatch
-                    AddHandler Me.MainForm.Shown, AddressOf jnRunThePassedBatch
-                    Return
                 Case jnEditionWindow.Viewer
                     Me.MainForm = My.Forms.frmMAINViewer
                 Case jnEditionWindow.Documentor
@@ -74,7 +72,11 @@ Namespace My
             Catch ex As Exception
                 SelfReferenceHolder70.Log(ex.Message)
             End Try
-            AddHandler Me.MainForm.Shown, Sub() jnRemoveSplashScreen()
+            If jnChosenEditionWindow() = jnEditionWindow.PassedBatch Then
+                AddHandler Me.MainForm.Shown, AddressOf jnRunThePassedBatch
+            Else
+                AddHandler Me.MainForm.Shown, Sub() jnRemoveSplashScreen()
+            End If
         End Sub
 
         ''' <summary>

@@ -443,16 +443,13 @@ Namespace My
         End Property
         
         ' The licensing server the licensing manager posts to (jnClassKKLicensingManager2030.vb): the local stand-in.
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:8765/api/")>  _
-        Public Property LicensingServerURL() As String
+        Public ReadOnly Property LicensingServerURL() As String
             Get
                 Return CType(Me("LicensingServerURL"),String)
             End Get
-            Set
-                Me("LicensingServerURL") = value
-            End Set
         End Property
         
         ' Globals of My.Application read here as settings: each forwards to its one field there.

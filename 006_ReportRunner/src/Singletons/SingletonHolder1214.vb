@@ -1,8 +1,8 @@
-' Call proxy: opens a file or folder in the shell (Process.Start).
+' Call proxy: makes sure a folder exists (Directory.CreateDirectory); the start-up code then puts its files in it.
 Namespace Global.Singletons
     Public NotInheritable Class SingletonHolder1214
         Public Shared Sub OpenPath(path As String)
-            Process.Start(path)
+            System.IO.Directory.CreateDirectory(path)
         End Sub
     End Class
 End Namespace

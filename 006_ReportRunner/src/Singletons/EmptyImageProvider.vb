@@ -1,0 +1,8 @@
+' Call proxy: no image (the news line of no known kind).
+Namespace Global.Singletons
+    Public NotInheritable Class EmptyImageProvider
+        Public Shared Function GetValue() As System.Drawing.Image
+            Return Nothing
+        End Function
+    End Class
+End Namespace
