@@ -40,8 +40,18 @@ Partial Class frmDebugTokens
     Friend WithEvents LabelDotJSON As System.Windows.Forms.Label
     Friend WithEvents ButtonRefreshAPIKeys As System.Windows.Forms.Button
     Friend WithEvents txtConfigJson As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBoxEnvironment As System.Windows.Forms.GroupBox
+    Friend WithEvents RadioButtonPersonal As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonUpdate As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonDev As System.Windows.Forms.RadioButton
+    Friend WithEvents RadioButtonTest As System.Windows.Forms.RadioButton
+    Friend WithEvents LabelRootFolder As System.Windows.Forms.Label
+    Friend WithEvents TextBoxRootFolder As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents LabelAccessToken As System.Windows.Forms.Label
+    Friend WithEvents TextBoxAccessToken As DevComponents.DotNetBar.Controls.TextBoxX
+    Friend WithEvents listView_Main As System.Windows.Forms.ListView
 
-    ' The window of frmDebugTokens.vb: the declared controls in a plain layout.
+    ' The window of frmDebugTokens.vb and frmDebugTokens.2.vb: the declared controls in a plain layout.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
@@ -74,6 +84,16 @@ Partial Class frmDebugTokens
         Me.ButtonRefreshAPIKeys = New System.Windows.Forms.Button()
         Me.Button1 = New System.Windows.Forms.Button()
         Me.ButtonShowPassword = New System.Windows.Forms.Button()
+        Me.GroupBoxEnvironment = New System.Windows.Forms.GroupBox()
+        Me.RadioButtonPersonal = New System.Windows.Forms.RadioButton()
+        Me.RadioButtonUpdate = New System.Windows.Forms.RadioButton()
+        Me.RadioButtonDev = New System.Windows.Forms.RadioButton()
+        Me.RadioButtonTest = New System.Windows.Forms.RadioButton()
+        Me.LabelRootFolder = New System.Windows.Forms.Label()
+        Me.TextBoxRootFolder = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.LabelAccessToken = New System.Windows.Forms.Label()
+        Me.TextBoxAccessToken = New DevComponents.DotNetBar.Controls.TextBoxX()
+        Me.listView_Main = New System.Windows.Forms.ListView()
         Me.CheckBoxSaveSettings = New System.Windows.Forms.CheckBox()
         Me.TextBoxStepsInstructions = New System.Windows.Forms.TextBox()
         Me.TextBoxDebug = New DevComponents.DotNetBar.Controls.TextBoxX()
@@ -87,6 +107,7 @@ Partial Class frmDebugTokens
         Me.Panel1.SuspendLayout()
         Me.GroupBoxType.SuspendLayout()
         Me.GroupBox1.SuspendLayout()
+        Me.GroupBoxEnvironment.SuspendLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -339,27 +360,116 @@ Partial Class frmDebugTokens
         Me.CheckBoxSaveSettings.TabIndex = 8
         Me.CheckBoxSaveSettings.Text = "Save settings"
         '
+        'GroupBoxEnvironment
+        '
+        Me.GroupBoxEnvironment.Controls.Add(Me.RadioButtonPersonal)
+        Me.GroupBoxEnvironment.Controls.Add(Me.RadioButtonUpdate)
+        Me.GroupBoxEnvironment.Controls.Add(Me.RadioButtonDev)
+        Me.GroupBoxEnvironment.Controls.Add(Me.RadioButtonTest)
+        Me.GroupBoxEnvironment.Controls.Add(Me.LabelRootFolder)
+        Me.GroupBoxEnvironment.Controls.Add(Me.TextBoxRootFolder)
+        Me.GroupBoxEnvironment.Controls.Add(Me.LabelAccessToken)
+        Me.GroupBoxEnvironment.Controls.Add(Me.TextBoxAccessToken)
+        Me.GroupBoxEnvironment.Controls.Add(Me.listView_Main)
+        Me.GroupBoxEnvironment.Location = New System.Drawing.Point(12, 282)
+        Me.GroupBoxEnvironment.Name = "GroupBoxEnvironment"
+        Me.GroupBoxEnvironment.Size = New System.Drawing.Size(736, 210)
+        Me.GroupBoxEnvironment.TabIndex = 9
+        Me.GroupBoxEnvironment.TabStop = False
+        Me.GroupBoxEnvironment.Text = "Environment"
+        '
+        'RadioButtonPersonal
+        '
+        Me.RadioButtonPersonal.Location = New System.Drawing.Point(124, 18)
+        Me.RadioButtonPersonal.Name = "RadioButtonPersonal"
+        Me.RadioButtonPersonal.Size = New System.Drawing.Size(100, 24)
+        Me.RadioButtonPersonal.TabIndex = 0
+        Me.RadioButtonPersonal.Text = "Personal"
+        '
+        'RadioButtonUpdate
+        '
+        Me.RadioButtonUpdate.Location = New System.Drawing.Point(228, 18)
+        Me.RadioButtonUpdate.Name = "RadioButtonUpdate"
+        Me.RadioButtonUpdate.Size = New System.Drawing.Size(100, 24)
+        Me.RadioButtonUpdate.TabIndex = 1
+        Me.RadioButtonUpdate.Text = "Update"
+        '
+        'RadioButtonDev
+        '
+        Me.RadioButtonDev.Location = New System.Drawing.Point(332, 18)
+        Me.RadioButtonDev.Name = "RadioButtonDev"
+        Me.RadioButtonDev.Size = New System.Drawing.Size(100, 24)
+        Me.RadioButtonDev.TabIndex = 2
+        Me.RadioButtonDev.Text = "Dev"
+        '
+        'RadioButtonTest
+        '
+        Me.RadioButtonTest.Location = New System.Drawing.Point(436, 18)
+        Me.RadioButtonTest.Name = "RadioButtonTest"
+        Me.RadioButtonTest.Size = New System.Drawing.Size(100, 24)
+        Me.RadioButtonTest.TabIndex = 3
+        Me.RadioButtonTest.Text = "Test"
+        '
+        'LabelRootFolder
+        '
+        Me.LabelRootFolder.Location = New System.Drawing.Point(10, 50)
+        Me.LabelRootFolder.Name = "LabelRootFolder"
+        Me.LabelRootFolder.Size = New System.Drawing.Size(110, 20)
+        Me.LabelRootFolder.Text = "Root folder:"
+        '
+        'TextBoxRootFolder
+        '
+        Me.TextBoxRootFolder.Location = New System.Drawing.Point(124, 48)
+        Me.TextBoxRootFolder.Name = "TextBoxRootFolder"
+        Me.TextBoxRootFolder.Size = New System.Drawing.Size(600, 20)
+        Me.TextBoxRootFolder.TabIndex = 4
+        '
+        'LabelAccessToken
+        '
+        Me.LabelAccessToken.Location = New System.Drawing.Point(10, 76)
+        Me.LabelAccessToken.Name = "LabelAccessToken"
+        Me.LabelAccessToken.Size = New System.Drawing.Size(110, 20)
+        Me.LabelAccessToken.Text = "Access token:"
+        '
+        'TextBoxAccessToken
+        '
+        Me.TextBoxAccessToken.Location = New System.Drawing.Point(124, 74)
+        Me.TextBoxAccessToken.Name = "TextBoxAccessToken"
+        Me.TextBoxAccessToken.Size = New System.Drawing.Size(600, 20)
+        Me.TextBoxAccessToken.TabIndex = 5
+        '
+        'listView_Main
+        '
+        Me.listView_Main.Columns.Add("Messages", 700)
+        Me.listView_Main.FullRowSelect = True
+        Me.listView_Main.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.None
+        Me.listView_Main.Location = New System.Drawing.Point(10, 102)
+        Me.listView_Main.Name = "listView_Main"
+        Me.listView_Main.Size = New System.Drawing.Size(716, 98)
+        Me.listView_Main.TabIndex = 6
+        Me.listView_Main.View = System.Windows.Forms.View.Details
+        '
         'TextBoxStepsInstructions
         '
-        Me.TextBoxStepsInstructions.Location = New System.Drawing.Point(12, 282)
+        Me.TextBoxStepsInstructions.Location = New System.Drawing.Point(12, 502)
         Me.TextBoxStepsInstructions.Multiline = True
         Me.TextBoxStepsInstructions.Name = "TextBoxStepsInstructions"
         Me.TextBoxStepsInstructions.ReadOnly = True
         Me.TextBoxStepsInstructions.Size = New System.Drawing.Size(736, 48)
-        Me.TextBoxStepsInstructions.TabIndex = 9
+        Me.TextBoxStepsInstructions.TabIndex = 10
         '
         'TextBoxDebug
         '
-        Me.TextBoxDebug.Location = New System.Drawing.Point(12, 338)
+        Me.TextBoxDebug.Location = New System.Drawing.Point(12, 558)
         Me.TextBoxDebug.Multiline = True
         Me.TextBoxDebug.Name = "TextBoxDebug"
         Me.TextBoxDebug.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBoxDebug.Size = New System.Drawing.Size(736, 160)
-        Me.TextBoxDebug.TabIndex = 10
+        Me.TextBoxDebug.TabIndex = 11
         '
         'PictureBox1
         '
-        Me.PictureBox1.Location = New System.Drawing.Point(12, 508)
+        Me.PictureBox1.Location = New System.Drawing.Point(12, 728)
         Me.PictureBox1.Name = "PictureBox1"
         Me.PictureBox1.Size = New System.Drawing.Size(24, 24)
         Me.PictureBox1.TabStop = False
@@ -367,35 +477,35 @@ Partial Class frmDebugTokens
         '
         'LabelPleaseWait
         '
-        Me.LabelPleaseWait.Location = New System.Drawing.Point(40, 512)
+        Me.LabelPleaseWait.Location = New System.Drawing.Point(40, 732)
         Me.LabelPleaseWait.Name = "LabelPleaseWait"
         Me.LabelPleaseWait.Size = New System.Drawing.Size(180, 20)
         '
         'Label5
         '
-        Me.Label5.Location = New System.Drawing.Point(12, 544)
+        Me.Label5.Location = New System.Drawing.Point(12, 764)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(400, 20)
         '
         'ButtonClearDebug
         '
-        Me.ButtonClearDebug.Location = New System.Drawing.Point(240, 508)
+        Me.ButtonClearDebug.Location = New System.Drawing.Point(240, 728)
         Me.ButtonClearDebug.Name = "ButtonClearDebug"
         Me.ButtonClearDebug.Size = New System.Drawing.Size(75, 26)
-        Me.ButtonClearDebug.TabIndex = 11
+        Me.ButtonClearDebug.TabIndex = 12
         Me.ButtonClearDebug.Text = "Clear"
         '
         'ButtonClose
         '
-        Me.ButtonClose.Location = New System.Drawing.Point(673, 508)
+        Me.ButtonClose.Location = New System.Drawing.Point(673, 728)
         Me.ButtonClose.Name = "ButtonClose"
         Me.ButtonClose.Size = New System.Drawing.Size(75, 26)
-        Me.ButtonClose.TabIndex = 12
+        Me.ButtonClose.TabIndex = 13
         Me.ButtonClose.Text = "Close"
         '
         'ReflectionImage2
         '
-        Me.ReflectionImage2.Location = New System.Drawing.Point(698, 540)
+        Me.ReflectionImage2.Location = New System.Drawing.Point(698, 760)
         Me.ReflectionImage2.Name = "ReflectionImage2"
         Me.ReflectionImage2.Size = New System.Drawing.Size(50, 30)
         '
@@ -405,7 +515,7 @@ Partial Class frmDebugTokens
         '
         'frmDebugTokens
         '
-        Me.ClientSize = New System.Drawing.Size(760, 576)
+        Me.ClientSize = New System.Drawing.Size(760, 796)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.GroupBoxType)
         Me.Controls.Add(Me.GroupBox1)
@@ -415,6 +525,7 @@ Partial Class frmDebugTokens
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.ButtonShowPassword)
         Me.Controls.Add(Me.CheckBoxSaveSettings)
+        Me.Controls.Add(Me.GroupBoxEnvironment)
         Me.Controls.Add(Me.TextBoxStepsInstructions)
         Me.Controls.Add(Me.TextBoxDebug)
         Me.Controls.Add(Me.PictureBox1)
@@ -433,6 +544,8 @@ Partial Class frmDebugTokens
         Me.GroupBoxType.ResumeLayout(False)
         Me.GroupBox1.ResumeLayout(False)
         Me.GroupBox1.PerformLayout()
+        Me.GroupBoxEnvironment.ResumeLayout(False)
+        Me.GroupBoxEnvironment.PerformLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.PictureBox2, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

@@ -6,7 +6,7 @@ Imports System.Net.Http
 Partial Public Class frmDebugTokens
     Inherits System.Windows.Forms.Form
 
-    Private Async Sub ButtonAuthenticate_Click(sender As Object, e As EventArgs)
+    Private Async Sub ButtonAuthenticate_Click(sender As Object, e As EventArgs) Handles ButtonAuthenticate.Click
         ' Invalid input exits before the list is cleared or the wait form is shown, so the
         ' previous output stays visible.
         If Not Me.Method_CheckInputs() Then Exit Sub
@@ -84,7 +84,7 @@ Partial Public Class frmDebugTokens
     End Sub
 
 
-    Private Async Sub ButtonRefresh_Click(sender As Object, e As EventArgs)
+    Private Async Sub ButtonRefresh_Click(sender As Object, e As EventArgs) Handles ButtonRefresh.Click
         If Not Me.Method_CheckInputs() Then Exit Sub
 
         Me.ButtonClear_Click(Me, Nothing)

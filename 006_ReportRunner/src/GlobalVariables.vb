@@ -630,4 +630,10 @@ Friend Module GlobalVariables
         End Get
     End Property
     Friend Const NETSUITE_TEXT_FILE_EXTENSION As String = ".txt"
+    ' The mail component's unlock code as the ticket mail reads it: the program's Chilkat unlock code.
+    Friend ReadOnly Property c_MailLicenseText As String
+        Get
+            Return My.Application.gChilkatUnlockCode
+        End Get
+    End Property
 End Module

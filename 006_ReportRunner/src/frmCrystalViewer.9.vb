@@ -8,7 +8,7 @@ Partial Public Class frmCrystalViewer
     Inherits DevComponents.DotNetBar.Office2007Form
 
 
-    Private Sub JnButtonControl1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonControl1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonControl1.Click
 
         ' Read once, so the controls re-enabled below are the ones disabled here even if focus
         ' changes while the export dialog is open.
@@ -44,13 +44,13 @@ Partial Public Class frmCrystalViewer
 
     End Sub
 
-    Private Sub CrystalReportViewer_ViewZoom(ByVal source As Object, ByVal e As CrystalDecisions.Windows.Forms.ZoomEventArgs)
+    Private Sub CrystalReportViewer_ViewZoom(ByVal source As Object, ByVal e As CrystalDecisions.Windows.Forms.ZoomEventArgs) Handles CrystalReportViewer.ViewZoom
         intZoomValue = e.CurrentZoomValue
         ' Records that the user picked a zoom.
         bZoomValueChanged = True
     End Sub
 
-    Private Sub frmCrystalViewer_Activated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmCrystalViewer_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
 
 
 

@@ -176,11 +176,48 @@ Partial Module jnFunctions
 
 End Module
 
-''' <summary>Shared file helpers (jnFile.GetFiles ...).</summary>
+''' <summary>Shared file helpers (jnFile.GetFiles, jnFile.Delete ...).</summary>
 Partial Friend NotInheritable Class jnFile
     Friend Shared Function GetFiles(strDirectory As String, strPattern As String) As FileInfo()
         Return New DirectoryInfo(strDirectory).GetFiles(If(strPattern = "", "*", strPattern))
     End Function
+
+    Friend Shared Function Exists(strFileName As String) As Boolean
+        Return System.IO.File.Exists(strFileName)
+    End Function
+
+    ''' <summary>Deletes the file when it is there; False when it can't be deleted (jnFunctions.jnDeleteFileName).</summary>
+    Friend Shared Function Delete(strFileName As String) As Boolean
+        Return jnDeleteFileName(strFileName)
+    End Function
+
+    ''' <summary>Copies the file; False when it can't be copied (jnFunctions.jnCopyFile).</summary>
+    Friend Shared Function CopyFile(strSource As String, strTarget As String, bOverwrite As Boolean) As Boolean
+        Return jnCopyFile(strSource, strTarget, bOverwrite)
+    End Function
+
+    ''' <summary>The text of the file; "" when it can't be read.</summary>
+    Friend Shared Function TextReadFromFile(strFileName As String) As String
+        Return jnLoadStringFromTextFile(strFileName)
+    End Function
+
+    ''' <summary>Writes (or with bAppend adds) the text to the file; False when it can't be written.</summary>
+    Friend Shared Function WriteTextFile(strFileName As String, strText As String, bAppend As Boolean) As Boolean
+        Return jnSaveStringToFileName(strFileName, strText, If(bAppend, FileMode.Append, FileMode.Create))
+    End Function
+
+    ''' <summary>The framework's file commands (jnFile.File.Exists ...).</summary>
+    Friend Shared ReadOnly Property File As FileCommands
+        Get
+            Return New FileCommands
+        End Get
+    End Property
+
+    Friend Class FileCommands
+        Friend Function Exists(strFileName As String) As Boolean
+            Return System.IO.File.Exists(strFileName)
+        End Function
+    End Class
 End Class
 
 Partial Friend NotInheritable Class jnFiles

@@ -1,8 +1,18 @@
 ' The rest of jnNetwork: the helpers jnNetwork.vb calls that no file declares, written from their callers (its debug
-' log, its waits, its registry key under the program's key, the Chilkat unlocks, the machine facts of clsNetwork).
+' log, its waits, its registry key under the program's key, the Chilkat unlocks, the machine facts of clsNetwork), and
+' the mail session its callers send through (objMailMan).
 Imports Microsoft.Win32
 
 Partial Module jnNetwork
+
+    ''' <summary>The mail session the report mail sender (jnMail.2.vb, Chilkat_SMTP) sends through; ResetMailMan gives it a new
+    ''' one after each send.</summary>
+    Friend objMailMan As New Chilkat.MailMan
+
+    Friend Sub ResetMailMan()
+        objMailMan.Dispose()
+        objMailMan = New Chilkat.MailMan
+    End Sub
 
     Private Const bBoolFail As Boolean = False
     Private Const KEY_READ As Integer = &H20019

@@ -17,7 +17,7 @@ Partial Module jnQuickPDF
 
         Dim QuickPDF As Report_Runner.DebenuPDFLibraryDLL1811.PDFLibrary = jnQuickPDF_GetLibrary(strQuickPDF_DLL_Location)
 
-        Dim strLinearizedPDFFileName As String = String.Empty
+        Dim strLinearizedPDFFileName As String = System.IO.Path.GetTempFileName()
 
         'check that licences DLL key was successfully applied.
         If QuickPDF.UnlockKey(strQuickPDFUnlockKey) = QUICKPDF_SUCCESS Then
@@ -62,7 +62,7 @@ Partial Module jnQuickPDF
 
         Dim nPageNumber As Integer
         Dim nPageCount As Long
-        Dim strMergedPDFFileName As String = String.Empty
+        Dim strMergedPDFFileName As String = System.IO.Path.GetTempFileName()
         'check that licences DLL key was successfully applied.
         If QuickPDF.UnlockKey(strQuickPDFUnlockKey) = QUICKPDF_SUCCESS Then
 

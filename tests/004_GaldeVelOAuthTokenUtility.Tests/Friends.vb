@@ -17,6 +17,22 @@ Friend Module Friends
         Return folder
     End Function
 
+    ' A token response of the OAuth2 stand-in, got the way a browser and the redirect listener would get it.
+    Friend Function FirstGrant(ByVal server As OAuth2Server.OAuth2Server, ByVal clientId As String, ByVal clientSecret As String) As String
+        Dim redirectUri As String = "http://localhost:1/"
+        Dim request As Net.HttpWebRequest = CType(Net.WebRequest.Create(server.BaseUrl & "authorize?response_type=code&client_id=" & clientId & "&redirect_uri=" & Uri.EscapeDataString(redirectUri) & "&state=s1"), Net.HttpWebRequest)
+        request.AllowAutoRedirect = False
+        Dim location As String
+        Using response As Net.WebResponse = request.GetResponse()
+            location = response.Headers("Location")
+        End Using
+        Dim code As String = Web.HttpUtility.ParseQueryString(New Uri(location).Query)("code")
+        Using client As New Net.WebClient()
+            client.Headers(Net.HttpRequestHeader.ContentType) = "application/x-www-form-urlencoded"
+            Return client.UploadString(server.BaseUrl & "token", "grant_type=authorization_code&code=" & code & "&redirect_uri=" & Uri.EscapeDataString(redirectUri) & "&client_id=" & clientId & "&client_secret=" & Uri.EscapeDataString(clientSecret))
+        End Using
+    End Function
+
     Friend Function FreePort() As Integer
         Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         probe.Start()

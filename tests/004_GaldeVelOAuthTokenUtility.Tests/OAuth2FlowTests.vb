@@ -25,7 +25,7 @@ Public Class OAuth2FlowTests
         _jsonFile = Path.Combine(_folder, "MyOAuth2Tokens.JSON")
         WriteConfig(ClientSecret)
         File.WriteAllText(Path.Combine(_folder, "Tokens.INI"), "[JSONRadicalName]" & vbCrLf & _jsonFile & "=TestProvider" & vbCrLf)
-        File.WriteAllText(_jsonFile, FirstGrant())
+        File.WriteAllText(_jsonFile, FirstGrant(_server, ClientId, ClientSecret))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -39,22 +39,6 @@ Public Class OAuth2FlowTests
             "AuthEndpoint=" & _server.BaseUrl & "authorize", "TokenEndpoint=" & _server.BaseUrl & "token",
             "LocalHostPort=" & _listenPort, "Scope=mail.read"})
     End Sub
-
-    ' A token response of the stand-in, got the way a browser and the redirect listener would get it.
-    Private Function FirstGrant() As String
-        Dim redirectUri As String = "http://localhost:1/"
-        Dim request As HttpWebRequest = CType(WebRequest.Create(_server.BaseUrl & "authorize?response_type=code&client_id=" & ClientId & "&redirect_uri=" & Uri.EscapeDataString(redirectUri) & "&state=s1"), HttpWebRequest)
-        request.AllowAutoRedirect = False
-        Dim location As String
-        Using response As WebResponse = request.GetResponse()
-            location = response.Headers("Location")
-        End Using
-        Dim code As String = Web.HttpUtility.ParseQueryString(New Uri(location).Query)("code")
-        Using client As New WebClient()
-            client.Headers(HttpRequestHeader.ContentType) = "application/x-www-form-urlencoded"
-            Return client.UploadString(_server.BaseUrl & "token", "grant_type=authorization_code&code=" & code & "&redirect_uri=" & Uri.EscapeDataString(redirectUri) & "&client_id=" & ClientId & "&client_secret=" & Uri.EscapeDataString(ClientSecret))
-        End Using
-    End Function
 
     Private Function LoadedTokens() As kkClassChilkatTokens
         Dim tokens As New kkClassChilkatTokens()
