@@ -10,7 +10,7 @@ fi
 pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: *//')
 runner="$pkgs/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 pass=0; fail=0
-for proj in tests/*.Tests/*.vbproj; do
+for proj in $(dotnet sln ReportRunnerSuite.sln list | grep -E '^tests/.*\.Tests\.vbproj$'); do
   name=$(basename "$proj" .vbproj)
   dll="$(dirname "$proj")/bin/Debug/net48/$name.dll"
   out=$(MONO_IOMAP=all timeout 1800 xvfb-run -a mono "$runner" "$dll" -noshadow -parallel none 2>&1)

@@ -36,7 +36,7 @@ Partial Public Class frmMAINViewer
             jnCrystal.pCrystalLanguageID = ""
         End If
         ' Without enterprise tags the title is the report file name; with them it is the folder.
-        If strEnterpriseUserReportTags = "" Then
+        If strEnterpriseUserReportTags = Singletons.StringResources.GetString(326000) Then
             jnCrystal.pCrystalWindowTitle = GetReportFileName(Me)
         Else
             jnCrystal.pCrystalWindowTitle = GetReportFolder(Me)
@@ -77,13 +77,13 @@ Partial Public Class frmMAINViewer
         Call ViewTheCrystalReportSavedData()
     End Sub
 
-    Private Sub ReportInformationToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ReportInformationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReportInformationToolStripMenuItem.Click
         If ListView1.SelectedItems.Count > 0 Then
             ButtonItemReportInformation_Click(Me, Nothing)
         End If
     End Sub
 
-    Private Sub ButtonItemReportInformation_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemReportInformation_Click(sender As Object, e As EventArgs) Handles ButtonItemReportInformation.Click
         If ListView1.SelectedItems.Count = 0 Then
             MsgBox(ComponentRegistry.ResourceStrings.GetString(333226))
             Exit Sub
@@ -110,7 +110,7 @@ Partial Public Class frmMAINViewer
         My.Forms.frmReportInformationFavorite.Dispose()
     End Sub
 
-    Private Sub ButtonItemViewReportSavedData_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemViewReportSavedData_Click(sender As Object, e As EventArgs) Handles ButtonItemViewReportSavedData.Click
         ' The licence is checked before the selection, so an unlicensed user sees the licence
         ' message even with nothing selected.
         If Not My.Application.gLicenseCanRunBatchesOrViewReports Then
@@ -129,7 +129,7 @@ Partial Public Class frmMAINViewer
         ButtonItemViewReportSavedData.Enabled = True
     End Sub
 
-    Private Sub ButtonItemViewReport_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemViewReport_Click(sender As Object, e As EventArgs) Handles ButtonItemViewReport.Click
         If Not My.Application.gLicenseCanRunBatchesOrViewReports Then
             MsgBox(ComponentRegistry.ResourceStrings.GetString(333362))
             Exit Sub
@@ -166,7 +166,7 @@ Partial Public Class frmMAINViewer
         ButtonItemViewReport.Enabled = True
     End Sub
 
-    Private Sub ViewReportSavedDataToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ViewReportSavedDataToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewReportSavedDataToolStripMenuItem.Click
         If ListView1.SelectedItems.Count > 0 Then
             If ButtonItemViewReportSavedData.Enabled Then
                 ButtonItemViewReportSavedData_Click(Me, Nothing)
@@ -174,7 +174,7 @@ Partial Public Class frmMAINViewer
         End If
     End Sub
 
-    Private Sub ViewReportToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ViewReportToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ViewReportToolStripMenuItem.Click
         If ListView1.SelectedItems.Count > 0 Then
             If ButtonItemViewReport.Enabled Then
                 ButtonItemViewReport_Click(Me, Nothing)
@@ -182,14 +182,14 @@ Partial Public Class frmMAINViewer
         End If
     End Sub
 
-    Private Sub MyTreeView_NodeClick(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.TreeNodeMouseEventArgs)
+    Private Sub MyTreeView_NodeClick(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.TreeNodeMouseEventArgs) Handles MyTreeView.NodeClick
         If e IsNot Nothing Then
             eSave = e
             Dim selectedNode As DevComponents.AdvTree.Node = e.Node
             If e.Node.Enabled Then
                 ' In enterprise mode the node tag is passed on as a string key and no folder is
                 ' used.
-                If strEnterpriseUserReportTags = "" Then
+                If strEnterpriseUserReportTags = Singletons.StringResources.GetString(326000) Then
                     If TypeOf selectedNode.Tag Is DriveInfo Then
                         Dim objDriveInfo As DriveInfo = CType(selectedNode.Tag, DriveInfo)
                         DisplayReportsFromFolder(Me, objDriveInfo.RootDirectory, "")

@@ -19,7 +19,7 @@ Partial Public Class frmMAINViewer
     Friend strFirstName As String = ""
     Friend strLastName As String = ""
     Friend strEmailAddress As String = ""
-    Friend strEnterpriseUserReportTags As String = "Default"
+    Friend strEnterpriseUserReportTags As String = Singletons.StringResources.GetString(326000)
 
     Friend strEnterpriseHideLeft As String = "" '10/24/2009 - added for ENTERPRISE HIDE
     Friend strEnterpriseHideRight As String = "" '10/24/2009 - added for ENTERPRISE HIDE
@@ -44,7 +44,7 @@ Partial Public Class frmMAINViewer
     ''' </summary>
     Dim strHighPath As String = System.Windows.Forms.Application.StartupPath()
 
-    Public strReportFileNameExtension As String = ".ars"
+    Public strReportFileNameExtension As String = ".rpt"
     Public strReportFileNameExtension2 As String = ".fr"
 
     Private strTreeStartingDirectory As String = ""

@@ -13,7 +13,7 @@ Partial Public Class frmMAINViewer
     ''' the edition, a shared refresh, tree selection, licence notices, then the sound. Two paths
     ''' end the application early. Each one closes this form, sets an exit code and returns.
     ''' </summary>
-    Private Sub frmMainViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMainViewer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         MainFormActivator.Activate(Me)
         ControlEnabler2.SetEnabled(SingletonHolder0445.GetControl(Me), IntConstants.GetFlag(75040) <> 0)

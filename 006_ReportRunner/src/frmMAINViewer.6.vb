@@ -9,7 +9,7 @@ Partial Public Class frmMAINViewer
     ''' Turns the report-debugging setting on, logs details and shows the user where the log files
     ''' are and how to restart.
     ''' </summary>
-    Private Sub ButtonItemDebugOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemDebugOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemDebugOn.Click
         ' The early return keeps a second click from rewriting the setting and repeating the
         ' message.
         If SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(205493))),
@@ -44,7 +44,7 @@ Partial Public Class frmMAINViewer
 
     End Sub
 
-    Private Sub RibbonTabExit_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub RibbonTabExit_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles RibbonTabExit.MouseUp
         If SelfReferenceHolder149.GetValue(InstanceHolder0323.GetValue(Me)) Then
             Oak.Invoke(Me)
         End If
@@ -86,7 +86,7 @@ Partial Public Class frmMAINViewer
 
     End Sub
 
-    Private Sub MyTreeView_AfterCollapse(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs)
+    Private Sub MyTreeView_AfterCollapse(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs) Handles MyTreeView.AfterCollapse
         Dim bLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(330582))
         ' Only folder nodes are passed to the tree helper; other nodes collapse with no extra
         ' work.
@@ -95,13 +95,13 @@ Partial Public Class frmMAINViewer
         End If
     End Sub
 
-    Private Sub MyTreeView_AfterExpand(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs)
+    Private Sub MyTreeView_AfterExpand(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs) Handles MyTreeView.AfterExpand
         If TreeNodeIsFolder.GetValue(e.Node) Then
             InstanceHolder07213.GetValue(FormAccessor.GetValue(Me), e.Node, CType(IntConstants.GetFlag(75516), DevComponents.AdvTree.eTreeAction))
         End If
     End Sub
 
-    Private Sub MyTreeView_AfterNodeSelect(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs)
+    Private Sub MyTreeView_AfterNodeSelect(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs) Handles MyTreeView.AfterNodeSelect
         Dim bLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(330593))
 
         If Not (e.Node Is Nothing Or If(bViewerStartupComplete, 1, 0) = IntConstants.GetFlag(75520)) Then
@@ -132,7 +132,7 @@ Partial Public Class frmMAINViewer
     ''' The whole body is inside Try, and e.Cancel is never set, so the node still expands after a
     ''' failure.
     ''' </summary>
-    Private Sub MyTreeView_BeforeExpand(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeCancelEventArgs)
+    Private Sub MyTreeView_BeforeExpand(ByVal sender As System.Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeCancelEventArgs) Handles MyTreeView.BeforeExpand
         Dim bLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(330637))
         If TreeNodeIsFolder.GetValue(e.Node) Then
             Try

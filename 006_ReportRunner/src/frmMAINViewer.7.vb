@@ -30,7 +30,7 @@ Partial Public Class frmMAINViewer
     ''' Adds one child node per subfolder of directoryInfo under parent, and during startup
     ''' moves the selection toward the saved starting folder.
     ''' </summary>
-    Private Function LoadDirectories(ByVal parent As Node, ByVal directoryInfo As DirectoryInfo) As Boolean
+    Friend Function LoadDirectories(ByVal parent As Node, ByVal directoryInfo As DirectoryInfo) As Boolean
 
         LogMessage("LoadDirectories", "-starts-", False, 1)
 

@@ -8,7 +8,7 @@ Partial Public Class frmMAINViewer
     ''' strEnterpriseUserReportTags is "on", otherwise the entries of aArrayListReports. With the
     ''' default empty strEnterpriseType, every entry matches, because Contains("") is always true.
     ''' </summary>
-    Private Sub LoadFiles(ByVal DirectoryInfo As System.IO.DirectoryInfo, Optional ByVal strEnterpriseType As String = "")
+    Friend Sub LoadFiles(ByVal DirectoryInfo As System.IO.DirectoryInfo, Optional ByVal strEnterpriseType As String = "")
         Dim blnStartLogged As Boolean = jnMainOwnerApplicationSendToDebugLog("frmMAINViewer.LoadFiles: start")
         Dim bAskedUserToChangeViewToShowCommentsColumn As Boolean = False
         Dim intSelectAttempts As Integer
@@ -18,7 +18,7 @@ Partial Public Class frmMAINViewer
             ' exception.
             lstReports.BeginUpdate()
 
-            If strEnterpriseUserReportTags = "on" Then
+            If strEnterpriseUserReportTags = Singletons.StringResources.GetString(326000) Then
 
                 Dim files As FileInfo() = DirectoryInfo.GetFiles()
                 frmLoading.Tag = Path.GetFullPath(DirectoryInfo.FullName)

@@ -1,11 +1,11 @@
-' Call proxy: the viewer window's folder tree (MyTreeView).
+' Call proxy: the viewer window's folder tree (treeFiles, the folder tree MyTreeView).
 Namespace Global.Singletons
     Friend NotInheritable Class FormAccessor
         Public Shared Function GetValue(form As Global.Report_Runner.frmMAINViewer) As DevComponents.AdvTree.AdvTree
-            Return form.MyTreeView
+            Return form.treeFiles
         End Function
         Public Shared Function GetForm(form As Global.Report_Runner.frmMAINViewer) As DevComponents.AdvTree.AdvTree
-            Return form.MyTreeView
+            Return form.treeFiles
         End Function
     End Class
 End Namespace

@@ -2,7 +2,7 @@
 Namespace Global.Singletons
     Friend NotInheritable Class ScrollMarker
         Public Shared Sub Scroll(form As Global.Report_Runner.frmMAINViewer)
-            If form.MyTreeView.SelectedNode IsNot Nothing Then form.MyTreeView.SelectedNode.EnsureVisible()
+            If form.treeFiles.SelectedNode IsNot Nothing Then form.treeFiles.SelectedNode.EnsureVisible()
         End Sub
         Public Shared Sub Invoke(form As Global.Report_Runner.frmMAINViewer)
             Scroll(form)

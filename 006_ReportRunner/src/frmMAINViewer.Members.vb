@@ -1,0 +1,214 @@
+' The members of the Viewer window that its code calls but no file holds, written from their callers: the selected
+' report and folder, the report list and folder tree helpers, the hand-over to jnCrystal that shows a report, the
+' settings the report viewer window copies from this window, and the small windows these open.
+Imports System.IO
+
+Partial Public Class frmMAINViewer
+
+    Private Const strLogComponent As String = "frmMAINViewer"
+
+    ' The enterprise report tag files listed beside the reports, and the part of an enterprise report entry that holds
+    ' the report's full name.
+    Private Const gc_strEnterpriseUserReportTagFile As String = ".tag"
+
+    ' Copied by each report viewer window when it opens (frmCrystalViewer reads them through frmMain).
+    Friend bEnableClickAndCopyToClipboard As Boolean = False
+    Friend bEnableViewerRightClickAutoRefresh As Boolean = False
+    Friend bHideViewerToolBarOnMaximize As Boolean = False
+    Friend bHideViewerStatusBarOnMaximize As Boolean = False
+    Friend strShowAlerts As String = ""
+    Friend bSuppressParameterRefreshPrompt As Boolean = False
+
+#Region "Selected report and folder"
+
+    ''' <summary>The folder of the selected tree node: a folder, a drive's root or a network path; "" when none.</summary>
+    Private Function GetReportFolder(ByVal oForm As frmMAINViewer) As String
+        Dim oNode As DevComponents.AdvTree.Node = oForm.MyTreeView.SelectedNode
+        If oNode Is Nothing Then Return ""
+        If TypeOf oNode.Tag Is DirectoryInfo Then Return CType(oNode.Tag, DirectoryInfo).FullName
+        If TypeOf oNode.Tag Is DriveInfo Then Return CType(oNode.Tag, DriveInfo).RootDirectory.FullName
+        Return Convert.ToString(oNode.Tag)
+    End Function
+
+    ''' <summary>The full path of the selected report: an enterprise entry's own name, else the file in the selected folder.</summary>
+    Private Function GetReportFileName(ByVal oForm As frmMAINViewer) As String
+        If oForm.ListViewExReportFileList.SelectedItems.Count = 0 Then Return ""
+        Dim oItem As ListViewItem = oForm.ListViewExReportFileList.SelectedItems(0)
+        If oItem.Name <> "" AndAlso Path.IsPathRooted(oItem.Name) Then Return oItem.Name
+        Return Path.Combine(GetReportFolder(oForm), oItem.Text)
+    End Function
+
+    Private Function GetModifiedDSN() As String
+        Return Trim(TxtDSN.Text)
+    End Function
+
+    Private Function GetTheCurrentGroupIDFromTheComboCurGroup(ByVal oForm As frmMAINViewer) As String
+        Return oForm.ComboCurGroup.Text
+    End Function
+
+    ''' <summary>True when the typed group is one of the group list's entries.</summary>
+    Private Function CheckTheCurrentGroupIDAndTyperAhead() As Boolean
+        Return ComboCurGroup.FindStringExact(ComboCurGroup.Text) >= 0
+    End Function
+
+    ''' <summary>The logon the report is viewed with: the data connection pane's user, password and database.</summary>
+    Private ReadOnly Property gReporDatabaseLogin As ReportDatabaseLogin
+        Get
+            Return New ReportDatabaseLogin With {.strLogin = TextBoxUserID.Text, .strPassword = TextBoxPassword.Text, .strDataBase = TxtDatabase.Text}
+        End Get
+    End Property
+
+    Private NotInheritable Class ReportDatabaseLogin
+        Friend strLogin As String = ""
+        Friend strPassword As String = ""
+        Friend strDataBase As String = ""
+    End Class
+
+    ''' <summary>The report's command table, read from the report master table: none is kept by this program.</summary>
+    Private NotInheritable Class clsReportInformation
+        Friend Shared Function LoadReportMasterTableTheCommandTable(ByVal strReportFileName As String) As Boolean
+            Return False
+        End Function
+    End Class
+
+#End Region
+
+#Region "Report list and folder tree"
+
+    Private Sub DisplayReportsFromFolder(ByVal oForm As frmMAINViewer, ByVal oFolder As DirectoryInfo, ByVal strEnterpriseType As String)
+        oForm.LoadFiles(oFolder, strEnterpriseType)
+    End Sub
+
+    Private Sub LoadDataFromNetworkPath(ByVal oForm As frmMAINViewer, ByVal strPath As String)
+        oForm.LoadFiles(New DirectoryInfo(strPath), "")
+    End Sub
+
+    ''' <summary>The next step of the walk to the start folder: loads the selected node's folders.</summary>
+    Private Sub handle_treeview_populate_directory_tree_folder_loop()
+        Dim oNode As DevComponents.AdvTree.Node = MyTreeView.SelectedNode
+        If oNode Is Nothing Then Exit Sub
+        If TypeOf oNode.Tag Is DirectoryInfo Then
+            LoadDirectories(oNode, CType(oNode.Tag, DirectoryInfo))
+        ElseIf TypeOf oNode.Tag Is DriveInfo Then
+            LoadDirectories(oNode, CType(oNode.Tag, DriveInfo).RootDirectory)
+        End If
+    End Sub
+
+    ''' <summary>The end of the walk to the start folder: its node is selected and shown.</summary>
+    Private Sub HandleFinalNodeSelect()
+        If myFinalSelectedNode Is Nothing Then Exit Sub
+        MyTreeView.SelectNode(myFinalSelectedNode, DevComponents.AdvTree.eTreeAction.Code)
+        myFinalSelectedNode.EnsureVisible()
+    End Sub
+
+    ''' <summary>Shows the number of reports in the list on the status bar.</summary>
+    Private Sub UpdateReportCount(ByVal oForm As frmMAINViewer, ByVal e As EventArgs)
+        oForm.lblBarStatus.Text = oForm.ListViewExReportFileList.Items.Count & " report(s)"
+    End Sub
+
+    Private Function jnMainOwnerApplicationSendToDebugLog(ByVal strMessage As String) As Boolean
+        Return ReportRunner.jnJNRRLogFileUpdate(strMessage)
+    End Function
+
+    ''' <summary>The part (1-based) of a text split at the separator; "" when there is none.</summary>
+    Private Shared Function GetDelimitedPart(ByVal strText As String, ByVal intPart As Integer, ByVal strSeparator As String) As String
+        Return jnFunctions.jnParseField(strText, intPart, strSeparator)
+    End Function
+
+    Private Shared Function FileNameOnlyWithoutExtension(ByVal strFileName As String) As String
+        Return Path.GetFileNameWithoutExtension(strFileName)
+    End Function
+
+    ''' <summary>The prefix of an enterprise report folder name (ENTERPRISE_... or USER_...): the part before its first "_".</summary>
+    Private Shared Function ReportFolderPrefix(ByVal strName As String) As String
+        Return strName.Split("_"c)(0)
+    End Function
+
+    ''' <summary>The name a report's comment file is kept under: the report's file name.</summary>
+    Private Shared Function ReportCommentKey(ByVal strReportName As String) As String
+        Return Path.GetFileName(strReportName)
+    End Function
+
+    ''' <summary>The program the comment files are edited with: the program's text editor setting, else the system's.</summary>
+    Private Shared Function GetTextEditorPath() As String
+        Return If(Environment.OSVersion.Platform = PlatformID.Win32NT, "notepad.exe", "xdg-open")
+    End Function
+
+    ''' <summary>Where the database settings keep whether the tree shows every folder.</summary>
+    Private NotInheritable Class modDatabaseOperations
+        Friend Shared bShowAllDirectories As Boolean = False
+    End Class
+
+#End Region
+
+#Region "Viewing a report and its information"
+
+    ''' <summary>Starts each view with no messages and no group selection left from the last one.</summary>
+    Private Sub InitalizeTheReportViewer()
+        jnCrystal.strjnLoginMessages = ""
+        jnCrystal.pCrystalGroupRecordSelection = ""
+    End Sub
+
+    ''' <summary>Opens the report that ViewTheReport set up in jnCrystal in the report viewer window.</summary>
+    Private Sub ViewTheCrystalReportSavedData()
+        jnCrystal.RunReportAndOpenViewerWindow()
+    End Sub
+
+    Private Function GetMeMainForm() As Form
+        Return Me
+    End Function
+
+    Private Sub BuildAndShowReportInformationDialogNEW(ByVal oDialog As frmReportInformationFavorite, ByVal oOwner As Form)
+        oDialog.StartPosition = FormStartPosition.CenterParent
+        oDialog.Text = Path.GetFileName(oDialog.strReportFileName)
+    End Sub
+
+    Private Sub LoadReportInformationDataNEW(ByVal oInformation As Dictionary(Of String, String), ByVal strGroup As String)
+        oInformation("Group") = strGroup
+    End Sub
+
+#End Region
+
+End Class
+
+''' <summary>The report information window opened from the Viewer: the report information window, with the group it was opened for.</summary>
+Public Class frmReportInformationFavorite
+    Inherits frmReportInformation
+
+    Friend gReportInformation As New Dictionary(Of String, String)
+
+End Class
+
+''' <summary>A small window that says what the program is busy with.</summary>
+Public Class frmWait
+    Inherits Form
+
+    Friend WithEvents LabelMessage As New Label With {.Dock = DockStyle.Fill, .TextAlign = Drawing.ContentAlignment.MiddleCenter}
+
+    Public Sub New()
+        Me.FormBorderStyle = FormBorderStyle.FixedToolWindow
+        Me.StartPosition = FormStartPosition.CenterParent
+        Me.ClientSize = New Drawing.Size(320, 80)
+        Me.Controls.Add(LabelMessage)
+    End Sub
+
+End Class
+
+''' <summary>The window shown while enterprise reports load; its Tag holds the folder being loaded.</summary>
+Public Class frmLoading
+    Inherits Form
+
+    ' The part of an enterprise report entry (Title;Code;Name;Type) that holds the report's full name.
+    Friend Const const_Part_aEnterpriseReportFullName As Integer = 3
+
+End Class
+
+Friend Module FolderTreeExtensions
+
+    ''' <summary>Gives the folder tree the keyboard focus.</summary>
+    <System.Runtime.CompilerServices.Extension()>
+    Friend Sub SetFocus(ByVal oTree As DevComponents.AdvTree.AdvTree)
+        oTree.Focus()
+    End Sub
+
+End Module

@@ -1,0 +1,132 @@
+Imports System.IO
+Imports System.Reflection
+Imports Report_Runner
+Imports Xunit
+
+' The jobs of the classes joined in the "rest" area, run through the program's own code: zipping files (jnZip, as the
+' mail senders do), speaking a report to a WAV file (jnClassSpeech, as the WAV export does), editing and saving a
+' settings file (frmTextEditor), and the file helper of jnFunctions the other jobs copy with. The modules and most
+' members are Friend: they are reached by name.
+Public Class RestTests
+
+    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared ReadOnly Program As Assembly = GetType(jnClassSpeech).Assembly
+
+    Private Shared Function ModuleCall(ByVal moduleName As String, ByVal name As String, ParamArray args As Object()) As Object
+        Return Program.GetType("Report_Runner." & moduleName).GetMethod(name, AnyMember).Invoke(Nothing, args)
+    End Function
+
+    Private Shared Function ModuleField(ByVal moduleName As String, ByVal name As String) As FieldInfo
+        Return Program.GetType("Report_Runner." & moduleName).GetField(name, AnyMember)
+    End Function
+
+    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim p As PropertyInfo = target.GetType().GetProperty(name, AnyMember)
+        If p IsNot Nothing Then Return p.GetValue(target)
+        Return target.GetType().GetField(name, AnyMember).GetValue(target)
+    End Function
+
+    Private Shared Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "rest-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>Sets up jnZip as the mail senders do (ZipInitialize, the file list, the archive name and password) and zips.</summary>
+    Private Shared Function Zip(ByVal archive As String, ByVal password As String, ParamArray files As String()) As Boolean
+        ModuleCall("jnZip", "ZipInitialize")
+        Dim list As ArrayList = CType(ModuleField("jnZip", "strZipArrayListFiles").GetValue(Nothing), ArrayList)
+        list.AddRange(files)
+        ModuleField("jnZip", "strZipFileNameSaveAs").SetValue(Nothing, archive)
+        ModuleField("jnZip", "strZipPassword").SetValue(Nothing, password)
+        Return CBool(ModuleCall("jnZip", "ZipFiles"))
+    End Function
+
+    <Fact>
+    Public Sub Zip_PutsTheExportedFilesIntoOneArchive()
+        Dim folder As String = NewFolder()
+        Dim report As String = Path.Combine(folder, "Sales.pdf")
+        Dim data As String = Path.Combine(folder, "Sales.csv")
+        File.WriteAllText(report, "%PDF-1.4 report")
+        File.WriteAllText(data, "Region,Total" & vbCrLf & "North,42")
+        Dim archive As String = Path.Combine(folder, "Sales.zip")
+
+        Assert.True(Zip(archive, "", report, data))
+
+        Using zipped As Compression.ZipArchive = Compression.ZipFile.OpenRead(archive)
+            Assert.Equal({"Sales.pdf", "Sales.csv"}, zipped.Entries.Select(Function(entry) entry.FullName).ToArray())
+            Using reader As New StreamReader(zipped.GetEntry("Sales.csv").Open())
+                Assert.Equal("Region,Total" & vbCrLf & "North,42", reader.ReadToEnd())
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Zip_WithAPassword_EncryptsTheEntries_AndAMissingFileWritesNoArchive()
+        Dim folder As String = NewFolder()
+        Dim report As String = Path.Combine(folder, "Report.txt")
+        File.WriteAllText(report, "secret figures")
+        Dim locked As String = Path.Combine(folder, "Locked.zip")
+
+        Assert.True(Zip(locked, "pass word", report))
+        ' Bit 0 of the first entry's general purpose flags marks it encrypted.
+        Assert.Equal(1, BitConverter.ToUInt16(File.ReadAllBytes(locked), 6) And 1)
+
+        Dim missing As String = Path.Combine(folder, "Missing.zip")
+        Assert.False(Zip(missing, "", Path.Combine(folder, "NotThere.txt")))
+        Assert.False(File.Exists(missing))
+    End Sub
+
+    <Fact>
+    Public Sub Speech_SpeaksTheReportTextToAWavFile()
+        Dim folder As String = NewFolder()
+        Dim wave As String = Path.Combine(folder, "Report.wav")
+        Dim speech As jnClassSpeech = CType(Activator.CreateInstance(GetType(jnClassSpeech), True), jnClassSpeech)
+        speech.TextToSpeak = "Sales by region. North: forty two."
+        speech.OutputFileName = wave
+        speech.GetType().GetMethod("Speak", AnyMember).Invoke(speech, Nothing)
+        speech.GetType().GetMethod("Dispose", AnyMember).Invoke(speech, Nothing)
+
+        Dim bytes As Byte() = File.ReadAllBytes(wave)
+        Assert.Equal("RIFF", Text.Encoding.ASCII.GetString(bytes, 0, 4))
+        Assert.Equal("WAVE", Text.Encoding.ASCII.GetString(bytes, 8, 4))
+        Assert.True(bytes.Length > 1000)
+    End Sub
+
+    <Fact>
+    Public Sub TextEditor_LoadsTheFile_AndSavesTheEditedText()
+        Dim folder As String = NewFolder()
+        Dim settings As String = Path.Combine(folder, "Batch.ini")
+        File.WriteAllText(settings, "[Options]" & vbLf & "Subject=Monthly sales")
+        Dim editor As New frmTextEditor
+        Try
+            CType(Member(editor, "TextBoxFileName"), Control).Text = settings
+            editor.Show()
+            Windows.Forms.Application.DoEvents()
+            Dim text As RichTextBox = CType(Member(editor, "TextBoxFileContents"), RichTextBox)
+            Assert.Equal("[Options]" & vbLf & "Subject=Monthly sales", text.Text)
+
+            text.SelectionStart = text.TextLength
+            text.SelectedText = vbLf & "ZipPassword=open"
+            editor.GetType().GetMethod("JnButtonEditorSave_Click", AnyMember).Invoke(editor, New Object() {Nothing, EventArgs.Empty})
+
+            Assert.Equal("[Options]" & vbLf & "Subject=Monthly sales" & vbLf & "ZipPassword=open", File.ReadAllText(settings))
+        Finally
+            editor.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub CopyFile_ReportsAFailedCopy_InsteadOfThrowing()
+        Dim folder As String = NewFolder()
+        Dim source As String = Path.Combine(folder, "a.txt")
+        File.WriteAllText(source, "a")
+
+        Assert.True(CBool(ModuleCall("jnFunctions", "jnCopyFile", source, Path.Combine(folder, "b.txt"), True)))
+        Assert.Equal("a", File.ReadAllText(Path.Combine(folder, "b.txt")))
+        Assert.False(CBool(ModuleCall("jnFunctions", "jnCopyFile", Path.Combine(folder, "none.txt"), Path.Combine(folder, "c.txt"), True)))
+        Assert.False(File.Exists(Path.Combine(folder, "c.txt")))
+    End Sub
+
+End Class
