@@ -305,15 +305,11 @@ Partial Module ReportRunner
     ''' <summary>The batch's companion settings file asks to zip output sent to disk (ZipOnFILE), by mail (ZipOnMail) or
     ''' by FTP (ZipOnFTP).</summary>
     Private Function jnZipAskedFor(ByVal strBatchFileName As String, ByVal strDestinationType As String) As Boolean
-        If strBatchFileName = "" Then Return False
-        Dim strIniFile As String = Path.ChangeExtension(strBatchFileName, ".ini")
-        Dim strKey As String
         Select Case strDestinationType
-            Case "FTP", "FTPOUT" : strKey = "ZipOnFTP"
-            Case "DISK", "" : strKey = "ZipOnFILE"
-            Case Else : strKey = "ZipOnMail"
+            Case "FTP", "FTPOUT" : Return UCase(jnINICheckForZipOnFTP()) <> "FALSE"
+            Case "DISK", "" : Return UCase(jnINICheckForZipOnFILE()) <> "FALSE"
+            Case Else : Return UCase(jnINICheckForZipOnMail()) <> "FALSE"
         End Select
-        Return UCase(IniFileAccess.ReadValue(strIniFile, "Settings", strKey, "NO")) = "YES"
     End Function
 
     Private Function jnZipFile(ByVal strFile As String) As String

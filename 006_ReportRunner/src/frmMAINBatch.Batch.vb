@@ -28,7 +28,6 @@ Partial Class frmMAINBatch
 
     ''' <summary>Shows the batch's jobs: the grid is bound to the table and its columns named again.</summary>
     Private Sub jnDisplayXMLDataTable(ByVal dt As DataTable)
-        strBatchFileName = My.Application.gCurrentXMLFileName
         bGridLayoutLoaded = False
         jnDataGridViewXBatchJobList.DataSource = dt
         jnDataGridViewX1Format()
@@ -36,6 +35,7 @@ Partial Class frmMAINBatch
 
     Private Sub jnUpdateStatusBar(ByVal strFile As String)
         LabelXBatchFileNameHeader.Text = strFile
+        strBatchFileName = strFile
         lblBarStatus.Text = Path.GetFileName(strFile)
     End Sub
 
@@ -196,9 +196,16 @@ Partial Class frmMAINBatch
         My.Forms.frmNewBatchAssistant.strLastButton = ""
         My.Forms.frmNewBatchAssistant.ShowDialog(Me)
         Dim strLastButton As String = My.Forms.frmNewBatchAssistant.strLastButton
+        Dim bBurstBatch As Boolean = My.Forms.frmNewBatchAssistant.jnRadioButtonBurstingBatch.Checked
+        Dim bParameterBurst As Boolean = My.Forms.frmNewBatchAssistant.jnRadioButtonBurstingParameter.Checked
+        Dim bPDFBoard As Boolean = My.Forms.frmNewBatchAssistant.jnRadioButtonPDFBoard.Checked
         My.Forms.frmNewBatchAssistant.Dispose()
         If strLastButton <> "Next" Then Exit Sub
         jnStartNewBatch()
+        ' The kind chosen: a group burst, a parameter burst (the job editor's burst option) or a PDF board batch.
+        bThisIsABurstBatch = bBurstBatch
+        bThisIsAPDFBoardBatch = bPDFBoard
+        If bParameterBurst Then intOption = 1
     End Sub
 
     ''' <summary>An empty batch, not yet saved, shown in the grid.</summary>
@@ -359,6 +366,11 @@ Partial Class frmMAINBatch
             End Try
         Next
     End Sub
+
+    ''' <summary>The Batch window, whose flags the new-batch assistant resets.</summary>
+    Friend Shared Function frmObject(ByVal frm As Form) As frmMAINBatch
+        Return My.Forms.frmMAINBatch
+    End Function
 
 End Class
 

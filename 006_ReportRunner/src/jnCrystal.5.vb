@@ -48,15 +48,15 @@ Partial Module jnCrystal
             oRunningMonitor._DatabaseOwner = jnGlobals.gGlobalMonitoringSchema
             ' Monitoring failures are only logged. The report still runs when the database is
             ' unreachable or the insert fails.
-            oRunningMonitor.DBopen()
+            oRunningMonitor.ConnectToServer()
             If oRunningMonitor._IsConnected And oRunningMonitor._LastReturnCode = IntConstants.GetFlag(135372) Then
-                oRunningMonitor.DBinsert(StringResources.GetString(276163))
+                oRunningMonitor.InsertAReportRunnerStatisticsToSQLRecord(StringResources.GetString(276163))
                 If oRunningMonitor._LastReturnCode = 0 Then
                     jnDebugMessageAdd(StringResources.GetString(468654))
                 Else
                     jnDebugMessageAdd(StringResources.GetString(468784) & oRunningMonitor._LastErrorMessage)
                 End If
-                oRunningMonitor.DBclose()
+                oRunningMonitor.DisconnectFromServer()
             Else
                 jnDebugMessageAdd(StringResources.GetString(468784) & oRunningMonitor._LastErrorMessage)
             End If
@@ -795,15 +795,15 @@ AllDone:
         If jnGlobals.gbGlobalMonitorFlag = IntConstants.GetFlag(136156) Or jnGlobals.gbGlobalMonitorFlag = IntConstants.GetFlag(136160) Then
             oRunningMonitor._ConnectionString = jnGlobals.gGlobalMonitoringConnectionString
             oRunningMonitor._DatabaseOwner = jnGlobals.gGlobalMonitoringSchema
-            oRunningMonitor.DBopen()
+            oRunningMonitor.ConnectToServer()
             If oRunningMonitor._IsConnected And oRunningMonitor._LastReturnCode = IntConstants.GetFlag(136164) Then
-                oRunningMonitor.DBdelete(strSessionID)
+                oRunningMonitor.RemoveWhatsRunningMonitorRecordBySessionID(strSessionID)
                 If oRunningMonitor._LastReturnCode = 0 Then
                     jnDebugMessageAdd(StringResources.GetString(468654))
                 Else
                     jnDebugMessageAdd(StringResources.GetString(468784) & oRunningMonitor._LastErrorMessage)
                 End If
-                oRunningMonitor.DBclose()
+                oRunningMonitor.DisconnectFromServer()
             Else
                 jnDebugMessageAdd(StringResources.GetString(468784) & oRunningMonitor._LastErrorMessage)
             End If
@@ -829,15 +829,15 @@ AllDone:
             oViewerMaster.oViewerMaster.vmReportMessage = strReportMessage
             oViewerMaster._ConnectionString = jnGlobals.gGlobalMonitoringConnectionString
             oViewerMaster._DatabaseOwner = jnGlobals.gGlobalMonitoringSchema
-            oViewerMaster.DBopen()
+            oViewerMaster.ConnectToServer()
             If oViewerMaster._IsConnected And oViewerMaster._LastReturnCode = IntConstants.GetFlag(136184) Then
-                oViewerMaster.DBinsert(StringResources.GetString(275576))
+                oViewerMaster.InsertAReportRunnerStatisticsToSQLRecord(StringResources.GetString(275576))
                 If oViewerMaster._LastReturnCode = 0 Then
                     jnDebugMessageAdd(StringResources.GetString(546776))
                 Else
                     jnDebugMessageAdd(StringResources.GetString(546889) & oViewerMaster._LastErrorMessage)
                 End If
-                oViewerMaster.DBclose()
+                oViewerMaster.DisconnectFromServer()
             Else
                 jnDebugMessageAdd(StringResources.GetString(546889) & oViewerMaster._LastErrorMessage)
             End If
