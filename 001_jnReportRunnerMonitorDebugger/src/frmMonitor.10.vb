@@ -90,7 +90,7 @@ Partial Public Class frmMonitor
         Me.LabelExtEventServerOutput.Text = ""
     End Sub
 
-    Private Sub DataGridViewX2EventServer_DoubleClick(sender As System.Object, e As System.EventArgs)
+    Private Sub DataGridViewX2EventServer_DoubleClick(sender As System.Object, e As System.EventArgs) Handles DataGridViewX2EventServer.DoubleClick
 
 
 
@@ -102,20 +102,20 @@ Partial Public Class frmMonitor
 
     End Sub
 
-    Private Sub JnButtonRefreshEventServer_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub JnButtonRefreshEventServer_Click(sender As System.Object, e As System.EventArgs) Handles JnButtonRefreshEventServer.Click
 
         Me.SuperTabItemEventServer_Click(Me, Nothing)
 
     End Sub
 
-    Private Sub CheckBoxEventServerNonZeroOnly_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckBoxEventServerNonZeroOnly_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxEventServerNonZeroOnly.CheckedChanged
 
         ' Rebuilds the grid so the new filter applies.
         Me.SuperTabItemEventServer_Click(Me, Nothing)
 
     End Sub
 
-    Private Sub SuperTabItemViewer_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub SuperTabItemViewer_Click(sender As System.Object, e As System.EventArgs) Handles SuperTabItemViewer.Click
 
         Me.GoodBadViewerToolStripMenuItem.Visible = False
         Me.JnButtonStopTheViewer.Visible = False

@@ -89,7 +89,7 @@ Partial Public Class frmMonitor
 #Region " SET VIEW THIS FILE FLAG  "
 
             'WHEN NON ZERO ONLY IS CHECKED, DISPLAY ONLY THE PROBLEM ENTRIES
-            If checkBoxViewerNonZeroOnly.Checked Then
+            If CheckBoxViewerShowNonZero.Checked Then
                 ' With the filter on, Event #001 and No Profile Name Found rows are never shown.
                 If strCriticality = "No Profile ID Found" Or strCriticality = "Event # Bad" Then
                     bViewThisFile = True
@@ -123,7 +123,7 @@ Partial Public Class frmMonitor
 
 #Region "SORT THE LOG"
 
-        jnDataGridViewer.Sort(jnDataGridViewer.Columns.Item(3), ListSortDirection.Descending)
+        jnDataGridViewer.Sort(jnDataGridViewer.Columns.Item(0), ListSortDirection.Descending)
 
 #End Region
 
@@ -136,34 +136,33 @@ Partial Public Class frmMonitor
 
     End Sub
 
-    Private Sub DataGridViewX3Viewer_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub DataGridViewX3Viewer_DoubleClick(sender As Object, e As EventArgs) Handles jnDataGridViewer.DoubleClick
         Dim drv As DataGridViewRow = jnDataGridViewer.CurrentRow
 
         If drv Is Nothing Then
             Exit Sub
         End If
 
-        ' The directory is joined without a separator, so it must already end with one. Column 2
-        ' holds the file name.
-        Process.Start(strViewerLogFileDirectory & Path.GetFileName(CStr(jnDataGridViewer.Rows(drv.Index).Cells(2).Value)))
+        ' Column 2 holds the file name.
+        Process.Start(Path.Combine(strViewerLogFileDirectory, Path.GetFileName(CStr(jnDataGridViewer.Rows(drv.Index).Cells(2).Value))))
     End Sub
 
-    Private Sub JnButtonRefreshViewer_Click(sender As Object, e As EventArgs)
-        JnButtonViewerLogRefresh_Click(Me, Nothing)
+    Private Sub JnButtonRefreshViewer_Click(sender As Object, e As EventArgs) Handles JnButtonRefreshViewer.Click
+        SuperTabItemViewer_Click(Me, Nothing)
     End Sub
 
-    Private Sub CheckBoxViewerNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs)
-        JnButtonViewerLogRefresh_Click(Me, Nothing)
+    Private Sub CheckBoxViewerNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxViewerShowNonZero.CheckedChanged
+        SuperTabItemViewer_Click(Me, Nothing)
     End Sub
 
-    Private Sub Slider1TimerValue_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub Slider1TimerValue_ValueChanged(sender As Object, e As EventArgs) Handles Slider1TimerValue.ValueChanged
 
         Try
             ' The slider is in seconds; for example, 5 gives 5000 ms.
-            jt1.Interval = slider1TimerValue.Value * 1000
+            TimerUpdate.Interval = slider1TimerValue.Value * 1000
         Catch ex As Exception
             ' If setting the interval fails, fall back to one second and move the slider to match.
-            jt1.Interval = 1000
+            TimerUpdate.Interval = 1000
             slider1TimerValue.Value = 1
 
         End Try

@@ -26,9 +26,9 @@ Partial Class frmMonitor
     Friend WithEvents LabelBatchAnalysisTitle As System.Windows.Forms.Label
     Friend WithEvents LabelBatchLogFileDirectory As System.Windows.Forms.Label
     Friend WithEvents JnButtonOpenBatchLogDirectory As jnWindowsControlsLibrary.jnButtonControl
-    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
-    Friend WithEvents Label12 As System.Windows.Forms.Label
-    Friend WithEvents DataGridViewX1 As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents ProgressBarBatch As System.Windows.Forms.ProgressBar
+    Friend WithEvents LabelMonitorRunBatchStatus As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewBatch As DevComponents.DotNetBar.Controls.DataGridViewX
     Friend WithEvents DTAndType As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents FileName As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Result As System.Windows.Forms.DataGridViewTextBoxColumn
@@ -46,6 +46,6 @@ Partial Class frmMonitor
     Friend WithEvents LabelPleaseWaitEventServer As System.Windows.Forms.Label
     Friend WithEvents CheckBoxEventServerNonZeroOnly As System.Windows.Forms.CheckBox
     Friend WithEvents DataGridViewX2EventServer As DevComponents.DotNetBar.Controls.DataGridViewX
-    Friend WithEvents LabelStatusEventServer As System.Windows.Forms.Label
-    Friend WithEvents ProgressBarEventServer As System.Windows.Forms.ProgressBar
+    Friend WithEvents LabelExtEventServerOutput As System.Windows.Forms.Label
+    Friend WithEvents ProgressBarXEventServer As System.Windows.Forms.ProgressBar
 End Class

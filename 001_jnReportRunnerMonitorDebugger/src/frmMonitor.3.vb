@@ -9,14 +9,12 @@ Partial Public Class frmMonitor
 
 
     Private Sub GetMemoryInfo()
-        Clipboard.Clear()
-
         ' GlobalMemoryStatusEx requires dwLength to be set to the structure size before each call.
         _Native.memoryInfo.dwLength = Marshal.SizeOf(_Native.memoryInfo)
         _Native.GlobalMemoryStatusEx(_Native.memoryInfo)
 
         _TotalPhysicalMemory = _Native.memoryInfo.ullTotalPhys
-        GroupBox27.Text = "Total Physical: " & Math.Round(_TotalPhysicalMemory / 1024).ToString() & " kb"
+        GroupBoxMeterUsedPhysicalMemory.Text = "Total Physical: " & Math.Round(_TotalPhysicalMemory / 1024).ToString() & " kb"
         _AvailablePhysicalMemory = _Native.memoryInfo.ullAvailPhys
         _TotalPageFileSize = _Native.memoryInfo.ullTotalPageFile
         _AvailablePageFileSize = _Native.memoryInfo.ullAvailPageFile
@@ -74,7 +72,7 @@ Partial Public Class frmMonitor
         Return (FileNames.Length = 0)
     End Function
 
-    Private Sub TimerUpdate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerUpdate_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerUpdate.Tick
         Try
             Call GetMemoryInfo()
             Dim xProcessFreeMemory As Integer = 0
@@ -87,7 +85,7 @@ Partial Public Class frmMonitor
             End If
             Call UpdateViewer()
             Call ProcessStatusReporting(Me)
-            Call LoadAndSortDirectoryFiles(FolderBrowserSessionLogs0.DirectoryPath, True)
+            Call jnLoadAndSortDirectoryFiles(FolderBrowserSessionLogs0.DirectoryPath, True)
             If Not ((jnPleaseWaitForm Is Nothing) OrElse (jnPleaseWaitForm.IsDisposed)) OrElse (jnPleaseWait.PleaseWaitVisible) Then
                 jnPleaseWaitForm.Hide()
                 jnPleaseWait.PleaseWaitVisible = False

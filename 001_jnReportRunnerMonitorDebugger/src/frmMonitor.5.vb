@@ -6,12 +6,12 @@ Partial Public Class frmMonitor
     ''' <summary>
     ''' The grid is cleared first so the reload replaces its rows rather than adding to them.
     ''' </summary>
-    Private Sub JnButtonOK_Click(ByVal sender As Object, ByVal e As System.EventArgs)
-        jnClearDataGridView(DataGridViewBatchLogData)
+    Private Sub JnButtonOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles JnButtonOK.Click
+        jnClearDataGridView(DataGridViewBatch)
         LoadReportRunnerData()
     End Sub
 
-    Private Sub frmMonitor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMonitor_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Initializedata()
 
         Dim ExeDirectory As String = ""
@@ -43,16 +43,16 @@ Partial Public Class frmMonitor
         TextBoxViewerWatchFolders.Text = TextBoxViewerWatchFolders.Text & Singletons.StringConstantResolver.GetString(9663) & Path.Combine(ExeDirectory, Singletons.StringConstantResolver.GetString(10815), Singletons.StringConstantResolver.GetString(10832), Singletons.StringConstantResolver.GetString(10863)) & Singletons.StringConstantResolver.GetString(11059)
         FileSystemWatcherViewer.Path = Path.Combine(ExeDirectory, Singletons.StringConstantResolver.GetString(10815), Singletons.StringConstantResolver.GetString(10832), Singletons.StringConstantResolver.GetString(10863)) & Singletons.StringConstantResolver.GetString(11059)
 
-        LabelBatchLogDirectory.Text = Singletons.StringConstantResolver.GetString(11130) & strBatchLogFileDirectory
-        LabelViewerLogDirectory.Text = Singletons.StringConstantResolver.GetString(11185) & strViewerLogFileDirectory
+        LabelBatchLogFileDirectory.Text = Singletons.StringConstantResolver.GetString(11130) & strBatchLogFileDirectory
+        LabelViewerLogFileDirectory.Text = Singletons.StringConstantResolver.GetString(11185) & strViewerLogFileDirectory
         LabelStatus.Text = Singletons.StringConstantResolver.GetString(11240) & strBatchLogFileDirectory & Singletons.StringConstantResolver.GetString(11311)
 
         ' This runs the refresh once now instead of waiting for the first timer interval. The
         ' event args are Nothing, so the handler must not read them.
-        TimerRefresh_Tick(Me, Nothing)
+        TimerUpdate_Tick(Me, Nothing)
     End Sub
 
-    Private Sub JnButtonOpenServices_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonOpenServices_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles JnButtonServices.Click
         ' MsgBox is modal, so the process starts only after the user dismisses this notice.
         MsgBox(Singletons.StringConstantResolver.GetString(11356), CType(Singletons.IntConstantResolver.GetInt(9004), MsgBoxStyle))
 
@@ -63,7 +63,7 @@ Partial Public Class frmMonitor
             MsgBox(String.Concat(Singletons.StringConstantResolver.GetString(11563), ex.Message), CType(Singletons.IntConstantResolver.GetInt(9008), MsgBoxStyle))
         End Try
     End Sub
-    Private Sub JnButtonOpenEventViewer_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonOpenEventViewer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles JnButtonEventViewer.Click
         MsgBox(Singletons.StringConstantResolver.GetString(11658), CType(Singletons.IntConstantResolver.GetInt(9012), MsgBoxStyle))
         Try
             Dim executingProcess As Process = System.Diagnostics.Process.Start(Singletons.StringConstantResolver.GetString(11876))

@@ -5,7 +5,7 @@ Partial Public Class frmMonitor
     Inherits DevComponents.DotNetBar.Office2007Form
 
     Private Sub ListProcessInformation()
-        txtStringInformation.Text =  ""
+        TextBoxReportRunnerInfo.Text =  ""
 
         _TotalReportRunnerProcessesRunning = ReportRunnerExecutablesCount
 
@@ -20,7 +20,7 @@ Partial Public Class frmMonitor
                 ' StartTime can throw for processes this user cannot open; the error is reported
                 ' and the loop goes on.
                 Try
-                    txtStringInformation.Text = txtStringInformation.Text & vbCrLf & clsProcess.Id.ToString() & " " & clsProcess.StartTime.ToString() & ":" & clsProcess.StartTime.ToLongTimeString()
+                    TextBoxReportRunnerInfo.Text = TextBoxReportRunnerInfo.Text & vbCrLf & clsProcess.Id.ToString() & " " & clsProcess.StartTime.ToString() & ":" & clsProcess.StartTime.ToLongTimeString()
 
                     ' Filtering by one ProcessId gives at most one result row.
                     Dim wmiQueryString As String = String.Format("SELECT ProcessId,CommandLine FROM Win32_Process WHERE ProcessId = {0}", clsProcess.Id)
@@ -29,14 +29,14 @@ Partial Public Class frmMonitor
 
                     For Each queryObj As ManagementObject In results
                         Dim ValueArray As String() = New String(1) {String.Empty, String.Empty}
-                        Dim ReturnValue As Integer = CInt(queryObj.InvokeMethod("CommandLine", ValueArray))
+                        Dim ReturnValue As Integer = CInt(queryObj.InvokeMethod("GetOwner", ValueArray))
                         Dim CommandLine As String = ""
                         If ReturnValue = 0 Then
                             CommandLine = ValueArray(1) & "\" & ValueArray(0)
                         Else
                             CommandLine = "Value Not Found"
                         End If
-                        txtStringInformation.Text = txtStringInformation.Text & " " & CommandLine & vbCrLf & FormatCommandLine(queryObj("CommandLine")) & vbCrLf
+                        TextBoxReportRunnerInfo.Text = TextBoxReportRunnerInfo.Text & " " & CommandLine & vbCrLf & jnProtectCommandLine(CStr(queryObj("CommandLine"))) & vbCrLf
 
                     Next
 

@@ -10,7 +10,7 @@ Imports jnWindowsControlsLibrary46
 Partial Public Class frmMonitor
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub SuperTabItem2Scheduler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SuperTabItem2Scheduler_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SuperTabItem2Scheduler.Click
         _ShowHideLog(FormatLog, False)
         Me.SuperTabItem2Log.Visible = False
         ' Lets the form repaint before the scheduler enumeration blocks the UI thread.
@@ -61,7 +61,7 @@ Partial Public Class frmMonitor
                     s = s & vbNewLine
                 End Try
             Next
-            Me.TextBoxTasksAll.Text = s
+            Me.TextBoxSchedulerAll.Text = s
         Catch ex As Exception
             MsgBox("Scheduler Error:" & ex.ToString)
         End Try
@@ -95,7 +95,7 @@ Partial Public Class frmMonitor
             Next
             ' The count is only known after the loop, so it is prepended here.
             s = "Tasks: " & p.ToString & vbNewLine & s
-            Me.TextBoxTasksEnabled.Text = s
+            Me.TextBoxUpcomingRuns.Text = s
         Catch ex As Exception
             MsgBox("Scheduler Error:" & ex.ToString)
         End Try
@@ -125,7 +125,7 @@ Partial Public Class frmMonitor
             ' All three passes use tS, so it must not be disposed before the last one.
             tS.Dispose()
             s = "Tasks: " & failed.ToString & vbNewLine & s
-            Me.TextBoxTasksFailed.Text = s
+            Me.TextBoxMissedRunsAndFailures.Text = s
         Catch ex As Exception
             MsgBox("Scheduler Error:" & ex.ToString)
         End Try

@@ -12,13 +12,13 @@ Partial Public Class frmMonitor
 
 #Region " SuperTabItem1Processes_Click "
 
-    Private Sub SuperTabItem1Processes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SuperTabItem1Processes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SuperTabItem1Processes.Click
 
         ' Skipped while the form is loading, so the processes tab is not filled by this click
         ' handler during load.
         If Me.bFrmMonitorIsLoading = True Then Return
 
-        PopulateProcessesTab()
+        ListProcessInformation()
 
     End Sub
 
@@ -30,7 +30,7 @@ Partial Public Class frmMonitor
 
 #Region " JnButtonCopyProcessInfo_Click  "
 
-    Private Sub JnButtonCopyProcessInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonCopyProcessInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonCopyProcessInfo.Click
 
         Try
 
@@ -50,7 +50,7 @@ Partial Public Class frmMonitor
 
 #Region " JnButtonCopyTaskSchedulerAll_Click  "
 
-    Private Sub JnButtonCopyTaskSchedulerAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonCopyTaskSchedulerAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonCopyTaskSchedulerAll.Click
 
         Try
 
@@ -68,7 +68,7 @@ Partial Public Class frmMonitor
 
 #Region " JnButtonCopyUpcomingRuns_Click "
 
-    Private Sub JnButtonCopyUpcomingRuns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonCopyUpcomingRuns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonCopyUpcomingRuns.Click
 
         Try
 
@@ -86,12 +86,11 @@ Partial Public Class frmMonitor
 
 #Region " TextBoxCopyMissedRunsAndFailures_TextChanged  "
 
-    Private Sub TextBoxCopyMissedRunsAndFailures_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBoxCopyMissedRunsAndFailures_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonCopyMissesAndFailures.Click
 
         Try
 
-            ' This runs on every text change, and each change replaces the whole clipboard
-            ' contents.
+            ' Each copy replaces the whole clipboard contents.
             Clipboard.SetText(PopulateClipboardTaskSchedulerMissedRunsAndFailures(PopulateFormTaskScheduler))
 
         Catch ex As Exception
@@ -110,7 +109,7 @@ Partial Public Class frmMonitor
 
 #Region " JnButtonOpenBatchBackups_Click "
 
-    Private Sub JnButtonOpenBatchBackups_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonOpenBatchBackups_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonOpenBatchBackups.Click
 
         ' The Tag is expected to hold a folder path, which the shell opens with its default
         ' handler. There is no Try here, so a failure raises out of the click.
@@ -122,7 +121,7 @@ Partial Public Class frmMonitor
 
 #Region " JnButtonOpenViewerBackups_Click "
 
-    Private Sub JnButtonOpenViewerBackups_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonOpenViewerBackups_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonOpenViewerBackups.Click
 
         Process.Start(CStr(Me.JnButtonOpenViewerBackups.Tag))
 
@@ -130,7 +129,7 @@ Partial Public Class frmMonitor
 
 #End Region
 
-    Private Sub JnButtonControl1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonControl1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonControl1.Click
 
         Process.Start("https://www.vendor.example/")
 
@@ -138,7 +137,7 @@ Partial Public Class frmMonitor
 
 #Region " SuperTabItem3Batch_Click "
 
-    Private Sub SuperTabItem3Batch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SuperTabItem3Batch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SuperTabItem3Batch.Click
 
         Dim strPreviousDayLogFilesExists As String = ""
         Dim strTodayLogFilesExists As String = ""
@@ -162,7 +161,7 @@ Partial Public Class frmMonitor
         If Me.bFrmMonitorIsLoading = True Then Return
         Dim dtMostRecentExecutionDateTime As DateTime
         If Me.booBatchFileExists = True Then
-            Me.SuperTabControlPanelBatch.Icon = My.Resources.Icon_Blue_gradient_32x32
+            Me.SuperTabItem3Batch.Icon = My.Resources.Icon_Blue_gradient_32x32
             Me.LabelTimeOfLastUpdate.Text = "Time of last update: " & Format(Now, "Medium Time")
             Me.LabelTimeOfLastUpdate.Visible = False
             Me.LabelTodayLogFilesCount.Visible = True
@@ -173,7 +172,7 @@ Partial Public Class frmMonitor
             Me.LabelNextAutomaticReportRunsOn.Visible = True
 
         Else
-            Me.SuperTabControlPanelBatch.Icon = My.Resources.Delete_icon_red_16x16
+            Me.SuperTabItem3Batch.Icon = My.Resources.Delete_icon_red_16x16
             Me.LabelTimeOfLastUpdate.Text = ""
             Me.LabelTimeOfLastUpdate.Visible = False
             Me.LabelTodayLogFilesCount.Visible = False
@@ -266,9 +265,7 @@ Partial Public Class frmMonitor
                 ' of spaces and quotes has any effect, and repeating it on each pass leaves the
                 ' value the same after the first.
                 strBatchLogFileDirectory = CStr(Path.Combine(strBatchLogFileDirectory, "").Trim(" "c, Chr(34)))
-                ' The folder name is appended with no separator, so strBatchLogFileDirectory must
-                ' already end with one for this path to be valid.
-                If Not FolderExists(strBatchLogFileDirectory & CStr(aArrayListGoodBadBatch(iValidateXmlRowIndex))) Then
+                If Not jnDirectoryExists(Path.Combine(strBatchLogFileDirectory, CStr(aArrayListGoodBadBatch(iValidateXmlRowIndex)))) Then
                     strItemText = UCase(strBatchLogFileDirectory)
 
                     If Not strItemText = CStr(aArrayListGoodBadBatch(iValidateXmlRowIndex + 1)) Then

@@ -15,11 +15,11 @@ Partial Public Class frmMonitor
         Dim ReportRuleLogs As String = ""
 
         Dim BadColour As Boolean = False
-        ' Only every fifth entry is read (0, 5, 10, ...), and index 0 is skipped below, so the
-        ' first row shown comes from index 5. Each entry read holds the four log fields.
-        For iType = 0 To aArrayListGoodBadBatch.Count() - 1 Step 5
-            ' Value must stay within the bar's Minimum and Maximum or the assignment throws, so
-            ' Maximum must cover the last iType + 1.
+        ProgressBarBatch.Maximum = aArrayListGoodBadBatch.Count()
+        ' The list holds groups of three (folder, log folder, text shown), as the Batch tab reads
+        ' it; the first entry of each group is read, and group 0, the log folder itself, is
+        ' skipped below.
+        For iType = 0 To aArrayListGoodBadBatch.Count() - 1 Step 3
             ProgressBarBatch.Value = iType + 1
             ProgressBarBatch.Refresh()
 
@@ -72,20 +72,20 @@ Partial Public Class frmMonitor
 
     End Sub
 
-    Private Sub SuperTabItemBackups_Click(sender As Object, e As EventArgs)
+    Private Sub SuperTabItemBackups_Click(sender As Object, e As EventArgs) Handles SuperTabItemBackups.Click
         SetVersionUpdateAvailable(False)
     End Sub
 
-    Private Sub JnButtonOpenViewerLogDirectory_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonOpenViewerLogDirectory_Click(sender As Object, e As EventArgs) Handles JnButtonOpenViewerLogDirectory.Click
         OpenLogDirectory(strViewerLogFileDirectory)
     End Sub
 
-    Private Sub JnButtonOpenBatchLogDirectory_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonOpenBatchLogDirectory_Click(sender As Object, e As EventArgs) Handles JnButtonOpenBatchLogDirectory.Click
         OpenLogDirectory(strBatchLogFileDirectory)
     End Sub
 
 
-    Private Sub CheckBoxBatchNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxBatchNonZeroOnly_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxBatchNonZeroOnly.CheckedChanged
         ' The checkbox is disabled so that further clicks handled through DoEvents cannot start a
         ' second load while this one runs.
         Me.CheckBoxBatchNonZeroOnly.Enabled = False
@@ -93,42 +93,42 @@ Partial Public Class frmMonitor
         Me.CheckBoxBatchNonZeroOnly.Enabled = True
     End Sub
 
-    Private Sub JnButtonRefreshBatch_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonRefreshBatch_Click(sender As Object, e As EventArgs) Handles JnButtonRefreshBatch.Click
         bArrayListGoodBadBatchLoaded = False
         doThreadLoadGrid(Me, Nothing)
     End Sub
 
-    Private Sub CheckBoxPreviousMonth_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBoxPreviousMonth_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxPreviousMonth.CheckedChanged
         bArrayListGoodBadBatchLoaded = False
         doThreadLoadGrid(Me, Nothing)
     End Sub
 
-    Private Sub DataGridViewX1_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub DataGridViewX1_DoubleClick(sender As Object, e As EventArgs) Handles DataGridViewBatch.DoubleClick
         Dim ORow As DataGridViewRow = DataGridViewBatch.CurrentRow
 
         ' An empty run-date cell leaves no folder name to add to the batch log path.
         If CStr(DataGridViewBatch.Rows(ORow.Index).Cells(c_iBatchLogRunDateTimeColumn).Value) <> "" Then
-            OpenLogDirectory(strBatchLogFileDirectory + Trim(CStr(DataGridViewBatch.Rows(ORow.Index).Cells(c_iBatchLogRunDateTimeColumn).Value)))
+            OpenLogDirectory(IO.Path.Combine(strBatchLogFileDirectory, Trim(CStr(DataGridViewBatch.Rows(ORow.Index).Cells(c_iBatchLogRunDateTimeColumn).Value))))
         Else
             Dim mRes = MsgBox("Sorry, that bactch can't be opened (deleted?)", MsgBoxStyle.OkOnly)
         End If
 
     End Sub
 
-    Private Sub ButtonItemFileRuleLogs_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemFileRuleLogs_Click(sender As Object, e As EventArgs) Handles ButtonItemFileRuleLogs.Click
         OpenLogDirectory(strBatchLogFileDirectory + "\12")
     End Sub
 
-    Private Sub ButtonItemMailRuleLogs_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemMailRuleLogs_Click(sender As Object, e As EventArgs) Handles ButtonItemMailRuleLogs.Click
         OpenLogDirectory(strBatchLogFileDirectory + "\13")
     End Sub
 
-    Private Sub ButtonItemSQLRuleLogs_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemSQLRuleLogs_Click(sender As Object, e As EventArgs) Handles ButtonItemSQLRuleLogs.Click
         OpenLogDirectory(strBatchLogFileDirectory + "\14")
     End Sub
 
 
-    Private Sub SuperTabItemEventServer_Click(sender As Object, e As EventArgs)
+    Private Sub SuperTabItemEventServer_Click(sender As Object, e As EventArgs) Handles SuperTabItemEventServer.Click
         SetVersionUpdateAvailable(False)
 
         Me.CheckBoxEventServerNonZeroOnly.Enabled = False
@@ -145,7 +145,7 @@ Partial Public Class frmMonitor
 
         End If
 
-        LoadGridEventServer(aArrayListGoodBadEventServer)
+        LoadTheEventServerGrid()
         SetEventServerGrid(Me)
         CheckBoxEventServerNonZeroOnly.Enabled = True
     End Sub

@@ -104,8 +104,8 @@ Partial Public Class frmMonitor
     Friend WithEvents JnButtonRefreshViewer As jnWindowsControlsLibrary.jnButtonControl
     Friend WithEvents LabelPleaseWaitViewer As System.Windows.Forms.Label
     Friend WithEvents CheckBoxViewerShowNonZero As System.Windows.Forms.CheckBox
-    Friend WithEvents DataGridViewX3Viewer As DevComponents.DotNetBar.Controls.DataGridViewX
-    Friend WithEvents LabelStatusViewer As System.Windows.Forms.Label
+    Friend WithEvents jnDataGridViewer As DevComponents.DotNetBar.Controls.DataGridViewX
+    Friend WithEvents labelAboveViewerProfileGrid As System.Windows.Forms.Label
     Friend WithEvents ProgressBarViewer As System.Windows.Forms.ProgressBar
     Friend WithEvents LabelViewerTitle As System.Windows.Forms.Label
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -6,6 +6,26 @@ Imports System.IO
 #Region "jnFunctionsMonitorDebugger"
 Module jnFunctionsMonitorDebugger
 
+#Region "Constants"
+
+    ' The values the functions of this module test, wait and write with.
+    Friend Const msgFalse As Boolean = False
+    Friend Const msgTrue As Boolean = True
+    Friend Const msgZero As Integer = 0
+    Friend Const msgFifty As Integer = 50
+    Friend Const msgOneHundred As Integer = 100
+    Friend Const msgOneThousand As Integer = 1000
+    Friend Const msgSleepTime As Integer = 0
+    Friend Const _strBackSlash As Char = "\"c
+    Friend Const _chrTab As String = vbTab
+    Friend Const chrWrap As String = vbCrLf
+    Friend Const _strUnableURL As String = "Unable to open the address:"
+    Friend Const _strError As String = "Error: "
+    Friend Const msgnReading As String = "Reading"
+    Friend Const msgNotApplicable As String = "N/A"
+
+#End Region
+
 #Region "jnLoadStringFromTextFile"
 
     ''' <summary>
@@ -322,6 +342,169 @@ Module jnFunctionsMonitorDebugger
             jnDirectoryExists = msgFalse
         End If
 
+    End Function
+
+#End Region
+
+#Region "jnSleep"
+
+    ''' <summary>
+    ''' Lets the window handle its waiting messages, then waits the given number of milliseconds.
+    ''' </summary>
+    Public Sub jnSleep(ByVal iMilliseconds As Integer)
+        Application.DoEvents()
+        System.Threading.Thread.Sleep(iMilliseconds)
+    End Sub
+
+#End Region
+#Region "jnGetDateInServerREADYFormat"
+
+    ''' <summary>
+    ''' The day of a date as yyyyMMdd, so that two times of one day give the same text.
+    ''' </summary>
+    Public Function jnGetDateInServerREADYFormat(ByVal dtDate As Date) As String
+        Return dtDate.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    Public Function jnGetTodaysDateInServerREADYFormat() As String
+        Return jnGetDateInServerREADYFormat(Now)
+    End Function
+
+    ''' <summary>
+    ''' A date and time as yyyy-MM-dd HH:mm:ss, which sorts as text in the order of time.
+    ''' </summary>
+    Public Function jnGetDateInServerDatabaseFormat(ByVal dtDate As Date) As String
+        Return dtDate.ToString("yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+#End Region
+#Region "jnGetFileNameOutOfFullyQualifiedURL"
+
+    ''' <summary>
+    ''' The last part of a path or address, after its last \ or /.
+    ''' </summary>
+    Public Function jnGetFileNameOutOfFullyQualifiedURL(ByVal strURL As String) As String
+        Return strURL.Substring(strURL.LastIndexOfAny(New Char() {_strBackSlash, "/"c}) + 1)
+    End Function
+
+#End Region
+#Region "jnGetBinDirectory"
+
+    ''' <summary>
+    ''' The folder this program runs from, with no separator at its end.
+    ''' </summary>
+    Public Function jnGetBinDirectory() As String
+        Return Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
+    End Function
+
+#End Region
+#Region "GetDelimitedField"
+
+    ''' <summary>
+    ''' Field iIndex (counted from 0) of strStringIn split at strDelimiter, or "" past the last
+    ''' field. With an empty delimiter the whole string is field 0.
+    ''' </summary>
+    Public Function GetDelimitedField(ByVal strStringIn As String, ByVal iIndex As Integer, ByVal strDelimiter As String) As String
+        Dim aFields() As String = Split(strStringIn, strDelimiter)
+        If iIndex < aFields.Length Then Return aFields(iIndex)
+        Return ""
+    End Function
+
+    Public Function GetStringPart(ByVal strStringIn As String, ByVal iIndex As Integer, ByVal strDelimiter As String) As String
+        Return GetDelimitedField(strStringIn, iIndex, strDelimiter)
+    End Function
+
+#End Region
+#Region "ArrayClearAllItems"
+
+    Public Sub ArrayClearAllItems(ByVal aArrayList As ArrayList)
+        aArrayList.Clear()
+    End Sub
+
+    Public Sub jnClearDataGridView(ByVal dgvGrid As DataGridView)
+        dgvGrid.Rows.Clear()
+    End Sub
+
+#End Region
+#Region "getDayNbrSuffix"
+
+    ''' <summary>
+    ''' The ending of a day of the month as an ordinal: 1st, 2nd, 3rd, 4th ... 11th, 12th, 13th ... 21st.
+    ''' </summary>
+    Public Function getDayNbrSuffix(ByVal iDay As Integer) As String
+        If iDay Mod 100 >= 11 AndAlso iDay Mod 100 <= 13 Then Return "th"
+        Select Case iDay Mod 10
+            Case 1 : Return "st"
+            Case 2 : Return "nd"
+            Case 3 : Return "rd"
+        End Select
+        Return "th"
+    End Function
+
+#End Region
+#Region "OpenLogDirectory"
+
+    ''' <summary>
+    ''' Opens a log folder in the file explorer. A failure is shown to the user.
+    ''' </summary>
+    Public Sub OpenLogDirectory(ByVal strDirectory As String)
+        Try
+            Process.Start("explorer.exe", Chr(34) & strDirectory.Replace(_strBackSlash, Path.DirectorySeparatorChar) & Chr(34))
+        Catch ex As Exception
+            MsgBox("Unable to open the folder " & strDirectory & chrWrap & _strError & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Opens a log file in Notepad++. A failure is shown to the user.
+    ''' </summary>
+    Public Sub ShowFileInNotepadPlusPlus(ByVal strFileName As String)
+        Try
+            Process.Start("notepad++.exe", Chr(34) & strFileName.Replace(_strBackSlash, Path.DirectorySeparatorChar) & Chr(34))
+        Catch ex As Exception
+            MsgBox("Unable to open " & strFileName & " in Notepad++" & chrWrap & _strError & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
+#End Region
+#Region "LoadGridBackEnd"
+
+    ''' <summary>
+    ''' Adds the logs (*.strFileType) of one rule-log folder to aArrayList, three entries a log:
+    ''' the record "strFileMailOrSQL|rule~file name~event count", the log's full path and the time
+    ''' it was written. The event count is the last line of the log. The logs go in the order of
+    ''' their names, the last first when bSortDescending is set. False when the folder is missing.
+    ''' </summary>
+    Public Function LoadGridBackEnd(ByVal strDirectory As String, ByVal strFileType As String, ByRef aArrayList As ArrayList, ByVal bSortDescending As Boolean, ByVal strFileMailOrSQL As String) As Boolean
+        If Not jnDirectoryExists(strDirectory) Then Return msgFalse
+        Dim aFiles() As String = Directory.GetFiles(strDirectory, "*." & strFileType)
+        Array.Sort(aFiles)
+        If bSortDescending Then Array.Reverse(aFiles)
+        For Each strFile As String In aFiles
+            Dim strLog As String = jnLoadStringFromTextFile(strFile).Trim()
+            aArrayList.Add(strFileMailOrSQL & "|" & Path.GetFileNameWithoutExtension(strFile) & "~" & Path.GetFileName(strFile) & "~" & strLog.Substring(strLog.LastIndexOf(vbLf) + 1))
+            aArrayList.Add(strFile)
+            aArrayList.Add(jnGetDateInServerDatabaseFormat(File.GetLastWriteTime(strFile)))
+        Next
+        Return msgTrue
+    End Function
+
+#End Region
+#Region "GoodBadViewer"
+
+    ''' <summary>
+    ''' Adds the viewer logs (*.strFileType) of strDirectory to aArrayList, one entry a log:
+    ''' "time|full path|full path", the time as yyyy-MM-dd HH:mm:ss. A log's name tells its
+    ''' profile and events (see Helpers). Only today's logs when bTodaysFilesOnly is set. False
+    ''' when the folder is missing.
+    ''' </summary>
+    Public Function GoodBadViewer(ByVal strDirectory As String, ByVal strFileType As String, ByRef aArrayList As ArrayList, ByVal bTodaysFilesOnly As Boolean) As Boolean
+        If Not jnDirectoryExists(strDirectory) Then Return msgFalse
+        For Each strFile As String In Directory.GetFiles(strDirectory, "*." & strFileType)
+            If bTodaysFilesOnly AndAlso jnGetDateInServerREADYFormat(FileDateTime(strFile)) <> jnGetTodaysDateInServerREADYFormat() Then Continue For
+            aArrayList.Add(jnGetDateInServerDatabaseFormat(FileDateTime(strFile)) & "|" & strFile & "|" & strFile)
+        Next
+        Return msgTrue
     End Function
 
 #End Region

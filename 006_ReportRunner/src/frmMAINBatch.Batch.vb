@@ -197,15 +197,13 @@ Partial Class frmMAINBatch
         My.Forms.frmNewBatchAssistant.ShowDialog(Me)
         Dim strLastButton As String = My.Forms.frmNewBatchAssistant.strLastButton
         Dim bBurstBatch As Boolean = My.Forms.frmNewBatchAssistant.jnRadioButtonBurstingBatch.Checked
-        Dim bParameterBurst As Boolean = My.Forms.frmNewBatchAssistant.jnRadioButtonBurstingParameter.Checked
         Dim bPDFBoard As Boolean = My.Forms.frmNewBatchAssistant.jnRadioButtonPDFBoard.Checked
         My.Forms.frmNewBatchAssistant.Dispose()
         If strLastButton <> "Next" Then Exit Sub
         jnStartNewBatch()
-        ' The kind chosen: a group burst, a parameter burst (the job editor's burst option) or a PDF board batch.
+        ' The kind chosen: a group burst or a PDF board batch.
         bThisIsABurstBatch = bBurstBatch
         bThisIsAPDFBoardBatch = bPDFBoard
-        If bParameterBurst Then intOption = 1
     End Sub
 
     ''' <summary>An empty batch, not yet saved, shown in the grid.</summary>
@@ -367,11 +365,6 @@ Partial Class frmMAINBatch
         Next
     End Sub
 
-    ''' <summary>The Batch window, whose flags the new-batch assistant resets.</summary>
-    Friend Shared Function frmObject(ByVal frm As Form) As frmMAINBatch
-        Return My.Forms.frmMAINBatch
-    End Function
-
 End Class
 
 Namespace My
@@ -413,3 +406,19 @@ Friend NotInheritable Class dtCentral
         My.Application.gCurrentXMLFileName = ""
     End Sub
 End Class
+
+''' <summary>The new-batch assistant's helpers: the Batch window whose flags it resets, and its video links.</summary>
+Friend Module frmMAINBatchAssistantHelpers
+    Friend Function frmObject(ByVal frm As Form) As frmMAINBatch
+        Return My.Forms.frmMAINBatch
+    End Function
+
+    ''' <summary>Opens a help page in the browser; when the browser cannot be started the address is shown.</summary>
+    Friend Sub BatchEXEWarning(ByVal strURL As String)
+        Try
+            Process.Start(strURL)
+        Catch ex As Exception
+            jnFunctions.jnMsgBoxOKInformation(strURL)
+        End Try
+    End Sub
+End Module

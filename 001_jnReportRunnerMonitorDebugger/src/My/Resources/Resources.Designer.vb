@@ -205,5 +205,34 @@ Namespace My.Resources
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
+        
+        '''<summary>
+        '''  Looks up a localized string: the main program's file name, without its extension, in upper case.
+        '''</summary>
+        Friend ReadOnly Property ReportRunnerFileNameOnly() As String
+            Get
+                Return ResourceManager.GetString("ReportRunnerFileNameOnly", resourceCulture)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Friend ReadOnly Property Icon_Blue_gradient_32x32() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Icon_Blue_gradient_32x32", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
+        
+        '''<summary>
+        '''  Looks up a localized resource of type System.Drawing.Icon.
+        '''</summary>
+        Friend ReadOnly Property Delete_icon_red_16x16() As System.Drawing.Icon
+            Get
+                Dim obj As Object = ResourceManager.GetObject("Delete_icon_red_16x16", resourceCulture)
+                Return CType(obj,System.Drawing.Icon)
+            End Get
+        End Property
     End Module
 End Namespace

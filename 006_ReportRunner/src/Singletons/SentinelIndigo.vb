@@ -1,0 +1,17 @@
+' Call proxy: makes the grid's last row the current one (after a row was added), or refreshes the grid.
+Namespace Global.Singletons
+    Friend NotInheritable Class SentinelIndigo
+        Public Shared Sub Invoke(grid As DataGridView)
+            If grid.Rows.Count > 0 Then grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(FirstVisibleColumn(grid))
+        End Sub
+        Public Shared Sub Refresh(grid As DataGridView)
+            grid.Refresh()
+        End Sub
+        Private Shared Function FirstVisibleColumn(grid As DataGridView) As Integer
+            For Each column As DataGridViewColumn In grid.Columns
+                If column.Visible Then Return column.Index
+            Next
+            Return 0
+        End Function
+    End Class
+End Namespace
