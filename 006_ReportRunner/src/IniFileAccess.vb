@@ -1,5 +1,6 @@
 ' The project's INI file reader and writer (what GetPrivateProfileString/WritePrivateProfileString
-' did on Windows): [section] headers and key=value lines, names matched without regard to case.
+' did on Windows): [section] headers and key=value lines, names matched without regard to case; writing Nothing
+' deletes the key.
 Imports System.IO
 
 Friend Module IniFileAccess
@@ -36,11 +37,12 @@ Friend Module IniFileAccess
                 If String.Equals(text.Substring(1, text.Length - 2).Trim(), section, StringComparison.OrdinalIgnoreCase) Then sectionStart = i
             ElseIf sectionStart >= 0 AndAlso text.Contains("=") AndAlso
                    String.Equals(text.Substring(0, text.IndexOf("="c)).Trim(), key, StringComparison.OrdinalIgnoreCase) Then
-                lines(i) = key & "=" & value
+                If value Is Nothing Then lines.RemoveAt(i) Else lines(i) = key & "=" & value
                 File.WriteAllLines(fileName, lines)
                 Return
             End If
         Next
+        If value Is Nothing Then Return
         If sectionStart < 0 Then
             lines.Add("[" & section & "]")
             sectionEnd = lines.Count

@@ -297,6 +297,95 @@ Partial Module ReportRunner
         End Try
     End Function
 
+    ' -------------------------------------------------------------------------------------------------------------
+    ' What the Batch window's menus call on this module (frmMAINBatch.20.vb, frmMAINBatch.22.vb)
+    ' -------------------------------------------------------------------------------------------------------------
+
+    ' The kinds of event rules whose editors the licence opens.
+    Friend Const mcSECURE_RULES_MAIL_EVENT As Integer = 1
+    Friend Const mcSECURE_RULES_FILE_TRIGGER_BATCH As Integer = 2
+    Friend Const mcSECURE_RULES_SQL_TRIGGER_BATCH As Integer = 3
+
+    Friend ReadOnly Property gDefaultSettings As My.MyApplication
+        Get
+            Return My.Application
+        End Get
+    End Property
+
+    Friend Function WriteToErrorLogFile(ByVal strMessage As String) As Boolean
+        Return jnJNRRLogFileUpdate(strMessage)
+    End Function
+
+    Friend Function StripExtensionFromFileName(ByVal strFileName As String) As String
+        Return Path.GetFileNameWithoutExtension(strFileName)
+    End Function
+
+    Friend NotInheritable Class jnMessageBox
+        Friend Shared Sub ShowWarning(ByVal strMessage As String)
+            MessageBox.Show(strMessage, My.Application.gProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Sub
+        Friend Shared Sub ShowExclamation(ByVal strMessage As String)
+            MessageBox.Show(strMessage, My.Application.gProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Sub
+    End Class
+
+    Friend NotInheritable Class jnXMLFiles
+        ''' <summary>Whether the program may write the file (or, for a folder, into it).</summary>
+        Friend Shared Function WriteAccessAllowed(ByVal strPath As String) As Boolean
+            Try
+                If Directory.Exists(strPath) Then
+                    Dim strProbe As String = Path.Combine(strPath, Guid.NewGuid().ToString() & ".tmp")
+                    File.WriteAllText(strProbe, "")
+                    File.Delete(strProbe)
+                    Return True
+                End If
+                If Not File.Exists(strPath) Then Return False
+                Using oStream As FileStream = File.Open(strPath, FileMode.Open, FileAccess.ReadWrite)
+                End Using
+                Return True
+            Catch ex As Exception
+                Return False
+            End Try
+        End Function
+    End Class
+
+    Friend NotInheritable Class jnWindows
+        ''' <summary>The folder of that name under the given one, "LOG FILE DIRECTORY" when there is none.</summary>
+        Friend Shared Function Get_Directory(ByVal strRoot As String, ByVal strName As String) As String
+            Dim strFolder As String = Path.Combine(strRoot, strName)
+            If Directory.Exists(strFolder) Then Return strFolder
+            Return "LOG FILE DIRECTORY"
+        End Function
+        Friend Shared Sub ExplorerSelectDirectory(ByVal strFolder As String)
+            Try
+                Process.Start(strFolder)
+            Catch ex As Exception
+                jnJNRRLogFileUpdate(strFolder & " - " & ex.Message)
+            End Try
+        End Sub
+    End Class
+
+    Friend NotInheritable Class jnWindowsProcessesAndThreads
+        Friend Shared Sub LaunchWebsite(ByVal strURL As String, ByVal strAnchor As String)
+            Try
+                Process.Start(strURL & strAnchor)
+            Catch ex As Exception
+                jnJNRRLogFileUpdate(strURL & " - " & ex.Message)
+            End Try
+        End Sub
+        ''' <summary>Starts the program of that name in the folder.</summary>
+        Friend Shared Function StartProcess(ByVal strFolder As String, ByVal strProgram As String) As Process
+            Return Process.Start(Path.Combine(strFolder, strProgram))
+        End Function
+    End Class
+
+    Friend NotInheritable Class jnFormsManagerStatusBar
+        ''' <summary>Shows a status message in the status bar of the Batch window.</summary>
+        Friend Shared Sub Create_Status_Message(ByVal frm As frmMAINBatch, ByVal sender As Object, ByVal e As EventArgs, ByVal strMessage As String)
+            frm.lblBarStatus.Text = strMessage
+        End Sub
+    End Class
+
 End Module
 
 ''' <summary>The column reader the sheet-name code calls: a job row's value, "" where the batch has no such column.</summary>
@@ -379,3 +468,56 @@ Friend NotInheritable Class jnHouseKeeping
         ReportRunner.jnJNRRLogFileUpdate(strLine)
     End Sub
 End Class
+
+''' <summary>The protection of the values the settings file stores encrypted (passwords). Its encoding is the program's
+''' own hidden one and is not rebuilt: values are written and read as given.</summary>
+Friend NotInheritable Class ejnRR_COMMON
+    Friend Shared Function EncryptString(ByVal strValue As String, ByVal strKey As String) As String
+        Return strValue
+    End Function
+    Friend Shared Function DecryptString(ByVal strValue As String, ByVal strKey As String) As String
+        Return strValue
+    End Function
+    ''' <summary>The sender address of the program's mail (the settings file's SMTP From).</summary>
+    Friend Shared Function GetEmailAddress() As String
+        Return ReportRunner.jnGetJNRRSetting("SMTP", "From").Replace("~", "")
+    End Function
+End Class
+
+''' <summary>The licensed customer, as the mail code reads the sender from it.</summary>
+Friend Module modApplicationStartup
+    Friend NotInheritable Class CustomerInfo
+        Friend ReadOnly Property AssignedEmailAddress As String
+            Get
+                Return ejnRR_COMMON.GetEmailAddress()
+            End Get
+        End Property
+        Friend ReadOnly Property Company As String
+            Get
+                Return My.Application.gCustomerName
+            End Get
+        End Property
+    End Class
+    Friend ReadOnly Property gCOT As CustomerInfo
+        Get
+            Return New CustomerInfo()
+        End Get
+    End Property
+End Module
+
+''' <summary>The program as the mail code names its folder separator.</summary>
+Friend NotInheritable Class p_oApp
+    Friend Shared ReadOnly Property PathDelimiter As String
+        Get
+            Return "\"
+        End Get
+    End Property
+End Class
+
+Namespace My
+    Partial Friend Class MyApplication
+        ' The operations folder whose sent-summary files the clean-up archives (ReportRunner.12.vb:113-114); no
+        ' setting names it here, so it starts empty.
+        Friend gOpsFolder As String = ""
+    End Class
+End Namespace

@@ -8,7 +8,7 @@ Partial Public Class frmCrystalViewer
     ''' Handles closing the viewer. Placement and zoom are saved only for user-initiated closes. Any
     ''' other close is cancelled unless bCloseButtonPressed is already True.
     ''' </summary>
-    Private Sub frmCrystalViewer_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub frmCrystalViewer_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             If e.CloseReason = CloseReason.UserClosing Then
                 SelfReferenceHolder70.Log(StringResources.GetString(525207))

@@ -9,7 +9,7 @@ Partial Public Class frmCrystalViewerExportOptions
     ''' Returns gTrue when the file reached the chosen output name and gFalse on any failure
     ''' that is caught here.
     ''' </summary>
-    Private Function DoTheExport() As Boolean
+    Friend Function DoTheExport() As Boolean
 
         Dim Cancel As Boolean = gTrue
 
@@ -200,7 +200,7 @@ Partial Public Class frmCrystalViewerExportOptions
 
     End Function
 
-    Private Sub frmCrystalViewerExportOptions_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmCrystalViewerExportOptions_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         ' While bCancelFormClosing is set, closing the form is cancelled.
         If bCancelFormClosing Then jnMsg.gCancelFormClosing(e, True)

@@ -8,7 +8,7 @@ Partial Public Class frmCrystalViewerExportOptions
     ''' Fills the format list with icons and applies the caller's hide and disable options. It then
     ''' preselects the saved format and sets a default in the second list.
     ''' </summary>
-    Private Sub frmCrystalViewerExportOptions_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub frmCrystalViewerExportOptions_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         Dim strExportFormat As String
         Dim ilngMatch As Integer

@@ -7,7 +7,7 @@ Partial Public Class frmCrystalViewerExportOptions
     ''' Returns whether the destination was accepted. The recent-folder list is updated only for a
     ''' non-empty destination, and only when that folder is not already listed.
     ''' </summary>
-    Private Function SaveDefaultExportSettings() As Boolean
+    Friend Function SaveDefaultExportSettings() As Boolean
         Dim result As Boolean
         ' Temporary-only exports never touch the stored folder list. The result here comes from a
         ' constant flag.
@@ -62,7 +62,7 @@ Partial Public Class frmCrystalViewerExportOptions
     ''' <summary>
     ''' Fills the recent-folder list from the stored slots, in slot order.
     ''' </summary>
-    Private Sub LoadDefaultExportSettings()
+    Friend Sub LoadDefaultExportSettings()
         If Not bTempExportsOnly Then
             Dim folder As String = ""
             Try
@@ -86,14 +86,14 @@ Partial Public Class frmCrystalViewerExportOptions
         End If
     End Sub
 
-    Private Sub JnButtonCancel_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonCancel_Click(sender As Object, e As EventArgs) Handles JnButtonCancel.Click
         ' The flag is set before Oak.Invoke(Me), so anything that runs during that call sees the
         ' new value.
         bCancelFormClosing = IntConstants.GetFlag(38564) <> 0
         Oak.Invoke(Me)
     End Sub
 
-    Private Sub ComboBoxOutputFormat_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBoxOutputFormat_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBoxOutputFormat.SelectedValueChanged
         ' Temporary-only exports take the destination from Holder1304. No extension is applied.
         If bTempExportsOnly Then
             SingletonHolder05112.AddItem(InstanceHolder03512.Invoke(Me), Holder1304.Invoke(Me))
@@ -122,7 +122,7 @@ Partial Public Class frmCrystalViewerExportOptions
     ''' <summary>
     ''' Ignored for temporary-only exports and when the selected index is 0.
     ''' </summary>
-    Private Sub ComboBoxPreviousOutputFolders_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboBoxPreviousOutputFolders_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBoxPreviousOutputFolders.SelectedIndexChanged
         If Not bTempExportsOnly Then
             If SingletonHolder079.Invoke(InstanceHolder14712.Invoke(Me)) <> 0 Then
                 Dim fileName As String = InstanceHolder08420.Invoke(SelfHolder0502.CountItems(InstanceHolder03512.Invoke(Me)))
@@ -134,7 +134,7 @@ Partial Public Class frmCrystalViewerExportOptions
         End If
     End Sub
 
-    Private Sub JnButtonBrowseDest_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonBrowseDest_Click(sender As Object, e As EventArgs) Handles JnButtonBrowseDest.Click
         Try
             Dim selectedPath As String = ""
             ' The dialog starts from the current destination when that path exists. Otherwise it

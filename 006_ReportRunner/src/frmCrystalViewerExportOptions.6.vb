@@ -3,7 +3,7 @@ Imports Singletons
 Partial Public Class frmCrystalViewerExportOptions
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub JnButtonExport_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub JnButtonExport_Click(sender As System.Object, e As System.EventArgs) Handles JnButtonExport.Click
 
         ' If the target file exists, the user is asked first, and one particular answer ends the
         ' click before any export step runs.
@@ -37,7 +37,7 @@ Partial Public Class frmCrystalViewerExportOptions
 
     End Sub
 
-    Private Sub JnButtonQuickView_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub JnButtonQuickView_Click(sender As System.Object, e As System.EventArgs) Handles JnButtonQuickView.Click
 
 
         ' Short-circuits so the overwrite question is asked only when not in temp mode and the
@@ -95,7 +95,7 @@ Partial Public Class frmCrystalViewerExportOptions
     ''' Builds the same path as the temp block in Quick view: the temp folder, a unique name and the
     ''' selected format's extension, joined in array order.
     ''' </summary>
-    Private Function jnGetTempFileNameForExport() As String
+    Friend Function jnGetTempFileNameForExport() As String
         Dim parts(IntConstants.GetFlag(38676) - 1) As String
         parts(IntConstants.GetFlag(38680)) = InstanceHolder1208.Current().gTempFolderUnique
         parts(IntConstants.GetFlag(38684)) = StringResources.GetString(215817)

@@ -7,7 +7,7 @@ Partial Public Class frmEventsEditorMail
 
         ' The rule's name is blanked before the form closes, so a cancelled setup leaves the rule
         ' object with an empty name.
-        oAutoRule.strRuleName = ""
+        frmEventsListMail.strRuleName = ""
         ' Closing comes last, after both values above are set.
         Me.Close()
     End Sub

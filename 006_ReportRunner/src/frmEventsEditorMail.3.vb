@@ -20,147 +20,147 @@ Partial Public Class frmEventsEditorMail
         ' stays open.
         strLastButton = ""
         
-        If Trim(JnTextBoxRuleName.Text) = "" Then
+        If Trim(TextBoxRuleName.Text) = "" Then
             DevComponents.DotNetBar.MessageBoxEx.Show(ReportStrings.sTextBoxShouldNotBeEmpty)
-            JnTextBoxRuleName.Focus()
+            TextBoxRuleName.Focus()
             Exit Sub
         End If
         
         ' The server and security lock are required only for an enabled rule, so a disabled rule
         ' can be saved with them blank.
-        If chkEnable.Checked Then
-            If Trim(JnTextBoxMailServer.Text) = "" Then
+        If SwitchButtonEnableDisable.Checked Then
+            If Trim(TextBoxServer.Text) = "" Then
                 DevComponents.DotNetBar.MessageBoxEx.Show("The mail server should not be empty.")
-                JnTextBoxMailServer.Focus()
+                TextBoxServer.Focus()
                 Exit Sub
             End If
-            If Trim(JnComboBoxSecurityLock.Text) = "" Then
+            If Trim(TextBoxBatchTemplate.Text) = "" Then
                 DevComponents.DotNetBar.MessageBoxEx.Show("The security lock should not be empty.")
-                JnComboBoxSecurityLock.Focus()
+                TextBoxBatchTemplate.Focus()
                 Exit Sub
             End If
         End If
         
         ' Only extraction slots 1 to 3 get this numeric check; slots 4 to 10 are passed on without
         ' it.
-        If chkParseName.Text <> "" Then
-            If Not IsNumeric(Trim(TextBoxExtractMailNameVariableName1.Text)) Then
+        If ComboBoxParse1MessageOrSubject.Text <> "" Then
+            If Not IsNumeric(Trim(TextBox1RecordNumber.Text)) Then
                 DevComponents.DotNetBar.MessageBoxEx.Show("Please enter a number.")
-                TextBoxExtractMailNameVariableName1.Focus()
+                TextBox1RecordNumber.Focus()
                 Exit Sub
             End If
         End If
-        If chkParseExtract2.Text <> "" Then
-            If Not IsNumeric(Trim(TextBoxExtractMailNameVariableName2.Text)) Then
+        If ComboBoxParse2MessageOrSubject.Text <> "" Then
+            If Not IsNumeric(Trim(TextBox2RecordNumber.Text)) Then
                 DevComponents.DotNetBar.MessageBoxEx.Show("Please enter a number.")
-                TextBoxExtractMailNameVariableName2.Focus()
+                TextBox2RecordNumber.Focus()
                 Exit Sub
             End If
         End If
-        If chkParseExtract3.Text <> "" Then
-            If Not IsNumeric(Trim(TextBoxExtractMailNameVariableName3.Text)) Then
+        If ComboBoxParse3MessageOrSubject.Text <> "" Then
+            If Not IsNumeric(Trim(TextBox3RecordNumber.Text)) Then
                 DevComponents.DotNetBar.MessageBoxEx.Show("Please enter a number.")
-                TextBoxExtractMailNameVariableName3.Focus()
+                TextBox3RecordNumber.Focus()
                 Exit Sub
             End If
         End If
         
         ' Text values reach frmEventsListMail already run through EscapeSQL and trimmed.
-        frmEventsListMail.strRuleName = Trim(DataFunctions.EscapeSQL(JnTextBoxRuleName.Text))
-        frmEventsListMail.strMailServer = Trim(DataFunctions.EscapeSQL(JnTextBoxMailServer.Text))
-        frmEventsListMail.strMailID = Trim(DataFunctions.EscapeSQL(JnTextBoxMailID.Text))
-        frmEventsListMail.strMailPassword = Trim(DataFunctions.EscapeSQL(JnTextBoxMailPassword.Text))
+        frmEventsListMail.strRuleName = Trim(DataFunctions.EscapeSQL(TextBoxRuleName.Text))
+        frmEventsListMail.strMailServer = Trim(DataFunctions.EscapeSQL(TextBoxServer.Text))
+        frmEventsListMail.strMailID = Trim(DataFunctions.EscapeSQL(TextBoxAuthenticationID.Text))
+        frmEventsListMail.strMailPassword = Trim(DataFunctions.EscapeSQL(TextBoxAuthenticationPassword.Text))
         ' CStr of a Boolean gives "True" or "False", unlike the "TRUE"/"FALSE" stored for
         ' auto-reply and delete. Under Option Compare Text, "=" comparisons in this file ignore
         ' that case difference.
-        frmEventsListMail.strMailSSL = Trim(CStr(chkSSL.Checked))
-        frmEventsListMail.strMailPort = Trim(DataFunctions.EscapeSQL(JnTextBoxMailPort.Text))
-        frmEventsListMail.strMailSearchAndOr = Trim(CStr(chkAndSearch.Checked))
-        frmEventsListMail.strMailFromAddressContains = Trim(DataFunctions.EscapeSQL(JnTextBoxMailFromAddress.Text))
-        frmEventsListMail.strMailMessageContains = Trim(DataFunctions.EscapeSQL(JnTextBoxMailMessage.Text))
-        frmEventsListMail.strMailSubjectContains = Trim(DataFunctions.EscapeSQL(JnTextBoxMailSubject.Text))
-        ' The security lock selection is stored in strEditThisBatch.
-        frmEventsListMail.strEditThisBatch = Trim(DataFunctions.EscapeSQL(JnComboBoxSecurityLock.Text))
+        frmEventsListMail.strMailSSL = Trim(CStr(ComboBoxUseSSL.Text))
+        frmEventsListMail.strMailPort = Trim(DataFunctions.EscapeSQL(TextBoxPort.Text))
+        frmEventsListMail.strMailSearchAndOr = Trim(CStr(ComboBoxSearchAndOr.Text))
+        frmEventsListMail.strMailFromAddressContains = Trim(DataFunctions.EscapeSQL(TextBoxAddressContains.Text))
+        frmEventsListMail.strMailMessageContains = Trim(DataFunctions.EscapeSQL(TextBoxMessageContains.Text))
+        frmEventsListMail.strMailSubjectContains = Trim(DataFunctions.EscapeSQL(TextBoxSubjectContains.Text))
+        ' The batch template is stored in strEditThisBatch.
+        frmEventsListMail.strEditThisBatch = Trim(DataFunctions.EscapeSQL(TextBoxBatchTemplate.Text))
         
         ' Each of the ten slots writes the same five fields. The VariableName box goes to
         ' strEditThisRecord, and the FieldName box goes to strEditThisField.
-        frmEventsListMail.strMailParseThisPart1 = Trim(CStr(chkParseName.Checked))
-        frmEventsListMail.strMailParseAfterThisText1 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText1.Text))
-        frmEventsListMail.strMailParseBeforeThisText1 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText1.Text))
+        frmEventsListMail.strMailParseThisPart1 = Trim(CStr(ComboBoxParse1MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText1 = Trim(DataFunctions.EscapeSQL(TextBox1After.Text))
+        frmEventsListMail.strMailParseBeforeThisText1 = Trim(DataFunctions.EscapeSQL(TextBox1Before.Text))
         ' For slots 1 to 3 this value has passed the IsNumeric check above. Because the check ran
         ' on the trimmed text, surrounding spaces did not affect it.
-        frmEventsListMail.strEditThisRecord1 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName1.Text))
-        frmEventsListMail.strEditThisField1 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName1.Text))
+        frmEventsListMail.strEditThisRecord1 = Trim(DataFunctions.EscapeSQL(TextBox1RecordNumber.Text))
+        frmEventsListMail.strEditThisField1 = Trim(DataFunctions.EscapeSQL(TextBox1Field.Text))
         
-        frmEventsListMail.strMailParseThisPart2 = Trim(CStr(chkParseExtract2.Checked))
-        frmEventsListMail.strMailParseAfterThisText2 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText2.Text))
-        frmEventsListMail.strMailParseBeforeThisText2 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText2.Text))
-        frmEventsListMail.strEditThisRecord2 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName2.Text))
-        frmEventsListMail.strEditThisField2 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName2.Text))
+        frmEventsListMail.strMailParseThisPart2 = Trim(CStr(ComboBoxParse2MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText2 = Trim(DataFunctions.EscapeSQL(TextBox2After.Text))
+        frmEventsListMail.strMailParseBeforeThisText2 = Trim(DataFunctions.EscapeSQL(TextBox2Before.Text))
+        frmEventsListMail.strEditThisRecord2 = Trim(DataFunctions.EscapeSQL(TextBox2RecordNumber.Text))
+        frmEventsListMail.strEditThisField2 = Trim(DataFunctions.EscapeSQL(TextBox2Field.Text))
         
-        frmEventsListMail.strMailParseThisPart3 = Trim(CStr(chkParseExtract3.Checked))
-        frmEventsListMail.strMailParseAfterThisText3 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText3.Text))
-        frmEventsListMail.strMailParseBeforeThisText3 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText3.Text))
-        frmEventsListMail.strEditThisRecord3 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName3.Text))
-        frmEventsListMail.strEditThisField3 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName3.Text))
+        frmEventsListMail.strMailParseThisPart3 = Trim(CStr(ComboBoxParse3MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText3 = Trim(DataFunctions.EscapeSQL(TextBox3After.Text))
+        frmEventsListMail.strMailParseBeforeThisText3 = Trim(DataFunctions.EscapeSQL(TextBox3Before.Text))
+        frmEventsListMail.strEditThisRecord3 = Trim(DataFunctions.EscapeSQL(TextBox3RecordNumber.Text))
+        frmEventsListMail.strEditThisField3 = Trim(DataFunctions.EscapeSQL(TextBox3Field.Text))
         
-        frmEventsListMail.strMailParseThisPart4 = Trim(CStr(chkParseExtract4.Checked))
-        frmEventsListMail.strMailParseAfterThisText4 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText4.Text))
-        frmEventsListMail.strMailParseBeforeThisText4 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText4.Text))
-        frmEventsListMail.strEditThisRecord4 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName4.Text))
-        frmEventsListMail.strEditThisField4 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName4.Text))
+        frmEventsListMail.strMailParseThisPart4 = Trim(CStr(ComboBoxParse4MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText4 = Trim(DataFunctions.EscapeSQL(TextBox4After.Text))
+        frmEventsListMail.strMailParseBeforeThisText4 = Trim(DataFunctions.EscapeSQL(TextBox4Before.Text))
+        frmEventsListMail.strEditThisRecord4 = Trim(DataFunctions.EscapeSQL(TextBox4RecordNumber.Text))
+        frmEventsListMail.strEditThisField4 = Trim(DataFunctions.EscapeSQL(TextBox4Field.Text))
         
-        frmEventsListMail.strMailParseThisPart5 = Trim(CStr(chkParseExtract5.Checked))
-        frmEventsListMail.strMailParseAfterThisText5 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText5.Text))
-        frmEventsListMail.strMailParseBeforeThisText5 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText5.Text))
-        frmEventsListMail.strEditThisRecord5 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName5.Text))
-        frmEventsListMail.strEditThisField5 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName5.Text))
+        frmEventsListMail.strMailParseThisPart5 = Trim(CStr(ComboBoxParse5MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText5 = Trim(DataFunctions.EscapeSQL(TextBox5After.Text))
+        frmEventsListMail.strMailParseBeforeThisText5 = Trim(DataFunctions.EscapeSQL(TextBox5Before.Text))
+        frmEventsListMail.strEditThisRecord5 = Trim(DataFunctions.EscapeSQL(TextBox5RecordNumber.Text))
+        frmEventsListMail.strEditThisField5 = Trim(DataFunctions.EscapeSQL(TextBox5Field.Text))
         
-        frmEventsListMail.strMailParseThisPart6 = Trim(CStr(chkParseExtract6.Checked))
-        frmEventsListMail.strMailParseAfterThisText6 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText6.Text))
-        frmEventsListMail.strMailParseBeforeThisText6 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText6.Text))
-        frmEventsListMail.strEditThisRecord6 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName6.Text))
-        frmEventsListMail.strEditThisField6 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName6.Text))
+        frmEventsListMail.strMailParseThisPart6 = Trim(CStr(ComboBoxParse6MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText6 = Trim(DataFunctions.EscapeSQL(TextBox6After.Text))
+        frmEventsListMail.strMailParseBeforeThisText6 = Trim(DataFunctions.EscapeSQL(TextBox6Before.Text))
+        frmEventsListMail.strEditThisRecord6 = Trim(DataFunctions.EscapeSQL(TextBox6RecordNumber.Text))
+        frmEventsListMail.strEditThisField6 = Trim(DataFunctions.EscapeSQL(TextBox6Field.Text))
         
-        frmEventsListMail.strMailParseThisPart7 = Trim(CStr(chkParseExtract7.Checked))
-        frmEventsListMail.strMailParseAfterThisText7 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText7.Text))
-        frmEventsListMail.strMailParseBeforeThisText7 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText7.Text))
-        frmEventsListMail.strEditThisRecord7 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName7.Text))
-        frmEventsListMail.strEditThisField7 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName7.Text))
+        frmEventsListMail.strMailParseThisPart7 = Trim(CStr(ComboBoxParse7MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText7 = Trim(DataFunctions.EscapeSQL(TextBox7After.Text))
+        frmEventsListMail.strMailParseBeforeThisText7 = Trim(DataFunctions.EscapeSQL(TextBox7Before.Text))
+        frmEventsListMail.strEditThisRecord7 = Trim(DataFunctions.EscapeSQL(TextBox7RecordNumber.Text))
+        frmEventsListMail.strEditThisField7 = Trim(DataFunctions.EscapeSQL(TextBox7Field.Text))
         
-        frmEventsListMail.strMailParseThisPart8 = Trim(CStr(chkParseExtract8.Checked))
-        frmEventsListMail.strMailParseAfterThisText8 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText8.Text))
-        frmEventsListMail.strMailParseBeforeThisText8 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText8.Text))
-        frmEventsListMail.strEditThisRecord8 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName8.Text))
-        frmEventsListMail.strEditThisField8 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName8.Text))
+        frmEventsListMail.strMailParseThisPart8 = Trim(CStr(ComboBoxParse8MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText8 = Trim(DataFunctions.EscapeSQL(TextBox8After.Text))
+        frmEventsListMail.strMailParseBeforeThisText8 = Trim(DataFunctions.EscapeSQL(TextBox8Before.Text))
+        frmEventsListMail.strEditThisRecord8 = Trim(DataFunctions.EscapeSQL(TextBox8RecordNumber.Text))
+        frmEventsListMail.strEditThisField8 = Trim(DataFunctions.EscapeSQL(TextBox8Field.Text))
         
-        frmEventsListMail.strMailParseThisPart9 = Trim(CStr(chkParseExtract9.Checked))
-        frmEventsListMail.strMailParseAfterThisText9 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText9.Text))
-        frmEventsListMail.strMailParseBeforeThisText9 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText9.Text))
-        frmEventsListMail.strEditThisRecord9 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName9.Text))
-        frmEventsListMail.strEditThisField9 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName9.Text))
+        frmEventsListMail.strMailParseThisPart9 = Trim(CStr(ComboBoxParse9MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText9 = Trim(DataFunctions.EscapeSQL(TextBox9After.Text))
+        frmEventsListMail.strMailParseBeforeThisText9 = Trim(DataFunctions.EscapeSQL(TextBox9Before.Text))
+        frmEventsListMail.strEditThisRecord9 = Trim(DataFunctions.EscapeSQL(TextBox9RecordNumber.Text))
+        frmEventsListMail.strEditThisField9 = Trim(DataFunctions.EscapeSQL(TextBox9Field.Text))
         
-        frmEventsListMail.strMailParseThisPart10 = Trim(CStr(chkParseExtract10.Checked))
-        frmEventsListMail.strMailParseAfterThisText10 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseAfterThisText10.Text))
-        frmEventsListMail.strMailParseBeforeThisText10 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameParseBeforeThisText10.Text))
-        frmEventsListMail.strEditThisRecord10 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameVariableName10.Text))
-        frmEventsListMail.strEditThisField10 = Trim(DataFunctions.EscapeSQL(TextBoxExtractMailNameFieldName10.Text))
+        frmEventsListMail.strMailParseThisPart10 = Trim(CStr(ComboBoxParse10MessageOrSubject.Text))
+        frmEventsListMail.strMailParseAfterThisText10 = Trim(DataFunctions.EscapeSQL(TextBox10After.Text))
+        frmEventsListMail.strMailParseBeforeThisText10 = Trim(DataFunctions.EscapeSQL(TextBox10Before.Text))
+        frmEventsListMail.strEditThisRecord10 = Trim(DataFunctions.EscapeSQL(TextBox10RecordNumber.Text))
+        frmEventsListMail.strEditThisField10 = Trim(DataFunctions.EscapeSQL(TextBox10Field.Text))
         
-        ' Any selection other than Options.Yes, including no selection, is stored as "FALSE".
-        If JnComboBoxAutoReply.SelectedValue = Options.Yes Then
+        ' An unchecked box is stored as "FALSE".
+        If CheckBoxAutoReply.Checked Then
             frmEventsListMail.strAutoReplyToFromAddress = "TRUE"
         Else
             frmEventsListMail.strAutoReplyToFromAddress = "FALSE"
         End If
         
-        If JnComboBoxDeleteEmailAfterProcess.SelectedValue = Options.Yes Then
+        If CheckBoxDeleteEmailAfterFetch.Checked Then
             frmEventsListMail.strDeleteEmailAfterProcessing = "TRUE"
         Else
             frmEventsListMail.strDeleteEmailAfterProcessing = "FALSE"
         End If
         
         ' The status is saved as the words "Enabled" or "Disabled", not a Boolean.
-        If chkEnable.Checked Then
+        If SwitchButtonEnableDisable.Checked Then
             frmEventsListMail.strStatus = "Enabled"
         Else
             frmEventsListMail.strStatus = "Disabled"

@@ -6,7 +6,7 @@ Partial Public Class frmEventsEditorSQL
         ' save prompt reads this value.
         strLastButton = "Cancel"
         ' Clears the pending rule name so the parent form receives no rule from a cancelled edit.
-        frmMainForm.clsParentRule.strRuleName = ""
+        frmEventsListSQL.strRuleName = ""
         Me.Close()
     End Sub
 

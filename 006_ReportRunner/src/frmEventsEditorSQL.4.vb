@@ -13,50 +13,50 @@ Partial Public Class frmEventsEditorSQL
     ''' </summary>
     Private Sub JnButtonOK_Click(sender As Object, e As EventArgs)
         ' Start and end times are required only when the time window is enabled.
-        If JnCheckEnableTimeWindow.CheckState = CheckState.Checked Then
-            If Trim(JnTimeSpanEditStart.Text) = "" Then
+        If CheckBoxCanONLYRunBetween.CheckState = CheckState.Checked Then
+            If Trim(TimeStart.Text) = "" Then
                 Call ShowPopup(My.Resources.String402)
                 Exit Sub
             End If
-            If Trim(JnTimeSpanEditEnd.Text) = "" Then
+            If Trim(TimeEnd.Text) = "" Then
                 Call ShowPopup(My.Resources.String405)
                 Exit Sub
             End If
         End If
 
-        If Trim(JnStringInputRuleName.Text) = "" Then
+        If Trim(TextBoxRuleName.Text) = "" Then
             Call ShowPopup(My.Resources.String408)
-            JnStringInputRuleName.Focus()
+            TextBoxRuleName.Focus()
             Exit Sub
         End If
         ' A batch file is required only for an active rule, so an inactive rule can be saved
         ' without one.
-        If JnCheckIsActive.Checked Then
-            If Trim(JnStringCheckBatchFileName.Text) = "" Then
+        If SwitchButtonEnableDisable.Checked Then
+            If Trim(TextBoxBatchTemplate.Text) = "" Then
                 Call ShowPopup(My.Resources.String408)
-                JnStringCheckBatchFileName.Focus()
+                TextBoxBatchTemplate.Focus()
                 Exit Sub
             End If
         End If
         ' The edited rule goes back through frmEventsListSQL's fields, and then the dialog closes.
         strLastButton = ""
-        frmEventsListSQL.strRuleName = Trim(JnStringInputRuleName.Text.ToString)
-        frmEventsListSQL.strTriggerBatchQuery = Trim(JnStringCheckTriggerBatch.Text.ToString)
-        frmEventsListSQL.strRunThisBatch = Trim(JnStringCheckBatchFileName.Text.ToString)
+        frmEventsListSQL.strRuleName = Trim(TextBoxRuleName.Text.ToString)
+        frmEventsListSQL.strTriggerBatchQuery = Trim(TextBoxTriggerBatchQuery.Text.ToString)
+        frmEventsListSQL.strRunThisBatch = Trim(TextBoxBatchTemplate.Text.ToString)
 
-        frmEventsListSQL.strPreBatchQuery = Trim(JnStringInputPreBatch.Text.ToString)
-        frmEventsListSQL.strAfterBatchQuery = Trim(JnStringInputPostBatch.Text.ToString)
+        frmEventsListSQL.strPreBatchQuery = Trim(TextBoxPreBatchQuery.Text.ToString)
+        frmEventsListSQL.strAfterBatchQuery = Trim(TextBoxPostBatchQuery.Text.ToString)
 
         ' With the window disabled, both times are stored as empty strings, so an empty start and
         ' end means the rule has no time window.
-        If JnCheckEnableTimeWindow.CheckState = CheckState.Checked Then
-            frmEventsListSQL.strTimeStart = JnTimeSpanEditStart.Text
-            frmEventsListSQL.strTimeEnd = JnTimeSpanEditEnd.Text
+        If CheckBoxCanONLYRunBetween.CheckState = CheckState.Checked Then
+            frmEventsListSQL.strTimeStart = TimeStart.Text
+            frmEventsListSQL.strTimeEnd = TimeEnd.Text
         Else
             frmEventsListSQL.strTimeStart = ""
             frmEventsListSQL.strTimeEnd = ""
         End If
-        If JnCheckIsActive.Checked Then
+        If SwitchButtonEnableDisable.Checked Then
             frmEventsListSQL.strStatus = "Active"
         Else
             frmEventsListSQL.strStatus = "Inactive"
@@ -70,18 +70,18 @@ Partial Public Class frmEventsEditorSQL
 
     End Sub
     Private Sub JnButtonBrowseBatchFileName_Click(sender As Object, e As EventArgs)
-        JnFileNameBatch.InitialDirectory = frmMain.JnStringCheckBatchFolder.Text
+        OpenFileDialog1.InitialDirectory = gAppDataBatchesFolder
         ' FileName is cleared first, so a cancelled dialog returns an empty name and the current
         ' batch file text is kept.
-        JnFileNameBatch.FileName = ""
-        JnFileNameBatch.Filter = My.Resources.String410
-        JnFileNameBatch.RestoreDirectory = True
-        JnFileNameBatch.Title = My.Resources.String646
-        Dim iaction As DialogResult = JnFileNameBatch.ShowDialog()
-        Dim strBatchName = JnFileNameBatch.FileName
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.Filter = My.Resources.String410
+        OpenFileDialog1.RestoreDirectory = True
+        OpenFileDialog1.Title = My.Resources.String646
+        Dim iaction As DialogResult = OpenFileDialog1.ShowDialog()
+        Dim strBatchName = OpenFileDialog1.FileName
         My.Application.DoEvents()
         If strBatchName <> "" Then
-            JnStringCheckBatchFileName.Text = strBatchName
+            TextBoxBatchTemplate.Text = strBatchName
         End If
     End Sub
 
@@ -94,19 +94,19 @@ Partial Public Class frmEventsEditorSQL
         End If
         ' The test and paste buttons are disabled while the query runs and are enabled again after
         ' its result is shown.
-        JnButtonTestPostQuery.Text = My.Resources.String412
+        JnButtonPostBatchQuery.Text = My.Resources.String412
         JnButtonTestTriggerQuery.Enabled = False
         ButtonPasteSQLConnection1.Enabled = False
         ButtonPasteODBCConnection1.Enabled = False
-        JnButtonTestPostQuery.Enabled = False
+        JnButtonPostBatchQuery.Enabled = False
         ButtonPasteSQLConnection2.Enabled = False
         ButtonPasteODBCConnection2.Enabled = False
-        MessageBox.Show(FormatQueryResult(GetSQLQueryResult(JnStringInputPostBatch.Text.ToString, "")).ToString)
-        JnButtonTestPostQuery.Text = My.Resources.String413
+        MessageBox.Show(FormatQueryResult(GetSQLQueryResult(TextBoxPostBatchQuery.Text.ToString, "")).ToString)
+        JnButtonPostBatchQuery.Text = My.Resources.String413
         JnButtonTestTriggerQuery.Enabled = True
         ButtonPasteSQLConnection1.Enabled = True
         ButtonPasteODBCConnection1.Enabled = True
-        JnButtonTestPostQuery.Enabled = True
+        JnButtonPostBatchQuery.Enabled = True
         ButtonPasteSQLConnection2.Enabled = True
         ButtonPasteODBCConnection2.Enabled = True
 
@@ -116,15 +116,15 @@ Partial Public Class frmEventsEditorSQL
         JnButtonTestTriggerQuery.Enabled = False
         ButtonPasteSQLConnection1.Enabled = False
         ButtonPasteODBCConnection1.Enabled = False
-        JnButtonTestPostQuery.Enabled = False
+        JnButtonPostBatchQuery.Enabled = False
         ButtonPasteSQLConnection2.Enabled = False
         ButtonPasteODBCConnection2.Enabled = False
-        MessageBox.Show((My.Resources.String414 & GetSQLQueryResult(JnStringCheckTriggerBatch.Text.ToString, "") & My.Resources.String415).ToString)
+        MessageBox.Show((My.Resources.String414 & GetSQLQueryResult(TextBoxTriggerBatchQuery.Text.ToString, "") & My.Resources.String415).ToString)
         JnButtonTestTriggerQuery.Text = My.Resources.String416
         JnButtonTestTriggerQuery.Enabled = True
         ButtonPasteSQLConnection1.Enabled = True
         ButtonPasteODBCConnection1.Enabled = True
-        JnButtonTestPostQuery.Enabled = True
+        JnButtonPostBatchQuery.Enabled = True
         ButtonPasteSQLConnection2.Enabled = True
         ButtonPasteODBCConnection2.Enabled = True
     End Sub
@@ -134,21 +134,21 @@ Partial Public Class frmEventsEditorSQL
     ''' post-batch query and 3 the pre-batch query.
     ''' </summary>
     Private Sub ButtonPasteSQLConnection1_Click(sender As Object, e As EventArgs)
-        JnStringCheckTriggerBatch.Text = ConnectionStrings.GetAdoSQLServerConnectionChilkatCleanString
+        TextBoxTriggerBatchQuery.Text = ConnectionStrings.GetAdoSQLServerConnectionChilkatCleanString
     End Sub
     Private Sub ButtonPasteODBCConnection1_Click(sender As Object, e As EventArgs)
-        JnStringCheckTriggerBatch.Text = ConnectionStrings.GetOdbcSQLServerConnectionChilkatCleanString
+        TextBoxTriggerBatchQuery.Text = ConnectionStrings.GetOdbcSQLServerConnectionChilkatCleanString
     End Sub
     Private Sub ButtonPasteSQLConnection2_Click(sender As Object, e As EventArgs)
-        JnStringInputPostBatch.Text = ConnectionStrings.GetAdoSQLServerConnectionChilkatCleanString
+        TextBoxPostBatchQuery.Text = ConnectionStrings.GetAdoSQLServerConnectionChilkatCleanString
     End Sub
     Private Sub ButtonPasteODBCConnection2_Click(sender As Object, e As EventArgs)
-        JnStringInputPostBatch.Text = ConnectionStrings.GetOdbcSQLServerConnectionChilkatCleanString
+        TextBoxPostBatchQuery.Text = ConnectionStrings.GetOdbcSQLServerConnectionChilkatCleanString
     End Sub
     Private Sub ButtonPasteSQLConnection3_Click(sender As Object, e As EventArgs)
-        JnStringInputPreBatch.Text = ConnectionStrings.GetAdoSQLServerConnectionChilkatCleanString
+        TextBoxPreBatchQuery.Text = ConnectionStrings.GetAdoSQLServerConnectionChilkatCleanString
     End Sub
     Private Sub ButtonPasteODBCConnection3_Click(sender As Object, e As EventArgs)
-        JnStringInputPreBatch.Text = ConnectionStrings.GetOdbcSQLServerConnectionChilkatCleanString
+        TextBoxPreBatchQuery.Text = ConnectionStrings.GetOdbcSQLServerConnectionChilkatCleanString
     End Sub
 End Class

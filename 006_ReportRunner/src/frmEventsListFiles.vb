@@ -30,22 +30,22 @@ Public Class frmEventsListFiles
         ' afterwards.
         Me.Opacity = jnFunctions.intOpacity
 
-        frmEventsListFilesEdit.Icon = Me.Icon
-        frmEventsListFilesEdit.ReflectionImage1.Image = ReflectionImage1.Image
+        frmEventsEditorFiles.Icon = Me.Icon
+        frmEventsEditorFiles.ReflectionImage1.Image = ReflectionImage1.Image
 
         'Clear the form
-        frmEventsListFilesEdit.RuleName.Text = ""
-        frmEventsListFilesEdit.FolderTextBox.Text = ""
-        frmEventsListFilesEdit.BatchFileTextBox.Text = ""
-        frmEventsListFilesEdit.FolderTextBoxTo.Text = ""
-        frmEventsListFilesEdit.jnButtonCheckBoxMoveFile.CheckState = CheckState.Unchecked
-        frmEventsListFilesEdit.jnButtonCheckBoxDelete.CheckState = CheckState.Unchecked
-        frmEventsListFilesEdit.SwitchButtonStatus.Value = True
+        frmEventsEditorFiles.TextBoxRuleName.Text = ""
+        frmEventsEditorFiles.TextBoxWatchThisFile.Text = ""
+        frmEventsEditorFiles.TextBoxBatchTemplate.Text = ""
+        frmEventsEditorFiles.TextBoxMoveToDirectory.Text = ""
+        frmEventsEditorFiles.RadioButtonMoveFile.CheckState = CheckState.Unchecked
+        frmEventsEditorFiles.RadioButtonDeleteFile.CheckState = CheckState.Unchecked
+        frmEventsEditorFiles.SwitchButtonEnableDisable.Value = True
 
-        frmEventsListFilesEdit.ShowDialog()
-        ' Disposing the default instance means the next use of frmEventsListFilesEdit builds a
+        frmEventsEditorFiles.ShowDialog()
+        ' Disposing the default instance means the next use of frmEventsEditorFiles builds a
         ' fresh form.
-        frmEventsListFilesEdit.Dispose()
+        frmEventsEditorFiles.Dispose()
 
         Me.Opacity = 1
 
@@ -96,26 +96,26 @@ Public Class frmEventsListFiles
             strDateLastUpdated = ""
 
             'Set the form fields from the row data
-            frmEventsListFilesEdit.RuleName.Text = jnDataView.Item(BindingSourceEventsFileRules.Position)("Rulename").ToString
-            frmEventsListFilesEdit.FolderTextBox.Text = jnDataView.Item(BindingSourceEventsFileRules.Position)("WatchThisFileName").ToString
-            frmEventsListFilesEdit.BatchFileTextBox.Text = jnDataView.Item(BindingSourceEventsFileRules.Position)("RunThisBatch").ToString
+            frmEventsEditorFiles.TextBoxRuleName.Text = jnDataView.Item(BindingSourceEventsFileRules.Position)("Rulename").ToString
+            frmEventsEditorFiles.TextBoxWatchThisFile.Text = jnDataView.Item(BindingSourceEventsFileRules.Position)("WatchThisFileName").ToString
+            frmEventsEditorFiles.TextBoxBatchTemplate.Text = jnDataView.Item(BindingSourceEventsFileRules.Position)("RunThisBatch").ToString
             ' Flag columns hold the integer text of a CheckState, for example "0" for
             ' unchecked and "1" for checked. An empty or non-numeric value makes CInt throw.
-            frmEventsListFilesEdit.jnButtonCheckBoxMoveFile.CheckState = CType(CInt(jnDataView.Item(BindingSourceEventsFileRules.Position)("FlagMoveFile").ToString), CheckState)
-            frmEventsListFilesEdit.FolderTextBoxTo.Text = jnDataView.Item(BindingSourceEventsFileRules.Position)("MoveToThisDirectory").ToString
-            frmEventsListFilesEdit.jnButtonCheckBoxDelete.CheckState = CType(CInt(jnDataView.Item(BindingSourceEventsFileRules.Position)("DeleteFileYesNo").ToString), CheckState)
-            frmEventsListFilesEdit.jnButtonCheckBoxFileRename.CheckState = CType(CInt(jnDataView.Item(BindingSourceEventsFileRules.Position)("RenameFileYesNo").ToString), CheckState)
+            frmEventsEditorFiles.RadioButtonMoveFile.CheckState = CType(CInt(jnDataView.Item(BindingSourceEventsFileRules.Position)("FlagMoveFile").ToString), CheckState)
+            frmEventsEditorFiles.TextBoxMoveToDirectory.Text = jnDataView.Item(BindingSourceEventsFileRules.Position)("MoveToThisDirectory").ToString
+            frmEventsEditorFiles.RadioButtonDeleteFile.CheckState = CType(CInt(jnDataView.Item(BindingSourceEventsFileRules.Position)("DeleteFileYesNo").ToString), CheckState)
+            frmEventsEditorFiles.RadioButtonRenameFile.CheckState = CType(CInt(jnDataView.Item(BindingSourceEventsFileRules.Position)("RenameFileYesNo").ToString), CheckState)
             ' ActiveInactiveStatus must be text that CBool accepts, such as "True", "False" or
             ' a number.
-            frmEventsListFilesEdit.SwitchButtonStatus.Value = CBool(jnDataView.Item(BindingSourceEventsFileRules.Position)("ActiveInactiveStatus").ToString)
+            frmEventsEditorFiles.SwitchButtonEnableDisable.Value = CBool(jnDataView.Item(BindingSourceEventsFileRules.Position)("ActiveInactiveStatus").ToString)
 
             Me.Opacity = jnFunctions.intOpacity
 
-            frmEventsListFilesEdit.Icon = Me.Icon
-            frmEventsListFilesEdit.ReflectionImage1.Image = ReflectionImage1.Image
+            frmEventsEditorFiles.Icon = Me.Icon
+            frmEventsEditorFiles.ReflectionImage1.Image = ReflectionImage1.Image
 
-            frmEventsListFilesEdit.ShowDialog()
-            frmEventsListFilesEdit.Dispose()
+            frmEventsEditorFiles.ShowDialog()
+            frmEventsEditorFiles.Dispose()
 
             Me.Opacity = 1
 
@@ -197,7 +197,6 @@ Public Class frmEventsListFiles
         Loop
     End Sub
     Private Sub JnButtonCloseGC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonCloseGC.Click
-        Me.Dispose()
         Me.UseWaitCursor = True
         jnDataView.Dispose()
 

@@ -14,31 +14,31 @@ Partial Public Class frmEventsListMail
 
         jnConfirmDeleteKey(Me, Me, Nothing)
 
-        If CInt(jnDisplayMessageForm(StringResources.GetString(234174) & CStr(jnDataView.Item(jnBindingSource.Position)(StringResources.GetString(233972))) & StringResources.GetString(110980))) = IntConstants.GetFlag(48084) Then
+        If CInt(jnDisplayMessageForm(StringResources.GetString(234174) & CStr(jnDataView.Item(BindingSourceEventsMailRules.Position)(StringResources.GetString(233972))) & StringResources.GetString(110980))) = IntConstants.GetFlag(48084) Then
 
             ' Commits any pending edit before the current row's key is read.
-            jnBindingSource.EndEdit()
-            jnBindingSource.SuspendBinding()
-            jnBindingSource.ResetBindings(IntConstants.GetFlag(48088) <> 0)
-            jnBindingSource.ResumeBinding()
+            BindingSourceEventsMailRules.EndEdit()
+            BindingSourceEventsMailRules.SuspendBinding()
+            BindingSourceEventsMailRules.ResetBindings(IntConstants.GetFlag(48088) <> 0)
+            BindingSourceEventsMailRules.ResumeBinding()
 
             Dim CurrentStringValue As String = ""
             Try
-                CurrentStringValue = Trim(CStr(jnDataView.Item(jnBindingSource.Position)(StringResources.GetString(111163))))
+                CurrentStringValue = Trim(CStr(jnDataView.Item(BindingSourceEventsMailRules.Position)(StringResources.GetString(111163))))
             Catch ex As Exception
                 ' If the row can't be read, the pending edit is dropped and the bindings reset
                 ' before a second read, whose failure is not caught.
-                jnBindingSource.CancelEdit()
-                jnBindingSource.ResetBindings(IntConstants.GetFlag(48092) <> 0)
-                CurrentStringValue = Trim(CStr(jnDataView.Item(jnBindingSource.Position)(StringResources.GetString(111163))))
+                BindingSourceEventsMailRules.CancelEdit()
+                BindingSourceEventsMailRules.ResetBindings(IntConstants.GetFlag(48092) <> 0)
+                CurrentStringValue = Trim(CStr(jnDataView.Item(BindingSourceEventsMailRules.Position)(StringResources.GetString(111163))))
             End Try
 
             jnDeleteNamedSearchItem(Me, CurrentStringValue)
 
         End If
 
-        jnDataGridView.Refresh()
-        Dim blnDummyFlag As Boolean = jnDataGridView.Focus()
+        DataGridViewEvents.Refresh()
+        Dim blnDummyFlag As Boolean = DataGridViewEvents.Focus()
 
     End Sub
 
@@ -53,16 +53,16 @@ Restartfunction:
 
         Dim intI As Integer = 0
         Dim blnFoundFlag As Boolean = False
-        For intI = 0 To jnDataGridView.Rows.Count - 1
-            If CStr(jnDataGridView.Rows(intI).Cells(0).Value) = strSearchGUID Then
+        For intI = 0 To DataGridViewEvents.Rows.Count - 1
+            If CStr(DataGridViewEvents.Rows(intI).Cells(0).Value) = strSearchGUID Then
                 blnFoundFlag = True
                 Exit For
             End If
         Next
         If blnFoundFlag = True Then
-            jnDataGridView.CurrentCell = jnDataGridView.Rows(intI).Cells(0)
+            DataGridViewEvents.CurrentCell = DataGridViewEvents.Rows(intI).Cells(0)
         Else
-            strSearchGUID = CStr(jnDataGridView.Rows(0).Cells(0).Value)
+            strSearchGUID = CStr(DataGridViewEvents.Rows(0).Cells(0).Value)
             GoTo Restartfunction
         End If
 
@@ -122,7 +122,7 @@ Retryjnwritedatafile:
 
         Dim blnDummyFlag As Boolean
 
-        blnDummyFlag = jnDataGridView.Focus()
+        blnDummyFlag = DataGridViewEvents.Focus()
 
     End Sub
 
@@ -142,32 +142,32 @@ Retryjnwritedatafile:
 
         jnDataView = jnGetDataView(XMLEventsMailRulesDataTable)
 
-        jnDataGridView.DataSource = jnDataView
+        DataGridViewEvents.DataSource = jnDataView
 
         ' Three known columns get display headers and all others get the flagged visibility;
         ' jnSaveGridLayout matches these renamed headers.
-        For intI As Integer = 0 To jnDataGridView.Columns.Count - 1
-            Dim CurrentStringValue As String = jnDataGridView.Columns(intI).HeaderText
+        For intI As Integer = 0 To DataGridViewEvents.Columns.Count - 1
+            Dim CurrentStringValue As String = DataGridViewEvents.Columns(intI).HeaderText
             If CurrentStringValue = StringResources.GetString(233972) Then
-                jnDataGridView.Columns(intI).HeaderText = StringResources.GetString(234666)
+                DataGridViewEvents.Columns(intI).HeaderText = StringResources.GetString(234666)
             ElseIf CurrentStringValue = StringResources.GetString(236062) Then
-                jnDataGridView.Columns(intI).HeaderText = StringResources.GetString(238416)
+                DataGridViewEvents.Columns(intI).HeaderText = StringResources.GetString(238416)
             ElseIf CurrentStringValue = StringResources.GetString(236083) Then
-                jnDataGridView.Columns(intI).HeaderText = StringResources.GetString(5666)
+                DataGridViewEvents.Columns(intI).HeaderText = StringResources.GetString(5666)
             Else
-                jnDataGridView.Columns(intI).Visible = IntConstants.GetFlag(48192) <> 0
+                DataGridViewEvents.Columns(intI).Visible = IntConstants.GetFlag(48192) <> 0
             End If
         Next
 
-        jnDataGridView.SelectionMode = DataGridViewSelectionMode.FullRowSelect
-        jnDataGridView.AutoSize = IntConstants.GetFlag(48204) <> 0
+        DataGridViewEvents.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        DataGridViewEvents.AutoSize = IntConstants.GetFlag(48204) <> 0
         jnFrmSetFormTag(Me, jnGetFormTagValue())
         ' The binding source and the grid share one view, so Position indexes the same rows that
         ' the delete handler reads from jnDataView.
-        jnBindingSource.DataSource = jnDataView
-        jnDataGridView.Rows(IntConstants.GetFlag(48208)).Selected = IntConstants.GetFlag(48212) <> 0
+        BindingSourceEventsMailRules.DataSource = jnDataView
+        DataGridViewEvents.Rows(IntConstants.GetFlag(48208)).Selected = IntConstants.GetFlag(48212) <> 0
 
-        jnBindingSource.Position = IntConstants.GetFlag(48216)
+        BindingSourceEventsMailRules.Position = IntConstants.GetFlag(48216)
 
     End Sub
 
@@ -177,14 +177,14 @@ Retryjnwritedatafile:
     ''' </summary>
     Private Sub jnSaveGridLayout()
 
-        For intI As Integer = 0 To jnDataGridView.Columns.Count - 1
-            Dim CurrentStringValue As String = jnDataGridView.Columns(intI).HeaderText
+        For intI As Integer = 0 To DataGridViewEvents.Columns.Count - 1
+            Dim CurrentStringValue As String = DataGridViewEvents.Columns(intI).HeaderText
             If CurrentStringValue = StringResources.GetString(234666) Then
-                jnSaveSetting(StringResources.GetString(238439), jnDataGridView.Columns(intI).HeaderText, CStr(jnDataGridView.Columns(intI).Width))
+                jnSaveSetting(StringResources.GetString(238439), DataGridViewEvents.Columns(intI).HeaderText, CStr(DataGridViewEvents.Columns(intI).Width))
             ElseIf CurrentStringValue = StringResources.GetString(238416) Then
-                jnSaveSetting(StringResources.GetString(238439), jnDataGridView.Columns(intI).HeaderText, CStr(jnDataGridView.Columns(intI).Width))
+                jnSaveSetting(StringResources.GetString(238439), DataGridViewEvents.Columns(intI).HeaderText, CStr(DataGridViewEvents.Columns(intI).Width))
             ElseIf CurrentStringValue = StringResources.GetString(5666) Then
-                jnSaveSetting(StringResources.GetString(238439), jnDataGridView.Columns(intI).HeaderText, CStr(jnDataGridView.Columns(intI).Width))
+                jnSaveSetting(StringResources.GetString(238439), DataGridViewEvents.Columns(intI).HeaderText, CStr(DataGridViewEvents.Columns(intI).Width))
             End If
         Next intI
 

@@ -22,7 +22,7 @@ Public Class frmEventsListSQL
     Friend strDateLastUpdated As String = ""
 
     Private Sub JnButtonNew_Click(sender As Object, e As EventArgs) Handles JnButtonNew.Click
-        Dim frmNew As New frmEventsListRowEditorSQL
+        Dim frmNew As New frmEventsEditorSQL
         ' The window is dimmed while the dialog is modal and restored to full opacity after it
         ' closes.
         jnFormResetOpacity(Me, intOpacity)
@@ -32,11 +32,11 @@ Public Class frmEventsListSQL
         frmNew.TextBoxRuleName.Text = ""
         frmNew.TextBoxTriggerBatchQuery.Text = ""
         frmNew.CheckBoxRunThisBatch.CheckState = CheckState.Unchecked
-        frmNew.TextBoxPreBatchQueryValue.Text = ""
-        frmNew.TextBoxAfterBatchQueryValue.Text = ""
-        frmNew.TextBoxTimeStart.Text = ""
-        frmNew.TextBoxTimeEnd.Text = ""
-        frmNew.ComboBoxStatus.SelectedText = "None"
+        frmNew.TextBoxPreBatchQuery.Text = ""
+        frmNew.TextBoxPostBatchQuery.Text = ""
+        frmNew.TimeStart.Text = ""
+        frmNew.TimeEnd.Text = ""
+        frmNew.SwitchButtonEnableDisable.Value = False
         frmNew.TextBoxDateCreated.Text = ""
         frmNew.TextBoxDateLastUpdated.Text = ""
         Dim QueryResult As System.Windows.Forms.DialogResult = frmNew.ShowDialog()
@@ -110,7 +110,7 @@ Public Class frmEventsListSQL
             strDateLastUpdated = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("DateLastUpdated"))
 
             '.....Here I call the Edit Row Form, watching for the DialogResult after it closes back here
-            Dim frmEdit As New frmEventsListRowEditorSQL
+            Dim frmEdit As New frmEventsEditorSQL
             jnFormResetOpacity(Me, intOpacity)
             frmEdit.BringToFront()
 
@@ -118,16 +118,16 @@ Public Class frmEventsListSQL
             '.....Load the current values into the form before showing the form
             frmEdit.TextBoxRuleName.Text = strRuleName
             frmEdit.TextBoxTriggerBatchQuery.Text = Nz(strTriggerBatchQuery, "")
-            frmEdit.TextBoxRunThisBatchValue.Text = strRunThisBatch
-            frmEdit.TextBoxPreBatchQueryValue.Text = Nz(strPreBatchQuery, "")
-            frmEdit.TextBoxAfterBatchQueryValue.Text = Nz(strAfterBatchQuery, "")
+            frmEdit.TextBoxBatchTemplate.Text = strRunThisBatch
+            frmEdit.TextBoxPreBatchQuery.Text = Nz(strPreBatchQuery, "")
+            frmEdit.TextBoxPostBatchQuery.Text = Nz(strAfterBatchQuery, "")
             ' TimeStart is shown only when it parses as a date; otherwise the editor's box keeps
             ' its own value. TimeEnd is always copied.
             If IsDate(strTimeStart) Then
-                frmEdit.TextBoxTimeStart.Text = strTimeStart
+                frmEdit.TimeStart.Text = strTimeStart
             End If
-            frmEdit.TextBoxTimeEnd.Text = strTimeEnd
-            frmEdit.ComboBoxStatus.SelectedText = strStatus
+            frmEdit.TimeEnd.Text = strTimeEnd
+            frmEdit.SwitchButtonEnableDisable.Value = (strStatus = "Active")
             frmEdit.TextBoxDateCreated.Text = strDateCreated
             frmEdit.TextBoxDateLastUpdated.Text = strDateLastUpdated
 
@@ -181,9 +181,10 @@ Public Class frmEventsListSQL
                 strErr = Me.jnDataView.Item(Me.DataGridViewEvents.CurrentRow.Index).Item("RuleName")
             End Try
 
+            jnDataView.Item(Me.DataGridViewEvents.CurrentRow.Index).Delete()
             ' Lets pending grid messages run before the row is reselected.
             Application.DoEvents()
-            jnResetGridToCurrentRecord(strErr)
+            If jnDataView.Count > 0 Then jnResetGridToCurrentRecord(strErr)
         End If
 
         Me.DataGridViewEvents.Refresh()

@@ -18,7 +18,7 @@ Partial Public Class frmJob
     ''' then applies the layout for the chosen destination, and refuses destinations that
     ''' gBatchLicenseEdition or gIsSMSAuthorized do not allow.
     ''' </summary>
-    Private Sub ComboBoxDestination_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBoxDestination_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBoxDestination.SelectedValueChanged
         Sentinel70.Apply(InstanceHolder0246.GetControl(Me), IntConstants.GetFlag(107808) <> 0)
         ControlEnabler2.Apply(SharedHolder0163.GetControl(Me), IntConstants.GetFlag(107812) <> 0)
         ControlEnabler2.Apply(SingletonHolder38.GetControl(Me), IntConstants.GetFlag(107816) <> 0)

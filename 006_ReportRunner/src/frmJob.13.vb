@@ -58,7 +58,7 @@ Partial Public Class frmJob
 
     End Function
 
-    Private Sub JnButtonBrowseReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonBrowseReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonBrowseReport.Click
 
         Dim sReportFile As String = ""
 
@@ -118,7 +118,7 @@ Partial Public Class frmJob
     End Sub
 
     'Function to check whether notification report exists or not.
-    Private Function jnCheckForNotificationReport(ByVal pstrReportFileName As String) As Boolean
+    Friend Function jnCheckForNotificationReport(ByVal pstrReportFileName As String) As Boolean
 
         Dim bIsNotification As Boolean = IntConstants.GetFlag(108644) <> 0
 
@@ -148,7 +148,7 @@ Partial Public Class frmJob
 
 #Region "Send Via Mail Functions"
 
-    Private Sub JnButtonAttach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonAttach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonAttach.Click
 
         Dim sAttachmentFile As String = ""
 

@@ -8,7 +8,7 @@ Partial Public Class frmJob
     ''' browse for a file or folder, or edit the stored default mail list. Any other value does
     ''' nothing.
     ''' </summary>
-    Private Sub JnButtonBrowseDest_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub JnButtonBrowseDest_Click(sender As System.Object, e As System.EventArgs) Handles JnButtonBrowseDest.Click
 
         Dim tmpBrowse As New ArrayList
         ' Select Case compares this value with each resource string in order, so the first

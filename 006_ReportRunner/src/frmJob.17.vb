@@ -9,7 +9,7 @@ Partial Public Class frmJob
     ''' subreport. Each panel is filled from the job's saved table settings when a slot matches,
     ''' otherwise from the report's own connection info.
     ''' </summary>
-    Private Sub TabItemAdvancedTable_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabItemAdvancedTable_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabItemAdvancedTable.Click
         ' Nothing is changed until the report has been analyzed. The handler shows a message,
         ' raises the event with this form as sender, and leaves.
         If Not bReportAnalyzed Then

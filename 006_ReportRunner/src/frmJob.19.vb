@@ -3,7 +3,7 @@ Imports Singletons
 Partial Public Class frmJob
     Inherits DevComponents.DotNetBar.Office2007Form
 
-    Private Sub JnButtonFTPTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonFTPTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonFTPOrSharepointOrTwitterTest.Click
         ' The caption is saved here and put back near the end of the handler. Steps before the
         ' route branches are outside any Try.
         Dim strCaption As String = InstanceHolder09714.GetText(SharedHolder033.GetTarget(Me))

@@ -59,7 +59,7 @@ Partial Public Class frmJob
 
 #Region " Form Control Events "
 
-    Private Sub JnButtonCancel_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonCancel_Click(sender As Object, e As EventArgs) Handles JnButtonCancel.Click
         ' Set before CloseForm so the value is already recorded by the time the window closes and
         ' any code reading it afterwards sees "Cancel".
         strLastButton = "Cancel"

@@ -11,7 +11,7 @@ Partial Public Class frmJob
 
 #Region "Methods"
 
-    Private Sub JnButtonOKandClone_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonOKandClone_Click(sender As Object, e As EventArgs) Handles JnButtonOKandClone.Click
         JnButtonOKandCloneWithCopies(1)
     End Sub
 
@@ -47,7 +47,7 @@ Partial Public Class frmJob
         End If
     End Sub
 
-    Private Sub JnButtonOK_Click(sender As Object, e As EventArgs)
+    Private Sub JnButtonOK_Click(sender As Object, e As EventArgs) Handles JnButtonOK.Click
         strLastButton = "" ' clear button
         'check form input
         If IsJobFormValid(Me) Then

@@ -40,7 +40,7 @@ Partial Public Class frmJob
     ''' row for each report parameter that has no row yet. The user edits the rows in the burst
     ''' dialog, and the filtered rows are then saved as XML to the path in the burst file box.
     ''' </summary>
-    Private Sub JnButtonBurstingParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonBurstingParameters_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonBurstingParameters.Click
 
         ' These guards return before the progress form is attached and the report document is
         ' created, so there is nothing to close or dispose yet.

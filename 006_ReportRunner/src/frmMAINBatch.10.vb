@@ -21,7 +21,7 @@ Imports DevComponents.DotNetBar.Rendering
 Partial Public Class frmMAINBatch
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub ButtonItemOpen_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonItemOpen_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemOpen.Click
 
         bThisIsAPDFBoardBatch = False
         Dim strFile As String
@@ -150,29 +150,29 @@ JustExit:
 
     End Sub
 
-    Private Sub ButtonItemAllKBs_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonItemAllKBs_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemAllKBs.Click
 
         jnOpenURLInDefaultInternetBrowser("https://support.example/wiki.ashx", True)
 
     End Sub
 
-    Private Sub ButtonItemHelpDesk_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonItemHelpDesk_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemHelpDesk.Click
         jnOpenURLInDefaultInternetBrowser("https://support.example/Unit.ashx?t=330988ce935d01993a83ef74e53602c2", True)
     End Sub
 
-    Private Sub ButtonItemTALNOVO_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonItemTALNOVO_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemJNRRB.Click
         jnOpenURLInDefaultInternetBrowser("https://support.example/Unit.ashx?t=175c8db0fc4553d02c339fcb3e351e75", True)
     End Sub
 
-    Private Sub ButtonItemTwitterUpdates_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonItemTwitterUpdates_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemTwitterUpdates.Click
         jnOpenURLInDefaultInternetBrowser("https://support.example/wiki_article.ashx?t=88557482c347187f144eadf839018d82&article_id=267", True)
     End Sub
 
-    Private Sub ButtonItemOrderTALNOVO_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonItemOrderTALNOVO_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemOrderJNRRB.Click
         jnOpenURLInDefaultInternetBrowser("https://support.example/unit.ashx?t=d5905d339d894979295d04b9bc1c0129", True)
     End Sub
 
-    Private Sub ButtonItemDownloads_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub ButtonItemDownloads_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemDownloads.Click
         jnOpenURLInDefaultInternetBrowser("https://support.example/Unit.ashx?t=e48eef59d36b19e5d88d7502165b2f36", True)
     End Sub
 

@@ -68,7 +68,7 @@ Partial Public Class frmMAINBatch
 
 	End Sub
 
-	Private Sub ButtonItemGlobalOptions_Click(sender As System.Object, e As System.EventArgs)
+	Private Sub ButtonItemGlobalOptions_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemGlobalOptions.Click
 		Dim jnMutex As New jnClassMutex
 		' Each dialog has its own lock name, so editing global options does not block global
 		' constants.
@@ -94,7 +94,7 @@ Partial Public Class frmMAINBatch
 		jnMutex = Nothing
 	End Sub
 
-	Private Sub ButtonItemConstant_Click(sender As System.Object, e As System.EventArgs)
+	Private Sub ButtonItemConstant_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemConstant.Click
 		Dim jnMutex As New jnClassMutex
 		jnMutex._MutexName = gc_strMutexPrefix & gc_strBatchOperationGlobalConstants
 		jnMutex._WaitTimeInSeconds = gc_lBatchOperationGlobalConstants

@@ -3,7 +3,7 @@ Imports Singletons
 Partial Public Class frmMAINBatch
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub ButtonItemAddJob_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemAddJob_Click(sender As Object, e As EventArgs) Handles ButtonItemAddJob.Click
         '-----------------------------------------------------------------------------------------------------------------------
         '   Add button on the Batch Editor Jobs TAB
         '-----------------------------------------------------------------------------------------------------------------------
@@ -91,7 +91,7 @@ Partial Public Class frmMAINBatch
 
     End Sub
 
-    Private Sub ButtonItemEditJob_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemEditJob_Click(sender As Object, e As EventArgs) Handles ButtonItemEditJob.Click, EditToolStripMenuItem.Click, jnDataGridViewXBatchJobList.CellDoubleClick
         '-----------------------------------------------------------------------------------------------------------------------
         '   Edit button on the Batch Editor Jobs TAB
         '-----------------------------------------------------------------------------------------------------------------------

@@ -23,7 +23,7 @@ Partial Public Class frmMAINBatch
     ''' Runs every row of the loaded batch. strAllOrOne decides how progress is shown and, through a
     ''' further compare, which rows are skipped.
     ''' </summary>
-    Private Sub ButtonItemRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs, Optional ByVal strAllOrOne As String = "ALL")
+    Private Sub ButtonItemRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs, Optional ByVal strAllOrOne As String = "ALL") Handles ButtonItemRun.Click
 
         SelfReferenceHolder70.Log(ResourceStrings.GetString(465935))
         Dim strMarker As String = InstanceHolder04916.FromText("")

@@ -3,7 +3,7 @@ Imports DevComponents.DotNetBar
 Partial Public Class frmMAINBatch
     Inherits Office2007RibbonForm
 
-    Private Sub lblBarStatus_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub lblBarStatus_Click(sender As System.Object, e As System.EventArgs) Handles lblBarStatus.Click
         ' Tag holds three fields split by strTagDelimiter: arguments at 0, file name at 1, item
         ' type at 2.
         Dim strArguments As String = jnString.GetDelimitedField(CStr(Me.lblBarStatus.Tag), 0, My.Resources.strTagDelimiter)
@@ -27,7 +27,7 @@ Partial Public Class frmMAINBatch
         End If
 
     End Sub
-    Private Sub NotifyIcon1_BalloonTipClicked(sender As Object, e As System.EventArgs)
+    Private Sub NotifyIcon1_BalloonTipClicked(sender As Object, e As System.EventArgs) Handles NotifyIconBatch.BalloonTipClicked
         ' This Tag holds just the link or file name, not the delimited form used by lblBarStatus.
         Dim strFileName As String = CStr(Me.NotifyIcon1.Tag)
         If Strings.Left(LCase(strFileName), 4) = My.Resources.strLinkPrefix Then
@@ -38,7 +38,7 @@ Partial Public Class frmMAINBatch
             jnProcess.Start(strFileName, False)
         End If
     End Sub
-    Private Sub ShowPreviousToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowPreviousToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowPreviousToolStripMenuItem.Click
 
         ' The news index is lowered before the shared refresh; the Next item calls the same
         ' refresh without changing it.
@@ -48,13 +48,13 @@ Partial Public Class frmMAINBatch
 
     End Sub
 
-    Private Sub ShowNextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowNextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowNextToolStripMenuItem.Click
 
         UpdateDorreZoNews(Me, Me, Nothing)
 
     End Sub
 
-    Private Sub HideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideToolStripMenuItem.Click
 
         Call MyApplicationTextinfo.SetBarStatusTo_Normal_NotRunning(Me.jnBarNotificationArea)
 
@@ -64,7 +64,7 @@ Partial Public Class frmMAINBatch
 
     End Sub
 
-    Private Sub lblBarStatus_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lblBarStatus_MouseUp(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles lblBarStatus.MouseUp
 
         If jnFormTabbedGroup.TabbedGroupIsVisible(Me.jnBarNotificationArea) Then
             If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -83,7 +83,7 @@ Partial Public Class frmMAINBatch
 
     End Sub
 
-    Private Sub jnDataGridViewXBatchJobList_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub jnDataGridViewXBatchJobList_KeyDown(sender As Object, e As KeyEventArgs) Handles jnDataGridViewXBatchJobList.KeyDown
 
         If e.KeyCode = Keys.Enter Then
             ' Suppressing the key keeps the grid from also handling Enter by moving to the next
@@ -95,7 +95,7 @@ Partial Public Class frmMAINBatch
         End If
 
     End Sub
-    Private Sub ButtonItemDebugOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemDebugOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemDebugOff.Click
 
         ' The off message is written while logging is still on, before the flag is cleared.
         If ReportRunner.bDebugLogOn Then
@@ -109,7 +109,7 @@ Partial Public Class frmMAINBatch
         Call ShowFrmBatchDebugLog(My.Resources.strDebugLogOffMessage)
 
     End Sub
-    Private Sub ButtonItemDebugOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemDebugOn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemDebugOn.Click
 
         ' When the value is already set, nothing is rewritten and the startup lines are not logged
         ' again.
@@ -133,36 +133,36 @@ Partial Public Class frmMAINBatch
 
     End Sub
 
-    Private Sub RunToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RunToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RunToolStripMenuItem.Click
 
         Call DoOneBatchOrDndJobItemAction(Me, Me, Nothing, My.Resources.strRunJobMenuAction)
 
     End Sub
 
-    Private Sub TurnJobOffToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TurnJobOffToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TurnJobOffToolStripMenuItem.Click
 
         Call DoOneBatchOrDndJobItemAction(Me, Me, Nothing, My.Resources.strTurnJobOffAction)
 
     End Sub
 
-    Private Sub TurnJobOnToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub TurnJobOnToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles TurnJobOnToolStripMenuItem.Click
 
         Call DoOneBatchOrDndJobItemAction(Me, Me, Nothing, My.Resources.strTurnJobOnAction)
 
     End Sub
 
-    Private Sub FlagJobToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub FlagJobToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FlagJobToolStripMenuItem.Click
 
         Call DoOneBatchOrDndJobItemAction(Me, Me, Nothing, My.Resources.strFlagJobAction)
 
     End Sub
 
-    Private Sub NoteJobToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub NoteJobToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NoteJobToolStripMenuItem.Click
 
         Call DoOneBatchOrDndJobItemAction(Me, Me, Nothing, My.Resources.strNoteJobAction)
 
     End Sub
-    Private Sub RibbonTabExit_MouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub RibbonTabExit_MouseUp(sender As Object, e As MouseEventArgs) Handles RibbonTabExit.MouseUp
 
         If Me.RibbonTabExit.Checked Then
             Call ExitFromHere(Me)

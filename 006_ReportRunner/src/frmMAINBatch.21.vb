@@ -4,7 +4,7 @@ Imports Report_Runner.ComponentRegistry
 Partial Public Class frmMAINBatch
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub ButtonItemScheduler_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ButtonItemScheduler_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonItemScheduler.Click
         ' With a non-empty batch name, a batch of one particular type name is refused before
         ' the lock is created.
         If SelfHolder0193.Compare(Trimmer.FormatValues(SingletonMarker054.GetText(Cherry.GetComboBox(Me))), "", SettingsReader.GetFlag(114396) <> 0) <> 0 Then
@@ -102,7 +102,7 @@ Partial Public Class frmMAINBatch
         InstanceHolder1206.SetVisible(SharedHolder132.GetControl(Me), SettingsReader.GetFlag(114448) <> 0)
     End Sub
 
-    Private Sub ButtonItemUtilitiesSaveAs_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ButtonItemUtilitiesSaveAs_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonItemUtilitiesSaveAs.Click
         WalnutSlot.Prepare(Me)
 
         ' The old name is captured before Confirm, because Confirm can change the combo text
@@ -176,7 +176,7 @@ Partial Public Class frmMAINBatch
         TundraSlot.Finish(Me)
     End Sub
 
-    Private Sub Reset_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Reset_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonResetBatch.Click
         InstanceHolder14218.ResetAll()
         SentinelQuarry.Restore(Me)
     End Sub

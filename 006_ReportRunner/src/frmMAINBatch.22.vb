@@ -46,7 +46,7 @@ Partial Public Class frmMAINBatch
     ''' <summary>
     ''' Button Item View Log File
     ''' </summary>
-    Friend Sub ButtonItemViewLogFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Friend Sub ButtonItemViewLogFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemViewLogFile.Click
         ' The log is only opened while debug logging is on, because otherwise the log file is not
         ' being written by this session.
         If ReportRunner.bDebugLogOn Then
@@ -58,14 +58,14 @@ Partial Public Class frmMAINBatch
         End If
     End Sub
 
-    Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub SaveFileDialog1_FileOk(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles SaveFileDialog1.FileOk
 
         ' The saved result comes from a settings flag, not from the dialog itself.
         bSaveDialogOKPressed = (SettingsReader.GetFlag(114528) <> 0)
 
     End Sub
 
-    Private Sub ButtonItemLicensingManager_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemLicensingManager_Click(sender As Object, e As EventArgs) Handles ButtonItemLicensingManager.Click
 
         If ReportRunner.gDefaultSettings.gCustomerName = "Allow the Licensing Manger to Open" Then
             ReportRunner.jnMessageBox.ShowWarning("Launch Licensing Manager Feature is disabled.")
@@ -103,18 +103,18 @@ Partial Public Class frmMAINBatch
     ''' <summary>
     ''' Button Item Company Info
     ''' </summary>
-    Private Sub ButtonItemCompanyInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemCompanyInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemCompanyInfo.Click
         Call LaunchInternetBrowserOrEmailSupport("http://www.vendor-site.example", (SettingsReader.GetFlag(114544) <> 0))
     End Sub
 
-    Private Sub DisplayStatusMessageToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DisplayStatusMessageToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DisplayStatusMessageToolStripMenuItem.Click
         Call ReportRunner.jnFormsManagerStatusBar.Create_Status_Message(Me, Me, Nothing, "Thank you for your support!")
     End Sub
 
     ''' <summary>
     ''' view log file directory
     ''' </summary>
-    Private Sub ButtonItemViewLogFileDirectory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemViewLogFileDirectory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemViewLogFileDirectory.Click
         ' The folder is only shown while debug logging is on, the same rule used for viewing the
         ' log file.
         If ReportRunner.bDebugLogOn Then
@@ -132,7 +132,7 @@ Partial Public Class frmMAINBatch
         End If
     End Sub
 
-    Private Sub ButtonItemMailEventRules_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemMailEventRules_Click(sender As Object, e As EventArgs) Handles ButtonItemMailEventRules.Click
         ' The editor opens only when the license and password check returns something other than
         ' this flag value. The lock below follows the same pattern as the licensing manager, under
         ' its own name.
@@ -160,7 +160,7 @@ Partial Public Class frmMAINBatch
         End If
     End Sub
 
-    Private Sub ButtonItemFileEvents_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemFileEvents_Click(sender As Object, e As EventArgs) Handles ButtonItemFileEvents.Click
         If CheckLicenseAndPasswordCommon(ReportRunner.mcSECURE_RULES_FILE_TRIGGER_BATCH) <> SettingsReader.GetFlag(114572) Then
             Dim jnMutexJobHolder As jnClassMutex = jnClassMutex.GetInstance
 
@@ -185,7 +185,7 @@ Partial Public Class frmMAINBatch
         End If
     End Sub
 
-    Private Sub ButtonItemSQLEvents_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemSQLEvents_Click(sender As Object, e As EventArgs) Handles ButtonItemSQLEvents.Click
         If CheckLicenseAndPasswordCommon(ReportRunner.mcSECURE_RULES_SQL_TRIGGER_BATCH) <> SettingsReader.GetFlag(114584) Then
             Dim jnMutexJobHolder As jnClassMutex = jnClassMutex.GetInstance
 
@@ -210,7 +210,7 @@ Partial Public Class frmMAINBatch
         End If
     End Sub
 
-    Private Sub jnDataGridViewXBatchJobList_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs)
+    Private Sub jnDataGridViewXBatchJobList_ColumnHeaderMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles jnDataGridViewXBatchJobList.ColumnHeaderMouseClick
 
         ' A column index is never negative, so the -1 "not sorted" value always takes the Else
         ' branch and starts ascending. For example, with the column at 2 and the direction "ASC",
@@ -247,7 +247,7 @@ Partial Public Class frmMAINBatch
     ''' <summary>
     ''' Copies to the windows clipboard a command line that you can use to create a Windows task to launch the current batch.
     ''' </summary>
-    Private Sub ButtonItemGenerateCommandLine_Click_1(sender As Object, e As EventArgs)
+    Private Sub ButtonItemGenerateCommandLine_Click_1(sender As Object, e As EventArgs) Handles ButtonItemGenerateCommandLine.Click
 
         Dim strPath1 As String = Application.StartupPath()
         Dim strParam As String = " @" & strPath1 & Chr(34) & "\" & "Batches" & "\" & gDefaultSettings.gCurrentXMLFileName
@@ -265,7 +265,7 @@ Partial Public Class frmMAINBatch
     ''' <summary>
     ''' generate desktop shortcut
     ''' </summary>
-    Private Sub ButtonItemGenerateDesktopShortcut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemGenerateDesktopShortcut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemGenerateDesktopShortcut.Click
 
         ' The batch file name is checked against its extension-free form before anything else is
         ' said about a shortcut.
@@ -276,7 +276,7 @@ Partial Public Class frmMAINBatch
         End If
     End Sub
 
-    Private Sub ButtonItemAnalyzeFindReplace_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemAnalyzeFindReplace_Click(sender As Object, e As EventArgs) Handles ButtonItemAnalyzeFindReplace.Click
         My.Forms.frmAnalyzeFindReplace.Icon = My.Resources.FindReplace
         My.Forms.frmAnalyzeFindReplace.PictureBoxHeader.Image = Me.ButtonItemAnalyzeFindReplace.Image
 
@@ -290,7 +290,7 @@ Partial Public Class frmMAINBatch
     ''' <summary>
     ''' Related to <see href="../main/mainform-Batches-Batches.html#launch-batches">1.1.2.7 Launch Batches</see>
     ''' </summary>
-    Private Sub ButtonItemLaunchBatch_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemLaunchBatch_Click(sender As Object, e As EventArgs) Handles ButtonItemLaunchBatch.Click
         Dim myProcess As System.Diagnostics.Process
         myProcess = ReportRunner.jnWindowsProcessesAndThreads.StartProcess(Application.StartupPath, mcTW_COL_NAME)
     End Sub

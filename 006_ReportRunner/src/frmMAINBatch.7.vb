@@ -124,7 +124,7 @@ Partial Public Class frmMAINBatch
         End If
     End Sub
 
-    Private Sub SliderItem1_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SliderItem1_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SliderItemBatch.ValueChanged
         ' While the window is first loading, setting the index from saved settings raises this
         ' event. Exiting here avoids saving back the value just read.
         If InstanceHolder1208.Current().gbInitialStartup Then Exit Sub
@@ -183,7 +183,7 @@ Partial Public Class frmMAINBatch
 
     End Sub
 
-    Private Sub ColorPickerDropDown1_PopupOpen(sender As Object, e As PopupOpenEventArgs)
+    Private Sub ColorPickerDropDown1_PopupOpen(sender As Object, e As PopupOpenEventArgs) Handles ColorPickerDropDownBatch.PopupOpen
         ' The drop-down opens on the same colour whose components are saved at startup.
         SingletonHolder0099.Invoke(SingletonHolder0625.Invoke(Me), InstanceHolder0256.Invoke(SelfHolder0172.Invoke(Me)))
     End Sub

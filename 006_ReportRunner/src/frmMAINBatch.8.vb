@@ -5,7 +5,7 @@ Imports Microsoft.Win32
 Partial Public Class frmMAINBatch
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
-    Private Sub ColorPickerDropDown1_SelectedColorChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ColorPickerDropDown1_SelectedColorChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ColorPickerDropDownBatch.SelectedColorChanged
         '*** Update menu to reflect new color:
         MakeRibbonGrayThatNeedsToBe(ColorPickerDropDown1, ribMAIN.Items)
 
@@ -21,7 +21,7 @@ Partial Public Class frmMAINBatch
         ' shows at once.
         Me.Refresh()
     End Sub
-    Private Sub ButtonItemDocumentation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemDocumentation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemDocumentation.Click
         Try
             jnGlobalFramework.StartProcess("http://www.PelmeLia.com/KnowledgeBase_NET.html", CBool(False))
         Catch ex As Exception
@@ -29,10 +29,10 @@ Partial Public Class frmMAINBatch
             ShowErrorScreen()
         End Try
     End Sub
-    Private Sub ButtonItemMyReportWontRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemMyReportWontRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemMyReportWontRun.Click
         jnGlobalFramework.StartProcess("http://www.PelmeLia.com/KnowledgeBase_NET.html#MyReportWontRun", CBool(False))
     End Sub
-    Private Sub ButtonItemMicrosoftODBCError_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemMicrosoftODBCError_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemMicrosoftODBCError.Click
         jnGlobalFramework.StartProcess("http://www.PelmeLia.com/microsoft_odbc_error.html", CBool(False))
 
     End Sub

@@ -13,6 +13,21 @@ Partial Class frmMAINBatch
     Private rstUSERS As Object
     Private frmMainSub As Form
 
+    ''' <summary>The id of the job the window adds or last added (the job window finds the new job by it).</summary>
+    Friend ReadOnly Property jnCurrentRecordGUID As String
+        Get
+            Return strCurrentRecordGUID
+        End Get
+    End Property
+
+    ''' <summary>The window opens with no batch (the job and save buttons wait for one), or with the batch the command
+    ''' line passed for editing.</summary>
+    Private Sub jnBatchWindow_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        jnEnableDisableButtons(False)
+        jnRefreshBatchStatus()
+        If Trim(My.Application.gPassedBatchXMLToOpenForEditing) <> "" Then ButtonItemOpen_Click(Me, EventArgs.Empty)
+    End Sub
+
     ' -------------------------------------------------------------------------------------------------------------
     ' The batch file
     ' -------------------------------------------------------------------------------------------------------------
@@ -364,6 +379,213 @@ Partial Class frmMAINBatch
             End Try
         Next
     End Sub
+
+    ' -------------------------------------------------------------------------------------------------------------
+    ' The job grid
+    ' -------------------------------------------------------------------------------------------------------------
+
+    ''' <summary>Shows the batch again (rebinding the grid when bReload) with the job of the id current.</summary>
+    Friend Sub jnSelectJobRecord(ByVal strRecordGUID As String, ByVal bReload As Boolean)
+        If bReload Then
+            jnDataGridViewXBatchJobList.DataSource = Nothing
+            jnDataGridViewXBatchJobList.DataSource = XMLCurrentDataTable
+            bGridLayoutLoaded = False
+            jnDataGridViewX1Format()
+        End If
+        If XMLCurrentDataTable Is Nothing OrElse strRecordGUID = "" Then Exit Sub
+        For i As Integer = 0 To XMLCurrentDataTable.Rows.Count - 1
+            If jnJobValue(XMLCurrentDataTable.Rows(i), gc_strJobGUID) = strRecordGUID AndAlso i < jnDataGridViewXBatchJobList.Rows.Count Then
+                For Each oColumn As DataGridViewColumn In jnDataGridViewXBatchJobList.Columns
+                    If oColumn.Visible Then
+                        jnDataGridViewXBatchJobList.CurrentCell = jnDataGridViewXBatchJobList.Rows(i).Cells(oColumn.Index)
+                        Exit For
+                    End If
+                Next
+                Exit For
+            End If
+        Next
+        jnRefreshBatchStatus()
+    End Sub
+
+    ''' <summary>One of the images kept beside the batch file (0 header, 1 footer, 2 watermark), as Save As copies
+    ''' them; Nothing when the batch has none.</summary>
+    Friend Shared Function jnLoadBatchImage(ByVal intKind As Integer) As Image
+        Dim strBatch As String = My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text
+        If Trim(strBatch) = "" Then Return Nothing
+        Dim intSuffix As Integer = {388538, 476546, 478100}(intKind)
+        Dim strFile As String = Singletons.SingletonHolder13914.AppendMessage(Singletons.InstanceHolder08420.GetFolder(strBatch), Singletons.StringResources.GetString(6679), Singletons.InstanceHolder11722.GetBaseName(strBatch), Singletons.StringResources.GetString(intSuffix))
+        If Not File.Exists(strFile) Then Return Nothing
+        Using oStream As New MemoryStream(File.ReadAllBytes(strFile))
+            Return New Bitmap(Image.FromStream(oStream))
+        End Using
+    End Function
+
+    ''' <summary>The action of the grid's menu or Enter key on the current job: run it (behind the licence check, as
+    ''' the batch runs), turn it off or on, flag it, or note it.</summary>
+    Private Sub DoOneBatchOrDndJobItemAction(ByVal frm As frmMAINBatch, ByVal sender As Object, ByVal e As EventArgs, ByVal strAction As String)
+        If XMLCurrentDataTable Is Nothing OrElse jnDataGridViewXBatchJobList.CurrentRow Is Nothing OrElse jnDataGridViewXBatchJobList.CurrentRow.Index >= XMLCurrentDataTable.Rows.Count Then Exit Sub
+        Dim drJob As DataRow = XMLCurrentDataTable.Rows(jnDataGridViewXBatchJobList.CurrentRow.Index)
+        Select Case strAction
+            Case My.Resources.strRunJobKeyAction, My.Resources.strRunJobMenuAction
+                If Not My.Application.gLicenseCanRunBatchesOrViewReports Then
+                    jnFunctions.jnMsgBoxOKInformation(My.Application.gLicenseErrorMessage)
+                    Exit Sub
+                End If
+                jnRunOneJob(drJob)
+            Case My.Resources.strTurnJobOffAction
+                drJob(gc_strJobTurnJobOff) = "True"
+            Case My.Resources.strTurnJobOnAction
+                drJob(gc_strJobTurnJobOff) = "False"
+            Case My.Resources.strFlagJobAction
+                drJob(gc_strJobStatus) = "Flagged"
+            Case My.Resources.strNoteJobAction
+                Dim strNote As String = InputBox("Note:", Me.Text, jnJobValue(drJob, gc_strJobStatus))
+                If strNote <> "" Then drJob(gc_strJobStatus) = strNote
+        End Select
+        bBatchEditActive = True
+        strLastTimeBatchSaved = ""
+    End Sub
+
+    ''' <summary>Runs one job of the batch (the first line behind the licence check) and writes its result and time
+    ''' into the job.</summary>
+    Friend Function jnRunOneJob(ByVal drJob As DataRow) As Boolean
+        Dim strStatus As String = ""
+        Dim bRan As Boolean = ReportRunner.jnRunJobReport(getReportPathOfOpenBatchForm(Me), drJob, strStatus, "", False, "", False, "", False)
+        drJob(gc_strJobStatus) = strStatus
+        drJob(gc_strJobLastRun) = If(bRan, Now.ToShortDateString() & " " & Now.ToShortTimeString(), "")
+        lblBarStatus.Text = strStatus
+        Return bRan
+    End Function
+
+    ''' <summary>Whether the event rule editors may be opened: the licence must authorise that kind of event.</summary>
+    Private Function CheckLicenseAndPasswordCommon(ByVal intRules As Integer) As Integer
+        Dim bAuthorized As Boolean
+        Select Case intRules
+            Case ReportRunner.mcSECURE_RULES_MAIL_EVENT : bAuthorized = My.Application.gMailEventsAuthorized
+            Case ReportRunner.mcSECURE_RULES_FILE_TRIGGER_BATCH : bAuthorized = My.Application.gFileEventsAuthorized
+            Case ReportRunner.mcSECURE_RULES_SQL_TRIGGER_BATCH : bAuthorized = My.Application.gSQLEventsAuthorized
+        End Select
+        If bAuthorized Then Return 1
+        jnFunctions.jnMsgBoxOKInformation(My.Application.gLicenseErrorMessage)
+        Return 0
+    End Function
+
+    Private ReadOnly Property gDefaultSettings As My.MyApplication
+        Get
+            Return My.Application
+        End Get
+    End Property
+
+    ''' <summary>The name the batch launcher is started with: the batch edition's program.</summary>
+    Private ReadOnly Property mcTW_COL_NAME As String
+        Get
+            Return Path.GetFileName(Application.ExecutablePath)
+        End Get
+    End Property
+
+    ''' <summary>Whether a batch name can also serve as a shortcut name: it must have one and be a valid file name.</summary>
+    Private Function GlobalXMLFileNameUniquenessTest(ByVal strFileName As String, ByVal strWithoutExtension As String) As Boolean
+        Return Trim(strWithoutExtension) <> "" AndAlso strWithoutExtension.IndexOfAny(Path.GetInvalidFileNameChars()) < 0
+    End Function
+
+    Private Sub LaunchInternetBrowserOrEmailSupport(ByVal strURL As String, ByVal bEmail As Boolean)
+        jnOpenURLInDefaultInternetBrowser(strURL, True)
+    End Sub
+
+    Private Sub OpenHTMLFile(ByVal strFile As String)
+        jnOpenURLInDefaultInternetBrowser(strFile, True)
+    End Sub
+
+    ''' <summary>Shows when the grid was last sorted.</summary>
+    Private Sub SaveATimeStampToDisk(ByVal oLabel As DevComponents.DotNetBar.LabelItem, ByVal bSave As Boolean)
+        oLabel.Text = Now.ToString()
+    End Sub
+
+    ''' <summary>The registry value the debug log buttons switch (under the program's key).</summary>
+    Private NotInheritable Class RegKey
+        Friend Shared Sub SetValueOf(ByVal strPath As String, ByVal strName As String, ByVal strValue As String)
+            jnRegistry.jnSetRegistryCurrentUserKeyValue(strPath, strName, strValue)
+        End Sub
+        Friend Shared Function GetValueOf(ByVal strPath As String, ByVal strName As String) As String
+            Return jnRegistry.jnGetRegistryCurrentUserKeyValue(strPath, strName)
+        End Function
+    End Class
+
+    Private NotInheritable Class LogHandle
+        ''' <summary>Whether the log writes every line (not only the errors).</summary>
+        Friend Shared Function VerboseStatus() As Boolean
+            Return Not ReportRunner.bDebugLogErrorsOnly
+        End Function
+    End Class
+
+    Private Sub ShowFrmBatchDebugLog(ByVal strMessage As String)
+        lblBarStatus.Text = strMessage
+        jnFunctions.jnMsgBoxOKInformation(strMessage)
+    End Sub
+
+    ''' <summary>The Exit tab: closes the window, which ends the program.</summary>
+    Private Sub ExitFromHere(ByVal frm As Form)
+        frm.Close()
+    End Sub
+
+    Private Sub jnCheckToClearBatchStatusMessage()
+        lblBarStatus.Text = "Ready"
+    End Sub
+
+    ''' <summary>The news line of the status bar: the news record the index points at (none here), in the status bar.</summary>
+    Private Sub UpdateDorreZoNews(ByVal frm As frmMAINBatch, ByVal sender As Object, ByVal e As EventArgs)
+        If jnNews.intLastJNReportRunnerNewsRecord < 0 Then jnNews.intLastJNReportRunnerNewsRecord = 0
+        frm.lblBarStatus.Refresh()
+    End Sub
+
+    Private NotInheritable Class MyApplicationTextinfo
+        Friend Shared Sub SetBarStatusTo_Normal_NotRunning(ByVal oBar As DevComponents.DotNetBar.Bar)
+            oBar.Refresh()
+        End Sub
+    End Class
+
+    Private NotInheritable Class jnFormTabbedGroup
+        Friend Shared Sub SetTabbedGroupVisibility(ByVal oBar As DevComponents.DotNetBar.Bar, ByVal bVisible As Boolean)
+            oBar.Visible = bVisible
+        End Sub
+        Friend Shared Function TabbedGroupIsVisible(ByVal oBar As DevComponents.DotNetBar.Bar) As Boolean
+            Return oBar.Visible
+        End Function
+    End Class
+
+    Private NotInheritable Class jnProcess
+        Friend Shared Sub Start(ByVal strFile As String, ByVal bWait As Boolean)
+            Dim p As Process = Process.Start(strFile)
+            If bWait AndAlso p IsNot Nothing Then p.WaitForExit()
+        End Sub
+        Friend Shared Sub StartWithArguments(ByVal strFile As String, ByVal strArguments As String)
+            Process.Start(strFile, strArguments)
+        End Sub
+    End Class
+
+    ' -------------------------------------------------------------------------------------------------------------
+    ' Colour and help (frmMAINBatch.8.vb)
+    ' -------------------------------------------------------------------------------------------------------------
+
+    ''' <summary>Gives the ribbon the colour picked.</summary>
+    Private Sub MakeRibbonGrayThatNeedsToBe(ByVal oPicker As DevComponents.DotNetBar.ColorPickerDropDown, ByVal oItems As DevComponents.DotNetBar.SubItemsCollection)
+        RibbonControl1.BackColor = oPicker.SelectedColor
+    End Sub
+
+    Private Sub WriteINI(ByVal strSection As String, ByVal strKey As String, ByVal strValue As String)
+        ReportRunner.jnSetJNRRSetting(strSection, strKey, strValue)
+    End Sub
+
+    Private Sub LogWrite(ByVal strMessage As String)
+        jnLogError(strMessage)
+    End Sub
+
+    Private Sub ShowErrorScreen()
+        jnFunctions.jnMsgBoxOKInformation(gstrGlobalError)
+    End Sub
+
+    ''' <summary>The last error of the program, shown when the window closes.</summary>
+    Friend Shared gstrGlobalError As String = ""
 
 End Class
 

@@ -390,63 +390,10 @@ Partial Class frmMAINBatch
 
         ' Handlers.
         AddHandler Me.ButtonItemNew.Click, AddressOf Me.jnNewBatchButton_Click
-        AddHandler Me.ButtonItemOpen.Click, AddressOf Me.ButtonItemOpen_Click
         AddHandler Me.ButtonItemSave.Click, AddressOf Me.jnSaveBatchButton_Click
-        AddHandler Me.ButtonItemUtilitiesSaveAs.Click, AddressOf Me.ButtonItemUtilitiesSaveAs_Click
         AddHandler Me.ButtonItemClose.Click, AddressOf Me.btnBatchClose_Click
-        AddHandler Me.ButtonResetBatch.Click, AddressOf Me.Reset_Click
-        AddHandler Me.ButtonItemAddJob.Click, AddressOf Me.ButtonItemAddJob_Click
-        AddHandler Me.ButtonItemEditJob.Click, AddressOf Me.ButtonItemEditJob_Click
         AddHandler Me.ButtonItemDeleteJob.Click, AddressOf Me.jnDeleteJobButton_Click
-        AddHandler Me.ButtonItemRun.Click, Sub(sender As Object, e As EventArgs) Me.ButtonItemRun_Click(sender, e)
-        AddHandler Me.ButtonItemScheduler.Click, AddressOf Me.ButtonItemScheduler_Click
-        AddHandler Me.ButtonItemConstant.Click, AddressOf Me.ButtonItemConstant_Click
         AddHandler Me.ButtonItemExpression.Click, AddressOf Me.jnExpressionsButton_Click
-        AddHandler Me.ButtonItemGlobalOptions.Click, AddressOf Me.ButtonItemGlobalOptions_Click
-        AddHandler Me.ButtonItemGenerateCommandLine.Click, AddressOf Me.ButtonItemGenerateCommandLine_Click_1
-        AddHandler Me.ButtonItemGenerateDesktopShortcut.Click, AddressOf Me.ButtonItemGenerateDesktopShortcut_Click
-        AddHandler Me.ButtonItemAnalyzeFindReplace.Click, AddressOf Me.ButtonItemAnalyzeFindReplace_Click
-        AddHandler Me.ButtonItemLaunchBatch.Click, AddressOf Me.ButtonItemLaunchBatch_Click
-        AddHandler Me.ButtonItemMailEventRules.Click, AddressOf Me.ButtonItemMailEventRules_Click
-        AddHandler Me.ButtonItemFileEvents.Click, AddressOf Me.ButtonItemFileEvents_Click
-        AddHandler Me.ButtonItemSQLEvents.Click, AddressOf Me.ButtonItemSQLEvents_Click
-        AddHandler Me.ButtonItemDebugOn.Click, AddressOf Me.ButtonItemDebugOn_Click
-        AddHandler Me.ButtonItemDebugOff.Click, AddressOf Me.ButtonItemDebugOff_Click
-        AddHandler Me.ButtonItemViewLogFile.Click, AddressOf Me.ButtonItemViewLogFile_Click
-        AddHandler Me.ButtonItemViewLogFileDirectory.Click, AddressOf Me.ButtonItemViewLogFileDirectory_Click
-        AddHandler Me.ButtonItemDocumentation.Click, AddressOf Me.ButtonItemDocumentation_Click
-        AddHandler Me.ButtonItemMyReportWontRun.Click, AddressOf Me.ButtonItemMyReportWontRun_Click
-        AddHandler Me.ButtonItemMicrosoftODBCError.Click, AddressOf Me.ButtonItemMicrosoftODBCError_Click
-        AddHandler Me.ButtonItemHelpDesk.Click, AddressOf Me.ButtonItemHelpDesk_Click
-        AddHandler Me.ButtonItemAllKBs.Click, AddressOf Me.ButtonItemAllKBs_Click
-        AddHandler Me.ButtonItemJNRRB.Click, AddressOf Me.ButtonItemTALNOVO_Click
-        AddHandler Me.ButtonItemTwitterUpdates.Click, AddressOf Me.ButtonItemTwitterUpdates_Click
-        AddHandler Me.ButtonItemOrderJNRRB.Click, AddressOf Me.ButtonItemOrderTALNOVO_Click
-        AddHandler Me.ButtonItemDownloads.Click, AddressOf Me.ButtonItemDownloads_Click
-        AddHandler Me.ButtonItemCompanyInfo.Click, AddressOf Me.ButtonItemCompanyInfo_Click
-        AddHandler Me.ButtonItemLicensingManager.Click, AddressOf Me.ButtonItemLicensingManager_Click
-        AddHandler Me.SliderItemBatch.ValueChanged, AddressOf Me.SliderItem1_ValueChanged
-        AddHandler Me.ColorPickerDropDownBatch.PopupOpen, AddressOf Me.ColorPickerDropDown1_PopupOpen
-        AddHandler Me.ColorPickerDropDownBatch.SelectedColorChanged, AddressOf Me.ColorPickerDropDown1_SelectedColorChanged
-        AddHandler Me.EditToolStripMenuItem.Click, AddressOf Me.ButtonItemEditJob_Click
-        AddHandler Me.RunToolStripMenuItem.Click, AddressOf Me.RunToolStripMenuItem_Click
-        AddHandler Me.TurnJobOffToolStripMenuItem.Click, AddressOf Me.TurnJobOffToolStripMenuItem_Click
-        AddHandler Me.TurnJobOnToolStripMenuItem.Click, AddressOf Me.TurnJobOnToolStripMenuItem_Click
-        AddHandler Me.FlagJobToolStripMenuItem.Click, AddressOf Me.FlagJobToolStripMenuItem_Click
-        AddHandler Me.NoteJobToolStripMenuItem.Click, AddressOf Me.NoteJobToolStripMenuItem_Click
-        AddHandler Me.ShowPreviousToolStripMenuItem.Click, AddressOf Me.ShowPreviousToolStripMenuItem_Click
-        AddHandler Me.ShowNextToolStripMenuItem.Click, AddressOf Me.ShowNextToolStripMenuItem_Click
-        AddHandler Me.HideToolStripMenuItem.Click, AddressOf Me.HideToolStripMenuItem_Click
-        AddHandler Me.DisplayStatusMessageToolStripMenuItem.Click, AddressOf Me.DisplayStatusMessageToolStripMenuItem_Click
-        AddHandler Me.lblBarStatus.Click, AddressOf Me.lblBarStatus_Click
-        AddHandler Me.lblBarStatus.MouseUp, AddressOf Me.lblBarStatus_MouseUp
-        AddHandler Me.NotifyIconBatch.BalloonTipClicked, AddressOf Me.NotifyIcon1_BalloonTipClicked
-        AddHandler Me.RibbonTabExit.MouseUp, AddressOf Me.RibbonTabExit_MouseUp
-        AddHandler Me.SaveFileDialog1.FileOk, AddressOf Me.SaveFileDialog1_FileOk
-        AddHandler Me.jnDataGridViewXBatchJobList.ColumnHeaderMouseClick, AddressOf Me.jnDataGridViewXBatchJobList_ColumnHeaderMouseClick
-        AddHandler Me.jnDataGridViewXBatchJobList.KeyDown, AddressOf Me.jnDataGridViewXBatchJobList_KeyDown
-        AddHandler Me.jnDataGridViewXBatchJobList.CellDoubleClick, AddressOf Me.ButtonItemEditJob_Click
-        AddHandler Me.ItemContainer5.DoubleClick, AddressOf Me.ItemContainer5_DoubleClick
 
         Me.ResumeLayout(False)
         Me.PerformLayout()

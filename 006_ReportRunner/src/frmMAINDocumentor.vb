@@ -65,7 +65,7 @@ Partial Public Class frmMAINDocumentor
 	Friend WithEvents Label4 As System.Windows.Forms.Label
 	Friend WithEvents LinkLabelJNRRBES As System.Windows.Forms.LinkLabel
 	Friend WithEvents Label5 As System.Windows.Forms.Label
-	Friend WithEvents FolderBrowseDialog1 As System.Windows.Forms.FolderBrowserDialog
+	Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
 	Friend WithEvents ButtonItemDeleteDirectoryAndSubDirectoriesWithSelection As DevComponents.DotNetBar.ButtonItem
 	Friend WithEvents GroupBoxSignOn As System.Windows.Forms.GroupBox
 	Friend WithEvents ButtonLogon As DevComponents.DotNetBar.ButtonX

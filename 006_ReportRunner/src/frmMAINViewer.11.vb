@@ -23,7 +23,7 @@ Partial Public Class frmMAINViewer
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
 #Region "  'File List '"
-    Private Sub ListViewExReportFileList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListViewExReportFileList_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewExReportFileList.DoubleClick
         If _SharedFunctions.GetUserSettings().gExtraDebugLogging Then
             Dim toto As Boolean = LogEvent("dblclick")
         End If
@@ -40,14 +40,14 @@ Partial Public Class frmMAINViewer
 
     End Sub
 
-    Private Sub ListViewExReportFileList_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ListViewExReportFileList_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListViewExReportFileList.KeyUp
         If e.KeyCode = Keys.Enter Then
             ' Enter always opens a report, whichever tab is shown.
             ReportDoubleClick(Me, Me, Nothing)
         End If
     End Sub
 
-    Private Sub ListViewExReportFileList_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListViewExReportFileList_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListViewExReportFileList.Resize
 
         ' strCommentsColumnOn holds a column index as text. Nothing, non-numeric text and -1 each
         ' fall back to column 0 as the base width.

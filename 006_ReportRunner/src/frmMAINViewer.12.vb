@@ -59,10 +59,10 @@ Partial Public Class frmMAINViewer
                     lobjReportListDBRead = New jnClassReportRunnerEVToSQL
                     lobjReportListDBRead._ConnectionString = goGlobalOptions.gEnterpriseViewerConnectionString
                     lobjReportListDBRead._DatabaseOwner = goGlobalOptions.gEnterpriseViewerSchema
-                    blnOK = lobjReportListDBRead.mySetDefaults()
+                    blnOK = lobjReportListDBRead.ConnectToServer()
                     If lobjReportListDBRead._IsConnected And lobjReportListDBRead._LastReturnCode = 0 Then
                         blnOK = jnTrace(errmsg(sSourceFormAndMethodName, 318525))
-                        jnRtfSaveStringToRTF(lstrTempXMLFilePath, lobjReportListDBRead.fxmlGetReportRunnerXMLData_ReportListing("1033"), True)
+                        jnRtfSaveStringToRTF(lstrTempXMLFilePath, lobjReportListDBRead.FetchReportRunnerEnterpriseViewerXML(".xml"), True)
                         If lobjReportListDBRead._LastReturnCode = 0 Then
                             blnOK = jnTrace(errmsg(sSourceFormAndMethodName, 318652))
                         Else
@@ -70,7 +70,7 @@ Partial Public Class frmMAINViewer
                             jnLogError("MAINViewer.fxmlGetReportRunnerXMLData_ReportListing: " & lobjReportListDBRead._LastErrorMessage)
                             okToContinue = False
                         End If
-                        blnOK = lobjReportListDBRead.jnDisposeClass()
+                        blnOK = lobjReportListDBRead.DisconnectFromServer()
                     Else
                         blnOK = jnTrace("MAINViewer.jnClassReportRunnerEVToSQL: " & lobjReportListDBRead._LastErrorMessage)
                         jnLogError("MAINViewer.jnClassReportRunnerEVToSQL: " & lobjReportListDBRead._LastErrorMessage)

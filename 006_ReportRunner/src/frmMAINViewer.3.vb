@@ -145,7 +145,7 @@ Partial Public Class frmMAINViewer
     ''' <summary>
     ''' Exceptions are logged and swallowed, so a failed open never leaves this handler.
     ''' </summary>
-    Private Sub frmMAINViewer_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub frmMAINViewer_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
 
         Try
 

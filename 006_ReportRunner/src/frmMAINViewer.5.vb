@@ -95,7 +95,7 @@ Partial Public Class frmMAINViewer
     End Sub
 
     Private Sub ButtonItemDocumentation_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles ButtonItemDocumentation.Click
         ' This is the only help link that catches errors. The other links let BrowseURL
         ' exceptions propagate.
         Try
@@ -106,22 +106,22 @@ Partial Public Class frmMAINViewer
     End Sub
 
     Private Sub ButtonItemMyReportWontRun_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles ButtonItemMyReportWontRun.Click
         clsMarsUI.BrowseURL(StringResources.GetString(204163), IntConstants.GetFlag(75384) <> 0)
     End Sub
 
     Private Sub ButtonItemMicrosoftODBCError_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles ButtonItemMicrosoftODBCError.Click
         clsMarsUI.BrowseURL(StringResources.GetString(204365), IntConstants.GetFlag(75388) <> 0)
     End Sub
 
     Private Sub ButtonItemAllKBs_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles ButtonItemAllKBs.Click
         clsMarsUI.BrowseURL(StringResources.GetString(329456), IntConstants.GetFlag(75392) <> 0)
     End Sub
 
     Private Sub ButtonItemHelpDesk_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles ButtonItemHelpDesk.Click
         clsMarsUI.BrowseURL(StringResources.GetString(205059), IntConstants.GetFlag(75396) <> 0)
     End Sub
 
@@ -131,7 +131,7 @@ Partial Public Class frmMAINViewer
     End Sub
 
     Private Sub ButtonItemTwitterUpdates_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles ButtonItemTwitterUpdates.Click
         clsMarsUI.BrowseURL(StringResources.GetString(205120), IntConstants.GetFlag(75404) <> 0)
     End Sub
 
@@ -141,7 +141,7 @@ Partial Public Class frmMAINViewer
     End Sub
 
     Private Sub ButtonItemDownloads_Click(ByVal sender As System.Object, _
-    ByVal e As System.EventArgs)
+    ByVal e As System.EventArgs) Handles ButtonItemDownloads.Click
         clsMarsUI.BrowseURL(StringResources.GetString(205187), IntConstants.GetFlag(75412) <> 0)
     End Sub
 
@@ -166,7 +166,7 @@ Partial Public Class frmMAINViewer
         Me.lblBarStatus.Image = imageStatusBarSAVE
     End Sub
 
-    Private Sub NotifyIcon1_BalloonTipClicked(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NotifyIcon1_BalloonTipClicked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotifyIcon1.BalloonTipClicked
         Dim launchUrl As String = CStr(Me.NotifyIcon1.Tag)
         ' Text whose lowercased prefix matches the resource is opened directly. Anything else
         ' opens only if it names an existing file.
@@ -181,18 +181,18 @@ Partial Public Class frmMAINViewer
         End If
     End Sub
 
-    Private Sub ShowPreviousToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowPreviousToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowPreviousToolStripMenuItem.Click
         ' Previous lowers the record index by one before making the same call that Next makes
         ' without changing it.
         jnNews.intLastJNReportRunnerNewsRecord -= 1
         ShowPopupNewsWindow(Me, Nothing)
     End Sub
 
-    Private Sub ShowNextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowNextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowNextToolStripMenuItem.Click
         ShowPopupNewsWindow(Me, Nothing)
     End Sub
 
-    Private Sub HideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HideToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HideToolStripMenuItem.Click
         TimerStatus.Stop()
         ' Stop already disables the timer, so the flag value decides its final state.
         TimerStatus.Enabled = IntConstants.GetFlag(75436) <> 0
@@ -200,7 +200,7 @@ Partial Public Class frmMAINViewer
         Me.lblBarStatus.Image = My.Resources.cancel
     End Sub
 
-    Private Sub lblBarStatus_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub lblBarStatus_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblBarStatus.MouseUp
         ' The menu appears only while the status timer runs, and only on a right click.
         If TimerStatus.Enabled = True Then
             If e.Button = Windows.Forms.MouseButtons.Right Then
@@ -216,7 +216,7 @@ Partial Public Class frmMAINViewer
         pbProgress.Value = 1
     End Sub
 
-    Private Sub ButtonItemDebugOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemDebugOff_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemDebugOff.Click
         If ReportRunner.bDebugLogOn = True Then
             Dim result As Boolean
 

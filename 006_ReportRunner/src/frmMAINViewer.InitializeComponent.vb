@@ -19,6 +19,17 @@ Partial Public Class frmMAINViewer
     Friend WithEvents CboDBAccess As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents ComboCurGroup As DevComponents.DotNetBar.Controls.ComboBoxEx
     Friend WithEvents ColumnHeaderFileListComments As System.Windows.Forms.ColumnHeader
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents StyleManager1 As DevComponents.DotNetBar.StyleManager
+    Friend WithEvents StyleManagerAmbient1 As DevComponents.DotNetBar.StyleManager
+    Friend WithEvents pbProgress As DevComponents.DotNetBar.Controls.ProgressBarX
+    Friend WithEvents TimerStatus As System.Windows.Forms.Timer
+    Friend WithEvents NotifyMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents SuperTabscheduledReports As System.Windows.Forms.Control
+    Friend WithEvents ButtonItemReportTags As DevComponents.DotNetBar.ButtonItem
+    Friend WithEvents ButtonItemReportTagsSeparator As DevComponents.DotNetBar.LabelItem
+    ' The scheduled reports tab of another program's window: the Viewer has none, so it stays hidden.
+    Friend WithEvents tabcontrolSched As System.Windows.Forms.Control
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
@@ -200,6 +211,16 @@ Partial Public Class frmMAINViewer
         Me.TxtDSN = Me.ComboBoxOverrideDSN
         Me.TxtDatabase = Me.TextBoxOverrideDatabase
         Me.ColumnHeaderFileListComments = Me.ColumnHeaderComments
+        Me.NotifyIcon1 = Me.NotifyIconViewer
+        Me.StyleManager1 = Me.StyleManagerViewer
+        Me.StyleManagerAmbient1 = Me.StyleManagerViewer
+        Me.pbProgress = Me.ProgressBarViewer
+        Me.TimerStatus = Me.Timer1
+        Me.NotifyMenu = Me.ContextMenuStripForLblStatus
+        Me.SuperTabscheduledReports = Me.PanelExMiddleReportList
+        Me.ButtonItemReportTags = New DevComponents.DotNetBar.ButtonItem() With {.Name = "ButtonItemReportTags", .Text = "Report Tags", .Visible = False}
+        Me.ButtonItemReportTagsSeparator = New DevComponents.DotNetBar.LabelItem() With {.Name = "ButtonItemReportTagsSeparator", .Visible = False}
+        Me.tabcontrolSched = New System.Windows.Forms.Control() With {.Name = "tabcontrolSched", .Visible = False, .Enabled = False}
 
         Me.SuspendLayout()
 
@@ -258,7 +279,7 @@ Partial Public Class frmMAINViewer
         Me.HideToolStripMenuItem.Text = "Hide"
 
         ' The ribbon: the viewer, help and about tabs with their bars, and the exit tab.
-        Me.RibbonBarViewer.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonItemViewReport, Me.ButtonItemViewReportSavedData, Me.ButtonItemReportInformation, Me.ButtonItemFavorites, Me.ButtonLanguage, Me.ButtonResetViewer, Me.SliderItemViewer, Me.ColorPickerDropDownViewer})
+        Me.RibbonBarViewer.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonItemViewReport, Me.ButtonItemViewReportSavedData, Me.ButtonItemReportInformation, Me.ButtonItemFavorites, Me.ButtonLanguage, Me.ButtonResetViewer, Me.SliderItemViewer, Me.ColorPickerDropDownViewer, Me.ButtonItemReportTagsSeparator, Me.ButtonItemReportTags})
         Me.RibbonBarDebug.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonItemDebugOn, Me.ButtonItemDebugOff, Me.ButtonItemViewLogFile, Me.ButtonItemViewLogFileDirectory, Me.ButtonItemLast5LogFiles, Me.ButtonItemXREFLogFile, Me.ButtonItemMireNiaDataFolder, Me.ButtonItemCloseAndExit})
         Me.RibbonBarHelp1.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonItemDocumentation, Me.ButtonItemErrors, Me.ButtonItemMyReportWontRun, Me.ButtonItemMicrosoftODBCError})
         Me.RibbonBarTechSupport.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonItemHelpDesk, Me.ButtonItemKBForums, Me.ButtonItemAllKBs})

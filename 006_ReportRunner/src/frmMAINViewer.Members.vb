@@ -169,6 +169,182 @@ Partial Public Class frmMAINViewer
 
 #End Region
 
+#Region "Report list keys, enterprise logon"
+
+    ''' <summary>The user settings the list handlers read: extra debug logging is the program's debug log switch.</summary>
+    Private NotInheritable Class _SharedFunctions
+        Friend Shared Function GetUserSettings() As _SharedFunctions
+            Return New _SharedFunctions()
+        End Function
+        Friend ReadOnly Property gExtraDebugLogging As Boolean
+            Get
+                Return ReportRunner.bDebugLogOn
+            End Get
+        End Property
+    End Class
+
+    ''' <summary>Opens the selected report of the list, as the View button does (behind the same licence check).</summary>
+    Private Sub ReportDoubleClick(ByVal oForm As frmMAINViewer, ByVal sender As Object, ByVal e As EventArgs)
+        oForm.ButtonItemViewReport_Click(sender, e)
+    End Sub
+
+    ''' <summary>The list of the scheduled reports tab: the Viewer has no such tab, so the selected report is opened.</summary>
+    Private Sub SchedulerDoubleClick(ByVal oForm As frmMAINViewer, ByVal sender As Object, ByVal e As EventArgs)
+        ReportDoubleClick(oForm, sender, e)
+    End Sub
+
+    ''' <summary>The enterprise logon of the logon window: the report tags of the user, "" when the logon fails.</summary>
+    Friend Function EnterpriseLogon(ByVal strID As String, ByVal strPassword As String) As String
+        Return jnViewerLoginAuthenticateAndReturnReportTags(strID, strPassword)
+    End Function
+
+    Private ReadOnly sSourceFormAndMethodName As String = strLogComponent & ".jnViewerLoginAuthenticateAndReturnReportTags"
+
+    Private Function jnTrace(ByVal strMessage As String) As Boolean
+        Return ReportRunner.jnJNRRLogFileUpdate(strMessage)
+    End Function
+
+    ''' <summary>A log line of a routine: its name and the (hidden) message text of the id.</summary>
+    Private Shared Function errmsg(ByVal strSource As String, ByVal intMessageID As Integer) As String
+        Return strSource & ": " & Singletons.StringResources.GetString(intMessageID)
+    End Function
+
+    Private Shared Sub ShowMessageBox(ByVal strMessage As String)
+        MessageBox.Show(strMessage, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    ''' <summary>Writes a text file (replacing it when asked); False when it can't be written.</summary>
+    Private Shared Function jnRtfSaveStringToRTF(ByVal strFileName As String, ByVal strText As String, ByVal bOverwrite As Boolean) As Boolean
+        Try
+            If bOverwrite Then
+                File.WriteAllText(strFileName, strText)
+            Else
+                File.AppendAllText(strFileName, strText)
+            End If
+            Return True
+        Catch ex As Exception
+            ReportRunner.jnJNRRLogFileUpdate(ex.Message)
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>A file name with each character a file name can't hold replaced by "_" (and, when asked, blanks too).</summary>
+    Private Shared Function fstrMakeValidFileName(ByVal strName As String, ByVal bReplaceSpaces As Boolean) As String
+        For Each c As Char In Path.GetInvalidFileNameChars().Concat({"\"c, "/"c, ":"c, "*"c, "?"c, """"c, "<"c, ">"c, "|"c})
+            strName = strName.Replace(c, "_"c)
+        Next
+        If bReplaceSpaces Then strName = strName.Replace(" "c, "_"c)
+        Return strName
+    End Function
+
+    ''' <summary>The first table of an enterprise users or reports XML file.</summary>
+    Friend Shared Function fdtReadReportDefinitionsFromXMLv3(ByVal strFileName As String) As DataTable
+        Dim dsData As New DataSet()
+        dsData.ReadXml(strFileName)
+        If dsData.Tables.Count = 0 Then Return New DataTable()
+        Return dsData.Tables(0)
+    End Function
+
+    ''' <summary>The report tags of the user in the users list: when the ID is found and its password matches (or the
+    ''' enterprise logs on through the directory); "" otherwise.</summary>
+    Private Shared Function ReportTagsOfUser(ByVal dtUsers As DataTable, ByVal strID As String, ByVal strPassword As String) As String
+        If Not dtUsers.Columns.Contains("UserID") OrElse Not dtUsers.Columns.Contains("AccessReportTags") Then Return ""
+        For Each oRow As DataRow In dtUsers.Rows
+            If UCase(Trim(Convert.ToString(oRow("UserID")))) = UCase(Trim(strID)) Then
+                If goGlobalOptions.gbViewerEnterpriseUsesActiveDirectory OrElse (dtUsers.Columns.Contains("Password") AndAlso UCase(Trim(Convert.ToString(oRow("Password")))) = UCase(Trim(strPassword))) Then
+                    Return Convert.ToString(oRow("AccessReportTags"))
+                End If
+            End If
+        Next
+        Return ""
+    End Function
+
+    ''' <summary>The user's report tags from the enterprise users file.</summary>
+    Private Shared Function fsViewerLoginReturnAuthenticateFileVersion(ByVal oForm As frmMAINViewer, ByVal strID As String, ByVal strPassword As String) As String
+        If Not File.Exists(goGlobalOptions.gViewerEnterpriseUsersFile) Then Return ""
+        Return ReportTagsOfUser(fdtReadReportDefinitionsFromXMLv3(goGlobalOptions.gViewerEnterpriseUsersFile), strID, strPassword)
+    End Function
+
+    ''' <summary>The user's report tags from the users list kept in the enterprise viewer's SQL tables; "" when that
+    ''' database can't be reached.</summary>
+    Private Shared Function fsViewerLoginReturnAuthenticateSQLVersion(ByVal oForm As frmMAINViewer, ByVal strID As String, ByVal strPassword As String) As String
+        Dim oRead As New jnClassReportRunnerEVToSQL()
+        oRead._ConnectionString = goGlobalOptions.gEnterpriseViewerConnectionString
+        oRead._DatabaseOwner = goGlobalOptions.gEnterpriseViewerSchema
+        If Not oRead.ConnectToServer() Then
+            jnLogError(oRead._LastErrorMessage)
+            Return ""
+        End If
+        Dim strXML As String = oRead.FetchReportRunnerEnterpriseViewerXML(".xml")
+        oRead.DisconnectFromServer()
+        If Trim(strXML) = "" Then Return ""
+        Dim dsUsers As New DataSet()
+        dsUsers.ReadXml(New StringReader(strXML))
+        If dsUsers.Tables.Count = 0 Then Return ""
+        Return ReportTagsOfUser(dsUsers.Tables(0), strID, strPassword)
+    End Function
+
+#End Region
+
+#Region "Style, links, status bar"
+
+    ''' <summary>The window's style settings (the program's registry settings) and the links it opens.</summary>
+    Private NotInheritable Class clsMarsUI
+
+        Friend Shared ReadOnly MainUI As New clsMarsUI()
+
+        Friend Function ReadRegistry(ByVal strSection As String, ByVal strKey As String) As String
+            Return Interaction.GetSetting(Application.ProductName, strSection, strKey, "")
+        End Function
+
+        Friend Sub SaveRegistry(ByVal strSection As String, ByVal strKey As String, ByVal strValue As String)
+            Interaction.SaveSetting(Application.ProductName, strSection, strKey, strValue)
+        End Sub
+
+        ''' <summary>The window's background follows its style manager: nothing else to set.</summary>
+        Friend Sub SetView(ByVal oForm As Form)
+            oForm.Invalidate(True)
+        End Sub
+
+        ''' <summary>Opens a web address or a file with the program the system has for it.</summary>
+        Friend Shared Sub BrowseURL(ByVal strURL As String, ByVal bWait As Boolean)
+            Dim oProcess As Process = Process.Start(New ProcessStartInfo(strURL) With {.UseShellExecute = True})
+            If bWait AndAlso oProcess IsNot Nothing Then oProcess.WaitForExit()
+        End Sub
+
+    End Class
+
+    Private Function jnWriteDebugLog(ByVal strMessage As String) As Boolean
+        If Not ReportRunner.bDebugLogOn Then Return False
+        Return ReportRunner.jnJNRRLogFileUpdate(strMessage)
+    End Function
+
+    Private Function GetEditionName() As String
+        Return My.Application.gViewerLicenseEdition
+    End Function
+
+    ''' <summary>True for the enterprise edition of the Viewer (the edition the window's load tests for it).</summary>
+    Private Function IsEnterpriseEdition() As Boolean
+        Return Singletons.SelfHolder0193.Compare(My.Application.gViewerLicenseEdition, Singletons.StringResources.GetString(2232), True) = 0
+    End Function
+
+    Private Sub jnRefreshStyle()
+        Me.Invalidate(True)
+    End Sub
+
+    ''' <summary>Shows the next news record on the status bar.</summary>
+    Private Sub ShowPopupNewsWindow(ByVal oForm As frmMAINViewer, ByVal e As EventArgs)
+        jnNews.jnLoadANewsRecord()
+    End Sub
+
+#End Region
+
+    ''' <summary>Hides the window's style and colour customization: the style slider and the colour picker.</summary>
+    Private Sub jnHideStyleAndColorCustomization()
+        Me.SliderItemViewer.Visible = False
+        Me.ColorPickerDropDownViewer.Visible = False
+    End Sub
+
 End Class
 
 ''' <summary>The report information window opened from the Viewer: the report information window, with the group it was opened for.</summary>
@@ -212,3 +388,8 @@ Friend Module FolderTreeExtensions
     End Sub
 
 End Module
+
+''' <summary>The window shown while a report exports or loads: the small busy window.</summary>
+Public Class frmPleaseWait
+    Inherits frmWait
+End Class

@@ -51,7 +51,7 @@ Partial Public Class jnClassMailParseAndRun
     ''' </summary>
     ''' <param name="tokenFilePath"></param>
     ''' <returns></returns>
-    Private Function LoadAccessTokenFromFile(tokenFilePath As String) As String
+    Friend Function LoadAccessTokenFromFile(tokenFilePath As String) As String
         ' Every failure path below sets _LastStatus and _LastMessage, logs the message and returns
         ' Nothing, so callers must test the result for Nothing. A token is returned only when the
         ' file parses, holds access_token, and its expires_at lies more than five minutes ahead.
@@ -93,7 +93,6 @@ Partial Public Class jnClassMailParseAndRun
             If Not responseDict.ContainsKey("expires_at") Then
                 Try
                     DebugLogging("Token file has no expiry time; attempting to refresh access token.")
-                    File.Delete(tokenFilePath)
                     encryptedJson = File.ReadAllText(tokenFilePath)
                     responseDict = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(encryptedJson)
                     If responseDict Is Nothing OrElse Not responseDict.ContainsKey("expires_at") Then
@@ -118,8 +117,7 @@ Partial Public Class jnClassMailParseAndRun
                 If expiresAt <= DateTimeOffset.UtcNow.AddMinutes(Val("5")) Then
                     Try
                         DebugLogging("Attempting to refresh access token.")
-                        File.Delete(tokenFilePath)
-                        encryptedJson = File.ReadAllText(tokenFilePath)
+                            encryptedJson = File.ReadAllText(tokenFilePath)
                         responseDict = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(encryptedJson)
                         If responseDict Is Nothing Then
                             _LastStatus = True
@@ -160,7 +158,6 @@ Partial Public Class jnClassMailParseAndRun
                 ' An expiry value that cannot be parsed is handled like an expired token.
                 Try
                     DebugLogging("Could not read the expiry time; attempting to refresh access token.")
-                    File.Delete(tokenFilePath)
                     encryptedJson = File.ReadAllText(tokenFilePath)
                     responseDict = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(encryptedJson)
                     If responseDict Is Nothing Then
@@ -232,7 +229,7 @@ Partial Public Class jnClassMailParseAndRun
     ''' </summary>
     ''' <param name="httpClient"></param>
     ''' <returns>True if a response was received, false if the request failed</returns>
-    Private Function TestGraphConnection(httpClient As HttpClient) As Boolean
+    Friend Function TestGraphConnection(httpClient As HttpClient) As Boolean
         Try
             ' This blocks until the request completes, using whatever authorization header the
             ' caller has already set on httpClient. GetAwaiter().GetResult() rethrows the original

@@ -10,7 +10,7 @@ Partial Public Class jnClassMailParseAndRun
     ''' <summary>
     ''' Returns True only when the service answers with a success status.
     ''' </summary>
-    Private Function MarkMessageAsRead(httpClient As HttpClient, messageId As String) As Boolean
+    Friend Function MarkMessageAsRead(httpClient As HttpClient, messageId As String) As Boolean
 
         Try
 

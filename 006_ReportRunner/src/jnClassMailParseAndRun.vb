@@ -91,9 +91,9 @@ Partial Public Class jnClassMailParseAndRun
 
         '-----------------------------------------------------
         If IsNothing(drowEvent.Item(jfClassMain.jnClassEventsD1.jnMailRuleParse.strMAIL_RULE_SERVER_HOST)) = False Then
-            jnParseMail = jhClassMailParseAndRun.jnParseMailUsingPOP3(Me, drowEvent, bTestConnectionOnly)
+            jnParseMail = kkParseMailIDPassword(drowEvent, bTestConnectionOnly)
         Else
-            jnParseMail = jvClassMailParseAndRunDotNet.jnParseMailUsingDotNetMail(Me, drowEvent, bTestConnectionOnly)
+            jnParseMail = Not kkParseMailTokenGraphWay(drowEvent, bTestConnectionOnly)
         End If
 
     End Function

@@ -23,8 +23,42 @@ Namespace ReportRunner_Sharepoint_Utility
         Private Function TakeLock() As Boolean
             If _MutexName.Trim() <> "" Then jnSetFullMutexName()
             bHeld = jnGetLock()
+            ' Mono's named mutexes take no access rule (SetAccessControl throws PlatformNotSupportedException), so there
+            ' jnGetLock gives up after making the mutex and before its wait: the wait is taken here on that mutex.
+            If Not bHeld AndAlso jnMutex IsNot Nothing AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                Try
+                    bHeld = jnMutex.WaitOne(_WaitTimeInSeconds * 1000)
+                Catch exAbandoned As System.Threading.AbandonedMutexException
+                    bHeld = False
+                End Try
+                If bHeld Then jnSetLockMessageUserID()
+                bLiveMutexOpen = bHeld
+            End If
             _Locked = bHeld
             Return bHeld
+        End Function
+
+        ' The lock tracking lines (who holds which lock) are kept in the Report Runner settings file, the custom one
+        ' where it is set, as 005 keeps them in its INI. As with WritePrivateProfileString, a line that can't be written
+        ' (no settings file named, no folder) does not stop the lock.
+        Private Function jnLockTrackingFile() As String
+            Return If(ReportRunner.str_JNRR_Custom_INI_Path = "", ReportRunner.str_JNRR_INI_Path, ReportRunner.str_JNRR_Custom_INI_Path)
+        End Function
+
+        Private Sub jnSetINIString(strSection As String, strKey As String, strValue As String)
+            Try
+                IniFileAccess.WriteValue(jnLockTrackingFile(), strSection, strKey, strValue)
+            Catch ex As Exception
+            End Try
+        End Sub
+
+        ' "-" where the key is missing, the marker that jnGetLockMessage and jnGetLockID test for.
+        Private Function jnGetINIString(strSection As String, strKey As String) As String
+            Return IniFileAccess.ReadValue(jnLockTrackingFile(), strSection, strKey, "-")
+        End Function
+
+        Private Function jnGetDeviceANDUserString() As String
+            Return Environment.MachineName & "\" & Environment.UserName
         End Function
 
         ' Releases the lock if this holder has it; the callers release on every path, also when the wait failed. With no

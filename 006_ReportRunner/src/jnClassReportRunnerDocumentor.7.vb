@@ -103,6 +103,13 @@ Partial Public Class jnClassReportRunnerDocumentor
             xmlOutput.WriteAttributeString(ResourceStrings.GetString(699319), rptReportBeingAnalyzed.DataDefinition.GroupSelectionFormula.ToString())
             xmlOutput.WriteAttributeString(ResourceStrings.GetString(699348), rptReportBeingAnalyzed.DataDefinition.FormulaFields.Count.ToString())
             xmlOutput.WriteAttributeString(ResourceStrings.GetString(699375), rptReportBeingAnalyzed.DataDefinition.ParameterFields.Count.ToString())
+            ' The other counts are written here too: an attribute can only be written before the element's first child.
+            xmlOutput.WriteAttributeString(ResourceStrings.GetString(699677), rptReportBeingAnalyzed.DataDefinition.RunningTotalFields.Count.ToString())
+            xmlOutput.WriteAttributeString(ResourceStrings.GetString(699714), rptReportBeingAnalyzed.DataDefinition.SQLExpressionFields.Count.ToString())
+            xmlOutput.WriteAttributeString(ResourceStrings.GetString(699753), rptReportBeingAnalyzed.DataDefinition.SummaryFields.Count.ToString())
+            xmlOutput.WriteAttributeString("NumberOfSorts", rptReportBeingAnalyzed.DataDefinition.SortFields.Count.ToString())
+            xmlOutput.WriteAttributeString(ResourceStrings.GetString(699871), rptReportBeingAnalyzed.Database.Tables.Count.ToString())
+            xmlOutput.WriteAttributeString(ResourceStrings.GetString(700093), rptReportBeingAnalyzed.Database.Links.Count.ToString())
 
             ' The shared list is emptied before the dialog opens, so entries left from a previous
             ' report can never be matched against this report's parameters in the loop below.
@@ -162,10 +169,6 @@ Partial Public Class jnClassReportRunnerDocumentor
             xmlOutput.WriteEndElement()
             ' ReportPrompts
 
-            xmlOutput.WriteAttributeString(ResourceStrings.GetString(699677), rptReportBeingAnalyzed.DataDefinition.RunningTotalFields.Count.ToString())
-            xmlOutput.WriteAttributeString(ResourceStrings.GetString(699714), rptReportBeingAnalyzed.DataDefinition.SQLExpressionFields.Count.ToString())
-            xmlOutput.WriteAttributeString(ResourceStrings.GetString(699753), rptReportBeingAnalyzed.DataDefinition.SummaryFields.Count.ToString())
-            xmlOutput.WriteAttributeString("NumberOfSorts", rptReportBeingAnalyzed.DataDefinition.SortFields.Count.ToString())
 
             ' The sort container is written even when there are no sort fields, and it is then
             ' empty.
@@ -187,7 +190,6 @@ Partial Public Class jnClassReportRunnerDocumentor
 
             xmlOutput.WriteEndElement()
 
-            xmlOutput.WriteAttributeString(ResourceStrings.GetString(699871), rptReportBeingAnalyzed.Database.Tables.Count.ToString())
 
             xmlOutput.WriteStartElement(ResourceStrings.GetString(699910))
 
@@ -216,7 +218,6 @@ Partial Public Class jnClassReportRunnerDocumentor
 
             xmlOutput.WriteEndElement()
 
-            xmlOutput.WriteAttributeString(ResourceStrings.GetString(700093), rptReportBeingAnalyzed.Database.Links.Count.ToString())
 
             xmlOutput.WriteStartElement(ResourceStrings.GetString(700130))
 

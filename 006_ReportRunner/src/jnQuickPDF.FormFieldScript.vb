@@ -1,11 +1,13 @@
 Partial Module jnQuickPDF
 
     ''' <summary>
-    ''' Applies a PDF form fields script to a merged PDF: the same form-field script processing that password protection
-    ''' runs (jnQuickPDF_DoPDFFormFieldProcessing), called by the merge under this name.
+    ''' Applies a PDF form fields script to a merged PDF. The script language's processing (jnQuickPDF.4.vb) is kept out of
+    ''' the build: its ~45 commands and list helpers are defined by no file. So a merge that names a script file logs that
+    ''' the script was not applied and reports it as failed; a merge without one never calls this.
     ''' </summary>
     Private Function AddPDFAcroformScript(ByVal strPDFFileName As String, ByVal strPassword As String, ByVal strPDFFormFieldsScriptFileName As String) As Boolean
-        Return jnQuickPDF_DoPDFFormFieldProcessing(strPDFFileName, strPassword, strPDFFormFieldsScriptFileName)
+        ReportRunner.jnJNRRLogFileUpdate("PDF form fields script not applied (no script processing in this program): " & strPDFFormFieldsScriptFileName)
+        Return False
     End Function
 
 End Module

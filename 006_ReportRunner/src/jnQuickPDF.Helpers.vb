@@ -170,6 +170,14 @@ Partial Module jnQuickPDF
         End Sub
     End Class
 
+    ''' <summary>The parts of a piped value list (a form field's values, colours or border style), split at the separator.</summary>
+    Private Sub jnQuickPDFGetCommands(ByVal strText As String, ByVal strSeparator As String, ByVal aParts As ArrayList)
+        aParts.Clear()
+        For Each strPart As String In Split(strText, strSeparator)
+            aParts.Add(strPart)
+        Next
+    End Sub
+
 End Module
 
 ''' <summary>The results of the PDF library as jnClassDebenu compares them: the library's own codes.</summary>

@@ -26,6 +26,15 @@ Namespace My
     End Sub
 #End If
 #End Region
+
+        ' Mono's settings provider saves a setting that still holds its default, or that nothing read, as an empty value,
+        ' so the next start would read "" for it (and a String setting lose its default): such a setting is saved as its
+        ' default text.
+        Private Sub MySettings_SettingsSaving(ByVal sender As Object, ByVal e As Global.System.ComponentModel.CancelEventArgs) Handles MyBase.SettingsSaving
+            For Each oValue As Global.System.Configuration.SettingsPropertyValue In Me.PropertyValues
+                If CStr(oValue.SerializedValue) = "" Then oValue.SerializedValue = oValue.Property.DefaultValue
+            Next
+        End Sub
         
         Public Shared ReadOnly Property [Default]() As MySettings
             Get

@@ -1,0 +1,5 @@
+' The end-of-month value the Batch window hands to the global constants editor (frmMAINBatch.11.vb:106); the editor
+' keeps it with the constants' settings.
+Partial Class frmGlobalParameters
+    Friend WithEvents JSNumericUpDownXEndOfMonth As New System.Windows.Forms.NumericUpDown() With {.Visible = False}
+End Class
