@@ -155,6 +155,13 @@ Partial Module ReportRunner
     ' -------------------------------------------------------------------------------------------------------------
 
     ''' <summary>The one prefix of this program's task names (the prefix CreateScheduledTask registers under).</summary>
+    ''' <summary>The program's name, under which the scheduler window keeps its settings.</summary>
+    Friend ReadOnly Property gstrAppName As String
+        Get
+            Return Application.ProductName
+        End Get
+    End Property
+
     Friend ReadOnly Property jnTaskNamePrefix As String
         Get
             Return Singletons.StringResources.GetString(354000)
@@ -386,6 +393,11 @@ Partial Module ReportRunner
         End Sub
     End Class
 
+
+    ''' <summary>A counter as text in an output file name.</summary>
+    Friend Function getCount(ByVal intCounter As Integer) As String
+        Return CStr(intCounter)
+    End Function
 End Module
 
 ''' <summary>The column reader the sheet-name code calls: a job row's value, "" where the batch has no such column.</summary>
@@ -512,6 +524,51 @@ Friend NotInheritable Class p_oApp
             Return "\"
         End Get
     End Property
+End Class
+
+''' <summary>The batch run's globals as ReportRunner.6.vb names them: the exit code, the product's short name and the
+''' command-line switch values.</summary>
+Friend NotInheritable Class gb
+    Friend Shared iExitCode As Integer = 0
+    Private Shared ReadOnly switches As New Dictionary(Of Integer, String)
+    Friend Shared ReadOnly Property gProductShortName As String
+        Get
+            Return My.Application.gProductShortName
+        End Get
+    End Property
+    ''' <summary>Sets command-line switch intSwitch to strValue; gives the switch's number.</summary>
+    Friend Shared Function jnSetCommandLineSwitches(ByVal intSwitch As Integer, ByVal strValue As String) As Integer
+        switches(intSwitch) = strValue
+        Return intSwitch
+    End Function
+End Class
+
+Friend NotInheritable Class jn
+    Friend NotInheritable Class Directories
+        Friend Shared Function jnDirectoryExists(ByVal strFolder As String) As Boolean
+            Return IO.Directory.Exists(strFolder)
+        End Function
+    End Class
+End Class
+
+Friend NotInheritable Class jnString
+    ''' <summary>The intIndex-th (from 0) field of strText split at strDelimiter; "" past the last.</summary>
+    Friend Shared Function GetDelimitedField(ByVal strText As String, ByVal intIndex As Integer, ByVal strDelimiter As String) As String
+        Dim parts As String() = Split(If(strText, ""), strDelimiter)
+        Return If(intIndex >= 0 AndAlso intIndex < parts.Length, parts(intIndex), "")
+    End Function
+End Class
+
+Friend NotInheritable Class jnGlobalFramework
+    ''' <summary>Opens a web page or file with the program the system has for it.</summary>
+    Friend Shared Sub StartProcess(ByVal strTarget As String, ByVal bWait As Boolean)
+        Try
+            Dim oProcess As Process = Process.Start(strTarget)
+            If bWait AndAlso oProcess IsNot Nothing Then oProcess.WaitForExit()
+        Catch ex As Exception
+            jnJNRRLogFileUpdate("Could not open " & strTarget & ": " & ex.Message)
+        End Try
+    End Sub
 End Class
 
 Namespace My

@@ -159,9 +159,13 @@ Partial Module ReportRunner
         Return jnRunJob(strBatchFileName, drJob, strStatus, bShowErrors, "", strMailAddress, bIsANotification)
     End Function
 
+    ' The batch file of the job that runs (its <batch>.ini holds the batch's own settings, jnINIBatch.jnIniChk).
+    Friend jnRunningBatchFileName As String = ""
+
     Private Function jnRunJob(ByVal strBatchFileName As String, ByVal drJob As DataRow, ByRef strStatus As String, ByVal bShowErrors As Boolean,
                               ByVal strSelectionOverride As String, ByVal strMailAddressOverride As String, ByVal bIsANotification As Boolean) As Boolean
         Dim rpt As ReportDocument = Nothing
+        jnRunningBatchFileName = strBatchFileName
         Try
             If String.Equals(jnJobValue(drJob, gc_strJobTurnJobOff), "True", StringComparison.OrdinalIgnoreCase) Then
                 strStatus = "Job turned off"
@@ -358,8 +362,49 @@ Partial Module ReportRunner
         End Using
     End Sub
 
+    ''' <summary>Sends the batch's queued mail (jnSendTheMail): the HTML text to the last mail destination, with the files of
+    ''' the attachments folder attached (the folder emptied afterwards when asked); strResult tells what happened.</summary>
+    Friend Function jnSendMail(ByVal strMailType As String, ByVal strHTMLText As String, ByVal strFrom As String, ByVal strFromName As String,
+                               ByVal bIsHTML As Boolean, ByVal bClearAttachmentsFolder As Boolean, ByRef strResult As String,
+                               ByVal strAttachmentsFolder As String, ByVal bAllowAbort As Boolean) As Boolean
+        Try
+            If Trim(strLastMailDestination) = "" Then Throw New InvalidOperationException("No mail address")
+            Dim strServer As String = jnGetJNRRSetting("SMTP", "SMTPServer").Replace("~", "")
+            Dim strPort As String = jnGetJNRRSetting("SMTP", "Port").Replace("~", "")
+            If strServer = "" Then Throw New InvalidOperationException("No SMTP server in the settings")
+            If strFrom = "" Then strFrom = jnGetJNRRSetting("SMTP", "From").Replace("~", "")
+            If strFrom = "" Then strFrom = "reportrunner@" & strServer
+            Using oClient As New SmtpClient(strServer, If(IsNumeric(strPort), CInt(strPort), 25))
+                Dim strUser As String = jnGetJNRRSetting("SMTP", "SMTPUserName").Replace("~", "")
+                If strUser <> "" Then oClient.Credentials = New NetworkCredential(strUser, jnGetJNRRSettingDECRYPTED("SMTP", "SMTPPassword").Replace("~", ""))
+                Using oMessage As New MailMessage(New MailAddress(strFrom, strFromName), New MailAddress(strLastMailDestination.Split(";"c, ","c)(0).Trim()))
+                    oMessage.IsBodyHtml = bIsHTML
+                    oMessage.Body = strHTMLText
+                    oMessage.Subject = strMailType
+                    If Directory.Exists(strAttachmentsFolder) Then
+                        For Each strFile As String In Directory.GetFiles(strAttachmentsFolder)
+                            oMessage.Attachments.Add(New Attachment(strFile))
+                        Next
+                    End If
+                    oClient.Send(oMessage)
+                End Using
+            End Using
+            If bClearAttachmentsFolder AndAlso Directory.Exists(strAttachmentsFolder) Then
+                For Each strFile As String In Directory.GetFiles(strAttachmentsFolder)
+                    File.Delete(strFile)
+                Next
+            End If
+            strResult = "Sent"
+            Return True
+        Catch ex As Exception
+            strResult = ex.Message
+            jnJNRRLogFileUpdate("jnSendMail: " & ex.Message)
+            Return False
+        End Try
+    End Function
+
     ''' <summary>Uploads the output to the job's FTP server and folder.</summary>
-    Private Sub jnDeliverByFTP(ByVal strFile As String, ByVal strAddress As String, ByVal strDirectory As String, ByVal strID As String, ByVal strPassword As String)
+    Friend Sub jnDeliverByFTP(ByVal strFile As String, ByVal strAddress As String, ByVal strDirectory As String, ByVal strID As String, ByVal strPassword As String)
         If strAddress = "" Then Throw New InvalidOperationException("No FTP address")
         Dim strUri As String = If(strAddress.Contains("://"), strAddress, "ftp://" & strAddress).TrimEnd("/"c)
         If strDirectory <> "" Then strUri &= "/" & strDirectory.Trim("/"c)

@@ -275,8 +275,8 @@ Public Class frmEventsListFiles
         ' index into Position before any button reads the row.
         BindingSourceEventsFileRules = New BindingSource
         BindingSourceEventsFileRules.DataSource = jnDataView
-        ' Rows(0) needs at least one rule in the table. An empty rules file makes it throw.
-        DataGridViewEvents.Rows(0).Selected = True
+        ' With no rule yet (no rules file) there is no row to select.
+        If DataGridViewEvents.Rows.Count > 0 Then DataGridViewEvents.Rows(0).Selected = True
         BindingSourceEventsFileRules.Position = 0
     End Sub
     Private Sub jnSaveGridLayout()

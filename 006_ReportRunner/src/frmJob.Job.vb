@@ -19,6 +19,8 @@ Partial Class frmJob
 
     ' The parameter values of the job ("name=value" a line).
     Private strJobParameters As String = ""
+    ' The destination chosen last: the destination handler (frmJob.12.vb) empties the destination box when it changes.
+    Private SharePointCookie As String = ""
 
     ''' <summary>The folder of the program, which the message calls name.</summary>
     Private ReadOnly Property gsAppPath As String

@@ -162,12 +162,12 @@ Partial Public Class frmMAINMireNiaMaster
     Private Sub ButtonItemLaunchJNRRB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The window is put back into its saved state before the external program starts.
         ShowFormPreviouslyVisited(Me, My.Settings.ThisFormWindowState)
-        Dim pProc As Process = System.Diagnostics.Process.Start(clsFiles.jnAppDirectory, "JNRRB.exe")
+        Dim pProc As Process = System.Diagnostics.Process.Start(clsFiles.jnAppDirectory, clsFiles.jnEditionSwitch("JNRRB.exe"))
     End Sub
 
     Private Sub ButtonItemLaunchJNRRV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ShowFormPreviouslyVisited(Me, My.Settings.ThisFormWindowState)
-        Dim pProc As Process = System.Diagnostics.Process.Start(clsFiles.jnAppDirectory, "JNRR.exe")
+        Dim pProc As Process = System.Diagnostics.Process.Start(clsFiles.jnAppDirectory, clsFiles.jnEditionSwitch("JNRR.exe"))
     End Sub
 
     Private Sub ButtonItemDefineEnterpriseReports_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -195,7 +195,7 @@ Partial Public Class frmMAINMireNiaMaster
                 clsFiles.StartProcess(p_gAppData.gViewerEnterpriseReportsFile)
 
                 ' Only do the logging if it kept with the original, un-terminated instance
-                clsCopyAllFiles.jnTrimTrackingLog(clsFiles.gsLogFilePath, frmMAINMireNia.RichTextBoxLog)
+                clsCopyAllFiles.jnTrimTrackingLog(clsFiles.gsLogFilePath, Me.RichTextBoxLog)
             Else
                 ' Mutex not obtained
                 jnSendMessage(Parse("Enterprise Reported in use by " & clsSharedMutex.gMutexUser))
@@ -231,7 +231,7 @@ Partial Public Class frmMAINMireNiaMaster
                 Dim dlgResult As DialogResult = clsFiles.StartProcess(p_gAppData.gViewerEnterpriseUsersFile)
 
                 ' Only do the logging if it kept with the original, un-terminated instance
-                clsCopyAllFiles.jnTrimTrackingLog(clsFiles.gsLogFilePath, frmMAINMireNia.RichTextBoxLog)
+                clsCopyAllFiles.jnTrimTrackingLog(clsFiles.gsLogFilePath, Me.RichTextBoxLog)
             Else
                 ' Mutex not obtained
                 jnSendMessage(Parse("Enterprise Users in use by " & clsSharedMutex.gMutexUser))

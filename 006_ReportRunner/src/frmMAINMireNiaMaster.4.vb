@@ -156,9 +156,8 @@ Partial Public Class frmMAINMireNiaMaster: Inherits DevComponents.DotNetBar.Offi
 
         Me.WindowState = FormWindowState.Minimized
 
-        ' Uses a relative file name and throws if jnRRD.exe cannot be found. The window is already
-        ' minimized by then.
-        Process.Start("jnRRD.exe")
+        ' Starts the program's Documentor edition. The window is already minimized by then.
+        Process.Start(clsFiles.jnAppDirectory, clsFiles.jnEditionSwitch("jnRRD.exe"))
 
     End Sub
 

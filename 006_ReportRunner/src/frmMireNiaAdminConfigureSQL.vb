@@ -2,7 +2,7 @@
 Imports System.Data.SqlClient
 Imports System.Xml
 Imports System.IO
-Imports System.Collections.IEnumerable
+Imports System.Collections
 
 Imports sqlFactory
 

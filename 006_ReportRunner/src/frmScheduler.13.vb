@@ -507,11 +507,11 @@ Partial Public Class frmScheduler
                 WriteLog(StringResources.GetString(363714))
             End Try
 
-            WriteLog(StringResources.GetString(363811) & CStr(jnDataView.Item(Me.comboBox_Report.SelectedIndex, StringResources.GetString(361641)).Value) & StringResources.GetString(267560) & Trim(Me.di_SchedulerUserID.Text) & StringResources.GetString(26850))
+            WriteLog(StringResources.GetString(363811) & CStr(jnDataView.Item(Me.comboBox_Report.SelectedIndex)(StringResources.GetString(361641))) & StringResources.GetString(267560) & Trim(Me.di_SchedulerUserID.Text) & StringResources.GetString(26850))
 
             ' Runs this same executable with the selected report's value as its argument,
             ' starting in the executable's folder. The log line above reads the same value.
-            tdDefinition.Actions.Add(New ExecAction(Application.ExecutablePath, CStr(jnDataView.Item(Me.comboBox_Report.SelectedIndex, StringResources.GetString(361641)).Value), Path.GetDirectoryName(Application.ExecutablePath)))
+            tdDefinition.Actions.Add(New ExecAction(Application.ExecutablePath, CStr(jnDataView.Item(Me.comboBox_Report.SelectedIndex)(StringResources.GetString(361641))), Path.GetDirectoryName(Application.ExecutablePath)))
 
             ' This starting value is the one returned on the run-as-user path, since only the
             ' current-user path reassigns blnSuccess.

@@ -81,7 +81,7 @@ Partial Public Class frmScheduler
         End If
 
     End Sub
-    Private Sub JnButtonShowSuperBatchTriggerTree_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonShowSuperBatchTriggerTree_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonShowSuperBatchTriggerTree.Click
 
         ' Reading the row fails when the view is empty or nothing is selected. The dialog is then
         ' not opened.
@@ -108,7 +108,7 @@ Partial Public Class frmScheduler
     End Sub
 
 
-    Private Sub LabelRepeat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LabelRepeat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelRepeat.Click
         jnUIImportantOpacity(Me, intOpacity)
         FormScheduleRepeats.Icon = Me.Icon
         FormScheduleRepeats.LabelResults.Text = Me.LabelRepeat.Text
@@ -120,16 +120,16 @@ Partial Public Class frmScheduler
         jnUIFocusAfterClicking(Me.ActiveControl)
     End Sub
 
-    Private Sub LabelSchedulerVideo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LabelSchedulerVideo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelXShedulerVideo.Click
         DisplayVideo("Scheduler", True)
     End Sub
 
-    Private Sub LabelNetworkWarning_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LabelNetworkWarning_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelNetworkWarning.Click
         jnCheckServer()
     End Sub
 
 
-    Private Sub JnButtonRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonRun.Click
         If jnDataView.Count = 0 Then
             jnFunctions.MsgBox("No schedule is available to open.")
             Exit Sub
@@ -151,11 +151,11 @@ Partial Public Class frmScheduler
 
     End Sub
 
-    Private Sub LabelX2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub LabelX2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LabelX2.Click
         DisplayVideo("Scheduler", True)
     End Sub
 
-    Private Sub JnButtonInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonInfo.Click
         Dim strField As String = jnRetrieveFilenameFromUNC(Trim(Me.TextBoxBatchFile.Text))
 
         If strField <> "" Then
@@ -168,20 +168,20 @@ Partial Public Class frmScheduler
         End If
     End Sub
 
-    Private Sub ButtonItemOpenTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemOpenTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemOpenTS.Click
         jnModuleTaskSchedulerOpen.ButtonItemOpenTS_Click(Me, Me, Nothing)
     End Sub
-    Private Sub ButtonItemAnalyzeTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemAnalyzeTS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemAnalyzeTS.Click
         ' The analysis runs first, then its results are written with the same flag.
         JnModuleTaskSchedulerAnalyze.AnalyzeMissingAndExtraTasks(Me, True)
         JnModuleTaskSchedulerAnalyze.WriteMissingAndExtraTasksToTaskSchedulerDB(Me, True)
     End Sub
 
-    Private Sub ButtonItemTSDeleteMissingTasks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemTSDeleteMissingTasks_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemTSDeleteMissingTasks.Click
         JnModuleTaskSchedulerAnalyze.WriteMissingAndExtraTasksToTaskSchedulerDB(Me)
     End Sub
 
-    Private Sub ButtonItemRepairDeleteMissingXMLFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ButtonItemRepairDeleteMissingXMLFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemTSDeleteMissingXMLFiles.Click
         JnModuleTaskSchedulerAnalyze.AnalyzeMissingAndExtraTasks(Me)
     End Sub
 End Class

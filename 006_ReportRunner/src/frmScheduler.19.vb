@@ -14,7 +14,7 @@ Partial Public Class frmScheduler
     ''' Menu handler for analysing scheduled tasks; the shared analysis routine does all the work
     ''' here.
     ''' </summary>
-    Private Sub ButtonItemTaskSchedulerAnalysis_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonItemTaskSchedulerAnalysis_Click(sender As Object, e As EventArgs) Handles ButtonItemTaskSchedulerAnalysis.Click
         Dim result As Boolean = Singletons.SingletonHolder0323.SchedulerAnalysis()
     End Sub
 

@@ -384,7 +384,6 @@ Partial Class frmScheduler
 
         Me.GroupPanelSettings.Text = "Schedule"
         Me.GroupPanelSettings.Dock = DockStyle.Fill
-        Me.GroupPanelSettings.AutoScroll = True
         For Each box As Control In New Control() {Me.TextBoxNotes, Me.GroupBoxPriority, Me.GroupBox6, Me.GroupBox7, Me.GroupBox4, Me.GroupBox5, Me.GroupBox3, Me.GroupBox1, flowName}
             box.Dock = DockStyle.Top
             Me.GroupPanelSettings.Controls.Add(box)

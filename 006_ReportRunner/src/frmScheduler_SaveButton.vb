@@ -84,7 +84,7 @@ Partial Public Class frmScheduler
 
         Return result
     End Function
-    Private Sub JnButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonSave.Click
 
         If Not DataGridViewAuditScheduler.Visible OrElse ValidateSettings() = True Then
             LockEditing(True)
@@ -103,7 +103,7 @@ Partial Public Class frmScheduler
 
     End Sub
     ''
-    Private Sub JnButtonDiscard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub JnButtonDiscard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonDiscard.Click
         ' Any answer other than No, including Cancel, locks editing.
         If sModForms.DisplayDirty("Discard the changes made to this schedule?") <> MsgBoxResult.No Then
             LockEditing(True)
@@ -115,7 +115,7 @@ Partial Public Class frmScheduler
 #Region "DataGridViewSchedulerFunctions"
 
 
-    Private Sub DataGridViewScheduler_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DataGridViewScheduler_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DataGridViewScheduler.SelectionChanged
         ' Selection changes fired while a record is being added or saved must not move the binding
         ' position.
         If bAddingNewRecord = True Or bSavingRecord = True Then

@@ -25,7 +25,7 @@ Partial Public Class jnClassSQLParseAndRun
     ''' </summary>
     Friend _LastStatus As Boolean = SettingsReader.GetFlag(133668) <> 0
     Friend _LastMessage As String = ""
-    Friend _EventsConfigurationXMLFile As String = ""
+    Friend _EventsConfigurationXMLFile As String = IO.Path.Combine(My.Application.gAppSettingsFolder, "XMLEventsSQLRules.xml")
 
     Private dsWorkTable As DataSet
     Private dsWorkView As DataView

@@ -72,7 +72,7 @@ Public Class jnClassTwilio
 
     Friend Function SendSMSMessage() As Boolean
 
-        SendSMSMessage = False
+        SendSMSMessage = True
 
         ' Cleared first so an error from an earlier call is not reported for this one.
         LastErrorMessage = ""
@@ -103,7 +103,7 @@ Public Class jnClassTwilio
                     Log.Write("Sending SMS Message:  >> " & SMSPhone)
 
                     If Not jnSendTwilioSMS(SMSPhone, _SMSMessage) Then   ' SMS Send Failed
-                        SendSMSMessage = True    ' Send as Failed
+                        SendSMSMessage = False    ' Send as Failed
                         Exit For
                     End If
 
@@ -126,6 +126,7 @@ Public Class jnClassTwilio
         Try
             ' The client is set up again before every send with the current SID and AUTH.
             Twilio.TwilioClient.Init(SID, AUTH)
+            jnPointClientAtSetting()
 
             Dim CC As Twilio.Types.PhoneNumber = New Twilio.Types.PhoneNumber(strPhone)
             Dim FC As Twilio.Types.PhoneNumber = New Twilio.Types.PhoneNumber(PHONE)

@@ -2,14 +2,12 @@ Module jnRegistry
 
     Public Function jnGetRegistryLocalMachineKeyValue(ByVal strPath As String, ByVal strKey As String) As String
         strPath = String.Concat("HKEY_LOCAL_MACHINE\", strPath)
-        strPath = Replace(strPath, "\", vbNullString)
         ' GetValue gives Nothing when the key or value is missing, and CStr keeps it Nothing.
         ' Callers must allow for Nothing as well as "".
         Return CStr(My.Computer.Registry.GetValue(strPath, strKey, Nothing))
     End Function
     Public Sub jnSetRegistryLocalMachineKeyValue(ByVal strPath As String, ByVal strKey As String, ByVal strValue As String)
         strPath = String.Concat("HKEY_LOCAL_MACHINE\", strPath)
-        strPath = Replace(strPath, "\", vbNullString)
         My.Computer.Registry.SetValue(strPath, strKey, strValue)
     End Sub
     Public Sub jnDeleteRegistryLocalMachineKey(ByVal strPath As String, ByVal strKey As String)
@@ -22,14 +20,12 @@ Module jnRegistry
     End Sub
     Public Function jnGetRegistryCurrentUserKeyValue(ByVal strPath As String, ByVal strKey As String) As String
         strPath = String.Concat("HKEY_CURRENT_USER\", strPath)
-        strPath = Replace(strPath, "\", vbNullString)
         ' GetValue gives Nothing when the key or value is missing, and CStr keeps it Nothing.
         ' Callers must allow for Nothing as well as "".
         Return CStr(My.Computer.Registry.GetValue(strPath, strKey, Nothing))
     End Function
     Public Sub jnSetRegistryCurrentUserKeyValue(ByVal strPath As String, ByVal strKey As String, ByVal strValue As String)
         strPath = String.Concat("HKEY_CURRENT_USER\", strPath)
-        strPath = Replace(strPath, "\", vbNullString)
         My.Computer.Registry.SetValue(strPath, strKey, strValue)
     End Sub
     Public Sub jnDeleteRegistryCurrentUserKey(ByVal strPath As String, ByVal strKey As String)

@@ -5,5 +5,11 @@ Friend Module jnTaskScheduler
 	End Function
 	
 	Public Sub OpenTaskScheduler()
+		' The Windows Task Scheduler's window.
+		Try
+			Process.Start("control", "schedtasks")
+		Catch ex As Exception
+			ShowError("The Windows Task Scheduler could not be opened: " & ex.Message)
+		End Try
 	End Sub
 End Module

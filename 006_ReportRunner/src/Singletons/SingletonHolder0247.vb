@@ -1,0 +1,11 @@
+' Call proxy: the job window's the destination list (ComboBoxDestination).
+Namespace Global.Singletons
+    Friend NotInheritable Class SingletonHolder0247
+        Public Shared Function GetControl(form As Global.Report_Runner.frmJob) As Control
+            Return form.ComboBoxDestination
+        End Function
+        Public Shared Function GetSource(form As Global.Report_Runner.frmJob) As Control
+            Return form.ComboBoxDestination
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,45 @@
+' The members of the statistics class that the monitoring screens call under other names (frmMireNiaAdminGlobalMonitoring,
+' frmMireNiaAdminGMDashboard): each forwards to the class's own connection, table and delete code.
+Partial Public Class jnClassReportRunnerStatisticsToSQL
+
+    Private Shared ReadOnly m_oInstance As New jnClassReportRunnerStatisticsToSQL()
+
+    ''' <summary>The statistics writer the screens share.</summary>
+    Friend Shared ReadOnly Property Instance As jnClassReportRunnerStatisticsToSQL
+        Get
+            Return m_oInstance
+        End Get
+    End Property
+
+    Friend Function Connect() As Boolean
+        Return ConnectToServer()
+    End Function
+
+    Friend Function Disconnect() As Boolean
+        Return DisconnectFromServer()
+    End Function
+
+    Friend Function jnDBOpenConnection() As Boolean
+        Return ConnectToServer()
+    End Function
+
+    Friend Function jnDBCloseConnection() As Boolean
+        Return DisconnectFromServer()
+    End Function
+
+    ''' <summary>Creates the global monitoring tables (all four, or the running-reports table alone).</summary>
+    Friend Function jnAdmin_CREATE_Global_Monitoring_SQL_Tables(ByVal bOnlyWhatsRunningMonitorTable As Boolean) As Boolean
+        Return CreateReportRunnerStatisticsToSQLDatabaseAndTables(bOnlyWhatsRunningMonitorTable)
+    End Function
+
+    ''' <summary>Creates again the table the dashboard reads the running reports and batches from.</summary>
+    Friend Function jnAdmin_CREATE_Global_Monitoring_Dashboard_Table() As Boolean
+        Return CreateReportRunnerStatisticsToSQLDatabaseAndTables(True)
+    End Function
+
+    ''' <summary>Deletes the statistics of a run session (its rows of the running-reports table).</summary>
+    Friend Function DeleteWorkerJobStatistics(ByVal strSessionID As String) As Boolean
+        Return RemoveWhatsRunningMonitorRecordBySessionID(strSessionID)
+    End Function
+
+End Class
