@@ -394,10 +394,11 @@ Partial Module ReportRunner
     End Class
 
 
-    ''' <summary>A counter as text in an output file name.</summary>
-    Friend Function getCount(ByVal intCounter As Integer) As String
-        Return CStr(intCounter)
-    End Function
+    ' The PDF merge's list and trailer file names, and the PDF override a batch asks for (jnINIBatch.4/.5).
+    Friend strPDFMegeFileListNameAndExtension As String = "PDF Merge.txt"
+    Friend strPDFMergeTrailerNameAndExtension As String = "Delivery - PDF Merge Trailer.pdf"
+    Friend sPDF_Override_Needed As String = ""
+    Friend sPDF_Override_File As String = ""
 End Module
 
 ''' <summary>The column reader the sheet-name code calls: a job row's value, "" where the batch has no such column.</summary>
@@ -544,6 +545,10 @@ Friend NotInheritable Class gb
 End Class
 
 Friend NotInheritable Class jn
+    ' The delimiters of a list of mail addresses, the "no value" of a setting, and the batch's one merged PDF (none).
+    Friend Shared ReadOnly strDelimiterArray As String() = {";", ","}
+    Friend Shared ReadOnly strNull As String = ""
+    Friend Shared jnRRFinalAllInOnePDF As String = ""
     Friend NotInheritable Class Directories
         Friend Shared Function jnDirectoryExists(ByVal strFolder As String) As Boolean
             Return IO.Directory.Exists(strFolder)

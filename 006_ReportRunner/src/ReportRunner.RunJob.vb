@@ -363,10 +363,10 @@ Partial Module ReportRunner
     End Sub
 
     ''' <summary>Sends the batch's queued mail (jnSendTheMail): the HTML text to the last mail destination, with the files of
-    ''' the attachments folder attached (the folder emptied afterwards when asked); strResult tells what happened.</summary>
-    Friend Function jnSendMail(ByVal strMailType As String, ByVal strHTMLText As String, ByVal strFrom As String, ByVal strFromName As String,
-                               ByVal bIsHTML As Boolean, ByVal bClearAttachmentsFolder As Boolean, ByRef strResult As String,
-                               ByVal strAttachmentsFolder As String, ByVal bAllowAbort As Boolean) As Boolean
+    ''' the mail's attachment list and of the attachments folder attached (the folder emptied afterwards when asked); strResult tells what happened.</summary>
+    Friend Function jnSendMail(Optional ByVal strMailType As String = "", Optional ByVal strHTMLText As String = "", Optional ByVal strFrom As String = "",
+                               Optional ByVal strFromName As String = "", Optional ByVal bIsHTML As Boolean = True, Optional ByVal bClearAttachmentsFolder As Boolean = False,
+                               Optional ByRef strResult As String = "", Optional ByVal strAttachmentsFolder As String = "", Optional ByVal bAllowAbort As Boolean = True) As Boolean
         Try
             If Trim(strLastMailDestination) = "" Then Throw New InvalidOperationException("No mail address")
             Dim strServer As String = jnGetJNRRSetting("SMTP", "SMTPServer").Replace("~", "")
@@ -381,6 +381,9 @@ Partial Module ReportRunner
                     oMessage.IsBodyHtml = bIsHTML
                     oMessage.Body = strHTMLText
                     oMessage.Subject = strMailType
+                    For Each oFile As Object In jnMail.strMailArrayListFileAttachments
+                        If File.Exists(CStr(oFile)) Then oMessage.Attachments.Add(New Attachment(CStr(oFile)))
+                    Next
                     If Directory.Exists(strAttachmentsFolder) Then
                         For Each strFile As String In Directory.GetFiles(strAttachmentsFolder)
                             oMessage.Attachments.Add(New Attachment(strFile))

@@ -89,7 +89,7 @@ Partial Public Class frmAnalyzeFindReplace
 
   End Sub
 
-  Private Sub jnLoadFilesArray(ByVal strType As String, ByVal strExtensionToScanFirst As String)
+  Friend Sub jnLoadFilesArray(ByVal strType As String, ByVal strExtensionToScanFirst As String)
 
     ' Cancel is checked once after the scan call and again before each file, so a cancel keeps the
     ' files already loaded and skips the rest.
@@ -114,7 +114,7 @@ Partial Public Class frmAnalyzeFindReplace
     Next
   End Sub
 
-  Private Sub jnLoadFoundFileListIfStringFound(ByVal strFileNameToSearch As String, ByVal strType As String)
+  Friend Sub jnLoadFoundFileListIfStringFound(ByVal strFileNameToSearch As String, ByVal strType As String)
     Dim strForConstructedLongFileName As String = ""
     Dim strFileTitle As String
     Dim iLoc1 As Integer
@@ -177,7 +177,7 @@ Partial Public Class frmAnalyzeFindReplace
   ''' Control states are reset every time; the search and replace values and the last option are
   ''' cleared only when bClearSearchReplace is true.
   ''' </summary>
-  Private Sub jnReset_frmAnalyzeFindReplace(ByVal bClearSearchReplace As Boolean)
+  Friend Sub jnReset_frmAnalyzeFindReplace(ByVal bClearSearchReplace As Boolean)
 
     SelfHolder100.Run(InstanceHolder0683.Run(SharedHolder0852.Run(Me)))
 

@@ -26,7 +26,7 @@ Partial Public Class frmEventsEditorMail
             Exit Sub
         End If
         
-        ' The server and security lock are required only for an enabled rule, so a disabled rule
+        ' The server and batch template are required only for an enabled rule, so a disabled rule
         ' can be saved with them blank.
         If SwitchButtonEnableDisable.Checked Then
             If Trim(TextBoxServer.Text) = "" Then
@@ -35,7 +35,7 @@ Partial Public Class frmEventsEditorMail
                 Exit Sub
             End If
             If Trim(TextBoxBatchTemplate.Text) = "" Then
-                DevComponents.DotNetBar.MessageBoxEx.Show("The security lock should not be empty.")
+                DevComponents.DotNetBar.MessageBoxEx.Show("The batch template should not be empty.")
                 TextBoxBatchTemplate.Focus()
                 Exit Sub
             End If

@@ -76,7 +76,7 @@ Partial Public Class frmEventsEditorSQL
         '
         Me.GroupBox1.Location = New System.Drawing.Point(8, 46)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(744, 470)
+        Me.GroupBox1.Size = New System.Drawing.Size(744, 500)
         Me.GroupBox1.Text = "Rule"
         AddRow(Me.JnLabelRuleName, "Rule Name:", Me.TextBoxRuleName, 20, 1)
         Me.LabelOnOff.Location = New System.Drawing.Point(560, 20)
@@ -89,38 +89,38 @@ Partial Public Class frmEventsEditorSQL
         Me.GroupBox1.Controls.Add(Me.LabelOnOff)
         Me.GroupBox1.Controls.Add(Me.SwitchButtonEnableDisable)
         AddRow(Me.JnLabelTriggerQuery, "Trigger Query:", Me.TextBoxTriggerBatchQuery, 52, 3)
-        AddButtons(110, Me.ButtonPasteSQLConnection1, "SQL Connection", Me.ButtonPasteODBCConnection1, "ODBC Connection", Me.JnButtonTestTriggerQuery, "Test Trigger Query")
-        AddRow(Me.JnLabelBatch, "Run This Batch:", Me.TextBoxBatchTemplate, 142, 1)
-        Me.JnButtonBrowseBatch.Location = New System.Drawing.Point(640, 142)
+        AddButtons(122, Me.ButtonPasteSQLConnection1, "SQL Connection", Me.ButtonPasteODBCConnection1, "ODBC Connection", Me.JnButtonTestTriggerQuery, "Test Trigger Query")
+        AddRow(Me.JnLabelBatch, "Run This Batch:", Me.TextBoxBatchTemplate, 152, 1)
+        Me.JnButtonBrowseBatch.Location = New System.Drawing.Point(640, 152)
         Me.JnButtonBrowseBatch.Name = "JnButtonBrowseBatch"
         Me.JnButtonBrowseBatch.Size = New System.Drawing.Size(90, 22)
         Me.JnButtonBrowseBatch.Text = "Browse..."
         Me.GroupBox1.Controls.Add(Me.JnButtonBrowseBatch)
-        Me.CheckBoxRunThisBatch.Location = New System.Drawing.Point(130, 168)
+        Me.CheckBoxRunThisBatch.Location = New System.Drawing.Point(130, 178)
         Me.CheckBoxRunThisBatch.Name = "CheckBoxRunThisBatch"
-        Me.CheckBoxRunThisBatch.Size = New System.Drawing.Size(300, 20)
+        Me.CheckBoxRunThisBatch.Size = New System.Drawing.Size(400, 20)
         Me.CheckBoxRunThisBatch.Text = "Run the batch when the trigger query returns a value"
         Me.GroupBox1.Controls.Add(Me.CheckBoxRunThisBatch)
-        AddRow(Me.JnLabelPreBatchQuery, "Pre-Batch Query:", Me.TextBoxPreBatchQuery, 194, 3)
-        AddButtons(252, Me.ButtonPasteSQLConnection3, "SQL Connection", Me.ButtonPasteODBCConnection3, "ODBC Connection", Me.JnButtonTestPreBatchQuery, "Test Pre-Batch Query")
-        AddRow(Me.JnLabelAfterBatch, "After-Batch Query:", Me.TextBoxPostBatchQuery, 284, 3)
-        AddButtons(342, Me.ButtonPasteSQLConnection2, "SQL Connection", Me.ButtonPasteODBCConnection2, "ODBC Connection", Me.JnButtonPostBatchQuery, "Test After-Batch Query")
-        Me.CheckBoxCanONLYRunBetween.Location = New System.Drawing.Point(10, 376)
+        AddRow(Me.JnLabelPreBatchQuery, "Pre-Batch Query:", Me.TextBoxPreBatchQuery, 204, 3)
+        AddButtons(274, Me.ButtonPasteSQLConnection3, "SQL Connection", Me.ButtonPasteODBCConnection3, "ODBC Connection", Me.JnButtonTestPreBatchQuery, "Test Pre-Batch Query")
+        AddRow(Me.JnLabelAfterBatch, "After-Batch Query:", Me.TextBoxPostBatchQuery, 304, 3)
+        AddButtons(374, Me.ButtonPasteSQLConnection2, "SQL Connection", Me.ButtonPasteODBCConnection2, "ODBC Connection", Me.JnButtonPostBatchQuery, "Test After-Batch Query")
+        Me.CheckBoxCanONLYRunBetween.Location = New System.Drawing.Point(10, 408)
         Me.CheckBoxCanONLYRunBetween.Name = "CheckBoxCanONLYRunBetween"
         Me.CheckBoxCanONLYRunBetween.Size = New System.Drawing.Size(200, 22)
         Me.CheckBoxCanONLYRunBetween.Text = "Can ONLY run between"
-        Me.LabelStart.Location = New System.Drawing.Point(220, 376)
+        Me.LabelStart.Location = New System.Drawing.Point(220, 408)
         Me.LabelStart.Name = "LabelStart"
         Me.LabelStart.Size = New System.Drawing.Size(40, 22)
         Me.LabelStart.Text = "from"
-        Me.TimeStart.Location = New System.Drawing.Point(262, 376)
+        Me.TimeStart.Location = New System.Drawing.Point(262, 408)
         Me.TimeStart.Name = "TimeStart"
         Me.TimeStart.Size = New System.Drawing.Size(110, 22)
-        Me.JnLabelControl9.Location = New System.Drawing.Point(380, 376)
+        Me.JnLabelControl9.Location = New System.Drawing.Point(380, 408)
         Me.JnLabelControl9.Name = "JnLabelControl9"
         Me.JnLabelControl9.Size = New System.Drawing.Size(30, 22)
         Me.JnLabelControl9.Text = "to"
-        Me.TimeEnd.Location = New System.Drawing.Point(412, 376)
+        Me.TimeEnd.Location = New System.Drawing.Point(412, 408)
         Me.TimeEnd.Name = "TimeEnd"
         Me.TimeEnd.Size = New System.Drawing.Size(110, 22)
         For Each timeInput As System.Windows.Forms.DateTimePicker In {Me.TimeStart, Me.TimeEnd}
@@ -129,17 +129,17 @@ Partial Public Class frmEventsEditorSQL
             timeInput.ShowUpDown = True
         Next
         Me.GroupBox1.Controls.AddRange(New System.Windows.Forms.Control() {Me.CheckBoxCanONLYRunBetween, Me.LabelStart, Me.TimeStart, Me.JnLabelControl9, Me.TimeEnd})
-        Me.TextBoxDateCreated.Location = New System.Drawing.Point(10, 410)
+        Me.TextBoxDateCreated.Location = New System.Drawing.Point(10, 440)
         Me.TextBoxDateCreated.Name = "TextBoxDateCreated"
         Me.TextBoxDateCreated.ReadOnly = True
         Me.TextBoxDateCreated.Size = New System.Drawing.Size(250, 22)
         Me.TextBoxDateCreated.WatermarkText = "Date created"
-        Me.TextBoxDateLastUpdated.Location = New System.Drawing.Point(270, 410)
+        Me.TextBoxDateLastUpdated.Location = New System.Drawing.Point(270, 440)
         Me.TextBoxDateLastUpdated.Name = "TextBoxDateLastUpdated"
         Me.TextBoxDateLastUpdated.ReadOnly = True
         Me.TextBoxDateLastUpdated.Size = New System.Drawing.Size(250, 22)
         Me.TextBoxDateLastUpdated.WatermarkText = "Date last updated"
-        Me.LabelWarningSQL.Location = New System.Drawing.Point(10, 440)
+        Me.LabelWarningSQL.Location = New System.Drawing.Point(10, 470)
         Me.LabelWarningSQL.Name = "LabelWarningSQL"
         Me.LabelWarningSQL.Size = New System.Drawing.Size(720, 22)
         Me.LabelWarningSQL.Text = "Each query box holds its connection string on the first line and the query after it."

@@ -165,7 +165,8 @@ Retryjnwritedatafile:
         ' The binding source and the grid share one view, so Position indexes the same rows that
         ' the delete handler reads from jnDataView.
         BindingSourceEventsMailRules.DataSource = jnDataView
-        DataGridViewEvents.Rows(IntConstants.GetFlag(48208)).Selected = IntConstants.GetFlag(48212) <> 0
+        ' With no rule yet (no rules file) there is no row to select.
+        If DataGridViewEvents.Rows.Count > 0 Then DataGridViewEvents.Rows(IntConstants.GetFlag(48208)).Selected = IntConstants.GetFlag(48212) <> 0
 
         BindingSourceEventsMailRules.Position = IntConstants.GetFlag(48216)
 

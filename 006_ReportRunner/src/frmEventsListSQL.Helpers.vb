@@ -112,8 +112,8 @@ Partial Public Class frmEventsListSQL
             Return True
         End Function
 
-        ''' <summary>The rules saved in the file, with every rule column (a column no rule holds is not in the file);
-        ''' an empty rules table when there is no file yet.</summary>
+        ''' <summary>The rules saved in the file, with every rule column (a column no rule holds is not in the file), each
+        ''' empty for a new rule; an empty rules table when there is no file yet.</summary>
         Friend Shared Function ReadXMLFileIntoDataTable(ByVal strFileName As String) As DataTable
             Dim dtRules As New DataTable("Table")
             If File.Exists(strFileName) Then
@@ -125,9 +125,8 @@ Partial Public Class frmEventsListSQL
                 End If
             End If
             For Each strColumn As String In SQLRuleColumns
-                If Not dtRules.Columns.Contains(strColumn) Then
-                    dtRules.Columns.Add(strColumn, GetType(String)).DefaultValue = ""
-                End If
+                If Not dtRules.Columns.Contains(strColumn) Then dtRules.Columns.Add(strColumn, GetType(String))
+                dtRules.Columns(strColumn).DefaultValue = ""
             Next
             Return dtRules
         End Function

@@ -62,6 +62,7 @@ Public Class frmEventsListSQL
             ' Both dates get the same timestamp, formatted with dateFormatDataView.
             BlankRecordItem("DateCreated") = Date.Now.ToString(dateFormatDataView)
             BlankRecordItem("DateLastUpdated") = Date.Now.ToString(dateFormatDataView)
+            BlankRecordItem.EndEdit()
 
             jnResetGridToCurrentRecord(xstr)
         End If
@@ -181,7 +182,9 @@ Public Class frmEventsListSQL
                 strErr = Me.jnDataView.Item(Me.DataGridViewEvents.CurrentRow.Index).Item("RuleName")
             End Try
 
-            jnDataView.Item(Me.DataGridViewEvents.CurrentRow.Index).Delete()
+            Dim drvDeleted As DataRowView = jnDataView.Item(Me.DataGridViewEvents.CurrentRow.Index)
+            Me.DataGridViewEvents.CurrentCell = Nothing
+            drvDeleted.Delete()
             ' Lets pending grid messages run before the row is reselected.
             Application.DoEvents()
             If jnDataView.Count > 0 Then jnResetGridToCurrentRecord(strErr)

@@ -25,7 +25,7 @@ Partial Public Class frmGMReportsAssistant
     ''' Puts the shared Crystal settings back to defaults, so nothing from the previous report
     ''' carries into the next one.
     ''' </summary>
-    Private Sub ResetViewerSettingsForNextReport()
+    Friend Sub ResetViewerSettingsForNextReport()
         Call InitializeParameterArray(myParameterArrayList)
 
         ' All twenty slots are blanked, so a report that uses fewer parameters cannot pick up a

@@ -27,7 +27,7 @@ Partial Public Class frmJNRRDReportsAssistant
     ''' emptied and login, data source and print settings are read again from settings, so a changed
     ''' setting applies from the next report on.
     ''' </summary>
-    Private Sub ResetViewerSettingsForNextReport()
+    Friend Sub ResetViewerSettingsForNextReport()
         ' The list and all twenty parameter slots are blanked together; a slot left out would keep
         ' the previous report's value.
         jnCrystal.myParameterArrayList.Clear()

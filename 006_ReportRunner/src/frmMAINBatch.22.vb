@@ -278,7 +278,7 @@ Partial Public Class frmMAINBatch
 
     Private Sub ButtonItemAnalyzeFindReplace_Click(sender As Object, e As EventArgs) Handles ButtonItemAnalyzeFindReplace.Click
         My.Forms.frmAnalyzeFindReplace.Icon = My.Resources.FindReplace
-        My.Forms.frmAnalyzeFindReplace.PictureBoxHeader.Image = Me.ButtonItemAnalyzeFindReplace.Image
+        My.Forms.frmAnalyzeFindReplace.ReflectionImage1.Image = Me.ButtonItemAnalyzeFindReplace.Image
 
         ' The find and replace form is shown modally over this window and disposed afterwards, so
         ' each open starts fresh.

@@ -87,9 +87,6 @@ Partial Public Class frmMAINMireNiaMaster
         Administrator
     End Enum
 
-    ''' <summary>The administrator password the console's logon compares with, stored encrypted in the user's settings.</summary>
-    Private Const strAdminPasswordSection As String = "Administrator"
-
     Private NotInheritable Class clsSecurity
         Friend Shared Function jnEvaluateAuthorizedLevel(ByVal oUser As jnWinNTUser, ByVal bAuthenticated As Boolean) As jnAuthorizedLevel
             Return If(bAuthenticated, jnAuthorizedLevel.Administrator, jnAuthorizedLevel.None)
@@ -100,14 +97,13 @@ Partial Public Class frmMAINMireNiaMaster
             Return If(strCode = clsCrypt.jnEncrypt(clsCrypt.jnEncrypt("")), 0, 1)
         End Function
 
-        ''' <summary>True when the entered password, encrypted the same way, is the stored administrator password.</summary>
+        ''' <summary>True when the entered password, encrypted the same way, is the administrator password (jnAdministratorPassword).</summary>
         Friend Shared Function jnEvaluateAuthorization(ByVal strCode As String) As Boolean
-            Dim strStored As String = GetSetting(My.Application.Info.AssemblyName, strAdminPasswordSection, "Password", "")
-            Return strStored <> "" AndAlso strStored = strCode
+            Return jnAdministratorPassword.jnIsSet() AndAlso clsCrypt.jnEncrypt(clsCrypt.jnEncrypt(jnAdministratorPassword.jnStoredPassword())) = strCode
         End Function
     End Class
 
-    ''' <summary>A one-way code of a password (SHA-256, Base64), so the stored value never holds the password itself.</summary>
+    ''' <summary>A one-way code of a password (SHA-256, Base64), so the logon never holds the typed password.</summary>
     Private NotInheritable Class clsCrypt
         Friend Shared Function jnEncrypt(ByVal strText As String) As String
             Using oHash As Security.Cryptography.SHA256 = Security.Cryptography.SHA256.Create()

@@ -15,7 +15,7 @@ Partial Public Class frmMireNiaAdminGMDashboard
         ' 03/28/2021
         ' Do not refresh the GlobalMonitoring Page if it is closed
         ' Timer1_Tick seems to run even when the GM monitoring page is not open
-        If Not frmMireNiaAdminGMDashboard Is Nothing Then
+        If Not Me.IsDisposed Then
 
             ' We need to check to see if the GlobalMonitoring Form is opened or not, if opened do not do the Cycle Server Counts logic below
             RefreshDashboard(IsGlobalMonitoringOpened)

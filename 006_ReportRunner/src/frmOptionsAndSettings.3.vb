@@ -20,6 +20,7 @@ Partial Public Class frmOptionsAndSettings
 
         If bIsForViewer Then
             If CheckGeneralForm() = False Then Return
+            SaveViewerSettings()
             ' Records the OK path so FormClosing skips the password prompt.
             strLastButton = "Ok"
             Me.Close()
@@ -122,6 +123,7 @@ Partial Public Class frmOptionsAndSettings
                 e.Cancel = True
                 Return
             End If
+            SaveGlobalOptions()
             e.Cancel = False
         End If
 

@@ -213,7 +213,6 @@ Partial Public Class frmScheduler
         Next
         If Not bAnalysisOnly Then jnSaveScheduleTable()
         WriteLog(strLog)
-        MsgBox(strLog, MsgBoxStyle.Information)
         Return strLog
     End Function
 
@@ -235,7 +234,6 @@ Partial Public Class frmScheduler
             Next
         End Using
         WriteLog(strLog)
-        MsgBox(strLog, MsgBoxStyle.Information)
         Return strLog
     End Function
 
@@ -323,13 +321,17 @@ Friend Module jnModuleTaskSchedulerOpen
     End Sub
 End Module
 
-''' <summary>The repair of the schedule list against the Task Scheduler (the window's menu items).</summary>
+''' <summary>The repair of the schedule list against the Task Scheduler (the window's menu items): it shows what it found.</summary>
 Friend Module JnModuleTaskSchedulerAnalyze
     Friend Function AnalyzeMissingAndExtraTasks(ByVal frm As frmScheduler, Optional ByVal bAnalysisOnly As Boolean = False) As String
-        Return frm.jnRepairSchedulesWithMissingBatchFiles(bAnalysisOnly)
+        Dim strLog As String = frm.jnRepairSchedulesWithMissingBatchFiles(bAnalysisOnly)
+        MsgBox(strLog, MsgBoxStyle.Information)
+        Return strLog
     End Function
 
     Friend Function WriteMissingAndExtraTasksToTaskSchedulerDB(ByVal frm As frmScheduler, Optional ByVal bAnalysisOnly As Boolean = False) As String
-        Return frm.jnRepairTasksWithoutSchedule(bAnalysisOnly)
+        Dim strLog As String = frm.jnRepairTasksWithoutSchedule(bAnalysisOnly)
+        MsgBox(strLog, MsgBoxStyle.Information)
+        Return strLog
     End Function
 End Module

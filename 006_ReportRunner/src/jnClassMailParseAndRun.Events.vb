@@ -60,6 +60,13 @@ Partial Public Class jnClassMailParseAndRun
             If IO.File.Exists(strFileName) Then
                 dsEvents.ReadXml(strFileName, xmlReadMode)
             End If
+            For Each dtRules As DataTable In dsEvents.Tables
+                For Each drowRule As DataRow In dtRules.Rows
+                    For Each dcRule As DataColumn In dtRules.Columns
+                        If IsDBNull(drowRule(dcRule)) AndAlso Not IsDBNull(dcRule.DefaultValue) Then drowRule(dcRule) = dcRule.DefaultValue
+                    Next
+                Next
+            Next
         End Sub
     End Class
 
@@ -133,9 +140,10 @@ Partial Public Class jnClassMailParseAndRun
         Friend ReadOnly strEventType As String = "EventType"
         Friend ReadOnly jnMailRuleParse As New MailRuleColumns
 
-        ''' <summary>The rules table, named as the mail rule list writes it, with the columns the check reads.</summary>
+        ''' <summary>The rules table, named as the mail rule list writes it (DataTable.WriteXml's root and table), with the
+        ''' columns the check reads.</summary>
         Friend Function DefineTable() As DataSet
-            Dim dsEvents As New DataSet
+            Dim dsEvents As New DataSet("DocumentElement")
             Dim dtRules As DataTable = dsEvents.Tables.Add(StringResources.GetString(234641))
             For Each strColumn As String In {StringResources.GetString(111163), strEventType, cgEVENT_STATE, cgEVENT_SCHEDULE, jnMailRuleParse.strMAIL_RULE_CHECK_EVERY, jnMailRuleParse.strMAIL_RULE_LAST_RUN_DATE_TIME, jnMailRuleParse.strMAIL_RULE_SERVER_HOST}
                 dtRules.Columns.Add(strColumn, GetType(String)).DefaultValue = ""

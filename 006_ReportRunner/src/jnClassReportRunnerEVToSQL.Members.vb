@@ -53,4 +53,21 @@ Partial Public Class jnClassReportRunnerEVToSQL
         Return _LastReturnCode = 2
     End Function
 
+    ' The same under the names the viewer's enterprise logon uses (frmSplashScreenViewer).
+    Friend Function _Open() As Boolean
+        Return ConnectToServer()
+    End Function
+
+    Friend Function _Close() As Boolean
+        Return DisconnectFromServer()
+    End Function
+
+    Friend Function _GetXMLFileData(ByVal strType As String) As String
+        Return FetchReportRunnerEnterpriseViewerXML(strType)
+    End Function
+
+    Friend Function UpdateXMLFileData(ByVal strType As String) As Boolean
+        Return InsertAReportRunnerEnterpriseViewerRecord(strType)
+    End Function
+
 End Class

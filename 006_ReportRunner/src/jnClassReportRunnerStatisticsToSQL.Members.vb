@@ -42,4 +42,36 @@ Partial Public Class jnClassReportRunnerStatisticsToSQL
         Return RemoveWhatsRunningMonitorRecordBySessionID(strSessionID)
     End Function
 
+    ' The running-report row (oWhatsRunningMonitor) under the names the report runs use (jnCrystal.2.vb, jnCrystal.3.vb).
+
+    ''' <summary>Connects (True when connected).</summary>
+    Friend Function InitializeLocalConnectionPairs() As Boolean
+        Return ConnectToServer()
+    End Function
+
+    Friend Function CloseConnection() As Boolean
+        Return DisconnectFromServer()
+    End Function
+
+    ''' <summary>Connects and writes the running-report row.</summary>
+    Friend Function oWhatsRunningMonitorSQLInsert() As Boolean
+        If Not ConnectToServer() Then Return False
+        Return InsertAReportRunnerStatisticsToSQLRecord("jncclstWhatsRunningMonitor")
+    End Function
+
+    Friend Function oWhatsRunningMonitorSQLUpdateBatchProgressText(ByVal strProgressText As String) As Boolean
+        oWhatsRunningMonitor.wrmBatchProgressText = strProgressText
+        Return UpdateAReportRunnerStatisticsToSQLRecord("jncclstWhatsRunningMonitor")
+    End Function
+
+    Friend Function oWhatsRunningMonitorSQLDelete() As Boolean
+        Return RemoveWhatsRunningMonitorRecordBySessionID(oWhatsRunningMonitor.wrmSessionID)
+    End Function
+
+    ''' <summary>Writes the running-report row of the connected session (under the key given, where one is).</summary>
+    Friend Function LogRunningMonitorKey(Optional ByVal strSessionID As String = "") As Boolean
+        If strSessionID <> "" Then oWhatsRunningMonitor.wrmSessionID = strSessionID
+        Return InsertAReportRunnerStatisticsToSQLRecord("jncclstWhatsRunningMonitor")
+    End Function
+
 End Class

@@ -450,7 +450,7 @@ Module jnNetwork
         Catch ex As Exception
             ' A message box would wait for a user, so command-line runs only log the failure.
             If Not gClsJN_GlobalVariables.gbRunningCommandLine Then
-                Call clsMarsUI.MsgInformation("Unable to open " & strURL & ":  " & ex.Message)
+                Call jnFunctions.jnMsgBoxOKInformation("Unable to open " & strURL & ":  " & ex.Message)
             End If
             Call UtilityM.ShowDebugInfo("Unable to open " & strURL & ":  " & ex.Message)
         End Try

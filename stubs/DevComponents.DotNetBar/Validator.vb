@@ -50,6 +50,13 @@ Namespace DevComponents.DotNetBar.Validator
     Public Class RequiredFieldValidator
         Inherits ValidatorBase
 
+        Public Sub New()
+        End Sub
+
+        Public Sub New(errorMessage As String)
+            Me.ErrorMessage = errorMessage
+        End Sub
+
         Public Overrides Function Validate(input As Control) As Boolean
             Dim value As Object = ValueOf(input)
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return False

@@ -4,5 +4,8 @@ Namespace Global.Singletons
         Public Shared Function GetValue() As System.Drawing.Image
             Return Nothing
         End Function
+        Public Shared Function GetImage() As System.Drawing.Image
+            Return GetValue()
+        End Function
     End Class
 End Namespace

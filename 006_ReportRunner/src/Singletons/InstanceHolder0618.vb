@@ -5,5 +5,8 @@ Namespace Global.Singletons
         Public Shared Function GetValue() As System.Drawing.Image
             Return Global.Report_Runner.My.Resources.Resources.type_newsletter
         End Function
+        Public Shared Function GetImage() As System.Drawing.Image
+            Return GetValue()
+        End Function
     End Class
 End Namespace

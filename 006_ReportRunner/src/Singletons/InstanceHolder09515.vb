@@ -1,12 +1,19 @@
 ' Call proxy: two calls of the program's own under one name. Process and Run (the mail rules) write a field of a job
-' in the rule's copy of the batch file: NewsXmlLoader.jnXMLUpdater(file, job number, field, value), which answers True
-' on a failure, so these answer True when the value was written. Invoke (the licence-session revoke of the start)
+' (record 1 is the first job) in the rule's copy of the batch file, read and written as the batch window does, and
+' answer True when the value was written. Invoke (the licence-session revoke of the start)
 ' sends the user's SID, user name, computer name and revoke-all switch to the licensing server through the licensing
 ' manager's server call, and answers True only when the server answers OK (the stand-in licensing server refuses).
 Namespace Global.Singletons
     Friend NotInheritable Class InstanceHolder09515
         Public Shared Function Process(strXMLBatchFileName As String, strRecordNumber As String, strField As String, strValue As String) As Boolean
-            Return Not Global.Report_Runner.NewsXmlLoader.jnXMLUpdater(strXMLBatchFileName, strRecordNumber, strField, strValue)
+            Try
+                Dim dtJobs As DataTable = Global.Report_Runner.ReportRunner.jnReadBatchFile(strXMLBatchFileName)
+                dtJobs.Rows(CInt(strRecordNumber) - 1)(strField) = strValue
+                dtJobs.WriteXml(strXMLBatchFileName)
+                Return True
+            Catch ex As Exception
+                Return False
+            End Try
         End Function
         Public Shared Function Run(strXMLBatchFileName As String, strRecordNumber As String, strField As String, strValue As String) As Boolean
             Return Process(strXMLBatchFileName, strRecordNumber, strField, strValue)

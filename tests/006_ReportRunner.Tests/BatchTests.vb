@@ -1,0 +1,150 @@
+Imports System.IO
+Imports System.Reflection
+Imports Report_Runner
+Imports Xunit
+
+' The batch jobs run through the program's own code: a batch of two jobs on the sample report, saved by the Batch
+' window (jnSaveCurrentBatch) and read back as the window opens a batch; its jobs run from the first line behind the
+' run's licence check (the per-job runner, ReportRunner.jnRunJobReport, as jnRunOneJob calls it), each export with its
+' own parameter values; and the runner's error paths. Module ReportRunner and most members are Friend: they are
+' reached by name.
+Public Class BatchTests
+
+    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
+
+    Private Shared ReadOnly SampleReport As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory,
+                                                                                   "..", "..", "..", "..", "..", "006_ReportRunner", "samples", "Sample.rpt"))
+
+    Private Shared Function RR(ByVal name As String, ParamArray args As Object()) As Object
+        Dim t As Type = Program.GetType("Report_Runner.ReportRunner")
+        Dim m As MethodInfo = t.GetMethod(name, AnyMember)
+        If m IsNot Nothing Then Return m.Invoke(Nothing, args)
+        Return t.GetProperty(name, AnyMember).GetValue(Nothing)
+    End Function
+
+    Private Shared Function Column(ByVal name As String) As String
+        Dim t As Type = Program.GetType("Report_Runner.ReportRunner")
+        Dim p As PropertyInfo = t.GetProperty(name, AnyMember)
+        If p IsNot Nothing Then Return CStr(p.GetValue(Nothing))
+        Return CStr(t.GetField(name, AnyMember).GetValue(Nothing))
+    End Function
+
+    Private Shared Function NewFolder() As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "batch-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    ''' <summary>A job on the sample report exporting CSV to the folder, for one region.</summary>
+    Private Shared Sub AddJob(ByVal dt As DataTable, ByVal folder As String, ByVal region As String)
+        Dim row As DataRow = dt.NewRow()
+        row(Column("gc_strJobGUID")) = Guid.NewGuid().ToString()
+        row(Column("gc_strJobPosition")) = CStr(dt.Rows.Count)
+        row(Column("gc_strJobReportFile")) = SampleReport
+        row(Column("gc_strJobFormat")) = "CSV"
+        row(Column("gc_strJobDestinationType")) = "DISK"
+        row(Column("gc_strJobDestination")) = Path.Combine(folder, region & ".csv")
+        row(Column("gc_strJobParameters")) = "Region=" & region & ";FromDate=2024-01-01"
+        row(Column("gc_strJobDescription")) = "Orders of " & region
+        dt.Rows.Add(row)
+    End Sub
+
+    ''' <summary>The Batch window saving the table of jobs to the batch file.</summary>
+    Private Shared Function SaveBatch(ByVal dt As DataTable, ByVal batchFile As String) As Boolean
+        Dim window As Object = Activator.CreateInstance(Program.GetType("Report_Runner.frmMAINBatch"), True)
+        Try
+            window.GetType().GetField("XMLCurrentDataTable", AnyMember).SetValue(window, dt)
+            Dim header As Object = window.GetType().GetProperty("LabelXBatchFileNameHeader", AnyMember).GetValue(window)
+            header.GetType().GetProperty("Text").SetValue(header, batchFile)
+            Return CBool(window.GetType().GetMethod("jnSaveCurrentBatch", AnyMember).Invoke(window, New Object() {False}))
+        Finally
+            CType(window, IDisposable).Dispose()
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub BatchOfTwoJobs_SavedAndReopened_IsEqual()
+        Dim folder As String = NewFolder()
+        Dim batchFile As String = Path.Combine(folder, "Orders.xml")
+        Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
+        AddJob(dt, folder, "North")
+        AddJob(dt, folder, "South")
+
+        Assert.True(SaveBatch(dt, batchFile))
+        Dim reopened As DataTable = CType(RR("jnReadBatchFile", batchFile), DataTable)
+
+        Assert.Equal(2, reopened.Rows.Count)
+        For i As Integer = 0 To 1
+            For Each c As DataColumn In dt.Columns
+                Assert.Equal(If(IsDBNull(dt.Rows(i)(c.ColumnName)), "", CStr(dt.Rows(i)(c.ColumnName))),
+                             If(IsDBNull(reopened.Rows(i)(c.ColumnName)), "", CStr(reopened.Rows(i)(c.ColumnName))))
+            Next
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RunBehindTheLicenceCheck_ExportsEachJobWithItsParameterValues()
+        Dim folder As String = NewFolder()
+        Dim batchFile As String = Path.Combine(folder, "Orders.xml")
+        Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
+        AddJob(dt, folder, "North")
+        AddJob(dt, folder, "South")
+        Assert.True(SaveBatch(dt, batchFile))
+
+        For Each row As DataRow In dt.Rows
+            Dim args As Object() = {batchFile, row, "", "", False, "", False, "", False}
+            Assert.True(CBool(RR("jnRunJobReport", args)), CStr(args(2)))
+            Assert.StartsWith("Ran OK", CStr(args(2)))
+        Next
+
+        Dim north As String = File.ReadAllText(Path.Combine(folder, "North.csv"))
+        Dim south As String = File.ReadAllText(Path.Combine(folder, "South.csv"))
+        Assert.Contains("Abbott Supplies", north)
+        Assert.DoesNotContain("Brightwater Ltd", north)
+        Assert.Contains("Brightwater Ltd", south)
+        Assert.DoesNotContain("Abbott Supplies", south)
+    End Sub
+
+    <Fact>
+    Public Sub Runner_MissingReportOrUnknownFormat_FailsWithItsStatus_AndAJobTurnedOffIsSkipped()
+        Dim folder As String = NewFolder()
+        Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
+        AddJob(dt, folder, "North")
+        AddJob(dt, folder, "South")
+        AddJob(dt, folder, "East")
+        dt.Rows(0)(Column("gc_strJobReportFile")) = Path.Combine(folder, "none.rpt")
+        dt.Rows(1)(Column("gc_strJobFormat")) = "NOSUCHFORMAT"
+        dt.Rows(2)(Column("gc_strJobTurnJobOff")) = "True"
+        Dim batchFile As String = Path.Combine(folder, "Orders.xml")
+
+        Dim missing As Object() = {batchFile, dt.Rows(0), "", "", False, "", False, "", False}
+        Assert.False(CBool(RR("jnRunJobReport", missing)))
+        Assert.StartsWith("Report file not found", CStr(missing(2)))
+
+        Dim unknown As Object() = {batchFile, dt.Rows(1), "", "", False, "", False, "", False}
+        Assert.False(CBool(RR("jnRunJobReport", unknown)))
+        Assert.False(File.Exists(Path.Combine(folder, "South.csv")))
+
+        Dim off As Object() = {batchFile, dt.Rows(2), "", "", False, "", False, "", False}
+        Assert.True(CBool(RR("jnRunJobReport", off)))
+        Assert.Equal("Job turned off", CStr(off(2)))
+        Assert.False(File.Exists(Path.Combine(folder, "East.csv")))
+    End Sub
+
+    <Fact>
+    Public Sub BatchSettings_ZipOnFile_ZipsTheDiskOutput()
+        Dim folder As String = NewFolder()
+        Dim batchFile As String = Path.Combine(folder, "Orders.xml")
+        File.WriteAllText(Path.Combine(folder, "Orders.ini"), "ZipOnFILE=TRUE" & vbCrLf)
+        Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
+        AddJob(dt, folder, "West")
+        dt.Rows(0)(Column("gc_strJobDestination")) = folder
+
+        Dim args As Object() = {batchFile, dt.Rows(0), "", "", False, "", False, "", False}
+        Assert.True(CBool(RR("jnRunJobReport", args)), CStr(args(2)))
+        Assert.NotEmpty(Directory.GetFiles(folder, "*.zip"))
+    End Sub
+
+End Class
