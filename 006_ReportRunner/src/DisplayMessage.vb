@@ -11,8 +11,11 @@ Partial Module jnFunctions
         Return MsgBox(message, MsgBoxStyle.OkOnly Or MsgBoxStyle.Information)
     End Function
 
+    ''' <summary>A notification: shown for a moment over the active window, without waiting for a click (the
+    ''' scheduler shows one on every selection), and logged.</summary>
     Friend Sub ShowNotification(message As String)
-        jnMsgBoxOKInformation(message)
+        jnLog(message)
+        DevComponents.DotNetBar.ToastNotification.Show(Form.ActiveForm, message, DevComponents.DotNetBar.eToastGlowColor.None)
     End Sub
 
     Friend Sub ShowError(message As String)

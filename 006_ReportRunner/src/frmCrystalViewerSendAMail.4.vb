@@ -45,7 +45,7 @@ Partial Public Class frmCrystalViewerSendAMail
             My.Application.DoEvents()
             ' Reset runs before any mail field is set so it cannot clear the values assigned
             ' below.
-            jnMail.MailReset()
+            jnMail.jnClearMailSettings()
 
             jnMail.strChilkatForm = jnSettings.ReportRunner
             jnMail.strMailFromName = Trim(TextBoxX_SendMailFromName.Text)
@@ -53,7 +53,7 @@ Partial Public Class frmCrystalViewerSendAMail
             ' Only the Default type uses the default server; every other type reads server, ID and
             ' password from stored values.
             If ComboBoxEx_SendMailType.SelectedIndex = enumSendMailType.Default Then
-                jnMail.SetDefaultMailServer()
+                jnMail.SetMireNiaReportRunnerSMTPServerSettings()
             Else
                 jnMail.strMailServer = jnUtility.GetPassword("MailServer")
                 jnMail.strMailID = jnUtility.GetPassword("MailID")
@@ -76,7 +76,7 @@ Partial Public Class frmCrystalViewerSendAMail
                 strBody1 &= pstrMireNiaMailSignature
             End If
 
-            If jnMail.SmtpSend(My.Settings.ReportRunner, strBody1, "", "", False, False, "", "", False) Then
+            If jnMail.Chilkat_SMTP(My.Settings.ReportRunner, strBody1, "", "", False, False, "", "", False) Then
                 Dim bolSaved As Boolean = SaveSendMailSettings()
                 jnMedia.PlaySound(jnMedia.Sound_Batch_Complete)
                 My.Forms.frmPleaseWait.Hide()

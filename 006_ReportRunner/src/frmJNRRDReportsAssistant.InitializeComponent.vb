@@ -5,6 +5,10 @@
 ' version's window (tabs, grids and panels that no code of this form uses) and is kept out. Handlers wired at the end.
 Partial Public Class frmJNRRDReportsAssistant
 
+    ' The scope choices under the names the documentor window sets their counts by (frmMAINDocumentor.8.vb).
+    Friend WithEvents rbReportPassThroughSql As System.Windows.Forms.RadioButton
+    Friend WithEvents rbReportPassThroughSqlFilteredByFilterValuesInListOfPrimaryKeys As System.Windows.Forms.RadioButton
+
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
         Me.Panel1 = New System.Windows.Forms.Panel()
@@ -34,6 +38,8 @@ Partial Public Class frmJNRRDReportsAssistant
         Me.RadioButtonGroupByFormulaText = New System.Windows.Forms.RadioButton()
         Me.CheckBoxShowFormulaText = New System.Windows.Forms.CheckBox()
         Me.CheckBoxShowOnlyMultiples = New System.Windows.Forms.CheckBox()
+        Me.rbReportPassThroughSql = Me.RadioButtonAllReports
+        Me.rbReportPassThroughSqlFilteredByFilterValuesInListOfPrimaryKeys = Me.RadioButtonFilteredReports
         Me.SuspendLayout()
 
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Top

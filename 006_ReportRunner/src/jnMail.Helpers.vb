@@ -128,7 +128,7 @@ Partial Module jnMail
         Friend Const ReportRunner As String = "ReportRunner"
         Friend Shared Function GetSettingValue(ByVal strSection As String, ByVal strKey As String, Optional ByVal strDefault As String = "") As String
             Dim strValue As String = Global.Report_Runner.ReportRunner.jnGetJNRRSetting(strSection, strKey)
-            Return If(String.IsNullOrEmpty(strValue), strDefault, strValue)
+            Return If(String.IsNullOrEmpty(strValue) OrElse strValue = "~", strDefault, strValue) ' "~" is what the settings read gives for a value not found
         End Function
     End Class
 
@@ -216,7 +216,7 @@ Partial Module jnMail
         End Function
 
         Friend Shared Function NullToDefault(ByVal strValue As String, ByVal strDefault As String) As String
-            Return If(String.IsNullOrEmpty(strValue), strDefault, strValue)
+            Return If(String.IsNullOrEmpty(strValue) OrElse strValue = "~", strDefault, strValue) ' "~" is what the settings read gives for a value not found
         End Function
 
     End Class

@@ -295,6 +295,7 @@ Namespace My
                                     SentinelHolder001.Invoke()
                                 Catch ex As Exception
                                 End Try
+                                jnCheckEventRules(strFolder)
                                 arrFiles = InstanceHolder01812.Create()
                                 SentinelHolder101.ClearList(arrFiles)
                                 SelfHolder0514.FindFiles(strFolder, StringResources.GetString(4019), arrFiles)
