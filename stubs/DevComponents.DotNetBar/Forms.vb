@@ -8,6 +8,7 @@ Namespace DevComponents.DotNetBar
         Inherits Form
 
         Public Property EnableGlass As Boolean
+        Public ReadOnly Property LookAndFeel As New FormLookAndFeel
         Public Property CaptionFont As Font
         Public Property TitleText As String
         Public Property Style As eDotNetBarStyle
@@ -41,6 +42,11 @@ Namespace DevComponents.DotNetBar
     End Enum
 
     ''' <summary>A short message shown over the middle of a control for three seconds; red where asked.</summary>
+    ''' <summary>A form's colour tint; only holds its value.</summary>
+    Public Class FormLookAndFeel
+        Public Property ColorTintValue As Color
+    End Class
+
     Public NotInheritable Class ToastNotification
 
         Private Sub New()
