@@ -70,7 +70,7 @@ Public Class frmBurst
 
         Dim bLogStart As Boolean = jTool.jnWriteLog("jnSetBurstLayouts Start")
 
-        TextBoxBurstFileName.Text = jTool.jnRetrieveTagString(jnR.myLayout(DBSearches.iBurstSearchID).BurstSettingsFileName)
+        TextBoxBurstFileName.Text = jTool.jnRetrieveTagString(jnR.myLayout(DBSearches.iBurstSearchID).strBurstRSFile)
         TextBoxEmailField.Text = ""
         TextBoxGroupField.Text = CStr(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstDataView(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstBindingSource.Position)("GROUP_FIELD"))
         TextBoxModeAllSelectedOrNone.Text = UCase(CStr(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstDataView(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstBindingSource.Position)("GROUP_BREAK")))

@@ -53,7 +53,7 @@ Partial Public Class frmJob
     ''' it.
     ''' </summary>
     WithEvents jnCrystalReportViewer As CrystalReportViewer
-    Public WithEvents BindingSourceBurst As BindingSource
+    Public WithEvents jnBurstBindingSource As New BindingSource
 
 #End Region
 

@@ -7,6 +7,9 @@ Partial Class frmJob
     Friend WithEvents cmbReportMailTo As DevComponents.DotNetBar.Controls.TextBoxX
     ' The page that holds the job's data connection panels, under the name the connection reader uses.
     Friend WithEvents tabPage As System.Windows.Forms.Panel
+    ' The burst options the burst parameters code reads: bursting by the user's network folder, and the folder type.
+    Friend WithEvents CheckBoxBurstByNTUserNetFolder As DevComponents.DotNetBar.Controls.CheckBoxX
+    Friend WithEvents ComboBoxBurstByFolder As DevComponents.DotNetBar.Controls.ComboBoxEx
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
@@ -98,6 +101,8 @@ Partial Class frmJob
         Me.JnLabelViewerMessage = New DevComponents.DotNetBar.LabelX()
         Me.LabelXHelpURL = New DevComponents.DotNetBar.LabelX()
         Me.jnLabelBurstFileName = New System.Windows.Forms.LinkLabel()
+        Me.CheckBoxBurstByNTUserNetFolder = New DevComponents.DotNetBar.Controls.CheckBoxX()
+        Me.ComboBoxBurstByFolder = New DevComponents.DotNetBar.Controls.ComboBoxEx()
         Me.TextBoxCharDelimiterSheetName = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.TextBoxFieldDelimiter = New DevComponents.DotNetBar.Controls.TextBoxX()
         Me.TextBoxCopies = New DevComponents.DotNetBar.Controls.TextBoxX()
@@ -254,6 +259,12 @@ Partial Class frmJob
         Dim flow33 As New FlowLayoutPanel() With {.AutoSize = True, .Dock = DockStyle.Fill, .WrapContents = False}
         flow33.Controls.Add(Me.JnButtonBurstingParameters)
         flow33.Controls.Add(Me.jnLabelBurstFileName)
+        Me.CheckBoxBurstByNTUserNetFolder.Text = "By user network folder"
+        Me.CheckBoxBurstByNTUserNetFolder.AutoSize = True
+        Me.ComboBoxBurstByFolder.DropDownStyle = ComboBoxStyle.DropDownList
+        Me.ComboBoxBurstByFolder.Items.AddRange(New Object() {Singletons.StringResources.GetString(217220), Singletons.StringResources.GetString(226583), Singletons.StringResources.GetString(215028), Singletons.StringResources.GetString(406609)})
+        flow33.Controls.Add(Me.CheckBoxBurstByNTUserNetFolder)
+        flow33.Controls.Add(Me.ComboBoxBurstByFolder)
         tableBasic.Controls.Add(flow33)
         Me.JnLabelControl1.Text = "Options"
         Me.JnLabelControl1.AutoSize = True

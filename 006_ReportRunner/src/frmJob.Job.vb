@@ -83,6 +83,7 @@ Partial Class frmJob
         Dim dr As DataRow = jnCurrentJobRow()
         If dr Is Nothing Then Exit Sub
         TextBoxReportFileName.Text = jnJobValue(dr, gc_strJobReportFile)
+        jnLabelBurstFileName.Text = strBurstRSFile
         ComboBoxOutputFormat.SelectedIndex = jnChoiceIndex(jnCrystalFormatTypes, jnJobValue(dr, gc_strJobFormat))
         ComboBoxDestination.SelectedIndex = jnChoiceIndex(jnCrystalDestinationTypes, jnJobValue(dr, gc_strJobDestinationType))
         TextBoxDestinationWhere.Text = jnJobValue(dr, gc_strJobDestination)
@@ -126,6 +127,31 @@ Partial Class frmJob
         If strValue Is Nothing Then Exit Sub
         strJobParameters = String.Join(vbCrLf, strValue.Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.Trim()))
         JnLabelParameters.Text = If(strJobParameters = "", "Parameters", strJobParameters.Replace(vbCrLf, "; "))
+    End Sub
+
+    ''' <summary>Instances: the instance settings of the job in the instances window; OK keeps its values.</summary>
+    Private Sub jnInstances_Click(ByVal sender As Object, ByVal e As EventArgs) Handles JnButtonInstances.Click
+        Using frm As New frmInstances
+            frm.RadioButtonOn.Checked = bInstanceOutput
+            frm.RadioButtonOff.Checked = Not bInstanceOutput
+            frm.TextBoxDirectory.Text = strInstanceDirectory
+            frm.TextBoxFormat.Text = strInstanceNamingFormat
+            frm.NumericUpDownCount.Value = Math.Max(frm.NumericUpDownCount.Minimum, Math.Min(frm.NumericUpDownCount.Maximum, CDec(Val(strInstanceRetainingCount))))
+            frm.ShowDialog(Me)
+            If frm.strLastButton <> "OK" Then Exit Sub
+            bInstanceOutput = frm.RadioButtonOn.Checked
+            strInstanceDirectory = frm.TextBoxDirectory.Text
+            strInstanceNamingFormat = frm.TextBoxFormat.Text
+            strInstanceRetainingCount = CStr(frm.NumericUpDownCount.Value)
+        End Using
+    End Sub
+
+    ''' <summary>More FTP Settings: the transfer settings of the job's FTP server (the window keeps them by server).</summary>
+    Private Sub jnMoreFTPSettings_Click(ByVal sender As Object, ByVal e As EventArgs) Handles JnButtonMoreFTPSettings.Click
+        Using frm As New frmJobFTPOptions
+            frm.Tag = Trim(TextBoxFTPOrSharepointAddress.Text)
+            frm.ShowDialog(Me)
+        End Using
     End Sub
 
     ''' <summary>The job's fields are complete enough to run: a report file and an output format.</summary>

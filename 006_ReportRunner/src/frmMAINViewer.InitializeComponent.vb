@@ -314,7 +314,11 @@ Partial Public Class frmMAINViewer
         Me.BarLeftBrowse.Text = "Folders"
         Me.BarLeftBrowse.Dock = DockStyle.Left
         Me.BarLeftBrowse.Width = 320
-        Me.BarLeftBrowse.Controls.Add(Me.MyTreeView)
+        Me.DockContainerLeft.Text = "Folders"
+        Me.PanelDockContainerLeft.Controls.Add(Me.MyTreeView)
+        Me.DockContainerLeft.Control = Me.PanelDockContainerLeft
+        Me.BarLeftBrowse.Controls.Add(Me.PanelDockContainerLeft)
+        Me.BarLeftBrowse.Items.Add(Me.DockContainerLeft)
 
         ' The report search box and the report list in the middle.
         Me.ColumnHeaderFileName.Text = "Report"
@@ -363,7 +367,11 @@ Partial Public Class frmMAINViewer
         Me.BarRightDataConnection.Text = "Data Connection"
         Me.BarRightDataConnection.Dock = DockStyle.Right
         Me.BarRightDataConnection.Width = 230
-        Me.BarRightDataConnection.Controls.Add(Me.GroupBoxSecurity)
+        Me.DockContainerRight.Text = "Data Connection"
+        Me.PanelDockContainerRight.Controls.Add(Me.GroupBoxSecurity)
+        Me.DockContainerRight.Control = Me.PanelDockContainerRight
+        Me.BarRightDataConnection.Controls.Add(Me.PanelDockContainerRight)
+        Me.BarRightDataConnection.Items.Add(Me.DockContainerRight)
 
         ' The record selection bar under the list.
         Me.CheckBoxUseRecordSelection.Text = "Record selection"

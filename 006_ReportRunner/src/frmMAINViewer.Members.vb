@@ -12,12 +12,31 @@ Partial Public Class frmMAINViewer
     Private Const gc_strEnterpriseUserReportTagFile As String = ".tag"
 
     ' Copied by each report viewer window when it opens (frmCrystalViewer reads them through frmMain).
-    Friend bEnableClickAndCopyToClipboard As Boolean = False
-    Friend bEnableViewerRightClickAutoRefresh As Boolean = False
-    Friend bHideViewerToolBarOnMaximize As Boolean = False
-    Friend bHideViewerStatusBarOnMaximize As Boolean = False
-    Friend strShowAlerts As String = ""
-    Friend bSuppressParameterRefreshPrompt As Boolean = False
+    Public bEnableClickAndCopyToClipboard As Boolean = False
+    Public bEnableViewerRightClickAutoRefresh As Boolean = False
+    Public bHideViewerToolBarOnMaximize As Boolean = False
+    Public bHideViewerStatusBarOnMaximize As Boolean = False
+    Public strShowAlerts As String = ""
+    Public bSuppressParameterRefreshPrompt As Boolean = False
+
+    ' The print progress and print status windows a print-only run (jnCrystal.PrintReportOnly) shows through frmMain;
+    ' a new one is made when the last was closed.
+    Private _frmPrintProgress As frmPleaseWait
+    Private _ucPrintStatus As frmReportStatus
+
+    Public ReadOnly Property frmPrintProgress As frmPleaseWait
+        Get
+            If _frmPrintProgress Is Nothing OrElse _frmPrintProgress.IsDisposed Then _frmPrintProgress = New frmPleaseWait()
+            Return _frmPrintProgress
+        End Get
+    End Property
+
+    Public ReadOnly Property ucPrintStatus As frmReportStatus
+        Get
+            If _ucPrintStatus Is Nothing OrElse _ucPrintStatus.IsDisposed Then _ucPrintStatus = New frmReportStatus()
+            Return _ucPrintStatus
+        End Get
+    End Property
 
 #Region "Selected report and folder"
 
@@ -149,7 +168,8 @@ Partial Public Class frmMAINViewer
         jnCrystal.pCrystalGroupRecordSelection = ""
     End Sub
 
-    ''' <summary>Opens the report that ViewTheReport set up in jnCrystal in the report viewer window.</summary>
+    ''' <summary>Opens the report that ViewTheReport set up in jnCrystal in the report viewer window, or prints it when
+    ''' the report list's "print only" item is checked (jnCrystal.pCrystalPrintOnly).</summary>
     Private Sub ViewTheCrystalReportSavedData()
         jnCrystal.RunReportAndOpenViewerWindow()
     End Sub
@@ -392,4 +412,12 @@ End Module
 ''' <summary>The window shown while a report exports or loads: the small busy window.</summary>
 Public Class frmPleaseWait
     Inherits frmWait
+
+    ''' <summary>The message label under the name the send-mail window sets it by.</summary>
+    Friend ReadOnly Property LabelX_Message As Label
+        Get
+            Return LabelMessage
+        End Get
+    End Property
+
 End Class

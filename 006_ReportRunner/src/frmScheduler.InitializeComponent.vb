@@ -379,16 +379,15 @@ Partial Class frmScheduler
         Me.LabelNetworkWarning.Text = "Network"
         Me.LabelXShedulerVideo.Text = "Video"
         Me.LabelX2.Text = "Help"
-        Dim flowSave As New FlowLayoutPanel() With {.Dock = DockStyle.Bottom, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
+        Dim flowSave As New FlowLayoutPanel() With {.Dock = DockStyle.Top, .Height = 36, .FlowDirection = FlowDirection.RightToLeft}
         flowSave.Controls.AddRange(New Control() {Me.JnButtonDiscard, Me.JnButtonSave, Me.LabelNetworkWarning, Me.LabelXShedulerVideo, Me.LabelX2})
 
         Me.GroupPanelSettings.Text = "Schedule"
         Me.GroupPanelSettings.Dock = DockStyle.Fill
-        For Each box As Control In New Control() {Me.TextBoxNotes, Me.GroupBoxPriority, Me.GroupBox6, Me.GroupBox7, Me.GroupBox4, Me.GroupBox5, Me.GroupBox3, Me.GroupBox1, flowName}
+        For Each box As Control In New Control() {Me.TextBoxNotes, Me.GroupBoxPriority, Me.GroupBox6, Me.GroupBox7, Me.GroupBox4, Me.GroupBox5, Me.GroupBox3, Me.GroupBox1, flowSave, flowName}
             box.Dock = DockStyle.Top
             Me.GroupPanelSettings.Controls.Add(box)
         Next
-        Me.GroupPanelSettings.Controls.Add(flowSave)
         Me.JnProgressBar.Dock = DockStyle.Bottom
         Me.JnProgressBar2.Dock = DockStyle.Bottom
         Me.JnProgressBar.Height = 14
@@ -412,7 +411,7 @@ Partial Class frmScheduler
 
     ''' <summary>Puts the controls in a flow inside the group box, which grows to hold them.</summary>
     Private Function AddFlow(box As GroupBox, ParamArray items As Control()) As FlowLayoutPanel
-        Dim flow As New FlowLayoutPanel() With {.Dock = DockStyle.Fill, .AutoSize = True}
+        Dim flow As New FlowLayoutPanel() With {.Dock = DockStyle.Top, .AutoSize = True}
         For Each item As Control In items
             If TypeOf item Is CheckBox OrElse TypeOf item Is RadioButton OrElse TypeOf item Is Label Then item.AutoSize = True
             flow.Controls.Add(item)

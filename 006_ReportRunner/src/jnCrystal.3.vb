@@ -417,7 +417,7 @@ Partial Module jnCrystal
             Try
                 ' An export failure is logged and shown in the GUI, then goes to ReturnAfterDone
                 ' and not to the error handler.
-                Call ExportReport(thisReportDocument, strExportFileName, strExportFileFormat)
+                bRetVal = ExportReport(thisReportDocument, strExportFileName, strExportFileFormat)
                 Dim bExportLogged As Boolean = WriteAllLogFiles("Finished running the Crystal module called 'ExportReport(ref thisReportDocument, strExportFileName, strExportFileFormat)'.  ")
                 If gbRunningCommandLine = False Then
                     frmMessageCenter.ShowMessage(False, smessage)

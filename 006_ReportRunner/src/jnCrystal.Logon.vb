@@ -41,7 +41,7 @@ Partial Module jnCrystal
 
     ' Whether the logon routines use a connection string of their own (off: they use the report's connections).
     Private ReadOnly gblnConnectionStringOveride As Boolean = False
-    Private ConnObject As New System.Data.OleDb.OleDbConnection()
+    Private ConnObject As System.Data.OleDb.OleDbConnection = Nothing ' made only with a connection string of its own (Mono cannot make one at start)
     Private CRDS As DataSet = Nothing
 
     ''' <summary>The stored logon the file logons compare with: the viewer's logon ID and password.</summary>

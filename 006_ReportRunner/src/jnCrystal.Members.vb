@@ -244,6 +244,11 @@ Public Class frmReportStatus
         Me.Show()
     End Sub
 
+    ''' <summary>The status of a print run (PrintReportOnly), shown the same way.</summary>
+    Public Sub SetPrintStatus(ByVal bIsError As Boolean, ByVal strMessage As String)
+        ShowReportStatus(bIsError, strMessage)
+    End Sub
+
 End Class
 
 ''' <summary>The viewer's export restrictions, as the export window reads them from the program's globals.</summary>

@@ -232,6 +232,9 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class ProgressBarX
         Inherits ProgressBar
 
+        ''' <summary>Whether the bar shows its Text; only holds its value.</summary>
+        Public Property TextVisible As Boolean
+
         Private ReadOnly _backgroundStyle As New ElementStyle()
 
         Public ReadOnly Property BackgroundStyle As ElementStyle

@@ -213,6 +213,8 @@ Namespace DevComponents.DotNetBar
                     _view.Name = _name
                     AddHandler _view.Click, AddressOf View_Click
                     AddHandler _view.MouseUp, Sub(sender, e) RaiseEvent MouseUp(Me, e)
+                    _view.DoubleClickEnabled = True
+                    AddHandler _view.DoubleClick, Sub(sender, e) If TypeOf ParentItem Is ItemContainer Then DirectCast(ParentItem, ItemContainer).OnDoubleClick(e)
                     UpdateView()
                 End If
                 Return _view
@@ -452,6 +454,13 @@ Namespace DevComponents.DotNetBar
     Public Class ItemContainer
         Inherits BaseItem
 
+        ''' <summary>Raised when one of the container's items is double-clicked.</summary>
+        Public Event DoubleClick As EventHandler
+
+        Friend Sub OnDoubleClick(e As EventArgs)
+            RaiseEvent DoubleClick(Me, e)
+        End Sub
+
         Private ReadOnly _backgroundStyle As New ElementStyle()
 
         Public ReadOnly Property BackgroundStyle As ElementStyle
@@ -540,6 +549,9 @@ Namespace DevComponents.DotNetBar
     ''' <summary>The drop-down at the end of a quick access toolbar (the user's own customising isn't kept).</summary>
     Public Class QatCustomizeItem
         Inherits BaseItem
+
+        ''' <summary>The item this customize entry stands for.</summary>
+        Public Property LinkedItem As BaseItem
 
         Protected Friend Overrides Function CreateView() As ToolStripItem
             Return New ToolStripLabel()

@@ -8,7 +8,7 @@ Namespace Global.Singletons
                 Return False
             End If
             Try
-                report.Load(strReportFile)
+                report.Load(strReportFile, CrystalDecisions.Shared.OpenReportMethod.OpenReportByDefault)
                 Return True
             Catch ex As Exception
                 message = ex.Message

@@ -8,5 +8,8 @@ Namespace Global.Singletons
             Next
             Return False
         End Function
+        Public Shared Function ContainsValue(view As DataView, column As String, value As String) As Boolean
+            Return Contains(view, column, value)
+        End Function
     End Class
 End Namespace

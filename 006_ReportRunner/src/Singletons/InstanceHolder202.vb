@@ -1,4 +1,4 @@
-' Call proxy: reads a burst group file (an XML table) into a DataTable.
+' Call proxy: reads a burst group file (an XML table) into a DataTable; a file not yet there gives an empty table.
 Namespace Global.Singletons
     Friend NotInheritable Class InstanceHolder202
         Public Shared Function Load(fileName As String) As DataTable
@@ -8,6 +8,10 @@ Namespace Global.Singletons
             Dim dt As DataTable = ds.Tables(0)
             ds.Tables.Remove(dt)
             Return dt
+        End Function
+        Public Shared Function GetUniqueDataTable(fileName As String) As DataTable
+            If Not System.IO.File.Exists(fileName) Then Return New DataTable()
+            Return Load(fileName)
         End Function
     End Class
 End Namespace

@@ -1,9 +1,13 @@
-' Call proxy: adds a new job row to the batch the grid shows (DataTable.Rows.Add).
+' Call proxy: adds a new job row to the batch the grid shows (DataTable.Rows.Add), or a new row to a binding (it becomes
+' its current row).
 Namespace Global.Singletons
     Friend NotInheritable Class SelfHolder0753
         Public Shared Sub Invoke(grid As DataGridView)
             Dim table As DataTable = TryCast(grid.DataSource, DataTable)
             If table IsNot Nothing Then table.Rows.Add(table.NewRow())
         End Sub
+        Public Shared Function GetCurrentRow(source As BindingSource) As Object
+            Return source.AddNew()
+        End Function
     End Class
 End Namespace

@@ -4,5 +4,8 @@ Namespace Global.Singletons
         Public Shared Function CreateView(table As DataTable) As DataView
             Return New DataView(table)
         End Function
+        Public Shared Function NewDataView(table As DataTable) As DataView
+            Return New DataView(table)
+        End Function
     End Class
 End Namespace

@@ -1,4 +1,5 @@
-' Call proxy: makes the grid's last row the current one (after a row was added), or refreshes the grid.
+' Call proxy: makes the grid's last row the current one (after a row was added), refreshes the grid, or commits the
+' row being added to a binding.
 Namespace Global.Singletons
     Friend NotInheritable Class SentinelIndigo
         Public Shared Sub Invoke(grid As DataGridView)
@@ -13,5 +14,8 @@ Namespace Global.Singletons
             Next
             Return 0
         End Function
+        Public Shared Sub EndEdit(source As BindingSource)
+            source.EndEdit()
+        End Sub
     End Class
 End Namespace

@@ -1,4 +1,4 @@
-' Call proxy: the index of the grid's current row (-1 with none), and the filter of a binding source.
+' Call proxy: the index of the grid's (or binding's) current row (-1 with none), and the filter of a binding source.
 Namespace Global.Singletons
     Friend NotInheritable Class SingletonHolder03911
         Public Shared Function GetRowIndex(grid As DataGridView) As Integer
@@ -11,6 +11,9 @@ Namespace Global.Singletons
         Public Shared Function GetFilter(source As BindingSource) As String
             If source Is Nothing OrElse source.Filter Is Nothing Then Return ""
             Return source.Filter
+        End Function
+        Public Shared Function GetRowIndex(source As BindingSource) As Integer
+            Return source.Position
         End Function
     End Class
 End Namespace
