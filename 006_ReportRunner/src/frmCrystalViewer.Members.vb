@@ -77,6 +77,15 @@ Partial Public Class frmCrystalViewer
         End Function
     End Class
 
+    ''' <summary>The e-mail button: the report shown, exported and sent from the send-a-mail window.</summary>
+    Private Sub JnButtonEmail_SendTheReport(ByVal sender As Object, ByVal e As EventArgs) Handles JnButtonEmail.Click
+        Using oMail As New frmCrystalViewerSendAMail()
+            oMail.pstrReportFileName = msFileNameOnly(Me.Text)
+            oMail.pcryRpt = CType(CrystalReportViewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+            oMail.ShowDialog(Me)
+        End Using
+    End Sub
+
     Private NotInheritable Class jnString
         Friend Shared Function FillFormatNumber(ByVal intNumber As Integer) As String
             Return intNumber.ToString()

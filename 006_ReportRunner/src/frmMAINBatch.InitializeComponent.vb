@@ -319,7 +319,7 @@ Partial Class frmMAINBatch
         Me.RibbonBarLicensing.Items.AddRange(New DevComponents.DotNetBar.BaseItem() {Me.ButtonItemLicensingManager, Me.ButtonItemHelpLicensing})
 
         Me.RibbonPanel1.Controls.AddRange(New Control() {Me.RibbonBarGlobalParameters, Me.RibbonBarActions, Me.RibbonBarJobs, Me.RibbonBarBatches})
-        Me.RibbonPanel3.Controls.AddRange(New Control() {Me.RibbonTabItemGroupStyleandColorCustomization, Me.RibbonBarDebug, Me.RibbonBarEventServer, Me.RibbonBarOptions, Me.RibbonBarTasks})
+        Me.RibbonPanel3.Controls.AddRange(New Control() {Me.RibbonTabItemGroupStyleandColorCustomization, Me.RibbonBarTasks, Me.RibbonBarDebug, Me.RibbonBarOptions, Me.RibbonBarEventServer})
         Me.RibbonPanel2.Controls.AddRange(New Control() {Me.RibbonBarLinks, Me.RibbonBarTechSupport, Me.RibbonBarHelp1})
         Me.RibbonPanel4.Controls.AddRange(New Control() {Me.RibbonBarLicensing, Me.RibbonBarCompany})
         For Each oBar As DevComponents.DotNetBar.RibbonBar In New DevComponents.DotNetBar.RibbonBar() {Me.RibbonBarBatches, Me.RibbonBarJobs, Me.RibbonBarActions, Me.RibbonBarGlobalParameters, Me.RibbonBarTasks, Me.RibbonBarOptions, Me.RibbonBarEventServer, Me.RibbonBarDebug, Me.RibbonTabItemGroupStyleandColorCustomization, Me.RibbonBarHelp1, Me.RibbonBarTechSupport, Me.RibbonBarLinks, Me.RibbonBarCompany, Me.RibbonBarLicensing}

@@ -171,7 +171,11 @@ Partial Public Class frmMAINViewer
     ''' <summary>Opens the report that ViewTheReport set up in jnCrystal in the report viewer window, or prints it when
     ''' the report list's "print only" item is checked (jnCrystal.pCrystalPrintOnly).</summary>
     Private Sub ViewTheCrystalReportSavedData()
-        jnCrystal.RunReportAndOpenViewerWindow()
+        If jnCrystal.pCrystalPrintOnly Then
+            jnCrystal.PrintReportOnly()
+        Else
+            jnCrystal.RunReportAndOpenViewerWindow()
+        End If
     End Sub
 
     Private Function GetMeMainForm() As Form

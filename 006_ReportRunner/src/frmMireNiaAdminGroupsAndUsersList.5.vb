@@ -24,13 +24,13 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
         ' already hidden.
         JnDataGridViewGroupsAndUsers.DataSource = Nothing
         If (bIsSQLViewer = 0) Then
-            My.Forms.frmReportRunner.JnProgressBarUpdatePercent.Visible = True
-            My.Forms.frmReportRunner.JnProgressBarUpdatePercent.Text = ""
-            My.Forms.frmReportRunner.JnProgressBarUpdatePercent.Minimum = 0
-            My.Forms.frmReportRunner.JnProgressBarUpdatePercent.Value = 0
+            frmMain.JnProgressBarUpdatePercent.Visible = True
+            frmMain.JnProgressBarUpdatePercent.Text = ""
+            frmMain.JnProgressBarUpdatePercent.Minimum = 0
+            frmMain.JnProgressBarUpdatePercent.Value = 0
         End If
-        My.Forms.frmReportRunner.JnLabelReportRunnerStartup.Text = ""
-        My.Forms.frmReportRunner.Refresh()
+        frmMain.JnLabelReportRunnerStartup.Text = ""
+        frmMain.Refresh()
         ' This lets the cleared label and the progress bar paint before the long row loop starts.
         My.Application.DoEvents()
 
@@ -40,16 +40,16 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
         If (bIsSQLViewer = 0) Then
             ' With Maximum set to the row count, Value runs 1..N. For example, 40 rows show 1 to
             ' 40 and end full.
-            My.Forms.frmReportRunner.JnProgressBarUpdatePercent.Maximum = jnDataView.Table.Rows.Count
+            frmMain.JnProgressBarUpdatePercent.Maximum = jnDataView.Table.Rows.Count
         End If
         ' This walks the view's underlying table, so every row is processed whatever the view's
         ' filter or sort.
         For Each CurrentResultsColumnsRow In jnDataView.Table.Rows
             iRow = iRow + 1
             If (bIsSQLViewer = 0) Then
-                My.Forms.frmReportRunner.JnProgressBarUpdatePercent.Text = "" & iRow.ToString & "" & My.Forms.frmReportRunner.JnProgressBarUpdatePercent.Maximum.ToString
-                My.Forms.frmReportRunner.JnProgressBarUpdatePercent.Value = iRow
-                My.Forms.frmReportRunner.Update()
+                frmMain.JnProgressBarUpdatePercent.Text = "" & iRow.ToString & "" & frmMain.JnProgressBarUpdatePercent.Maximum.ToString
+                frmMain.JnProgressBarUpdatePercent.Value = iRow
+                frmMain.Update()
                 My.Application.DoEvents()
             End If
 
@@ -119,7 +119,7 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
 
         If (bIsSQLViewer) Then
             WriteToLog("")
-            My.Forms.frmReportRunner.JnLabelReportRunnerStartup.Text = ""
+            frmMain.JnLabelReportRunnerStartup.Text = ""
             My.Application.DoEvents()
             ' The text is read before the upload because the local file is deleted afterwards,
             ' whatever the upload result.
@@ -154,8 +154,8 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
             jnDeleteFile(XMLGroupsAndUsersDataFile)
         End If
 
-        My.Forms.frmReportRunner.Show()
-        My.Forms.frmReportRunner.Activate()
+        frmMain.Show()
+        frmMain.Activate()
 
         ' After an error the form stays hidden and disabled rather than being closed.
         If (bHasErrorOrWarning = 0) Then

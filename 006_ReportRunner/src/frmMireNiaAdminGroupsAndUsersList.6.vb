@@ -47,9 +47,9 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
 
 
         Me.XMLGroupsAndUsersDataTable = GetNewDataTable()
-        ' When the users file name ends in XML (any case), rows come from the database through a
-        ' temp file instead of from that file.
-        If Strings.Right(UCase(g().gViewerEnterpriseUsersFile), 3) = "XML" Then
+        ' Unless the users file name ends in XML (any case), rows come from the database through a
+        ' temp file instead of from a file.
+        If Strings.Right(UCase(g().gViewerEnterpriseUsersFile), 3) <> "XML" Then
             cpIO.Utils.WriteToLogSpace("Loading Groups and Users from the Enterprise Viewer Database...")
             Dim bEntError As Boolean = False
             Dim sTempFile As String = Path.GetTempFileName()

@@ -29,7 +29,7 @@ Friend Class FormTaskCalendar
         Me.MonthCalendar1.BoldedDates = jnArraySchedulerDates
         Me.ListBoxRunTimes.Items.Clear()
         For Each dtRun As Date In jnArraySchedulerDates
-            Me.ListBoxRunTimes.Items.Add(dtRun.ToString("dddd g"))
+            Me.ListBoxRunTimes.Items.Add(dtRun.ToString("dddd") & " " & dtRun.ToString("g"))
         Next
         If jnArraySchedulerDates.Length > 0 Then Me.MonthCalendar1.SetDate(jnArraySchedulerDates(0))
     End Sub

@@ -346,8 +346,8 @@ Public Class jnClassReportRunnerStatisticsToSQL
     Public Sub jnParseDirectoryForBatchXMLFilesAndLoadArrayList(ByVal strDirectoryIn As String, ByRef pArrayList As ArrayList, ByVal strExtensionToScanFirst As String)
 
         ' The status text only changes while the label's Tag is empty.
-        If CStr(frmMain.lblStatus.Tag) = "" Then
-            frmMain.lblStatus.Text = CStr(frmMain.lblStatus.Tag) & "Directory : " & strDirectoryIn
+        If CStr(frmMain.lblBarStatus.Tag) = "" Then
+            frmMain.lblBarStatus.Text = CStr(frmMain.lblBarStatus.Tag) & "Directory : " & strDirectoryIn
         End If
         ' Each level has its own Try. An unreadable directory is logged and skipped, and its
         ' parent still carries on with its remaining subdirectories.

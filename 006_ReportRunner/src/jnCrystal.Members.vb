@@ -36,6 +36,28 @@ Partial Module jnCrystal
         File.WriteAllText(Path.Combine(jnGlobals.gAppSettingsFolder, strFileName), strAlerts)
     End Sub
 
+    ' The log lines of the report data readers (jnCrystal.19, jnCrystal.20) and their error text.
+    Private Sub jnLineInFile(ByVal strMessage As String)
+        jnDebugMessageAdd(strMessage)
+    End Sub
+
+    Private Sub jnLogWrite(ByVal strMessage As String)
+        jnDebugMessageAdd(strMessage)
+    End Sub
+
+    Private Function DisplayError(ByVal strSource As String, ByVal strMessage As String) As String
+        Return strSource & ": " & strMessage
+    End Function
+
+    Private Function lc(ByVal strText As String) As String
+        Return LCase(strText)
+    End Function
+
+    ' The sub-folders of the temporary folder that jnGetRecordSelection copies a report to: the temporary folder keeps
+    ' no reports or saves folders of its own, so the copy goes straight into it.
+    Private Const DB_REPORTS As String = ""
+    Private Const STR_DIR_SAVES As String = ""
+
     Friend Sub jnPauseForSeconds(ByVal dblSeconds As Double)
         jnFunctions.jnWait(dblSeconds)
     End Sub

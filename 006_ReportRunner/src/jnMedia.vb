@@ -13,7 +13,9 @@ Module jnMedia
         Try
             If gPlaySounds = True Then
                 ' Background mode returns at once, and a missing or unplayable file is only
-                ' logged.
+                ' logged. Mono reads the file on another thread, where a missing one ends the program:
+                ' it is read here first, so that the error comes to the Catch below.
+                Call New System.Media.SoundPlayer(strFileNameWAV).Load()
                 My.Computer.Audio.Play(strFileNameWAV, AudioPlayMode.Background)
             End If
         Catch ex As Exception

@@ -129,8 +129,16 @@ Namespace CrystalDecisions.Shared
 
         Friend Function Copy() As ParameterValues
             Dim result As New ParameterValues
+            ' the values are copied: a caller may reuse one value object for every parameter it sets
             For Each value As ParameterValue In Me
-                result.Add(value)
+                If TypeOf value Is ParameterRangeValue Then
+                    Dim range As ParameterRangeValue = DirectCast(value, ParameterRangeValue)
+                    result.Add(New ParameterRangeValue With {.StartValue = range.StartValue, .EndValue = range.EndValue, .Description = range.Description})
+                ElseIf TypeOf value Is ParameterDiscreteValue Then
+                    result.Add(New ParameterDiscreteValue With {.Value = DirectCast(value, ParameterDiscreteValue).Value, .Description = value.Description})
+                Else
+                    result.Add(value)
+                End If
             Next
             Return result
         End Function

@@ -54,6 +54,23 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub OtherFolders_AreSetOnceTheEditionWindowIsThere()
+        SetGlobal("gAppFolder", NewFolder())
+        Dim context As ApplicationContext = CType(App().GetType().GetProperty("ApplicationContext").GetValue(App()), ApplicationContext)
+        Using window As New Form
+            context.MainForm = window
+            Try
+                Run("jnSetOtherFolders")
+            Finally
+                context.MainForm = Nothing
+            End Try
+        End Using
+        Assert.Equal("Output", Path.GetFileName(CStr(Global_("gOutputFolder"))))
+        Assert.Equal("Work", Path.GetFileName(CStr(Global_("gWorkFolder"))))
+        Assert.Equal("Archive", Path.GetFileName(CStr(Global_("gArchiveFolder"))))
+    End Sub
+
+    <Fact>
     Public Sub Unlicensed_NoRightToRunOrView_AndThePassedBatchIsRefused()
         Dim folder As String = NewFolder()
         Dim batch As String = Path.Combine(folder, "Batches.xml")
@@ -80,7 +97,15 @@ Public Class StartTests
 
     <Fact>
     Public Sub LicensingServer_RefusesCheckInAndActivationList()
+        ' A port of its own, through the program's setting, so that a stand-in already running on this machine stays apart.
+        Dim settings As Configuration.ApplicationSettingsBase = CType(Program.GetType("Report_Runner.My.MySettings").GetProperty("Default", AnyMember).GetValue(Nothing), Configuration.ApplicationSettingsBase)
+        Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        free.Start()
+        Dim setURL As Object = settings("LicensingServerURL")
+        settings("LicensingServerURL") = "http://127.0.0.1:" & CType(free.LocalEndpoint, Net.IPEndPoint).Port & "/api/"
+        free.Stop()
         Dim manager As New jnClassKKLicensingManager2030
+        settings("LicensingServerURL") = setURL
         Dim url As New Uri(manager.strAPIURL)
         Assert.Equal("127.0.0.1", url.Host)
         Dim server As New LicensingServer.LicensingServer(url.Port)

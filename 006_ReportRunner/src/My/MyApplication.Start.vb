@@ -126,10 +126,11 @@ Namespace My
             Return Report_Runner.modCommon.Instance
         End Function
 
-        ' The window whose bar manager names the bar layout file (MyApplication.2.vb:24).
+        ' The window whose bar manager names the bar layout file (MyApplication.2.vb:24). No main window keeps such a
+        ' bar manager, so the edition's window names the file after itself.
         Friend ReadOnly Property gwReportRunnerSplash_MainForm As Object
             Get
-                Return Me.MainForm
+                Return New With {.jnDotNetBarManager = New With {.BarLayoutFileName = Me.MainForm.GetType().Name & ".xml"}}
             End Get
         End Property
 
