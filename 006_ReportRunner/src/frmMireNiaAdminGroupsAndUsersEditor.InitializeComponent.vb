@@ -101,7 +101,7 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersEditor
         ' The report login: none, the same as the user's, or the ID and password given here; the hide options.
         Me.GroupBoxGlobalDataID.Text = "Report login"
         Me.GroupBoxGlobalDataID.Dock = DockStyle.Bottom
-        Me.GroupBoxGlobalDataID.Height = 96
+        Me.GroupBoxGlobalDataID.Height = 116
         Me.RadioButtonNA.Text = "None"
         Me.RadioButtonNA.Checked = True
         Me.RadioButtonUseSame.Text = "Same as the user"
@@ -137,7 +137,7 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersEditor
         Me.Panel1.Controls.AddRange(New Control() {Me.ReflectionImage1, Me.JnButtonEmail, Me.JnButtonOK, Me.JnButtonCancel})
 
         ' The window.
-        Me.ClientSize = New Size(620, 360)
+        Me.ClientSize = New Size(620, 380)
         Me.Controls.AddRange(New Control() {Me.Panel2, Me.Panel1})
         Me.FormBorderStyle = FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

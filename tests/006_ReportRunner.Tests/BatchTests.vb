@@ -1,13 +1,15 @@
 Imports System.IO
 Imports System.Reflection
 Imports Report_Runner
+Imports System.Windows.Forms
 Imports Xunit
 
 ' The batch jobs run through the program's own code: a batch of two jobs on the sample report, saved by the Batch
 ' window (jnSaveCurrentBatch) and read back as the window opens a batch; its jobs run from the first line behind the
 ' run's licence check (the per-job runner, ReportRunner.jnRunJobReport, as jnRunOneJob calls it), each export with its
-' own parameter values; and the runner's error paths. Module ReportRunner and most members are Friend: they are
-' reached by name.
+' own parameter values and its result written back into the batch file; and the runner's error paths. The burst window
+' keeps the groups chosen; the event rule buttons open no rule list without the event server licence. Module
+' ReportRunner and most members are Friend: they are reached by name.
 Public Class BatchTests
 
     Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
@@ -145,6 +147,111 @@ Public Class BatchTests
         Dim args As Object() = {batchFile, dt.Rows(0), "", "", False, "", False, "", False}
         Assert.True(CBool(RR("jnRunJobReport", args)), CStr(args(2)))
         Assert.NotEmpty(Directory.GetFiles(folder, "*.zip"))
+    End Sub
+
+    ''' <summary>The Batch window's default instance of a form (My.Forms).</summary>
+    Private Shared Function DefaultForm(ByVal name As String) As Form
+        Dim forms As Object = Program.GetType("Report_Runner.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
+        Return CType(forms.GetType().GetProperty(name, AnyMember).GetValue(forms), Form)
+    End Function
+
+    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim p As PropertyInfo = target.GetType().GetProperty(name, AnyMember)
+        If p IsNot Nothing Then Return p.GetValue(target)
+        Return target.GetType().GetField(name, AnyMember).GetValue(target)
+    End Function
+
+    <Fact>
+    Public Sub RunOfEachJob_BehindTheLicenceCheck_WritesItsResultBackIntoTheBatchFile()
+        Dim folder As String = NewFolder()
+        Dim batchFile As String = Path.Combine(folder, "Orders.xml")
+        Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
+        AddJob(dt, folder, "North")
+        AddJob(dt, folder, "South")
+        Dim window As Object = Activator.CreateInstance(Program.GetType("Report_Runner.frmMAINBatch"), True)
+        Try
+            window.GetType().GetField("XMLCurrentDataTable", AnyMember).SetValue(window, dt)
+            Dim header As Object = window.GetType().GetProperty("LabelXBatchFileNameHeader", AnyMember).GetValue(window)
+            header.GetType().GetProperty("Text").SetValue(header, batchFile)
+            For Each row As DataRow In dt.Rows
+                Assert.True(CBool(window.GetType().GetMethod("jnRunOneJob", AnyMember).Invoke(window, New Object() {row})))
+            Next
+            Assert.True(CBool(window.GetType().GetMethod("jnSaveCurrentBatch", AnyMember).Invoke(window, New Object() {False})))
+        Finally
+            CType(window, IDisposable).Dispose()
+        End Try
+
+        Dim reopened As DataTable = CType(RR("jnReadBatchFile", batchFile), DataTable)
+        For Each region As String In {"North", "South"}
+            Dim job As DataRow = reopened.Rows(If(region = "North", 0, 1))
+            Assert.Equal("Ran OK: " & Path.Combine(folder, region & ".csv"), CStr(job(Column("gc_strJobStatus"))))
+            Assert.NotEqual("", CStr(job(Column("gc_strJobLastRun"))))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub BurstWindow_SelectAllThenOK_SelectsEveryGroupAndKeepsTheModeAll()
+        Dim burst As New DataTable()
+        For Each c As String In {"BREAK", "NO BREAK", "GROUP_BREAK", "GROUP_FIELD"}
+            burst.Columns.Add(c)
+        Next
+        burst.Rows.Add("North", "", "", "Region")
+        burst.Rows.Add("South", "", "", "Region")
+        Dim view As New DataView(burst)
+        Dim job As Form = DefaultForm("frmJob")
+        job.GetType().GetField("jnBurstDataView", AnyMember).SetValue(job, view)
+        CType(Member(job, "jnBurstBindingSource"), BindingSource).DataSource = view
+        Dim window As Form = DefaultForm("frmBurst")
+        Try
+            CType(window.GetType().GetProperty("DataGridViewBurst", AnyMember).GetValue(window), DataGridView).DataSource = view
+            window.Show()
+            Application.DoEvents()
+            CType(window.GetType().GetProperty("JnButtonSendAll", AnyMember).GetValue(window), Button).PerformClick()
+            CType(window.GetType().GetProperty("JnButtonOK", AnyMember).GetValue(window), Button).PerformClick()
+            Application.DoEvents()
+        Finally
+            window.Dispose()
+        End Try
+
+        For Each row As DataRowView In view
+            Assert.Equal("", CStr(row("BREAK")))
+            Assert.Equal("ALL", CStr(row("GROUP_BREAK")))
+        Next
+        Assert.Equal("North", CStr(view(0)("NO BREAK")))
+        Assert.True(CBool(Member(job, "bBurstSettingsSet")))
+    End Sub
+
+    <Fact>
+    Public Sub EventRuleButtons_WithoutTheEventServerLicence_OpenNoRuleList()
+        ' As the licensing leaves it when the licence server refuses: no event server, and its message.
+        Dim app As Object = Program.GetType("Report_Runner.My.MyProject").GetProperty("Application", AnyMember).GetValue(Nothing)
+        app.GetType().GetField("gLicenseErrorMessage", AnyMember).SetValue(app, "No licence")
+        Dim window As Form = CType(Activator.CreateInstance(Program.GetType("Report_Runner.frmMAINBatch"), True), Form)
+        Dim opened As New List(Of String)
+        ' Each refusal is a message box (answered OK); a rule list that opened anyway is noted and closed.
+        Using answering As New Timer With {.Interval = 100}
+            AddHandler answering.Tick, Sub()
+                                           For Each open As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                               If open.GetType().Name.StartsWith("frmEventsList") Then
+                                                   opened.Add(open.GetType().Name)
+                                                   open.Close()
+                                               ElseIf open.Modal Then
+                                                   Dim ok As Button = open.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                                                   If ok IsNot Nothing Then ok.PerformClick()
+                                               End If
+                                           Next
+                                       End Sub
+            answering.Start()
+            Try
+                For Each handler As String In {"ButtonItemMailEventRules_Click", "ButtonItemFileEvents_Click", "ButtonItemSQLEvents_Click"}
+                    window.GetType().GetMethod(handler, AnyMember).Invoke(window, New Object() {window, EventArgs.Empty})
+                Next
+            Finally
+                answering.Stop()
+                window.Dispose()
+            End Try
+        End Using
+        Assert.Empty(opened)
     End Sub
 
 End Class
