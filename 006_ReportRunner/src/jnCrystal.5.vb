@@ -119,7 +119,7 @@ Partial Module jnCrystal
                         Catch ex As Exception
                         End Try
                         Try
-                            frmMain.lblStatus.Text = StringResources.GetString(548802)
+                            frmMain.lblBarStatus.Text = StringResources.GetString(548802)
                             frmMain.Show()
                         Catch ex As Exception
                         End Try
