@@ -60,17 +60,22 @@ Public Class WindowTests
                                     Next
                                 End Sub
         closer.Start()
-        ' The handler's awaits come back to the window's thread, as in the program.
+        ' The handler's awaits come back to the window's thread, as in the program: this loop runs them. The wait
+        ' form must not swap in Mono's own context, whose one hidden window may live on an earlier test's thread.
         Dim context As Threading.SynchronizationContext = Threading.SynchronizationContext.Current
-        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Dim windowThread As New WindowThreadContext()
+        WindowsFormsSynchronizationContext.AutoInstall = False
+        Threading.SynchronizationContext.SetSynchronizationContext(windowThread)
         Find(Of Button)(button).PerformClick()
         Dim until As Date = Now.AddSeconds(30)
+        Dim work As Tuple(Of Threading.SendOrPostCallback, Object) = Nothing
         Do Until Messages().Any(Function(line) line.StartsWith(lastLine)) OrElse Now > until
             Application.DoEvents()
-            Threading.Thread.Sleep(20)
+            If windowThread.Posted.TryTake(work, 20) Then work.Item1.Invoke(work.Item2)
         Loop
         closer.Stop()
         Threading.SynchronizationContext.SetSynchronizationContext(context)
+        WindowsFormsSynchronizationContext.AutoInstall = True
         Assert.True(Messages().Any(Function(line) line.StartsWith(lastLine)), String.Join(" | ", Messages()))
     End Sub
 
@@ -114,4 +119,18 @@ Public Class WindowTests
         Assert.Equal(1, _messageBoxes)
         Assert.False(File.Exists(_tokenFile))
     End Sub
+
+    ' Holds what an await posts back until RunJob's loop runs it on the test's thread, which owns the window.
+    Private Class WindowThreadContext
+        Inherits Threading.SynchronizationContext
+        Public ReadOnly Posted As New Concurrent.BlockingCollection(Of Tuple(Of Threading.SendOrPostCallback, Object))
+
+        Public Overrides Sub Post(ByVal d As Threading.SendOrPostCallback, ByVal state As Object)
+            Posted.Add(Tuple.Create(d, state))
+        End Sub
+
+        Public Overrides Function CreateCopy() As Threading.SynchronizationContext
+            Return Me
+        End Function
+    End Class
 End Class
