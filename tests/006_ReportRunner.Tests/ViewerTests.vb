@@ -227,6 +227,7 @@ Public Class ViewerTests
                 driver.Start()
                 CType(Member(viewer, "JnButtonEmail"), Button).PerformClick()
                 driver.Dispose()
+                answer.Dispose()
                 Dim delivered As String() = Directory.GetFiles(Path.Combine(mailbox, "new")).Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains(subject)).ToArray()
                 Assert.Single(delivered)
                 Assert.Contains("boss@example.test", delivered(0))
