@@ -10,24 +10,10 @@ Imports Xunit
 ' Private: they are reached by name.
 Public Class AdminScreensTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     Private Shared ReadOnly Program As Assembly = GetType(jnClassTwilio).Assembly
-
-    Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "adminscreens-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
 
     Private Shared Function Window(ByVal name As String) As Form
         Return CType(Activator.CreateInstance(Program.GetType("Report_Runner." & name), True), Form)
-    End Function
-
-    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = target.GetType().GetProperty(name, AnyMember)
-        If p IsNot Nothing Then Return p.GetValue(target)
-        Return target.GetType().GetField(name, AnyMember).GetValue(target)
     End Function
 
     Private Shared Sub SetGlobal(ByVal name As String, ByVal value As Object)
@@ -54,7 +40,7 @@ Public Class AdminScreensTests
 
     <Fact>
     Public Sub UsersList_Load_FillsTheGridFromTheEnterpriseUsersFile()
-        Dim usersFile As String = Path.Combine(NewFolder(), "ReportsUsers.xml")
+        Dim usersFile As String = Path.Combine(NewFolder("adminscreens"), "ReportsUsers.xml")
         Dim users As New DataTable("User")
         For Each column As String In {"UserId", "Password", "GroupsSelected", "SelectedFolders"}
             users.Columns.Add(column)
@@ -81,7 +67,7 @@ Public Class AdminScreensTests
 
     <Fact>
     Public Sub ReportEditor_OK_HandsTheCheckedReportToTheReportsList()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("adminscreens")
         Dim reportFile As String = Path.Combine(folder, "Sales.rpt")
         File.WriteAllText(reportFile, "")
         Using editor As Form = NewReportEditor(reportFile, "[SALES], [HR]")
@@ -98,7 +84,7 @@ Public Class AdminScreensTests
 
     <Fact>
     Public Sub ReportEditor_TagWithoutItsClosingBracket_IsRefusedAndNothingIsHandedOn()
-        Dim reportFile As String = Path.Combine(NewFolder(), "Sales.rpt")
+        Dim reportFile As String = Path.Combine(NewFolder("adminscreens"), "Sales.rpt")
         File.WriteAllText(reportFile, "")
         Dim list As Object = ReportsList()
         list.GetType().GetField("strFileName", AnyMember).SetValue(list, "")

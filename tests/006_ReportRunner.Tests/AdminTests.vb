@@ -11,15 +11,7 @@ Imports Xunit
 ' reached by name.
 Public Class AdminTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     Private Shared ReadOnly Program As Assembly = GetType(jnClassTwilio).Assembly
-
-    Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "admin-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
 
     Private Shared Function Window(ByVal name As String) As Windows.Forms.Form
         Return CType(Activator.CreateInstance(Program.GetType("Report_Runner." & name), True), Windows.Forms.Form)
@@ -27,12 +19,6 @@ Public Class AdminTests
 
     Private Shared Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
         Return target.GetType().GetMethod(name, AnyMember).Invoke(target, args)
-    End Function
-
-    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = target.GetType().GetProperty(name, AnyMember)
-        If p IsNot Nothing Then Return p.GetValue(target)
-        Return target.GetType().GetField(name, AnyMember).GetValue(target)
     End Function
 
     Private Shared Function ApplicationField(ByVal name As String) As FieldInfo
@@ -76,7 +62,7 @@ Public Class AdminTests
 
     <Fact>
     Public Sub DefineUsers_OpensTheUsersFileInTheEditorAndKeepsItsChanges()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("admin")
         Dim usersFile As String = Path.Combine(folder, "Users.xml")
         File.WriteAllText(usersFile, "<Users><User Login=""alice"" /></Users>")
         ' The editor the console opens the file with: here one that adds a user and saves.
@@ -122,7 +108,7 @@ Public Class AdminTests
 
     <Fact>
     Public Sub Dashboard_ColoursOverdueAndStuckReports_AndSendsTheStuckOnesAlert()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("admin")
         Dim port As Integer = FreePort()
         Dim record As String = Path.Combine(folder, "sms.txt")
         Using server As Process = Process.Start(New ProcessStartInfo("mono", """" & TwilioServerProgram & """ " & port & " """ & record & """") With {.UseShellExecute = False})
@@ -171,7 +157,7 @@ Public Class AdminTests
 
     <Fact>
     Public Sub Sms_ToAServerThatCannotBeReached_ReportsFailure()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("admin")
         TwilioSettings(folder, "http://127.0.0.1:" & FreePort() & "/")
         Try
             Dim sender As jnClassTwilio = CType(Program.GetType("Report_Runner.jnClassTwilio").GetProperty("Instance", AnyMember).GetValue(Nothing), jnClassTwilio)

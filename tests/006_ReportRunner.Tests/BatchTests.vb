@@ -12,8 +12,6 @@ Imports Xunit
 ' ReportRunner and most members are Friend: they are reached by name.
 Public Class BatchTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
 
     Private Shared ReadOnly SampleReport As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory,
@@ -31,12 +29,6 @@ Public Class BatchTests
         Dim p As PropertyInfo = t.GetProperty(name, AnyMember)
         If p IsNot Nothing Then Return CStr(p.GetValue(Nothing))
         Return CStr(t.GetField(name, AnyMember).GetValue(Nothing))
-    End Function
-
-    Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "batch-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
     End Function
 
     ''' <summary>A job on the sample report exporting CSV to the folder, for one region.</summary>
@@ -68,7 +60,7 @@ Public Class BatchTests
 
     <Fact>
     Public Sub BatchOfTwoJobs_SavedAndReopened_IsEqual()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("batch")
         Dim batchFile As String = Path.Combine(folder, "Orders.xml")
         Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
         AddJob(dt, folder, "North")
@@ -88,7 +80,7 @@ Public Class BatchTests
 
     <Fact>
     Public Sub RunBehindTheLicenceCheck_ExportsEachJobWithItsParameterValues()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("batch")
         Dim batchFile As String = Path.Combine(folder, "Orders.xml")
         Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
         AddJob(dt, folder, "North")
@@ -111,7 +103,7 @@ Public Class BatchTests
 
     <Fact>
     Public Sub Runner_MissingReportOrUnknownFormat_FailsWithItsStatus_AndAJobTurnedOffIsSkipped()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("batch")
         Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
         AddJob(dt, folder, "North")
         AddJob(dt, folder, "South")
@@ -137,7 +129,7 @@ Public Class BatchTests
 
     <Fact>
     Public Sub BatchSettings_ZipOnFile_ZipsTheDiskOutput()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("batch")
         Dim batchFile As String = Path.Combine(folder, "Orders.xml")
         File.WriteAllText(Path.Combine(folder, "Orders.ini"), "ZipOnFILE=TRUE" & vbCrLf)
         Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
@@ -155,15 +147,9 @@ Public Class BatchTests
         Return CType(forms.GetType().GetProperty(name, AnyMember).GetValue(forms), Form)
     End Function
 
-    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = target.GetType().GetProperty(name, AnyMember)
-        If p IsNot Nothing Then Return p.GetValue(target)
-        Return target.GetType().GetField(name, AnyMember).GetValue(target)
-    End Function
-
     <Fact>
     Public Sub RunOfEachJob_BehindTheLicenceCheck_WritesItsResultBackIntoTheBatchFile()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("batch")
         Dim batchFile As String = Path.Combine(folder, "Orders.xml")
         Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
         AddJob(dt, folder, "North")

@@ -10,18 +10,10 @@ Imports Xunit
 ' are reached by name.
 Public Class DocumentorTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
 
     Private Shared ReadOnly SampleReport As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory,
                                                                                    "..", "..", "..", "..", "..", "006_ReportRunner", "samples", "Sample.rpt"))
-
-    Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "documentor-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
 
     ''' <summary>Documents the folder as the Documentor window does, closing each parameter dialog it opens.</summary>
     Private Shared Sub Document(ByVal folder As String, ByVal folderOnly As Boolean)
@@ -46,7 +38,7 @@ Public Class DocumentorTests
 
     <Fact>
     Public Sub FolderOfTwoReports_Documented_GivesEachReportItsXmlWithParametersAndTables()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("documentor")
         File.Copy(SampleReport, Path.Combine(folder, "Orders.rpt"))
         Directory.CreateDirectory(Path.Combine(folder, "Customers"))
         File.WriteAllLines(Path.Combine(folder, "Customers", "Customers.rpt"), {
@@ -70,7 +62,7 @@ Public Class DocumentorTests
 
     <Fact>
     Public Sub FolderOnly_LeavesTheSubfolderUndocumented()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("documentor")
         File.Copy(SampleReport, Path.Combine(folder, "Orders.rpt"))
         Directory.CreateDirectory(Path.Combine(folder, "Old"))
         File.Copy(SampleReport, Path.Combine(folder, "Old", "Orders2019.rpt"))

@@ -12,24 +12,8 @@ Imports Xunit
 ' PostgreSQL driver. Most members are Friend: they are reached by name.
 Public Class EventsTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Shared ReadOnly Program As Assembly = GetType(jnClassSQL).Assembly
     Private Shared ReadOnly MailUserDir As String = If(Environment.GetEnvironmentVariable("EVENTS_MAILDIR"), "/tmp/events-mail/mail/testuser/Maildir")
-
-    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        Dim obj As Object = If(TypeOf target Is Type, Nothing, target)
-        Dim p As PropertyInfo = t.GetProperty(name, AnyMember)
-        If p IsNot Nothing Then Return p.GetValue(obj)
-        Return t.GetField(name, AnyMember).GetValue(obj)
-    End Function
-
-    Private Shared Sub SetMember(ByVal target As Object, ByVal name As String, ByVal value As Object)
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        Dim obj As Object = If(TypeOf target Is Type, Nothing, target)
-        Dim p As PropertyInfo = t.GetProperty(name, AnyMember)
-        If p IsNot Nothing Then p.SetValue(obj, value) Else t.GetField(name, AnyMember).SetValue(obj, value)
-    End Sub
 
     Private Shared Function CallMember(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
         Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
@@ -52,15 +36,9 @@ Public Class EventsTests
         forms.GetType().GetProperty(name, AnyMember).SetValue(forms, Nothing)
     End Sub
 
-    Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "events-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
-
     ''' <summary>A settings folder and input queue of their own for each test.</summary>
     Private Shared Function NewSettings() As String
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("events")
         SetMember(MyApplication, "gAppSettingsFolder", folder)
         Directory.CreateDirectory(Path.Combine(folder, "Queue"))
         SetMember(MyApplication, "gEventServerInputQueue", Path.Combine(folder, "Queue"))
@@ -431,7 +409,7 @@ Public Class EventsTests
 
     <Fact>
     Public Sub GraphTokenFile_AValidTokenIsRead_AnExpiredOneIsRefusedAndItsFileKept()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("events")
         Dim valid As String = Path.Combine(folder, "valid.json"), expired As String = Path.Combine(folder, "expired.json")
         File.WriteAllText(valid, "{""access_token"": ""tok-1"", ""expires_at"": """ & DateTimeOffset.UtcNow.AddHours(1).ToString("o") & """}")
         File.WriteAllText(expired, "{""access_token"": ""tok-0"", ""expires_at"": """ & DateTimeOffset.UtcNow.AddHours(-1).ToString("o") & """}")
@@ -445,7 +423,7 @@ Public Class EventsTests
 
     <Fact>
     Public Sub MailSend_DeliversTheMailWithItsAttachment_AndCopiesItToTheImapSentFolder()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("events")
         Dim attachment As String = Path.Combine(folder, "Sales.csv")
         File.WriteAllText(attachment, "Region,Total" & vbCrLf & "North,42")
         Dim subject As String = "Sales report " & Guid.NewGuid().ToString("N")

@@ -9,8 +9,6 @@ Imports Xunit
 ' members are Friend: they are reached by name.
 Public Class RestTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     Private Shared ReadOnly Program As Assembly = GetType(jnClassSpeech).Assembly
 
     Private Shared Function ModuleCall(ByVal moduleName As String, ByVal name As String, ParamArray args As Object()) As Object
@@ -19,18 +17,6 @@ Public Class RestTests
 
     Private Shared Function ModuleField(ByVal moduleName As String, ByVal name As String) As FieldInfo
         Return Program.GetType("Report_Runner." & moduleName).GetField(name, AnyMember)
-    End Function
-
-    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = target.GetType().GetProperty(name, AnyMember)
-        If p IsNot Nothing Then Return p.GetValue(target)
-        Return target.GetType().GetField(name, AnyMember).GetValue(target)
-    End Function
-
-    Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "rest-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
     End Function
 
     ''' <summary>Sets up jnZip as the mail senders do (ZipInitialize, the file list, the archive name and password) and zips.</summary>
@@ -45,7 +31,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub Zip_PutsTheExportedFilesIntoOneArchive()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("rest")
         Dim report As String = Path.Combine(folder, "Sales.pdf")
         Dim data As String = Path.Combine(folder, "Sales.csv")
         File.WriteAllText(report, "%PDF-1.4 report")
@@ -64,7 +50,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub Zip_WithAPassword_EncryptsTheEntries_AndAMissingFileWritesNoArchive()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("rest")
         Dim report As String = Path.Combine(folder, "Report.txt")
         File.WriteAllText(report, "secret figures")
         Dim locked As String = Path.Combine(folder, "Locked.zip")
@@ -80,7 +66,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub Speech_SpeaksTheReportTextToAWavFile()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("rest")
         Dim wave As String = Path.Combine(folder, "Report.wav")
         Dim speech As jnClassSpeech = CType(Activator.CreateInstance(GetType(jnClassSpeech), True), jnClassSpeech)
         speech.TextToSpeak = "Sales by region. North: forty two."
@@ -96,7 +82,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub TextEditor_LoadsTheFile_AndSavesTheEditedText()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("rest")
         Dim settings As String = Path.Combine(folder, "Batch.ini")
         File.WriteAllText(settings, "[Options]" & vbLf & "Subject=Monthly sales")
         Dim editor As New frmTextEditor
@@ -119,7 +105,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub CopyFile_ReportsAFailedCopy_InsteadOfThrowing()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("rest")
         Dim source As String = Path.Combine(folder, "a.txt")
         File.WriteAllText(source, "a")
 

@@ -9,18 +9,10 @@ Imports Xunit
 ' and the repair of the list against the tasks. The window's members are Friend or Private: they are reached by name.
 Public Class SchedulerTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
 
     Private Shared Function Prefix() As String
         Return CStr(Program.GetType("Report_Runner.ReportRunner").GetProperty("jnTaskNamePrefix", AnyMember).GetValue(Nothing))
-    End Function
-
-    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
-        Dim p As PropertyInfo = target.GetType().GetProperty(name, AnyMember)
-        If p IsNot Nothing Then Return p.GetValue(target)
-        Return target.GetType().GetField(name, AnyMember).GetValue(target)
     End Function
 
     Private Shared Function Run(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object

@@ -9,8 +9,6 @@ Imports Xunit
 ' they are reached by name.
 Public Class StartTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
 
     ''' <summary>The program's My.Application, the object whose fields are its globals.</summary>
@@ -29,12 +27,6 @@ Public Class StartTests
     Private Shared Sub SetGlobal(ByVal name As String, ByVal value As Object)
         App().GetType().GetField(name, AnyMember).SetValue(App(), value)
     End Sub
-
-    Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "start-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder & Path.DirectorySeparatorChar
-    End Function
 
     <Theory>
     <InlineData("s12", "Batch")>
@@ -55,7 +47,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub OtherFolders_AreSetOnceTheEditionWindowIsThere()
-        SetGlobal("gAppFolder", NewFolder())
+        SetGlobal("gAppFolder", NewFolder("start") & Path.DirectorySeparatorChar)
         Dim context As ApplicationContext = CType(App().GetType().GetProperty("ApplicationContext").GetValue(App()), ApplicationContext)
         Using window As New Form
             context.MainForm = window
@@ -72,7 +64,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub Unlicensed_NoRightToRunOrView_AndThePassedBatchIsRefused()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("start") & Path.DirectorySeparatorChar
         Dim batch As String = Path.Combine(folder, "Batches.xml")
         File.WriteAllText(batch, "<NewDataSet />")
         SetGlobal("gMireNiaFolder", folder)
@@ -126,7 +118,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub UnattendedBatchRun_MeetsTheLicenceCheckAndEndsByItself()
-        Dim home As String = NewFolder()
+        Dim home As String = NewFolder("start") & Path.DirectorySeparatorChar
         ' The program's folder: the default of its settings (the desktop folder and a hidden name).
         Directory.CreateDirectory(home & "Desktop" & "s4641")
         Dim start As New ProcessStartInfo("mono", """" & Program.Location & """ s4030") With {

@@ -13,27 +13,10 @@ Imports Xunit
 ' Module jnCrystal, the windows' members and My.Application are Friend or Private: they are reached by name.
 Public Class ViewerTests
 
-    Private Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
 
     Private Shared ReadOnly SampleReport As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory,
                                                                                    "..", "..", "..", "..", "..", "006_ReportRunner", "samples", "Sample.rpt"))
-
-    Private Shared Function Member(ByVal target As Object, ByVal name As String) As Object
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        Dim obj As Object = If(TypeOf target Is Type, Nothing, target)
-        Dim p As PropertyInfo = t.GetProperty(name, AnyMember)
-        If p IsNot Nothing Then Return p.GetValue(obj)
-        Return t.GetField(name, AnyMember).GetValue(obj)
-    End Function
-
-    Private Shared Sub SetMember(ByVal target As Object, ByVal name As String, ByVal value As Object)
-        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
-        Dim obj As Object = If(TypeOf target Is Type, Nothing, target)
-        Dim p As PropertyInfo = t.GetProperty(name, AnyMember)
-        If p IsNot Nothing Then p.SetValue(obj, value) Else t.GetField(name, AnyMember).SetValue(obj, value)
-    End Sub
 
     Private Shared Function CallMember(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
         Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
@@ -52,18 +35,12 @@ Public Class ViewerTests
         End Get
     End Property
 
-    Private Shared Function NewFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "viewer-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(folder)
-        Return folder
-    End Function
-
     ''' <summary>
     ''' The Viewer as the start leaves it (its window the main window, a settings and temporary folder, no sounds), and
     ''' the report settings a run reads: the sample's saved rows, with the parameter values the run sets.
     ''' </summary>
     Private Shared Function StartViewer(ByVal region As String, ByVal fromDate As String) As Form
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("viewer")
         SetMember(MyApplication, "gAppSettingsFolder", folder & Path.DirectorySeparatorChar)
         SetMember(MyApplication, "gTempFolderUnique", folder & Path.DirectorySeparatorChar)
         SetMember(MyApplication, "gPlaySounds", False)
@@ -109,7 +86,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub ReportList_ListsTheReportFilesOfAFolderUnderTheProgramFolder_AndNothingOutsideIt()
-        Dim programFolder As String = NewFolder()
+        Dim programFolder As String = NewFolder("viewer")
         Dim reports As String = Path.Combine(programFolder, "Reports")
         Directory.CreateDirectory(reports)
         File.Copy(SampleReport, Path.Combine(reports, "Sample.rpt"))
@@ -154,7 +131,7 @@ Public Class ViewerTests
     Public Sub ExportOnly_ExportsEachFormatFamilyWithTheParameterValues(ByVal format As String, ByVal signature As String)
         Dim window As Form = StartViewer("South", "2024-01-01")
         Try
-            Dim output As String = Path.Combine(NewFolder(), "Orders." & format.ToLower())
+            Dim output As String = Path.Combine(NewFolder("viewer"), "Orders." & format.ToLower())
             SetMember(Crystal, "pCrystalFileName", SampleReport)
             SetMember(Crystal, "pCrystalKeepSavedDataBoolean", True)
             Assert.True(CBool(CallMember(Crystal, "ExportReportOnly", output, format)))
@@ -188,7 +165,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub SendAMail_TheViewerWindowsEmailButtonDeliversTheReportAsAPdfToTheSmtpServer()
-        Dim mailbox As String = NewFolder()
+        Dim mailbox As String = NewFolder("viewer")
         For Each part As String In {"cur", "new", "tmp"}
             Directory.CreateDirectory(Path.Combine(mailbox, part))
         Next
@@ -306,7 +283,7 @@ Public Class ViewerTests
     Public Sub QuickPdf_MergesTwoReportsIntoOnePdf_WhosePageCountIsTheSumOfTheirs()
         StartViewer("North", "2024-01-01")
         Try
-            Dim folder As String = NewFolder()
+            Dim folder As String = NewFolder("viewer")
             Dim files As New ArrayList From {ExportPdf(folder, "North"), ExportPdf(folder, "South")}
             Dim merged As String = Path.Combine(folder, "Merged.pdf")
             Assert.True(CBool(CallMember(QuickPdf, "jnQuickPDF_MergeFileList", files, merged, "", "", "")))
@@ -324,7 +301,7 @@ Public Class ViewerTests
     Public Sub QuickPdf_MergeWithAPassword_TheMergedPdfOpensOnlyWithIt()
         StartViewer("North", "2024-01-01")
         Try
-            Dim folder As String = NewFolder()
+            Dim folder As String = NewFolder("viewer")
             Dim files As New ArrayList From {ExportPdf(folder, "East"), ExportPdf(folder, "West")}
             Dim merged As String = Path.Combine(folder, "Protected.pdf")
             Assert.True(CBool(CallMember(QuickPdf, "jnQuickPDF_MergeFileList", files, merged, "secret", "11111111", "")))
@@ -339,7 +316,7 @@ Public Class ViewerTests
 
     <Fact>
     Public Sub QuickPdf_BookmarkTitle_TheFirstBookmarkTakesTheReportsHeading_OrAPlaceholderForNone()
-        Dim folder As String = NewFolder()
+        Dim folder As String = NewFolder("viewer")
         For Each heading As String In {"Orders by Region", ""}
             Dim pdf As String = Path.Combine(folder, "Bookmarked.pdf")
             File.WriteAllBytes(pdf, PdfWithOneBookmark("Report"))
@@ -381,7 +358,7 @@ Public Class ViewerTests
     Public Sub ExportOnly_FailsForAMissingReport_ForSavedDataTheReportHasNot_AndForAValueOfTheWrongType()
         StartViewer("North", "2024-01-01")
         Try
-            Dim folder As String = NewFolder()
+            Dim folder As String = NewFolder("viewer")
             Dim output As String = Path.Combine(folder, "Orders.pdf")
             SetMember(Crystal, "pCrystalKeepSavedDataBoolean", True)
 

@@ -1,0 +1,29 @@
+Imports System.IO
+Imports System.Reflection
+
+' What the test classes share: most of the program's modules and members are Friend, so they are reached by name
+' (target is an object, or a Type for a module's or class's shared members); each test works in a new folder.
+Friend Module Friends
+    Friend Const AnyMember As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Friend Function Member(ByVal target As Object, ByVal name As String) As Object
+        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
+        Dim obj As Object = If(TypeOf target Is Type, Nothing, target)
+        Dim p As PropertyInfo = t.GetProperty(name, AnyMember)
+        If p IsNot Nothing Then Return p.GetValue(obj)
+        Return t.GetField(name, AnyMember).GetValue(obj)
+    End Function
+
+    Friend Sub SetMember(ByVal target As Object, ByVal name As String, ByVal value As Object)
+        Dim t As Type = If(TypeOf target Is Type, CType(target, Type), target.GetType())
+        Dim obj As Object = If(TypeOf target Is Type, Nothing, target)
+        Dim p As PropertyInfo = t.GetProperty(name, AnyMember)
+        If p IsNot Nothing Then p.SetValue(obj, value) Else t.GetField(name, AnyMember).SetValue(obj, value)
+    End Sub
+
+    Friend Function NewFolder(ByVal prefix As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), prefix & "-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+End Module
