@@ -36,7 +36,7 @@ Partial Public Class frmMAINViewer
             jnCrystal.pCrystalLanguageID = ""
         End If
         ' Without enterprise tags the title is the report file name; with them it is the folder.
-        If strEnterpriseUserReportTags = Singletons.StringResources.GetString(326000) Then
+        If strEnterpriseUserReportTags = "" Then
             jnCrystal.pCrystalWindowTitle = GetReportFileName(Me)
         Else
             jnCrystal.pCrystalWindowTitle = GetReportFolder(Me)
@@ -189,7 +189,7 @@ Partial Public Class frmMAINViewer
             If e.Node.Enabled Then
                 ' In enterprise mode the node tag is passed on as a string key and no folder is
                 ' used.
-                If strEnterpriseUserReportTags = Singletons.StringResources.GetString(326000) Then
+                If strEnterpriseUserReportTags = "" Then
                     If TypeOf selectedNode.Tag Is DriveInfo Then
                         Dim objDriveInfo As DriveInfo = CType(selectedNode.Tag, DriveInfo)
                         DisplayReportsFromFolder(Me, objDriveInfo.RootDirectory, "")

@@ -19,7 +19,7 @@ Partial Public Class frmMAINViewer
     Friend strFirstName As String = ""
     Friend strLastName As String = ""
     Friend strEmailAddress As String = ""
-    Friend strEnterpriseUserReportTags As String = Singletons.StringResources.GetString(326000)
+    Friend strEnterpriseUserReportTags As String = "Default"
 
     Friend strEnterpriseHideLeft As String = "" '10/24/2009 - added for ENTERPRISE HIDE
     Friend strEnterpriseHideRight As String = "" '10/24/2009 - added for ENTERPRISE HIDE

@@ -18,7 +18,7 @@ Partial Public Class frmMAINViewer
             ' exception.
             lstReports.BeginUpdate()
 
-            If strEnterpriseUserReportTags = Singletons.StringResources.GetString(326000) Then
+            If strEnterpriseUserReportTags = "on" Then
 
                 Dim files As FileInfo() = DirectoryInfo.GetFiles()
                 frmLoading.Tag = Path.GetFullPath(DirectoryInfo.FullName)

@@ -69,7 +69,9 @@ Public Class ProcessesAndSchedulerTests
                 Dim info As String = m.Control(Of TextBox)("TextBoxReportRunnerInfo").Text
                 Assert.Contains(vbCrLf & programs(0).Id & " ", info)
                 Assert.DoesNotContain(vbCrLf & programs(1).Id & " ", info)
-                Assert.Equal(1, m.Field(Of Integer)("_TotalReportRunnerProcessesRunning"))
+                ' other programs of the machine may match too: of the test's own two, only the first is counted
+                Assert.Equal(1, programs.Where(Function(p) info.Contains(vbCrLf & p.Id & " ")).Count())
+                Assert.InRange(m.Field(Of Integer)("_TotalReportRunnerProcessesRunning"), 1, Integer.MaxValue)
                 ' the command line comes from WMI, which Mono does not have: the failure goes to the Log tab
                 Assert.Contains("Processes: ", m.Control(Of TextBox)("TextBoxLog").Text)
                 m.Click("JnButtonCopyProcessInfo")

@@ -41,7 +41,7 @@ Public Class TokenFileTests
     End Function
 
     <Fact>
-    Public Async Function GetAccessToken_RenewsATokenEndingWithinFiveMinutes() As Task
+    Public Async Function GetAccessToken_TriesToRenewATokenEndingWithinFiveMinutesAndFailsWithoutACachedAccount() As Task
         Dim file As String = WriteTokenFile(TokenValues(DateTimeOffset.UtcNow.AddMinutes(4)))
         Dim before As String = IO.File.ReadAllText(file)
         Using k As New kkClassTokens(ClientId, "common", "http://localhost", "User.Read", file, "Group1")

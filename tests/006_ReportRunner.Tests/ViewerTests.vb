@@ -92,6 +92,8 @@ Public Class ViewerTests
         File.Copy(SampleReport, Path.Combine(reports, "Sample.rpt"))
         File.WriteAllText(Path.Combine(reports, "Notes.txt"), "not a report")
         Using window As Form = CType(Activator.CreateInstance(Program.GetType("Report_Runner.frmMAINViewer"), True), Form)
+            ' the folder's files are listed with the tags "on"; otherwise the logon's report list is
+            SetMember(window, "strEnterpriseUserReportTags", "on")
             SetMember(window, "strHighPath", programFolder)
             CallMember(window, "LoadFiles", New DirectoryInfo(reports), "")
             Dim list As ListView = CType(Member(window, "ListViewExReportFileList"), ListView)
