@@ -1,41 +1,7 @@
-' The suite's own control library (jnWindowsControlsLibrary): its window helpers (jnFunctions) and tools (jTools).
+' The suite's own control library (jnWindowsControlsLibrary): its tools (jTools).
 Imports System.IO
 
 Namespace jnWindowsControlsLibrary
-
-    Public Module jnFunctions
-
-        ''' <summary>
-        ''' Fits a form into the working area of a monitor: the given screen, else the one showing the reference
-        ''' form. A form larger than that area is shrunk to it, and one lying partly outside is moved in.
-        ''' </summary>
-        Public Sub SizeFormsMonitors(form As Form, reference As Form, Optional monitor As Screen = Nothing)
-            Dim area As Rectangle = If(monitor, Screen.FromControl(If(reference, form))).WorkingArea
-            Dim bounds As Rectangle = form.Bounds
-            bounds.Width = Math.Min(bounds.Width, area.Width)
-            bounds.Height = Math.Min(bounds.Height, area.Height)
-            bounds.X = Math.Max(area.Left, Math.Min(bounds.X, area.Right - bounds.Width))
-            bounds.Y = Math.Max(area.Top, Math.Min(bounds.Y, area.Bottom - bounds.Height))
-            form.Bounds = bounds
-        End Sub
-
-        ''' <summary>Asks a yes/no question; returns the answer.</summary>
-        Public Function jnMessageBoxYesNo(message As String) As DialogResult
-            Return MessageBox.Show(message, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        End Function
-
-        ''' <summary>Opens a file (a relative name is taken from the current folder), or with goToFolder the folder that holds it.</summary>
-        Public Sub OpenFileGoToFolder(fileName As String, goToFolder As Boolean)
-            Dim fullName As String = Path.GetFullPath(fileName)
-            Dim target As String = If(goToFolder, Path.GetDirectoryName(fullName), fullName)
-            Try
-                Process.Start(New ProcessStartInfo(target) With {.UseShellExecute = True})
-            Catch ex As Exception
-                MessageBox.Show("Cannot open " & target & ": " & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            End Try
-        End Sub
-
-    End Module
 
     Public Module jTools
 

@@ -97,16 +97,6 @@ Namespace jnWindowsControlsLibrary
             End Set
         End Property
 
-        ''' <summary>The tool tip, under its older name.</summary>
-        Public Property Tooltip_Text_If_Any As String
-            Get
-                Return Tooltip
-            End Get
-            Set(value As String)
-                Tooltip = value
-            End Set
-        End Property
-
         ''' <summary>The button's picture.</summary>
         Public Property cjnSVGImage As Image
             Get

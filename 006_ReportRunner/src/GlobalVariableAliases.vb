@@ -43,11 +43,6 @@ Friend Module GlobalVariableAliases
             Return My.Application
         End Get
     End Property
-    Friend ReadOnly Property _jnMailSelect As My.MyApplication
-        Get
-            Return My.Application
-        End Get
-    End Property
     Friend ReadOnly Property gSD As My.MyApplication
         Get
             Return My.Application
@@ -59,41 +54,6 @@ Friend Module GlobalVariableAliases
         End Get
     End Property
     Friend ReadOnly Property cXF As My.MyApplication
-        Get
-            Return My.Application
-        End Get
-    End Property
-    Friend ReadOnly Property gcon As My.MyApplication
-        Get
-            Return My.Application
-        End Get
-    End Property
-    Friend ReadOnly Property gSettings As My.MyApplication
-        Get
-            Return My.Application
-        End Get
-    End Property
-    Friend ReadOnly Property GlobalSet As My.MyApplication
-        Get
-            Return My.Application
-        End Get
-    End Property
-    Friend ReadOnly Property gobjglobals As My.MyApplication
-        Get
-            Return My.Application
-        End Get
-    End Property
-    Friend ReadOnly Property g_SMTPSettings As My.MyApplication
-        Get
-            Return My.Application
-        End Get
-    End Property
-    Friend ReadOnly Property oLogin As My.MyApplication
-        Get
-            Return My.Application
-        End Get
-    End Property
-    Friend ReadOnly Property CurrentReportMain As My.MyApplication
         Get
             Return My.Application
         End Get

@@ -153,14 +153,6 @@ Friend Module GlobalVariables
             My.Application.gLicenseCanRunBatchesOrViewReports = value
         End Set
     End Property
-    Friend Property gServerMachineTypeConRdpIcaOth As String
-        Get
-            Return My.Application.gServerMachineTypeConRdpIcaOth
-        End Get
-        Set(value As String)
-            My.Application.gServerMachineTypeConRdpIcaOth = value
-        End Set
-    End Property
     Friend Property gVerifyOnlyOneRDPUser As Boolean
         Get
             Return My.Application.gVerifyOnlyOneRDPUser
@@ -289,108 +281,12 @@ Friend Module GlobalVariables
             My.Application.gViewerLicenseEdition = value
         End Set
     End Property
-    Friend Property gViewerEnterpriseReportsFile As String
-        Get
-            Return My.Application.gViewerEnterpriseReportsFile
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterpriseReportsFile = value
-        End Set
-    End Property
-    Friend Property gViewerEnterpriseADPath As String
-        Get
-            Return My.Application.gViewerEnterpriseADPath
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterpriseADPath = value
-        End Set
-    End Property
-    Friend Property gViewerEnterpriseADFilter As String
-        Get
-            Return My.Application.gViewerEnterpriseADFilter
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterpriseADFilter = value
-        End Set
-    End Property
     Friend Property gbViewerEnterpriseUsesActiveDirectory As Boolean
         Get
             Return My.Application.gbViewerEnterpriseUsesActiveDirectory
         End Get
         Set(value As Boolean)
             My.Application.gbViewerEnterpriseUsesActiveDirectory = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_ADID As String
-        Get
-            Return My.Application.gViewerEnterprise_ADID
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterprise_ADID = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_ADPW As String
-        Get
-            Return My.Application.gViewerEnterprise_ADPW
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterprise_ADPW = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_LMODE As String
-        Get
-            Return My.Application.gViewerEnterprise_LMODE
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterprise_LMODE = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_LSERVER As String
-        Get
-            Return My.Application.gViewerEnterprise_LSERVER
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterprise_LSERVER = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_LBASE_DN As String
-        Get
-            Return My.Application.gViewerEnterprise_LBASE_DN
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterprise_LBASE_DN = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_LPORT As Integer
-        Get
-            Return My.Application.gViewerEnterprise_LPORT
-        End Get
-        Set(value As Integer)
-            My.Application.gViewerEnterprise_LPORT = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_LID As String
-        Get
-            Return My.Application.gViewerEnterprise_LID
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterprise_LID = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_LPW As String
-        Get
-            Return My.Application.gViewerEnterprise_LPW
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterprise_LPW = value
-        End Set
-    End Property
-    Friend Property gViewerEnterprise_LUPN_DOMAIN As String
-        Get
-            Return My.Application.gViewerEnterprise_LUPN_DOMAIN
-        End Get
-        Set(value As String)
-            My.Application.gViewerEnterprise_LUPN_DOMAIN = value
         End Set
     End Property
     Friend Property gAppLogFileFolder As String
@@ -455,30 +351,6 @@ Friend Module GlobalVariables
         End Get
         Set(value As String)
             My.Application.gGlobalMonitoringDateTimeFormat = value
-        End Set
-    End Property
-    Friend Property gEnterpriseViewerConnectionString As String
-        Get
-            Return My.Application.gEnterpriseViewerConnectionString
-        End Get
-        Set(value As String)
-            My.Application.gEnterpriseViewerConnectionString = value
-        End Set
-    End Property
-    Friend Property gEnterpriseViewerSchema As String
-        Get
-            Return My.Application.gEnterpriseViewerSchema
-        End Get
-        Set(value As String)
-            My.Application.gEnterpriseViewerSchema = value
-        End Set
-    End Property
-    Friend Property gCrystalSP3OrLater As Boolean
-        Get
-            Return My.Application.gCrystalSP3OrLater
-        End Get
-        Set(value As Boolean)
-            My.Application.gCrystalSP3OrLater = value
         End Set
     End Property
     Friend Property gbForceCommandSetLocation As Boolean
@@ -631,9 +503,4 @@ Friend Module GlobalVariables
     End Property
     Friend Const NETSUITE_TEXT_FILE_EXTENSION As String = ".txt"
     ' The mail component's unlock code as the ticket mail reads it: the program's Chilkat unlock code.
-    Friend ReadOnly Property c_MailLicenseText As String
-        Get
-            Return My.Application.gChilkatUnlockCode
-        End Get
-    End Property
 End Module

@@ -35,9 +35,6 @@ Partial Public Class frmOptionsAndSettings
         Friend Function Encrypt(ByVal strValue As String) As String
             Return My.Application.EncryptSettingsSimple(If(strValue, ""))
         End Function
-        Friend Function Decrypt(ByVal strValue As String) As String
-            Return My.Application.DecryptSettingsSimple(If(strValue, ""))
-        End Function
     End Class
 
     Private ReadOnly mobjCryptography As New jnSettingsCryptography()

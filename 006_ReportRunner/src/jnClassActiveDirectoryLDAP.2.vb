@@ -7,17 +7,6 @@ Partial Public Class jnClassActiveDirectoryLDAP
         Return GetGroupsAssignedToAuthenticatedUser(hostIp, userName, password)
     End Function
 
-    Public Function GetADGroups(hostIp As String, hostID As String, hostPW As String) As ArrayList
-        Return GetAllDomainGroupsWithoutIDAndPasswordMethod3(hostIp, hostID, hostPW)
-    End Function
-
-    ''' <summary>The user's groups as one text ("A, B"); "" when the user was not found.</summary>
-    Public Function GetUserMembershipLDAP(userName As String, password As String) As String
-        Dim groups As ArrayList = GetGroupsAssignedToAuthenticatedUser(jnGetCurrentDomain(), userName, password)
-        If groups Is Nothing Then Return ""
-        Return String.Join(", ", groups.ToArray())
-    End Function
-
     ReadOnly Property VBErrorMessage() As String
         Get
             Return LastError

@@ -31,8 +31,6 @@ Partial Public Class jnClassKKLicensingManager2030
     Public oRRResponseFinanceAdminEndDate As Date
     Public gbLicenseKeyFileMayBeReadOnly As Boolean = False
     Public TCPIPPortNumber As String = ""
-    Public ProductUpdatesExist As Boolean = False
-    Public RegistrationKeyRequires As Boolean = False
 
     ' The licence types and edition markers that the licence file's fields hold.
     Private Const Status_Activation As String = "Activation"
@@ -66,11 +64,6 @@ Partial Public Class jnClassKKLicensingManager2030
     ''' <summary>Loads the licence file (the licensing window's refresh reads GoodLicenseLoaded after it).</summary>
     Public Sub EncryptAndDecryptLicenseFile()
         LoadLicenseSettingsFromFile()
-    End Sub
-
-    ''' <summary>Sends an activation task (ActivateLicense, ActivateMachine) to the licensing server.</summary>
-    Public Sub PerformTask()
-        ActivateOrDeactivateLicensing("Activated")
     End Sub
 
     ''' <summary>Sends a deactivation task (DEACTIVATE_MACHINE, DEACTIVATE) to the licensing server.</summary>

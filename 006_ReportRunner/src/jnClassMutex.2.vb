@@ -5,10 +5,9 @@ Namespace ReportRunner_Sharepoint_Utility
     Partial Public Class jnClassMutex
         Implements IDisposable
 
-        ' Set by the callers: whether this holder got the lock, whether the guarded work is done or still locked,
-        ' and whether to show the busy message. An empty strErrorMessage means the lock attempt itself ran.
+        ' Set by the callers: whether this holder got the lock, whether the guarded work is still locked, and
+        ' whether to show the busy message. An empty strErrorMessage means the lock attempt itself ran.
         Friend bGotLock As Boolean = False
-        Friend _Completed As Boolean = False
         Friend _Locked As Boolean = False
         Friend ShowBusyMessage As Boolean = True
         Friend strErrorMessage As String = ""
@@ -81,13 +80,7 @@ Namespace ReportRunner_Sharepoint_Utility
         Friend Function GetMutexSuccess() As Boolean
             Return TakeLock()
         End Function
-        Friend Function GetMutex() As Boolean
-            Return TakeLock()
-        End Function
         Friend Function _SetMutex() As Boolean
-            Return TakeLock()
-        End Function
-        Friend Function _GoMutex() As Boolean
             Return TakeLock()
         End Function
         Friend Function Wait() As Boolean
@@ -109,9 +102,6 @@ Namespace ReportRunner_Sharepoint_Utility
             Return TakeLock()
         End Function
         Friend Function jnGlobalNamedMutexTryLock() As Boolean
-            Return TakeLock()
-        End Function
-        Friend Function Wait_QuietMutexLocks(bShowMessage As Boolean) As Boolean
             Return TakeLock()
         End Function
         Friend Sub jnLockMutex()
@@ -142,16 +132,10 @@ Namespace ReportRunner_Sharepoint_Utility
         Friend Sub jnStop(Optional bClearINIOfLock As Boolean = False)
             FreeLock(bClearINIOfLock)
         End Sub
-        Friend Sub _FreeMutex()
-            FreeLock(False)
-        End Sub
         Friend Sub jnGlobalNamedMutexUnlock()
             FreeLock(False)
         End Sub
         Friend Sub jnUnLockMutex()
-            FreeLock(False)
-        End Sub
-        Friend Sub Release_All_Mutex_Locks()
             FreeLock(False)
         End Sub
 
@@ -174,11 +158,6 @@ Namespace ReportRunner_Sharepoint_Utility
                 Return jnGetLockMessage()
             End Get
         End Property
-        Friend ReadOnly Property sErrStr As String
-            Get
-                Return jnGetLockMessage()
-            End Get
-        End Property
         Friend ReadOnly Property _GetError As String
             Get
                 Return jnGetLockMessage()
@@ -194,17 +173,7 @@ Namespace ReportRunner_Sharepoint_Utility
                 Return jnGetLockMessage()
             End Get
         End Property
-        Friend ReadOnly Property _ExclusiveHolder As String
-            Get
-                Return jnGetLockMessage()
-            End Get
-        End Property
         Friend ReadOnly Property GetAcquireMutexError As String
-            Get
-                Return jnGetLockMessage()
-            End Get
-        End Property
-        Friend ReadOnly Property _NowLocked As String
             Get
                 Return jnGetLockMessage()
             End Get
@@ -222,14 +191,5 @@ Friend NotInheritable Class jnMutexManager
     End Sub
     Friend Shared Sub CleanUp(oMutex As jnClassMutex)
         oMutex.Dispose()
-    End Sub
-End Class
-
-Friend NotInheritable Class jnClassMutexes
-    Friend Shared Function jnMutexWaitOne(oMutex As jnClassMutex) As Boolean
-        Return oMutex.WaitOne()
-    End Function
-    Friend Shared Sub jnMutexReleaseMutex(oMutex As jnClassMutex)
-        oMutex.ReleaseMutex()
     End Sub
 End Class

@@ -5,10 +5,6 @@ Partial Module jnFunctions
         Return System.IO.File.Exists(fileName)
     End Function
 
-    Friend Function FileExists(fileName As String, Optional showMessage As Boolean = False, Optional question As Object = Nothing) As Boolean
-        Return System.IO.File.Exists(fileName)
-    End Function
-
     ''' <summary>Deletes the file when it is there (jnDeleteFileName); True unless that fails.</summary>
     Friend Function jnDeleteFile(fileName As String, Optional logFailure As Boolean = False) As Boolean
         Return jnDeleteFileName(fileName)

@@ -7,7 +7,7 @@ Partial Module jnFunctions
         Return ReportRunner.jnJNRRLogFileUpdate(message)
     End Function
 
-    ''' <summary>Used as jnLog.Log, jnLog.Add, jnLog.WriteAppend: the same log, as an object.</summary>
+    ''' <summary>Used as jnLog.Log, jnLog.Add: the same log, as an object.</summary>
     Friend Function jnLog() As jnLogWriter
         Return New jnLogWriter()
     End Function
@@ -17,12 +17,6 @@ Partial Module jnFunctions
             Return ReportRunner.jnJNRRLogFileUpdate(message)
         End Function
         Public Function Add(message As String) As Boolean
-            Return ReportRunner.jnJNRRLogFileUpdate(message)
-        End Function
-        Public Function WriteAppend(message As String) As Boolean
-            Return ReportRunner.jnJNRRLogFileUpdate(message)
-        End Function
-        Public Function WriteAppendAll(message As String) As Boolean
             Return ReportRunner.jnJNRRLogFileUpdate(message)
         End Function
     End Class
@@ -56,30 +50,7 @@ Partial Module jnFunctions
         Return ReportRunner.jnJNRRLogFileUpdate(message)
     End Function
 
-    ''' <summary>Used as jnLogFile.LogCallInLine(): logs the name of the calling method.</summary>
-    Friend Function jnLogFile() As jnLogCallWriter
-        Return New jnLogCallWriter()
-    End Function
-
-    Friend Class jnLogCallWriter
-        Public Function LogCallInLine() As Boolean
-            Return ReportRunner.jnJNRRLogFileUpdate(New StackFrame(1).GetMethod().Name)
-        End Function
-    End Class
-
     Friend Function jnLogEvent(message As String) As Boolean
-        Return ReportRunner.jnJNRRLogFileUpdate(message)
-    End Function
-
-    Friend Function jnLogMessage(message As String) As Boolean
-        Return ReportRunner.jnJNRRLogFileUpdate(message)
-    End Function
-
-    Friend Function LogError(message As String) As Boolean
-        Return ReportRunner.jnJNRRLogFileUpdate(message)
-    End Function
-
-    Friend Function WriteDebug(message As String) As Boolean
         Return ReportRunner.jnJNRRLogFileUpdate(message)
     End Function
 

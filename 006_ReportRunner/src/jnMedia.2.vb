@@ -1,5 +1,5 @@
 ' The rest of jnMedia: the sounds and play calls its callers use under other names (jnMedia.PlaySound,
-' jnMedia.Sound_Play, Sound_Batch_Next_Yes, SOUND_Question), each played by jnPlayWAV of jnMedia.vb.
+' Sound_Batch_Next_Yes, SOUND_Question), each played by jnPlayWAV of jnMedia.vb.
 Partial Module jnMedia
     Friend Sound_Batch_Next_Yes As String = jnGlobals.gMireNiaFolder & "batch_next_yes.wav"
     Friend SOUND_Question As String = jnGlobals.gMireNiaFolder & "question.wav"
@@ -8,7 +8,4 @@ Partial Module jnMedia
         jnPlayWAV(strFileNameWAV)
     End Sub
 
-    Friend Sub Sound_Play(strFileNameWAV As String)
-        jnPlayWAV(strFileNameWAV)
-    End Sub
 End Module

@@ -32,10 +32,6 @@ Partial Module jnFunctions
         Return Convert.ToString(value)
     End Function
 
-    Friend Function jnVal(value As Object) As String
-        Return Convert.ToString(value)
-    End Function
-
     Friend Function jnMid(value As String, start As Integer, Optional length As Integer = -1) As String
         If length < 0 Then Return Strings.Mid(value, start)
         Return Strings.Mid(value, start, length)
@@ -59,11 +55,6 @@ Partial Module jnFunctions
     Friend Function getCount(text As String, Optional part As String = Nothing) As Integer
         If part Is Nothing Then Return CInt(Val(text))
         Return CountOccurrences(text, part)
-    End Function
-
-    ''' <summary>GetINISetting(section, key, default, file): a value of the given INI file.</summary>
-    Friend Function GetINISetting(section As String, key As String, Optional defaultValue As String = "", Optional fileName As String = "") As String
-        Return IniFileAccess.ReadValue(fileName, section, key, defaultValue)
     End Function
 
 End Module

@@ -1,4 +1,4 @@
-' The project's wait, sound and window helpers, written from their callers.
+' The project's wait and window helpers, written from their callers.
 Partial Module jnFunctions
 
     ''' <summary>Waits the given number of seconds, letting window messages run.</summary>
@@ -16,10 +16,6 @@ Partial Module jnFunctions
 
     Friend Sub jnDelay(seconds As Double)
         jnWait(seconds)
-    End Sub
-
-    Friend Sub jnPlaySound(fileName As String)
-        jnMedia.jnPlayWAV(fileName)
     End Sub
 
     ''' <summary>Sets a window's opacity from a percentage (100 = opaque).</summary>

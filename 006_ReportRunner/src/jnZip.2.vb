@@ -1,5 +1,5 @@
-' The rest of jnZip: the calls its callers make under other names (jnMail.2.vb: ZipInitialize/ZipFiles;
-' jnMail.5.vb: ZipCheck/CreateZipFile) and the helpers jnZip.vb uses, each on the archive of jnZip.vb.
+' The rest of jnZip: the calls its callers make under other names (jnMail.2.vb: ZipInitialize/ZipFiles)
+' and the helpers jnZip.vb uses, each on the archive of jnZip.vb.
 Partial Module jnZip
 
     ''' <summary>Makes the archive object on first use and clears the settings of the last archive.</summary>
@@ -8,18 +8,10 @@ Partial Module jnZip
         jnClearZipSettings()
     End Sub
 
-    Public Sub ZipCheck()
-        ZipInitialize()
-    End Sub
-
     ''' <summary>Writes strZipFileNameSaveAs from strZipArrayListFiles (Chilkat_Zip); True when the archive was written.</summary>
     Public Function ZipFiles() As Boolean
         If ckZip Is Nothing Then ZipInitialize()
         Return Chilkat_Zip()
-    End Function
-
-    Public Function CreateZipFile() As Boolean
-        Return ZipFiles()
     End Function
 
     ''' <summary>The name of the progress window as strChilkatForm holds it.</summary>

@@ -7,17 +7,6 @@ Partial Public Class kkClassActiveDirectoryLDAPS
         Return GetGroupsAssignedToAuthenticatedUser(hostIp, userName, password)
     End Function
 
-    Public Function GetADGroupsWithoutCreds(hostIp As String) As ArrayList
-        Return GetAllDomainGroupsWithoutIDAndPasswordMethod3(hostIp)
-    End Function
-
-    ''' <summary>The user's groups as one text ("A, B"); "" when the user was not found.</summary>
-    Public Function GetUserMembership(userName As String, password As String) As String
-        Dim groups As ArrayList = GetGroupsAssignedToAuthenticatedUser("", userName, password)
-        If groups Is Nothing Then Return ""
-        Return String.Join(", ", groups.ToArray())
-    End Function
-
     Public ReadOnly Property VBErrorMessage() As String
         Get
             Return LastError

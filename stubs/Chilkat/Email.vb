@@ -26,7 +26,6 @@ Namespace Chilkat
         Public Property ReturnReceipt As Boolean
         Public Property SendSigned As Boolean
         ' Related items are always sent with a Content-ID and a Content-Location, so both kinds of HTML reference resolve.
-        Public Property UseCids As Boolean
         ' Set on a message read from a POP3 server.
         Public Property Uidl As String = ""
         ' The Date header, in local time.
@@ -91,20 +90,6 @@ Namespace Chilkat
             End Get
         End Property
 
-        Public ReadOnly Property NumCC As Integer
-            Get
-                Return _cc.Count
-            End Get
-        End Property
-
-        Public Function GetToAddr(ByVal index As Integer) As String
-            Return If(index >= 0 AndAlso index < _to.Count, _to(index).Address, Nothing)
-        End Function
-
-        Public Function GetCcAddr(ByVal index As Integer) As String
-            Return If(index >= 0 AndAlso index < _cc.Count, _cc(index).Address, Nothing)
-        End Function
-
         Public Function AddTo(ByVal friendlyName As String, ByVal emailAddress As String) As Boolean
             Return AddAddress(_to, friendlyName, emailAddress)
         End Function
@@ -168,15 +153,6 @@ Namespace Chilkat
             Catch ex As Exception
                 Return Nothing
             End Try
-        End Function
-
-        Public Function AddStringAttachment(ByVal path As String, ByVal content As String) As Boolean
-            Dim part As New TextPart("plain") With {
-                .ContentDisposition = New ContentDisposition(ContentDisposition.Attachment),
-                .FileName = System.IO.Path.GetFileName(path)}
-            part.SetText(System.Text.Encoding.UTF8, If(content, ""))
-            _attachments.Add(part)
-            Return True
         End Function
 
         ''' <summary>Adds a file that the HTML body refers to under the name filenameInHtml.</summary>

@@ -6,8 +6,8 @@ Namespace Chilkat
 
     Public Class Zip
         Private ReadOnly _log As New LastError()
-        ' Entry name -> the file to read, or the bytes of an entry read by OpenZip.
-        Private ReadOnly _entries As New List(Of KeyValuePair(Of String, Object))
+        ' Entry name -> the file to read.
+        Private ReadOnly _entries As New List(Of KeyValuePair(Of String, String))
         Private _password As String = ""
 
         Public Event OnWriteZipPercentDone(ByVal sender As Object, ByVal args As PercentDoneEventArgs)
@@ -21,8 +21,6 @@ Namespace Chilkat
         Public Property EncryptPassword As String = ""
         ' Classic zip password (the one SetPassword gives) when Encryption is 0.
         Public Property PasswordProtect As Boolean
-        ' File patterns match names whatever their case.
-        Public Property IgnoreCase As Boolean = True
         Public Property VerboseLogging As Boolean
         Public Property LastMethodSuccess As Boolean
 
@@ -41,29 +39,6 @@ Namespace Chilkat
         Public Sub SetPassword(ByVal password As String)
             _password = If(password, "")
         End Sub
-
-        ''' <summary>Takes the entries of an existing archive, to be written again with what is appended.</summary>
-        Public Function OpenZip(ByVal zipPath As String) As Boolean
-            _log.Begin("OpenZip")
-            CloseZip()
-            FileName = zipPath
-            Try
-                Using archive As New ZipFile(zipPath)
-                    archive.Password = If(EncryptPassword <> "", EncryptPassword, _password)
-                    For Each entry As ZipEntry In archive
-                        If Not entry.IsFile Then Continue For
-                        Using input As System.IO.Stream = archive.GetInputStream(entry), buffer As New System.IO.MemoryStream()
-                            input.CopyTo(buffer)
-                            _entries.Add(New KeyValuePair(Of String, Object)(entry.Name, buffer.ToArray()))
-                        End Using
-                    Next
-                End Using
-                LastMethodSuccess = True
-            Catch ex As Exception
-                LastMethodSuccess = _log.Fail(ex)
-            End Try
-            Return LastMethodSuccess
-        End Function
 
         ''' <summary>Adds a file, or a folder with all below it, under its own name (or its whole path with saveExtraPath).</summary>
         Public Function AppendOneFileOrDir(ByVal fileOrDirPath As String, ByVal saveExtraPath As Boolean) As Boolean
@@ -84,56 +59,10 @@ Namespace Chilkat
             Return True
         End Function
 
-        Public Function AppendFiles(ByVal filePattern As String, ByVal recurse As Boolean) As Boolean
-            _log.Begin("AppendFiles")
-            Return Append(filePattern, recurse, False, False, True, True)
-        End Function
-
-        Public Function AppendFilesEx(ByVal filePattern As String, ByVal recurse As Boolean, ByVal saveExtraPath As Boolean,
-                                      ByVal archiveOnly As Boolean, ByVal includeHidden As Boolean, ByVal includeSystem As Boolean) As Boolean
-            _log.Begin("AppendFilesEx")
-            Return Append(filePattern, recurse, saveExtraPath, archiveOnly, includeHidden, includeSystem)
-        End Function
-
-        ''' <summary>
-        ''' Adds the files that the pattern (a file, a folder, or a folder and a wildcard name) names; entry
-        ''' names are relative to the pattern's folder, or the whole path with saveExtraPath.
-        ''' </summary>
-        Private Function Append(ByVal filePattern As String, ByVal recurse As Boolean, ByVal saveExtraPath As Boolean,
-                                ByVal archiveOnly As Boolean, ByVal includeHidden As Boolean, ByVal includeSystem As Boolean) As Boolean
-            Try
-                Dim dir As String = filePattern
-                Dim namePattern As String = "*"
-                If Not System.IO.Directory.Exists(filePattern) Then
-                    dir = System.IO.Path.GetDirectoryName(filePattern)
-                    namePattern = System.IO.Path.GetFileName(filePattern)
-                    If String.IsNullOrEmpty(dir) Then dir = "."
-                End If
-                Dim regex As New Text.RegularExpressions.Regex("^" & Text.RegularExpressions.Regex.Escape(namePattern).Replace("\*", ".*").Replace("\?", ".") & "$",
-                    If(IgnoreCase, Text.RegularExpressions.RegexOptions.IgnoreCase, Text.RegularExpressions.RegexOptions.None))
-                Dim count As Integer = 0
-                For Each path As String In System.IO.Directory.GetFiles(dir, "*", If(recurse, System.IO.SearchOption.AllDirectories, System.IO.SearchOption.TopDirectoryOnly))
-                    If Not regex.IsMatch(System.IO.Path.GetFileName(path)) Then Continue For
-                    Dim attributes As System.IO.FileAttributes = System.IO.File.GetAttributes(path)
-                    ' Unix file systems have no archive bit (every file reads as Normal): there the filter has nothing to test.
-                    If archiveOnly AndAlso System.IO.Path.DirectorySeparatorChar = "\"c AndAlso (attributes And System.IO.FileAttributes.Archive) = 0 Then Continue For
-                    If Not includeHidden AndAlso (attributes And System.IO.FileAttributes.Hidden) <> 0 Then Continue For
-                    If Not includeSystem AndAlso (attributes And System.IO.FileAttributes.System) <> 0 Then Continue For
-                    AddEntry(path, If(saveExtraPath, WithoutRoot(path), Relative(dir, path)))
-                    count += 1
-                Next
-                _log.Add(count.ToString() & " files added")
-                LastMethodSuccess = True
-            Catch ex As Exception
-                LastMethodSuccess = _log.Fail(ex)
-            End Try
-            Return LastMethodSuccess
-        End Function
-
         Private Sub AddEntry(ByVal path As String, ByVal entryName As String)
             entryName = entryName.Replace("\"c, "/"c)
             _entries.RemoveAll(Function(e) e.Key = entryName)
-            _entries.Add(New KeyValuePair(Of String, Object)(entryName, System.IO.Path.GetFullPath(path)))
+            _entries.Add(New KeyValuePair(Of String, String)(entryName, System.IO.Path.GetFullPath(path)))
             _log.Add("Added " & entryName)
         End Sub
 
@@ -161,8 +90,8 @@ Namespace Chilkat
                         output.Password = _password
                     End If
                     For n As Integer = 0 To _entries.Count - 1
-                        Dim item As KeyValuePair(Of String, Object) = _entries(n)
-                        Dim data As Byte() = If(TypeOf item.Value Is String, System.IO.File.ReadAllBytes(CStr(item.Value)), CType(item.Value, Byte()))
+                        Dim item As KeyValuePair(Of String, String) = _entries(n)
+                        Dim data As Byte() = System.IO.File.ReadAllBytes(item.Value)
                         Dim entry As New ZipEntry(item.Key) With {.DateTime = If(TypeOf item.Value Is String, System.IO.File.GetLastWriteTime(CStr(item.Value)), DateTime.Now),
                                                                   .Size = data.Length, .AESKeySize = keySize}
                         output.PutNextEntry(entry)

@@ -105,18 +105,6 @@ Namespace CrystalDecisions.ReportAppServer.DataDefModel
         Public ReadOnly Property Alerts As New Alerts
     End Class
 
-    ''' <summary>Names a group level for the group totallers; the stand-in's totallers are those of the first group field.</summary>
-    Public Class GroupPath
-    End Class
-
-    Public Class TotallerNode
-        Public Property Value As String = ""
-    End Class
-
-    Public Class TotallerNodes
-        Inherits Collection(Of TotallerNode)
-    End Class
-
 End Namespace
 
 Namespace CrystalDecisions.ReportAppServer.ReportDefModel
@@ -164,21 +152,6 @@ Namespace CrystalDecisions.ReportAppServer.Controllers
             End Get
         End Property
 
-        ''' <summary>The distinct values of the report's first group field, in report order.</summary>
-        Public ReadOnly Property GroupTotallers(Optional ByVal path As DataDefModel.GroupPath = Nothing) As DataDefModel.TotallerNodes
-            Get
-                Dim nodes As New DataDefModel.TotallerNodes
-                Dim data As DataTable = document.GetData()
-                Dim columns As List(Of Integer) = ReportOutput.GroupColumns(document, data)
-                If columns.Count = 0 Then Return nodes
-                Dim seen As New HashSet(Of String)
-                For Each row As DataRow In ReportOutput.OrderedRows(document)
-                    Dim value As String = ParameterText.FormatValue(row(columns(0)))
-                    If seen.Add(value) Then nodes.Add(New DataDefModel.TotallerNode With {.Value = value})
-                Next
-                Return nodes
-            End Get
-        End Property
     End Class
 
     Public Class RowsetController
@@ -188,20 +161,12 @@ Namespace CrystalDecisions.ReportAppServer.Controllers
             Me.document = document
         End Sub
 
-        Public Property Bookmark As Object
-
         ''' <summary>All rows are read at once, so opening or expanding the rowset changes nothing.</summary>
         Public Sub OpenCursor(ByVal options As Integer)
         End Sub
 
         Public Sub Expand(ByVal groupLevels As Integer)
         End Sub
-
-        Public ReadOnly Property DataDefinition As DataDefModel.DataDefinition
-            Get
-                Return New DataDefModel.DataDefinition With {.ResultFields = ResultFieldsOf(document)}
-            End Get
-        End Property
 
         Friend Shared Function ResultFieldsOf(ByVal document As ReportDocument) As DataDefModel.Fields
             Dim data As DataTable = document.GetData()
@@ -260,12 +225,6 @@ Namespace CrystalDecisions.ReportAppServer.Controllers
         End Property
 
         Public ReadOnly Property RecordCount As Integer
-            Get
-                Return records.Count
-            End Get
-        End Property
-
-        Public ReadOnly Property TotalRecordCount As Integer
             Get
                 Return records.Count
             End Get
@@ -353,7 +312,6 @@ Namespace CrystalDecisions.ReportAppServer.ClientDoc
         Public ReadOnly Property MajorVersion As Integer = 1
         Public ReadOnly Property MinorVersion As Integer = 0
 
-        Public ReadOnly Property IsEntireReportPrintable As Boolean = True
         Public ReadOnly Property DatabaseController As Controllers.DatabaseController
         Public ReadOnly Property DataDefController As Controllers.DataDefController
         Public ReadOnly Property RowsetController As Controllers.RowsetController

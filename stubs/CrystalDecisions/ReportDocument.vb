@@ -180,10 +180,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
             SetValues(FindParameter(name, ""), value)
         End Sub
 
-        Public Sub SetParameterValue(ByVal name As String, ByVal value As Object, ByVal subreport As String)
-            SetValues(FindParameter(name, subreport), value)
-        End Sub
-
         Private Function FindParameter(ByVal name As String, ByVal subreport As String) As ParameterField
             For Each field As ParameterField In AllParameterFields()
                 If String.Equals(field.Name.TrimStart("?"c), name.Trim("{"c, "}"c).TrimStart("?"c), StringComparison.OrdinalIgnoreCase) AndAlso
@@ -217,14 +213,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 table.CurrentLogOnInfo.ConnectionInfo.Password = password
             Next
             cachedData = Nothing
-        End Sub
-
-        Public Sub SetDatabaseLogon(ByVal user As String, ByVal password As String, ByVal server As String, ByVal database As String)
-            SetDatabaseLogon(user, password)
-            For Each table As Table In Me.Database.Tables
-                table.CurrentLogOnInfo.ConnectionInfo.ServerName = server
-                table.CurrentLogOnInfo.ConnectionInfo.DatabaseName = database
-            Next
         End Sub
 
         ''' <summary>Names the parameters (of this report and its subreports) that have no current value.</summary>

@@ -90,14 +90,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
             End Get
         End Property
 
-        ''' <summary>The columns of the report's rows, as database field definitions.</summary>
-        Public ReadOnly Property DataFields As DatabaseFieldDefinitions
-            Get
-                document.GetData()
-                Dim tableName As String = If(document.Database.Tables.Count > 0, document.Database.Tables(0).Name, "")
-                Return New DatabaseFieldDefinitions(document.Columns.ConvertAll(Function(column) New DatabaseFieldDefinition With {.Name = column.Name, .TableName = tableName, .ValueType = column.ValueType}))
-            End Get
-        End Property
     End Class
 
     Public Enum FieldKind
@@ -150,13 +142,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 Return "{" & If(TableName = "", "", TableName & ".") & Name & "}"
             End Get
         End Property
-    End Class
-
-    Public Class DatabaseFieldDefinitions
-        Inherits EngineObjects(Of DatabaseFieldDefinition)
-        Friend Sub New(ByVal items As IEnumerable(Of DatabaseFieldDefinition))
-            MyBase.New(Function(field) field.Name, items)
-        End Sub
     End Class
 
     Public Class FormulaFieldDefinition

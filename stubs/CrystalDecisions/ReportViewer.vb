@@ -17,12 +17,6 @@ Namespace CrystalDecisions.Windows.Forms
         ParameterPanel
     End Enum
 
-    Public Enum UIComponent
-        Page = 0
-        Toolbar
-        ToolPanel
-    End Enum
-
     Public Enum ObjectType
         Unknown = 0
         Text
@@ -173,16 +167,6 @@ Namespace CrystalDecisions.Windows.Forms
             End Set
         End Property
 
-        Public Property DisplayBackgroundEdge As Boolean
-            Get
-                Return pageArea.Padding.All > 0
-            End Get
-            Set(ByVal value As Boolean)
-                pageArea.Padding = New Padding(If(value, 12, 0))
-                LayOutPage()
-            End Set
-        End Property
-
         Public Property DisplayGroupTree As Boolean
             Get
                 Return ToolPanelView = ToolPanelViewType.GroupTree
@@ -229,68 +213,8 @@ Namespace CrystalDecisions.Windows.Forms
             End Set
         End Property
 
-        Public Property ShowRefreshButton As Boolean
-            Get
-                Return refreshButton.Visible
-            End Get
-            Set(ByVal value As Boolean)
-                refreshButton.Visible = value
-            End Set
-        End Property
-
-        Public Property ShowExportButton As Boolean
-            Get
-                Return exportButton.Visible
-            End Get
-            Set(ByVal value As Boolean)
-                exportButton.Visible = value
-            End Set
-        End Property
-
-        Public Property ShowPrintButton As Boolean
-            Get
-                Return printButton.Visible
-            End Get
-            Set(ByVal value As Boolean)
-                printButton.Visible = value
-            End Set
-        End Property
-
-        Public Property EnableDrillDown As Boolean = True
         Public Property ReuseParameterValuesOnRefresh As Boolean
         Public Property ActiveViewIndex As Integer
-
-        ''' <summary>The report's record selection formula.</summary>
-        <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
-        Public Property SelectionFormula As String
-            Get
-                Return If(document Is Nothing, "", document.DataDefinition.RecordSelectionFormula)
-            End Get
-            Set(ByVal value As String)
-                If document IsNot Nothing Then document.DataDefinition.RecordSelectionFormula = value : pages = Nothing : ShowReport()
-            End Set
-        End Property
-
-        ''' <summary>The report's parameter fields; setting it applies the current values of the fields given.</summary>
-        <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
-        Public Property ParameterFieldInfo As ParameterFields
-            Get
-                Return If(document Is Nothing, New ParameterFields, document.ParameterFields)
-            End Get
-            Set(ByVal value As ParameterFields)
-                If document Is Nothing OrElse value Is Nothing Then Return
-                For Each given As ParameterField In value
-                    For Each field As ParameterField In document.AllParameterFields()
-                        If field IsNot given AndAlso String.Equals(field.Name, given.Name, StringComparison.OrdinalIgnoreCase) AndAlso
-                           String.Equals(field.ReportName, If(given.ReportName, ""), StringComparison.OrdinalIgnoreCase) Then
-                            field.CurrentValues = given.CurrentValues.Copy()
-                        End If
-                    Next
-                Next
-                pages = Nothing
-                ShowReport()
-            End Set
-        End Property
 
         ' ---------------------------------------------------------------------------------------------------------
         ' What the code calls
@@ -326,18 +250,6 @@ Namespace CrystalDecisions.Windows.Forms
 
         Public Sub ShowLastPage()
             If pages IsNot Nothing Then ShowNthPage(pages.Count)
-        End Sub
-
-        Public Function GetCurrentPageNumber() As Integer
-            Return pageNumber
-        End Function
-
-        Public Sub SetFocusOn(ByVal component As UIComponent)
-            Select Case component
-                Case UIComponent.Toolbar : toolbar.Focus()
-                Case UIComponent.ToolPanel : sidePanel.Focus()
-                Case Else : pageArea.Focus()
-            End Select
         End Sub
 
         ''' <summary>Reads the data again; asks for the parameter values again unless they are to be reused.</summary>

@@ -65,17 +65,6 @@ Namespace CrystalDecisions.Shared
         StringParameter
         DateTimeParameter
         TimeParameter
-        [Error]
-    End Enum
-
-    Public Enum ParameterValueType
-        [String] = 0
-        Number
-        Currency
-        [Boolean]
-        [Date]
-        DateTime
-        Time
     End Enum
 
     Public Enum PaperOrientation
@@ -164,21 +153,6 @@ Namespace CrystalDecisions.Shared
             End Set
         End Property
 
-        ''' <summary>The type of the values, matching the kind.</summary>
-        Public ReadOnly Property ParameterValueType As ParameterValueType
-            Get
-                Select Case ValueType
-                    Case ParameterValueKind.NumberParameter : Return Global.CrystalDecisions.Shared.ParameterValueType.Number
-                    Case ParameterValueKind.CurrencyParameter : Return Global.CrystalDecisions.Shared.ParameterValueType.Currency
-                    Case ParameterValueKind.BooleanParameter : Return Global.CrystalDecisions.Shared.ParameterValueType.Boolean
-                    Case ParameterValueKind.DateParameter : Return Global.CrystalDecisions.Shared.ParameterValueType.Date
-                    Case ParameterValueKind.DateTimeParameter : Return Global.CrystalDecisions.Shared.ParameterValueType.DateTime
-                    Case ParameterValueKind.TimeParameter : Return Global.CrystalDecisions.Shared.ParameterValueType.Time
-                    Case Else : Return Global.CrystalDecisions.Shared.ParameterValueType.String
-                End Select
-            End Get
-        End Property
-
         Friend ReadOnly Property HasCurrentValue As Boolean
             Get
                 Return CurrentValues.Count > 0
@@ -262,10 +236,6 @@ Namespace CrystalDecisions.Shared
         Friend Function Copy() As TableLogOnInfo
             Return New TableLogOnInfo With {.TableName = TableName, .ReportName = ReportName, .ConnectionInfo = ConnectionInfo.Copy()}
         End Function
-    End Class
-
-    Public Class TableLogOnInfos
-        Inherits Collection(Of TableLogOnInfo)
     End Class
 
     ' ---------------------------------------------------------------------------------------------------------

@@ -148,11 +148,6 @@ Namespace DebenuPDFLibrary
             Return If(Instance(instanceID).Unlocked, 1, 0)
         End Function
 
-        ''' <summary>Tells which edition a key unlocks: this stand-in knows no edition keys, so every key gives 0.</summary>
-        Public Function DebenuPDFLibraryCheckKey(ByVal instanceID As Integer, ByVal LicenseKey As String) As Integer
-            Return 0
-        End Function
-
 #End Region
 
 #Region "Documents"
@@ -390,15 +385,6 @@ Namespace DebenuPDFLibrary
             Encrypt(document, Owner, User, Strength, Permissions)
             document.Save(OutputFileName)
             Return 1
-        End Function
-
-        ''' <summary>
-        ''' Protects a file with a password, one restriction a flag (1 restricts): modify, copy, extract, add notes, fill
-        ''' fields, assemble, print, digital signatures (not a PDF permission: kept with modify), high-resolution print.
-        ''' </summary>
-        Public Function DebenuPDFLibrarySetPassword(ByVal instanceID As Integer, ByVal InputFileName As String, ByVal OutputFileName As String, ByVal Password As String, ByVal EncryptionLevel As Integer, ByVal NoModify As Integer, ByVal NoCopy As Integer, ByVal NoExtract As Integer, ByVal NoAdd As Integer, ByVal NoFill As Integer, ByVal NoAssemble As Integer, ByVal NoPrint As Integer, ByVal NoDigital As Integer, ByVal NoPrintHighRes As Integer) As Integer
-            Dim permissions As Integer = DebenuPDFLibraryEncodePermissions(instanceID, If(NoPrint = 0, 1, 0), If(NoCopy = 0, 1, 0), If(NoModify = 0 AndAlso NoDigital = 0, 1, 0), If(NoAdd = 0, 1, 0), If(NoFill = 0, 1, 0), If(NoExtract = 0, 1, 0), If(NoAssemble = 0, 1, 0), If(NoPrintHighRes = 0 AndAlso NoPrint = 0, 1, 0))
-            Return DebenuPDFLibraryEncryptFile(instanceID, InputFileName, OutputFileName, Password, Password, EncryptionLevel, permissions)
         End Function
 
 #End Region
@@ -644,11 +630,6 @@ Namespace DebenuPDFLibrary
         Public Function DebenuPDFLibraryGetFormFieldTitle(ByVal instanceID As Integer, ByVal Index As Integer) As IntPtr
             Dim fieldDictionary As PdfDictionary = Field(Instance(instanceID), Index)
             Return StringResult(instanceID, If(fieldDictionary Is Nothing, "", fieldDictionary.Elements.GetString("/T")))
-        End Function
-
-        Public Function DebenuPDFLibraryFormFieldCount(ByVal instanceID As Integer) As Integer
-            Dim inst As PdfInstance = Instance(instanceID)
-            Return If(inst.Selected Is Nothing, 0, inst.Selected.FormFields.Count)
         End Function
 
         Public Function DebenuPDFLibrarySetFormFieldFont(ByVal instanceID As Integer, ByVal Index As Integer, ByVal FontIndex As Integer) As Integer

@@ -16,7 +16,6 @@ Namespace DevComponents.AdvTree
     Public Enum eNodeExpandVisibility
         [Auto]
         Visible
-        Hidden
     End Enum
 
     ''' <summary>A column of a node: a text with an optional style.</summary>
@@ -97,18 +96,6 @@ Namespace DevComponents.AdvTree
 
         Public Property Enabled As Boolean = True
         Public Property Image As Image
-        Public Property ImageExpanded As Image
-        Public Property ImageAlignment As eImageAlignment
-        Public Property NodeSize As Size
-
-        Public Property Expanded As Boolean
-            Get
-                Return IsExpanded
-            End Get
-            Set(value As Boolean)
-                If value Then Expand() Else Collapse()
-            End Set
-        End Property
 
         ''' <summary>Visible shows the node as expandable even before it has children.</summary>
         Public Property ExpandVisibility As eNodeExpandVisibility
@@ -131,12 +118,6 @@ Namespace DevComponents.AdvTree
                 If child IsNot Nothing AndAlso child.IsPlaceholder Then Nodes.RemoveAt(i)
             Next
         End Sub
-
-        Public Shadows ReadOnly Property Parent As Node
-            Get
-                Return TryCast(MyBase.Parent, Node)
-            End Get
-        End Property
 
     End Class
 
@@ -166,11 +147,6 @@ Namespace DevComponents.AdvTree
     Public Class ColumnHeaderCollection
         Inherits System.Collections.ObjectModel.Collection(Of ColumnHeader)
 
-        Public Sub AddRange(columns As ColumnHeader())
-            For Each column As ColumnHeader In columns
-                Add(column)
-            Next
-        End Sub
     End Class
 
     Public Delegate Sub AdvTreeNodeEventHandler(sender As Object, e As AdvTreeNodeEventArgs)
@@ -230,8 +206,6 @@ Namespace DevComponents.AdvTree
         Implements ISupportInitialize
 
         Private ReadOnly _columns As New ColumnHeaderCollection()
-        Private ReadOnly _backgroundStyle As New ElementStyle()
-        Private ReadOnly _styles As New List(Of ElementStyle)
         Private ReadOnly _selectedNodes As SelectedNodesCollection
         Private _action As eTreeAction = eTreeAction.Code
 
@@ -253,24 +227,6 @@ Namespace DevComponents.AdvTree
             End Get
         End Property
 
-        Public ReadOnly Property BackgroundStyle As ElementStyle
-            Get
-                Return _backgroundStyle
-            End Get
-        End Property
-
-        Public ReadOnly Property Styles As List(Of ElementStyle)
-            Get
-                Return _styles
-            End Get
-        End Property
-
-        Public ReadOnly Property SelectedNodes As SelectedNodesCollection
-            Get
-                Return _selectedNodes
-            End Get
-        End Property
-
         Public Shadows Property SelectedNode As Node
             Get
                 Return TryCast(MyBase.SelectedNode, Node)
@@ -279,8 +235,6 @@ Namespace DevComponents.AdvTree
                 MyBase.SelectedNode = value
             End Set
         End Property
-
-        Public Property DragDropEnabled As Boolean
 
         ''' <summary>Selects a node and says who did it (code, mouse, keyboard).</summary>
         Public Sub SelectNode(node As Node, action As eTreeAction)

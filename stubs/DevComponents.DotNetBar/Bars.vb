@@ -47,16 +47,6 @@ Namespace DevComponents.DotNetBar
         End Property
 
         Public Property Style As eDotNetBarStyle
-        Public Property AntiAlias As Boolean
-        Public Property Stretch As Boolean
-        Public Property BackColor2 As Color
-
-        Private ReadOnly _backgroundStyle As New ElementStyle()
-        Public ReadOnly Property BackgroundStyle As ElementStyle
-            Get
-                Return _backgroundStyle
-            End Get
-        End Property
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -119,8 +109,6 @@ Namespace DevComponents.DotNetBar
         Private ReadOnly _items As SubItemsCollection
         Friend ReadOnly Strip As New ItemToolStrip()
         Private ReadOnly _title As New Label() With {.Dock = DockStyle.Bottom, .Height = 16, .TextAlign = ContentAlignment.MiddleCenter, .AutoEllipsis = True}
-        Private ReadOnly _backgroundStyle As New ElementStyle()
-        Private ReadOnly _titleStyle As New ElementStyle()
 
         Public Sub New()
             _items = New SubItemsCollection(Me)
@@ -136,20 +124,7 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public ReadOnly Property BackgroundStyle As ElementStyle
-            Get
-                Return _backgroundStyle
-            End Get
-        End Property
-
-        Public ReadOnly Property TitleStyle As ElementStyle
-            Get
-                Return _titleStyle
-            End Get
-        End Property
-
         Public Property Style As eDotNetBarStyle
-        Public Property ContainerControlProcessDialogKey As Boolean
 
         Public Overrides Property Text As String
             Get
@@ -177,26 +152,10 @@ Namespace DevComponents.DotNetBar
         End Property
     End Class
 
-    ''' <summary>Holds menus (buttons with sub-items) for controls; it isn't shown itself.</summary>
-    Public Class ContextMenuBar
-        Inherits Bar
-
-        Public Sub New()
-            Visible = False
-        End Sub
-    End Class
-
     ''' <summary>A docking area at a side of a form; holds the bars docked there.</summary>
     Public Class DockSite
         Inherits Panel
 
-        Public Property DocumentDockContainer As DocumentDockContainer
-        Public Property BackgroundImagePosition As eStyleBackgroundImage
-        Public Property RenderInvalidRegion As Boolean
-    End Class
-
-    ''' <summary>The layout of bars in a dock site, held only.</summary>
-    Public Class DocumentDockContainer
     End Class
 
     ''' <summary>A tab of a docking bar whose page is a control.</summary>
@@ -226,9 +185,6 @@ Namespace DevComponents.DotNetBar
     Public Class PanelDockContainer
         Inherits Panel
 
-        Public Property ColorSchemeStyle As eDotNetBarStyle
-        Public Property DockContainerItem As DockContainerItem
-
         Private ReadOnly _style As New ItemStyle()
         Public ReadOnly Property Style As ItemStyle
             Get
@@ -241,8 +197,6 @@ Namespace DevComponents.DotNetBar
     Public Class DotNetBarManager
         Inherits Component
 
-        Private ReadOnly _images As New ImageList()
-
         Public Sub New()
         End Sub
 
@@ -250,15 +204,8 @@ Namespace DevComponents.DotNetBar
             container.Add(Me)
         End Sub
 
-        Public Property ParentForm As Form
         Public Property Style As eDotNetBarStyle
-        Public Property ThemeAware As Boolean
 
-        Public ReadOnly Property Images As ImageList
-            Get
-                Return _images
-            End Get
-        End Property
     End Class
 
     Public Delegate Sub PopupOpenEventHandler(sender As Object, e As PopupOpenEventArgs)

@@ -13,8 +13,6 @@ Namespace DevComponents.DotNetBar.Controls
         Private ReadOnly _border As New ElementStyle()
         Private ReadOnly _backgroundStyle As New ElementStyle()
         Private ReadOnly _buttonCustom As New InputButtonSettings()
-        Private ReadOnly _buttonCustom2 As New InputButtonSettings()
-        Private ReadOnly _buttonClear As New InputButtonSettings()
 
         Public ReadOnly Property Border As ElementStyle
             Get
@@ -34,20 +32,7 @@ Namespace DevComponents.DotNetBar.Controls
             End Get
         End Property
 
-        Public ReadOnly Property ButtonCustom2 As InputButtonSettings
-            Get
-                Return _buttonCustom2
-            End Get
-        End Property
-
-        Public ReadOnly Property ButtonClear As InputButtonSettings
-            Get
-                Return _buttonClear
-            End Get
-        End Property
-
         Public Property AllowEmptyState As Boolean = True
-        Public Property WatermarkImageAlignment As ContentAlignment
         Public Property FocusHighlightEnabled As Boolean
         Public Property FocusHighlightColor As Color
         Public Property PreventEnterBeep As Boolean
@@ -55,30 +40,9 @@ Namespace DevComponents.DotNetBar.Controls
         Public Property WatermarkText As String = ""
     End Class
 
-    ''' <summary>A rich text box with a background style.</summary>
-    Public Class RichTextBoxEx
-        Inherits RichTextBox
-
-        Private ReadOnly _backgroundStyle As New ElementStyle()
-
-        Public ReadOnly Property BackgroundStyle As ElementStyle
-            Get
-                Return _backgroundStyle
-            End Get
-        End Property
-    End Class
-
-    ''' <summary>A masked text box with a background style.</summary>
+    ''' <summary>A masked text box.</summary>
     Public Class MaskedTextBoxAdv
         Inherits MaskedTextBox
-
-        Private ReadOnly _backgroundStyle As New ElementStyle()
-
-        Public ReadOnly Property BackgroundStyle As ElementStyle
-            Get
-                Return _backgroundStyle
-            End Get
-        End Property
 
         Public Property Style As eDotNetBarStyle
     End Class
@@ -151,14 +115,6 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class ComboBoxEx
         Inherits ComboBox
 
-        Private ReadOnly _border As New ElementStyle()
-
-        Public ReadOnly Property Border As ElementStyle
-            Get
-                Return _border
-            End Get
-        End Property
-
         Public Property Style As eDotNetBarStyle
         Public Property WatermarkText As String = ""
 
@@ -187,28 +143,6 @@ Namespace DevComponents.DotNetBar.Controls
             If [ReadOnly] Then e.Handled = True
             MyBase.OnKeyPress(e)
         End Sub
-    End Class
-
-    ''' <summary>A combo box that drops down a tree; here a plain combo box with its input buttons held.</summary>
-    Public Class ComboTree
-        Inherits ComboBox
-
-        Private ReadOnly _buttonCustom As New InputButtonSettings()
-        Private ReadOnly _buttonCustom2 As New InputButtonSettings()
-
-        Public ReadOnly Property ButtonCustom As InputButtonSettings
-            Get
-                Return _buttonCustom
-            End Get
-        End Property
-
-        Public ReadOnly Property ButtonCustom2 As InputButtonSettings
-            Get
-                Return _buttonCustom2
-            End Get
-        End Property
-
-        Public Property AutoScroll As Boolean
     End Class
 
     ''' <summary>A picture box (the reflection is not drawn).</summary>
@@ -261,8 +195,6 @@ Namespace DevComponents.DotNetBar.Controls
         Inherits GroupBox
 
         Private ReadOnly _style As New ElementStyle()
-        Private ReadOnly _styleMouseOver As New ElementStyle()
-        Private ReadOnly _styleMouseDown As New ElementStyle()
 
         Public ReadOnly Property Style As ElementStyle
             Get
@@ -270,19 +202,6 @@ Namespace DevComponents.DotNetBar.Controls
             End Get
         End Property
 
-        Public ReadOnly Property StyleMouseOver As ElementStyle
-            Get
-                Return _styleMouseOver
-            End Get
-        End Property
-
-        Public ReadOnly Property StyleMouseDown As ElementStyle
-            Get
-                Return _styleMouseDown
-            End Get
-        End Property
-
-        Public Property CanvasColor As Color
     End Class
 
     ''' <summary>A list view.</summary>

@@ -24,8 +24,6 @@ Namespace DevComponents.DotNetBar
 
         Public Property Style As eDotNetBarStyle
         Public Property WordWrap As Boolean
-        Public Property AnimationTimeSpan As TimeSpan
-        Public Property BorderSide As eBorderSide
 
         Public Property TextAlignment As StringAlignment
             Get
@@ -63,7 +61,6 @@ Namespace DevComponents.DotNetBar
         Inherits Button
 
         Private _subItems As SubItemsCollection
-        Private _imagePosition As eImagePosition = eImagePosition.Left
 
         Public Property ColorTable As eButtonColor
         Public Property Style As eDotNetBarStyle
@@ -80,21 +77,6 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public Property ImagePosition As eImagePosition
-            Get
-                Return _imagePosition
-            End Get
-            Set(value As eImagePosition)
-                _imagePosition = value
-                Select Case value
-                    Case eImagePosition.Top : TextImageRelation = TextImageRelation.ImageAboveText
-                    Case eImagePosition.Bottom : TextImageRelation = TextImageRelation.TextAboveImage
-                    Case eImagePosition.Right : TextImageRelation = TextImageRelation.TextBeforeImage
-                    Case Else : TextImageRelation = TextImageRelation.ImageBeforeText
-                End Select
-            End Set
-        End Property
-
         Protected Overrides Sub OnClick(e As EventArgs)
             MyBase.OnClick(e)
             If _subItems IsNot Nothing AndAlso _subItems.Count > 0 Then
@@ -108,8 +90,6 @@ Namespace DevComponents.DotNetBar
         Inherits Panel
 
         Private ReadOnly _style As New ItemStyle()
-        Private ReadOnly _styleMouseOver As New ItemStyle()
-        Private ReadOnly _styleMouseDown As New ItemStyle()
 
         Public Sub New()
             SetStyle(ControlStyles.ResizeRedraw, True)
@@ -120,23 +100,6 @@ Namespace DevComponents.DotNetBar
                 Return _style
             End Get
         End Property
-
-        Public ReadOnly Property StyleMouseOver As ItemStyle
-            Get
-                Return _styleMouseOver
-            End Get
-        End Property
-
-        Public ReadOnly Property StyleMouseDown As ItemStyle
-            Get
-                Return _styleMouseDown
-            End Get
-        End Property
-
-        Public Property CanvasColor As Color
-        Public Property ColorSchemeStyle As eDotNetBarStyle
-        Public Property DisabledBackColor As Color
-        Public Property DrawTitleBox As Boolean
 
         <Browsable(True), EditorBrowsable(EditorBrowsableState.Always)>
         Public Overrides Property Text As String
@@ -159,27 +122,6 @@ Namespace DevComponents.DotNetBar
                 End Using
             End Using
         End Sub
-    End Class
-
-    ''' <summary>A splitter; here a plain one.</summary>
-    Public Class ExpandableSplitter
-        Inherits Splitter
-
-        Public Property ExpandableControl As Control
-        Public Property Expandable As Boolean = True
-        Public Property AnimationLength As Integer
-        Public Property Style As eSplitterStyle
-        Public Property GripDarkColor As Color
-        Public Property GripLightColor As Color
-        Public Property BackColor2 As Color
-        Public Property ExpandFillColor As Color
-        Public Property ExpandLineColor As Color
-        Public Property HotBackColor As Color
-        Public Property HotBackColor2 As Color
-        Public Property HotExpandFillColor As Color
-        Public Property HotExpandLineColor As Color
-        Public Property HotGripDarkColor As Color
-        Public Property HotGripLightColor As Color
     End Class
 
     ''' <summary>A button item that lets the user pick a colour (through the colour dialog).</summary>

@@ -40,46 +40,11 @@ End Namespace
 
 Namespace DevComponents.Editors.DateTimeAdv
 
-    ''' <summary>The month calendar that drops down from a date input; its settings are held only.</summary>
-    <TypeConverter(GetType(ExpandableObjectConverter))>
-    Public Class MonthCalendarItem
-        Public Property AnnuallyMarkedDates As Date() = New Date() {}
-        Public Property MarkedDates As Date() = New Date() {}
-        Public Property MonthlyMarkedDates As Date() = New Date() {}
-        Public Property WeeklyMarkedDays As DayOfWeek() = New DayOfWeek() {}
-        Public Property DisplayMonth As Date
-        Public ReadOnly Property BackgroundStyle As New ElementStyle()
-        Public ReadOnly Property NavigationBackgroundStyle As New ElementStyle()
-    End Class
-
     ''' <summary>A date and time input: a date picker with the settings of the styled one.</summary>
     Public Class DateTimeInput
         Inherits DateTimePicker
 
-        Private ReadOnly _backgroundStyle As New ElementStyle()
-        Private ReadOnly _buttonDropDown As New InputButtonSettings()
-        Private ReadOnly _monthCalendar As New MonthCalendarItem()
         Private _format As eDateTimePickerFormat = eDateTimePickerFormat.Short
-
-        Public ReadOnly Property BackgroundStyle As ElementStyle
-            Get
-                Return _backgroundStyle
-            End Get
-        End Property
-
-        Public ReadOnly Property ButtonDropDown As InputButtonSettings
-            Get
-                Return _buttonDropDown
-            End Get
-        End Property
-
-        Public ReadOnly Property MonthCalendar As MonthCalendarItem
-            Get
-                Return _monthCalendar
-            End Get
-        End Property
-
-        Public Property IsPopupCalendarOpen As Boolean
 
         Public Shadows Property Format As eDateTimePickerFormat
             Get

@@ -72,12 +72,6 @@ Namespace DevComponents.DotNetBar
         End Sub
     End Class
 
-    ''' <summary>What a rich tooltip shows: a header and a body.</summary>
-    Public Class SuperTooltipInfo
-        Public Property HeaderText As String
-        Public Property BodyText As String
-    End Class
-
     ''' <summary>Rich tooltips for controls; shown as plain tooltips (header, a blank line, body).</summary>
     Public Class SuperTooltip
         Inherits Component
@@ -91,30 +85,9 @@ Namespace DevComponents.DotNetBar
             container.Add(Me)
         End Sub
 
-        Public Sub SetSuperTooltip(control As Control, info As SuperTooltipInfo)
-            Dim text As String = Nothing
-            If info IsNot Nothing Then
-                text = String.Join(Environment.NewLine & Environment.NewLine,
-                                   {info.HeaderText, info.BodyText}.Where(Function(part) Not String.IsNullOrEmpty(part)))
-            End If
-            _toolTip.SetToolTip(control, text)
-        End Sub
-
         Protected Overrides Sub Dispose(disposing As Boolean)
             If disposing Then _toolTip.Dispose()
             MyBase.Dispose(disposing)
-        End Sub
-    End Class
-
-    ''' <summary>Balloon tooltips for controls; nothing sets one here, so it only stands on the form.</summary>
-    Public Class BalloonTip
-        Inherits Component
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(container As IContainer)
-            container.Add(Me)
         End Sub
     End Class
 

@@ -135,8 +135,6 @@ Namespace DevComponents.DotNetBar
 
         Public Property Tag As Object
 
-        Public Property GlobalItem As Boolean
-
         Public Property Enabled As Boolean
             Get
                 Return _enabled
@@ -325,39 +323,6 @@ Namespace DevComponents.DotNetBar
             End Set
         End Property
 
-        Public Property ImagePaddingHorizontal As Integer
-        Public Property ImagePaddingVertical As Integer
-
-        Public Property ImagePosition As eImagePosition
-            Get
-                Return _imagePosition
-            End Get
-            Set(value As eImagePosition)
-                _imagePosition = value
-                UpdateView()
-            End Set
-        End Property
-
-        Public Property FontBold As Boolean
-            Get
-                Return _fontBold
-            End Get
-            Set(value As Boolean)
-                _fontBold = value
-                UpdateView()
-            End Set
-        End Property
-
-        Public Property FontSize As Single
-            Get
-                Return _fontSize
-            End Get
-            Set(value As Single)
-                _fontSize = value
-                UpdateView()
-            End Set
-        End Property
-
         Public Property Checked As Boolean
             Get
                 Return _checked
@@ -433,10 +398,7 @@ Namespace DevComponents.DotNetBar
         End Property
 
         Public Property ForeColor As Color
-        Public Property BackColor As Color
-        Public Property BorderType As eBorderType
         Public Property Height As Integer
-        Public Property MinimumSize As Size
 
         Protected Friend Overrides Function CreateView() As ToolStripItem
             Return New ToolStripLabel()
@@ -460,14 +422,6 @@ Namespace DevComponents.DotNetBar
         Friend Sub OnDoubleClick(e As EventArgs)
             RaiseEvent DoubleClick(Me, e)
         End Sub
-
-        Private ReadOnly _backgroundStyle As New ElementStyle()
-
-        Public ReadOnly Property BackgroundStyle As ElementStyle
-            Get
-                Return _backgroundStyle
-            End Get
-        End Property
 
         Friend Overrides ReadOnly Property IsContainer As Boolean
             Get
@@ -530,20 +484,6 @@ Namespace DevComponents.DotNetBar
             View.Enabled = Enabled
             View.Available = Visible
         End Sub
-    End Class
-
-    ''' <summary>Shows any control among items.</summary>
-    Public Class ControlContainerItem
-        Inherits BaseItem
-
-        Public Property AllowItemResize As Boolean
-
-        ''' <summary>The control shown; set it before the item is shown.</summary>
-        Public Property Control As Control
-
-        Protected Friend Overrides Function CreateView() As ToolStripItem
-            Return New ToolStripControlHost(If(Control, New Control()))
-        End Function
     End Class
 
     ''' <summary>The drop-down at the end of a quick access toolbar (the user's own customising isn't kept).</summary>

@@ -29,7 +29,6 @@ Namespace DevComponents.DotNetBar
         Private ReadOnly _items As SubItemsCollection
         Private ReadOnly _quickToolbarItems As SubItemsCollection
         Private ReadOnly _header As New ItemToolStrip() With {.Dock = DockStyle.None, .ImageScalingSize = New Size(16, 16)}
-        Private ReadOnly _backgroundStyle As New ElementStyle()
         Private _selected As RibbonTabItem
 
         Public Sub New()
@@ -45,30 +44,7 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public ReadOnly Property QuickToolbarItems As SubItemsCollection
-            Get
-                Return _quickToolbarItems
-            End Get
-        End Property
-
-        Public ReadOnly Property BackgroundStyle As ElementStyle
-            Get
-                Return _backgroundStyle
-            End Get
-        End Property
-
         Public Property Style As eDotNetBarStyle
-        Public Property AutoOverflowEnabled As Boolean
-        Public Property ContainerControlProcessDialogKey As Boolean
-        Public Property KeyTipsFont As Font
-        Public Property TabGroupHeight As Integer
-
-        Private ReadOnly _systemText As New RibbonSystemText()
-        Public ReadOnly Property SystemText As RibbonSystemText
-            Get
-                Return _systemText
-            End Get
-        End Property
 
         Friend Sub RefreshItems() Implements IItemHost.RefreshItems
             Dim all As New List(Of BaseItem)(_quickToolbarItems)
@@ -107,19 +83,6 @@ Namespace DevComponents.DotNetBar
         End Property
     End Class
 
-    ''' <summary>The texts of the quick access toolbar's customising (held only).</summary>
-    <TypeConverter(GetType(ExpandableObjectConverter))>
-    Public Class RibbonSystemText
-        Public Property QatCustomizeMenuLabel As String
-        Public Property QatCustomizeText As String
-        Public Property QatDialogCancelButton As String
-        Public Property QatDialogCaption As String
-        Public Property QatDialogOkButton As String
-        Public Property QatPlaceAboveRibbonText As String
-        Public Property QatPlaceBelowRibbonText As String
-        Public Property QatRemoveItemText As String
-    End Class
-
     ''' <summary>A tab of the ribbon; a click shows its panel.</summary>
     Public Class RibbonTabItem
         Inherits ButtonItem
@@ -156,8 +119,6 @@ Namespace DevComponents.DotNetBar
         Inherits Panel
 
         Private ReadOnly _style As New ElementStyle()
-        Private ReadOnly _styleMouseDown As New ElementStyle()
-        Private ReadOnly _styleMouseOver As New ElementStyle()
 
         Public ReadOnly Property Style As ElementStyle
             Get
@@ -165,19 +126,6 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public ReadOnly Property StyleMouseDown As ElementStyle
-            Get
-                Return _styleMouseDown
-            End Get
-        End Property
-
-        Public ReadOnly Property StyleMouseOver As ElementStyle
-            Get
-                Return _styleMouseOver
-            End Get
-        End Property
-
-        Public Property ColorSchemeStyle As eDotNetBarStyle
         Public Property RibbonTabItem As RibbonTabItem
     End Class
 

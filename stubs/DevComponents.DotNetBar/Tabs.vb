@@ -28,21 +28,6 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public Property CanReorderTabs As Boolean
-        Public Property ActiveTabIndex As Integer
-
-        Private ReadOnly _colorScheme As New TabColorScheme()
-        Public ReadOnly Property ColorScheme As TabColorScheme
-            Get
-                Return _colorScheme
-            End Get
-        End Property
-
-        Public Property TabFont As Font
-        Public Property SelectedTabFont As Font
-        Public Property FixedTabSize As Size
-        Public Property ReorderTabsEnabled As Boolean
-
         ''' <summary>The chosen tab; Nothing while there is none.</summary>
         Public Property SelectedTab As SuperTabItem
             Get
@@ -185,12 +170,6 @@ Namespace DevComponents.DotNetBar
             _owner = owner
         End Sub
 
-        Public Sub AddRange(tabs As TabItem())
-            For Each tab As TabItem In tabs
-                Add(tab)
-            Next
-        End Sub
-
         Protected Overrides Sub InsertItem(index As Integer, item As TabItem)
             MyBase.InsertItem(index, item)
             item.Strip = _owner
@@ -301,11 +280,6 @@ Namespace DevComponents.DotNetBar
         End Property
 
         Public Property Style As eTabStripStyle
-        Public Property TabAlignment As eTabStripAlignment
-        Public Property SelectedTabFont As Font
-        Public Property FixedTabSize As Size
-        Public Property ImageList As ImageList
-        Public Property CanReorderTabs As Boolean
 
         Public Property SelectedTab As TabItem
             Get
@@ -315,19 +289,6 @@ Namespace DevComponents.DotNetBar
             End Get
             Set(value As TabItem)
                 SelectTab(value)
-            End Set
-        End Property
-
-        Public Property SelectedTabIndex As Integer
-            Get
-                Return _tabs.IndexOf(SelectedTab)
-            End Get
-            Set(value As Integer)
-                If value >= 0 AndAlso value < _tabs.Count Then
-                    SelectTab(_tabs(value))
-                Else
-                    _selectedIndexWanted = value
-                End If
             End Set
         End Property
 
@@ -364,16 +325,6 @@ Namespace DevComponents.DotNetBar
         Inherits TabStrip
         Implements ISupportInitialize
 
-        Private ReadOnly _colorScheme As New TabColorScheme()
-
-        Public ReadOnly Property ColorScheme As TabColorScheme
-            Get
-                Return _colorScheme
-            End Get
-        End Property
-
-        Public Property ThemeAware As Boolean
-
         Public Sub New()
             Header.Dock = DockStyle.None
         End Sub
@@ -407,7 +358,6 @@ Namespace DevComponents.DotNetBar
         Inherits Panel
 
         Private ReadOnly _style As New ItemStyle()
-        Private ReadOnly _styleMouseOver As New ItemStyle()
 
         Public Property TabItem As TabItem
 
@@ -417,18 +367,6 @@ Namespace DevComponents.DotNetBar
             End Get
         End Property
 
-        Public ReadOnly Property StyleMouseOver As ItemStyle
-            Get
-                Return _styleMouseOver
-            End Get
-        End Property
-    End Class
-
-    ''' <summary>The tab colours of a TabControl, held only.</summary>
-    Public Class TabColorScheme
-        Public Property TabBackground2 As Color
-        Public Property TabItemBackground As Color
-        Public Property TabItemBackground2 As Color
     End Class
 
 End Namespace

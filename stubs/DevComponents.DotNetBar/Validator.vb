@@ -19,10 +19,6 @@ Namespace DevComponents.DotNetBar.Validator
         ValidatingEventPerControl
     End Enum
 
-    Public Enum eStyleRef
-        None
-    End Enum
-
     ''' <summary>A check of one control's value.</summary>
     <ToolboxItem(False), DesignTimeVisible(False)>
     Public MustInherit Class ValidatorBase

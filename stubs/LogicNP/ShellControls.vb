@@ -59,10 +59,6 @@ Namespace LogicNP.ShellObjects
         Public Property ShowFileName As ShowFileNameEnum = ShowFileNameEnum.WithExtension
         Public Property SortOrder As SortOrder = SortOrder.Ascending
         Public Property SuperHidden As Boolean
-        Public Property FullRowSelect As Boolean
-        Public Property HideSelection As Boolean = True
-        Public Property ImageList As ImageList
-        Public Property PersistSettings As Boolean
 
         Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
             MyBase.OnSelectedIndexChanged(e)

@@ -9,8 +9,6 @@ Namespace LogicNP.ShellObjects
 
     Public Enum ShowCommand
         Normal = 1
-        Maximized = 3
-        Minimized = 7
     End Enum
 
     ''' <summary>An item of the file system: a file, folder or drive.</summary>

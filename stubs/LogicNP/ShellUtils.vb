@@ -1,6 +1,5 @@
 ' Stand-in for the LogicNP ShellObjects shell utilities: the members the suite calls.
-' The Run dialog starts what is typed (a program, folder, document or web address); the search windows find files
-' and folders by name under a folder of the real file system.
+' The search windows find files and folders by name under a folder of the real file system.
 Imports System.ComponentModel
 Imports System.IO
 
@@ -16,13 +15,6 @@ Namespace LogicNP.ShellObjects
             container.Add(Me)
         End Sub
 
-        ''' <summary>Asks for a program, folder, document or web address and opens it.</summary>
-        Public Sub ShowRunDialog()
-            Using dialog As New RunDialog()
-                dialog.ShowDialog()
-            End Using
-        End Sub
-
         ''' <summary>A search window over the whole file system.</summary>
         Public Sub ShowEverythingSearch()
             Dim window As New FindFilesWindow(Directory.GetLogicalDrives()(0))
@@ -33,45 +25,6 @@ Namespace LogicNP.ShellObjects
         Public Sub ShowFindFilesOrFolders()
             Dim window As New FindFilesWindow(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile))
             window.Show()
-        End Sub
-    End Class
-
-    Friend Class RunDialog
-        Inherits Form
-
-        Private ReadOnly commandBox As New TextBox With {.Left = 12, .Top = 40, .Width = 360}
-
-        Public Sub New()
-            Text = "Run"
-            FormBorderStyle = FormBorderStyle.FixedDialog
-            MaximizeBox = False
-            MinimizeBox = False
-            StartPosition = FormStartPosition.CenterScreen
-            ClientSize = New Size(384, 110)
-            Dim prompt As New Label With {.Left = 12, .Top = 12, .Width = 360, .Text = "Type a program, folder, document or web address:"}
-            Dim runButton As New Button With {.Text = "OK", .Left = 216, .Top = 74, .Width = 75}
-            Dim cancel As New Button With {.Text = "Cancel", .Left = 297, .Top = 74, .Width = 75, .DialogResult = DialogResult.Cancel}
-            AddHandler runButton.Click, AddressOf RunButton_Click
-            Controls.AddRange({prompt, commandBox, runButton, cancel})
-            AcceptButton = runButton
-            CancelButton = cancel
-        End Sub
-
-        Private Sub RunButton_Click(sender As Object, e As EventArgs)
-            Dim command As String = commandBox.Text.Trim()
-            If command = "" Then Return
-            Try
-                If File.Exists(command) OrElse Directory.Exists(command) OrElse command.Contains("://") Then
-                    Process.Start(New ProcessStartInfo(command) With {.UseShellExecute = True})
-                Else
-                    ' A program and its arguments.
-                    Dim space As Integer = command.IndexOf(" "c)
-                    Process.Start(If(space < 0, command, command.Substring(0, space)), If(space < 0, "", command.Substring(space + 1)))
-                End If
-                DialogResult = DialogResult.OK
-            Catch ex As Exception
-                MessageBox.Show(Me, "Cannot open '" & command & "': " & ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
-            End Try
         End Sub
     End Class
 

@@ -34,10 +34,6 @@ Namespace System.Speech.Synthesis
         Private waveFile As String = Nothing
         Private disposed As Boolean
 
-        Public Function GetInstalledVoices() As ReadOnlyCollection(Of InstalledVoice)
-            Return GetInstalledVoices(Nothing)
-        End Function
-
         ''' <summary>The voices listed by espeak-ng --voices whose language is that of the culture (all when Nothing).</summary>
         Public Function GetInstalledVoices(culture As CultureInfo) As ReadOnlyCollection(Of InstalledVoice)
             Dim voices As New List(Of InstalledVoice)

@@ -13,39 +13,17 @@ Namespace Microsoft.Win32.TaskScheduler
     Public Enum DaysOfTheWeek As Short
         Sunday = &H1
         Monday = &H2
-        Tuesday = &H4
-        Wednesday = &H8
-        Thursday = &H10
-        Friday = &H20
-        Saturday = &H40
-        AllDays = &H7F
     End Enum
 
     <Flags>
     Public Enum MonthsOfTheYear As Short
-        January = &H1
-        February = &H2
-        March = &H4
-        April = &H8
-        May = &H10
-        June = &H20
-        July = &H40
-        August = &H80
-        September = &H100
-        October = &H200
-        November = &H400
-        December = &H800
         AllMonths = &HFFF
     End Enum
 
     <Flags>
     Public Enum WhichWeek As Short
         FirstWeek = &H1
-        SecondWeek = &H2
-        ThirdWeek = &H4
-        FourthWeek = &H8
         LastWeek = &H10
-        AllWeeks = &H1F
     End Enum
 
     <Flags>
@@ -58,25 +36,18 @@ Namespace Microsoft.Win32.TaskScheduler
 
     Public Enum TaskLogonType
         None = 0
-        Password = 1
         S4U = 2
         InteractiveToken = 3
-        Group = 4
-        ServiceAccount = 5
-        InteractiveTokenOrPassword = 6
     End Enum
 
     Public Enum TaskRunLevel
         LUA = 0
-        Highest = 1
     End Enum
 
     Public Enum TaskState
         Unknown = 0
         Disabled = 1
-        Queued = 2
         Ready = 3
-        Running = 4
     End Enum
 
     ''' <summary>Connection to the task store.</summary>
@@ -260,18 +231,6 @@ Namespace Microsoft.Win32.TaskScheduler
         Public ReadOnly Property Count As Integer
             Get
                 Return items.Count
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As Task
-            Get
-                Return items(index)
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(name As String) As Task
-            Get
-                Return items.FirstOrDefault(Function(t) String.Equals(t.Name, name, StringComparison.OrdinalIgnoreCase))
             End Get
         End Property
 

@@ -58,11 +58,6 @@ Partial Public Class PDFLibrary
         Return dll.DebenuPDFLibraryAddImageFromFile(instanceID, FileName, Options)
     End Function
 
-    Public Function CheckKey(ByVal LicenseKey As String) As Integer
-        If dll Is Nothing Then Return 0
-        Return dll.DebenuPDFLibraryCheckKey(instanceID, LicenseKey)
-    End Function
-
     Public Function CountPages() As Integer
         If dll Is Nothing Then Return 0
         Return dll.DebenuPDFLibraryCountPages(instanceID)
@@ -161,11 +156,6 @@ Partial Public Class PDFLibrary
     Public Function SetOrigin(ByVal Origin As Integer) As Integer
         If dll Is Nothing Then Return 0
         Return dll.DebenuPDFLibrarySetOrigin(instanceID, Origin)
-    End Function
-
-    Public Function SetPassword(ByVal InputFileName As String, ByVal OutputFileName As String, ByVal Password As String, ByVal EncryptionLevel As Integer, ByVal NoModify As Integer, ByVal NoCopy As Integer, ByVal NoExtract As Integer, ByVal NoAdd As Integer, ByVal NoFill As Integer, ByVal NoAssemble As Integer, ByVal NoPrint As Integer, ByVal NoDigital As Integer, ByVal NoPrintHighRes As Integer) As Integer
-        If dll Is Nothing Then Return 0
-        Return dll.DebenuPDFLibrarySetPassword(instanceID, InputFileName, OutputFileName, Password, EncryptionLevel, NoModify, NoCopy, NoExtract, NoAdd, NoFill, NoAssemble, NoPrint, NoDigital, NoPrintHighRes)
     End Function
 
     Public Function SetPrintSettingsInt(ByVal PrinterName As String, ByVal SettingNumber As Integer, ByVal NewValue As Integer) As Integer

@@ -16,12 +16,6 @@ Namespace My
         ' The level the Master console's logon grants (frmMAINMireNiaMaster.3.vb).
         Public enumAuthorizedLevel As Integer = 0
 
-        ''' <summary>A setting of the Report Runner settings file (jnGetJNRRSetting); the default where it has none.</summary>
-        Friend Function jnParseINI(ByVal strSection As String, ByVal strKey As String, ByVal strDefault As String) As String
-            Dim strValue As String = Global.Report_Runner.ReportRunner.jnGetJNRRSetting(strSection, strKey)
-            Return If(strValue = "~", strDefault, strValue)
-        End Function
-
     End Class
 
 End Namespace

@@ -1,7 +1,6 @@
 Option Strict On
 Option Explicit On
 
-
 Namespace My
     
     <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),  _
@@ -53,7 +52,6 @@ Namespace My
             End Get
         End Property
 
-        
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.DefaultSettingValueAttribute("False")>  _
@@ -294,147 +292,7 @@ Namespace My
             End Set
         End Property
         
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("0")>  _
-        Public Property DataGridViewGroupsAndUsersChild_CustomerIndex() As Integer
-            Get
-                Return CType(Me("DataGridViewGroupsAndUsersChild_CustomerIndex"),Integer)
-            End Get
-            Set
-                Me("DataGridViewGroupsAndUsersChild_CustomerIndex") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("1")>  _
-        Public Property DataGridViewGroupsAndUsersChild_HostGUIDIndex() As Integer
-            Get
-                Return CType(Me("DataGridViewGroupsAndUsersChild_HostGUIDIndex"),Integer)
-            End Get
-            Set
-                Me("DataGridViewGroupsAndUsersChild_HostGUIDIndex") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("2")>  _
-        Public Property DataGridViewGroupsAndUsersChild_UserIDIndex() As Integer
-            Get
-                Return CType(Me("DataGridViewGroupsAndUsersChild_UserIDIndex"),Integer)
-            End Get
-            Set
-                Me("DataGridViewGroupsAndUsersChild_UserIDIndex") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("3")>  _
-        Public Property DataGridViewGroupsAndUsersChild_PassWordIndex() As Integer
-            Get
-                Return CType(Me("DataGridViewGroupsAndUsersChild_PassWordIndex"),Integer)
-            End Get
-            Set
-                Me("DataGridViewGroupsAndUsersChild_PassWordIndex") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("4")>  _
-        Public Property DataGridViewGroupsAndUsersChild_CustomerGUIDIndex() As Integer
-            Get
-                Return CType(Me("DataGridViewGroupsAndUsersChild_CustomerGUIDIndex"),Integer)
-            End Get
-            Set
-                Me("DataGridViewGroupsAndUsersChild_CustomerGUIDIndex") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("100")>  _
-        Public Property observer_column_width() As Integer
-            Get
-                Return CType(Me("observer_column_width"),Integer)
-            End Get
-            Set
-                Me("observer_column_width") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("100")>  _
-        Public Property report_name_width() As Integer
-            Get
-                Return CType(Me("report_name_width"),Integer)
-            End Get
-            Set
-                Me("report_name_width") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("100")>  _
-        Public Property frequency_column_width() As Integer
-            Get
-                Return CType(Me("frequency_column_width"),Integer)
-            End Get
-            Set
-                Me("frequency_column_width") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("100")>  _
-        Public Property method_column_width() As Integer
-            Get
-                Return CType(Me("method_column_width"),Integer)
-            End Get
-            Set
-                Me("method_column_width") = value
-            End Set
-        End Property
-        
-        <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("100")>  _
-        Public Property statutory_column_width() As Integer
-            Get
-                Return CType(Me("statutory_column_width"),Integer)
-            End Get
-            Set
-                Me("statutory_column_width") = value
-            End Set
-        End Property
-        
         ' The same values read under other names elsewhere in the program: each forwards to its one stored setting.
-        Public ReadOnly Property ServerNameHistory() As Global.System.Collections.Specialized.StringCollection
-            Get
-                Return Me.RecentServers
-            End Get
-        End Property
-        Public ReadOnly Property ServerHistory() As Global.System.Collections.Specialized.StringCollection
-            Get
-                Return Me.RecentServers
-            End Get
-        End Property
-        Public ReadOnly Property DatabaseNameHistory() As Global.System.Collections.Specialized.StringCollection
-            Get
-                Return Me.RecentDatabases
-            End Get
-        End Property
-        Public ReadOnly Property DatabaseHistory() As Global.System.Collections.Specialized.StringCollection
-            Get
-                Return Me.RecentDatabases
-            End Get
-        End Property
         Public ReadOnly Property SavedDatabases() As Global.System.Collections.Specialized.StringCollection
             Get
                 Return Me.RecentDatabases

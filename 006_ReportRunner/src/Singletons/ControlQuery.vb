@@ -7,8 +7,5 @@ Namespace Global.Singletons
         Public Shared Function GetValue(control As Object) As Boolean
             Return control.Enabled
         End Function
-        Public Shared Function Exists(control As Object) As Boolean
-            Return control.Enabled
-        End Function
     End Class
 End Namespace

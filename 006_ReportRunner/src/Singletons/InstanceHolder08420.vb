@@ -13,9 +13,6 @@ Namespace Global.Singletons
         Public Shared Function Run(path As String) As String
             Return System.IO.Path.GetDirectoryName(path)
         End Function
-        Public Shared Function Combine(path As String) As String
-            Return System.IO.Path.GetDirectoryName(path)
-        End Function
         Public Shared Function Normalize(path As String) As String
             Return System.IO.Path.GetDirectoryName(path)
         End Function

@@ -4,9 +4,6 @@ Namespace Global.Singletons
         Public Shared Function Apply(control As Object) As Object
             Return control.CheckState
         End Function
-        Public Shared Function GetValue(control As Object) As Object
-            Return control.CheckState
-        End Function
         Public Shared Function Run(control As Object) As Object
             Return control.CheckState
         End Function

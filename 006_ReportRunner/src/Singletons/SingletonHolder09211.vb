@@ -4,8 +4,5 @@ Namespace Global.Singletons
         Public Shared Sub SetState(control As Object, value As Boolean)
             control.Enabled = value
         End Sub
-        Public Shared Sub Apply(control As Object, value As Boolean)
-            control.Enabled = value
-        End Sub
     End Class
 End Namespace

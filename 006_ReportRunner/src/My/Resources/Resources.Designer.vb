@@ -2753,49 +2753,9 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Public ReadOnly Property AnimationDone() As System.Drawing.Bitmap
-            Get
-                Dim obj As Object = ResourceManager.GetObject("AnimationDone", resourceCulture)
-                Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Bitmap.
-        '''</summary>
-        Public ReadOnly Property AnimationFailed() As System.Drawing.Bitmap
-            Get
-                Dim obj As Object = ResourceManager.GetObject("AnimationFailed", resourceCulture)
-                Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Bitmap.
-        '''</summary>
-        Public ReadOnly Property AnimationRunning() As System.Drawing.Bitmap
-            Get
-                Dim obj As Object = ResourceManager.GetObject("AnimationRunning", resourceCulture)
-                Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Bitmap.
-        '''</summary>
         Public ReadOnly Property Arrow_Right_Small() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Arrow_Right_Small", resourceCulture)
-                Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Bitmap.
-        '''</summary>
-        Public ReadOnly Property AssistantLogo() As System.Drawing.Bitmap
-            Get
-                Dim obj As Object = ResourceManager.GetObject("AssistantLogo", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
@@ -2963,15 +2923,6 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property BATCH_ID() As String
-            Get
-                Return ResourceManager.GetString("BATCH_ID", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Public ReadOnly Property Burst() As System.Drawing.Bitmap
@@ -3001,16 +2952,6 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Icon.
-        '''</summary>
-        Public ReadOnly Property ConstantsIcon() As System.Drawing.Icon
-            Get
-                Dim obj As Object = ResourceManager.GetObject("ConstantsIcon", resourceCulture)
-                Return CType(obj,System.Drawing.Icon)
-            End Get
-        End Property
-        
-        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Public ReadOnly Property dyncfg() As System.Drawing.Bitmap
@@ -3026,16 +2967,6 @@ Namespace My.Resources
         Public ReadOnly Property End_of_Get_Alerts() As String
             Get
                 Return ResourceManager.GetString("End_of_Get_Alerts", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Icon.
-        '''</summary>
-        Public ReadOnly Property ExpressionsIcon() As System.Drawing.Icon
-            Get
-                Dim obj As Object = ResourceManager.GetObject("ExpressionsIcon", resourceCulture)
-                Return CType(obj,System.Drawing.Icon)
             End Get
         End Property
         
@@ -3084,16 +3015,6 @@ Namespace My.Resources
         Public ReadOnly Property green_Documentation_24x24() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("green_Documentation_24x24", resourceCulture)
-                Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Bitmap.
-        '''</summary>
-        Public ReadOnly Property HeaderImage() As System.Drawing.Bitmap
-            Get
-                Dim obj As Object = ResourceManager.GetObject("HeaderImage", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
@@ -3157,15 +3078,6 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property lblBatch_ID() As String
-            Get
-                Return ResourceManager.GetString("lblBatch_ID", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Public ReadOnly Property Logo() As System.Drawing.Bitmap
@@ -3186,25 +3098,6 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Bitmap.
-        '''</summary>
-        Public ReadOnly Property MenuImage() As System.Drawing.Bitmap
-            Get
-                Dim obj As Object = ResourceManager.GetObject("MenuImage", resourceCulture)
-                Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property msgNoHelpFile() As String
-            Get
-                Return ResourceManager.GetString("msgNoHelpFile", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
         '''  Looks up a localized string.
         '''</summary>
         Public ReadOnly Property nine() As String
@@ -3220,24 +3113,6 @@ Namespace My.Resources
             Get
                 Dim obj As Object = ResourceManager.GetObject("Open", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property ProductCodeText() As String
-            Get
-                Return ResourceManager.GetString("ProductCodeText", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property Project() As String
-            Get
-                Return ResourceManager.GetString("Project", resourceCulture)
             End Get
         End Property
         
@@ -3271,24 +3146,6 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property Report_ID() As String
-            Get
-                Return ResourceManager.GetString("Report_ID", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property Report_Name() As String
-            Get
-                Return ResourceManager.GetString("Report_Name", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Public ReadOnly Property report_runner_diamond_orange_small() As System.Drawing.Bitmap
@@ -3299,39 +3156,11 @@ Namespace My.Resources
         End Property
         
         '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property REPORT_RUNNERS_Date_Time_Last_Sent() As String
-            Get
-                Return ResourceManager.GetString("REPORT_RUNNERS_Date_Time_Last_Sent", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property ReportTypeName() As String
-            Get
-                Return ResourceManager.GetString("ReportTypeName", resourceCulture)
-            End Get
-        End Property
-        
-        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Public ReadOnly Property Secure6464x64() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("Secure6464x64", resourceCulture)
-                Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Bitmap.
-        '''</summary>
-        Public ReadOnly Property select_by_query() As System.Drawing.Bitmap
-            Get
-                Dim obj As Object = ResourceManager.GetObject("select_by_query", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property
@@ -3391,25 +3220,6 @@ Namespace My.Resources
             Get
                 Dim obj As Object = ResourceManager.GetObject("SQLEvents", resourceCulture)
                 Return CType(obj,System.Drawing.Icon)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized resource of type System.Drawing.Bitmap.
-        '''</summary>
-        Public ReadOnly Property StatusReady() As System.Drawing.Bitmap
-            Get
-                Dim obj As Object = ResourceManager.GetObject("StatusReady", resourceCulture)
-                Return CType(obj,System.Drawing.Bitmap)
-            End Get
-        End Property
-        
-        '''<summary>
-        '''  Looks up a localized string.
-        '''</summary>
-        Public ReadOnly Property strAppMode() As String
-            Get
-                Return ResourceManager.GetString("strAppMode", resourceCulture)
             End Get
         End Property
         
