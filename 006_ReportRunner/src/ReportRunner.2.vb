@@ -75,7 +75,7 @@ Partial Module ReportRunner
             .Code = "CSV"
             .Name = "Delimited csv"
             .crValue = CrystalDecisions.Shared.ExportFormatType.CharacterSeparatedValues
-            .Ext = "RTF"
+            .Ext = "csv"
         End With
         N += 1
         With jnCrystalFormatTypes(N)
@@ -112,7 +112,7 @@ Partial Module ReportRunner
             .Code = "EXL"
             .Name = "Microsoft Excel (.xls) 97-2007"
             .crValue = CrystalDecisions.Shared.ExportFormatType.Excel
-            .Ext = "RTF"
+            .Ext = "xls"
         End With
         N += 1
         With jnCrystalFormatTypes(N)
@@ -156,7 +156,7 @@ Partial Module ReportRunner
             .Code = "PDF"
             .Name = "Adobe Acrobat (PDF)"
             .crValue = CrystalDecisions.Shared.ExportFormatType.PortableDocFormat
-            .Ext = "RTF"
+            .Ext = "pdf"
         End With
         N += 1
         With jnCrystalFormatTypes(N)
@@ -186,7 +186,7 @@ Partial Module ReportRunner
             .Code = "XML"
             .Name = "XML"
             .crValue = CrystalDecisions.Shared.ExportFormatType.Xml
-            .Ext = "RTF"
+            .Ext = "xml"
         End With
         N += 1
         With jnCrystalFormatTypes(N)
