@@ -217,7 +217,8 @@ Partial Module ReportRunner
             Dim strTempFolder As String = My.Application.gTempFolderUnique
             If strTempFolder = "" Then strTempFolder = Path.GetTempPath()
             Directory.CreateDirectory(strTempFolder)
-            Dim strExportFile As String = Path.Combine(strTempFolder, "M_" & xFS.GetBaseName(strReportFile) & "." & oFormat.Value.Ext)
+            Dim strWhere As String = jnJobValue(drJob, gc_strJobDestination)
+            Dim strExportFile As String = Path.Combine(strTempFolder, "M_" & jnJobOutputName(drJob, strReportFile, strWhere) & "." & oFormat.Value.Ext)
             If jnJobValue(drJob, gc_strJobFieldDelimiter) <> "" Then
                 Dim oOptions As New ExportOptions()
                 oOptions.ExportFormatType = oFormat.Value.crValue
@@ -238,7 +239,6 @@ Partial Module ReportRunner
             Dim strDelivered As String = strExportFile
             If jnZipAskedFor(strBatchFileName, strDestinationType) Then strDelivered = jnZipFile(strExportFile)
 
-            Dim strWhere As String = jnJobValue(drJob, gc_strJobDestination)
             Select Case strDestinationType
                 Case "DISK", ""
                     strDelivered = jnDeliverToDisk(strDelivered, strWhere)
@@ -262,6 +262,19 @@ Partial Module ReportRunner
         Finally
             If rpt IsNot Nothing Then rpt.Close()
         End Try
+    End Function
+
+    ''' <summary>The name of a job's output, without extension: the file its destination names, else the report's name
+    ''' with the job's description (its position where it has none), so that two jobs of one batch on one report
+    ''' write two files.</summary>
+    Private Function jnJobOutputName(ByVal drJob As DataRow, ByVal strReportFile As String, ByVal strWhere As String) As String
+        If strWhere <> "" AndAlso Not Directory.Exists(strWhere) AndAlso Path.GetExtension(strWhere) <> "" Then Return Path.GetFileNameWithoutExtension(strWhere)
+        Dim strJob As String = jnJobValue(drJob, gc_strJobDescription)
+        If strJob = "" Then strJob = jnJobValue(drJob, gc_strJobPosition)
+        For Each chInvalid As Char In Path.GetInvalidFileNameChars()
+            strJob = strJob.Replace(chInvalid, "_"c)
+        Next
+        Return xFS.GetBaseName(strReportFile) & If(strJob <> "", "_" & strJob, "")
     End Function
 
     Private Function jnJobFailed(ByVal strStatus As String, ByVal bShowErrors As Boolean) As Boolean
