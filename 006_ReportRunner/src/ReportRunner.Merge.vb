@@ -67,7 +67,7 @@ Partial Module ReportRunner
 
     ''' <summary>Writes the list of the outputs to merge to a listing file in the temporary folder; gives its path.</summary>
     Friend Function jnReports_Output_LISTING(ByVal bXLS As Boolean) As String
-        Dim strListing As String = Path.Combine(My.Application.gTempFolderUnique, If(bXLS, "XLS Merge.txt", "PDF Merge.txt"))
+        Dim strListing As String = Path.Combine(jnMergeListingFolder(), If(bXLS, "XLS Merge.txt", "PDF Merge.txt"))
         Directory.CreateDirectory(Path.GetDirectoryName(strListing))
         File.WriteAllLines(strListing, If(bXLS, jnMergeOutputs("XLS", "XLSX"), jnMergeOutputs("PDF")).Cast(Of String)())
         Return strListing
@@ -78,7 +78,12 @@ Partial Module ReportRunner
     End Function
 
     Friend Function jnDelete_XLS_Log_File() As Boolean
-        Return jnDeleteFile(Path.Combine(My.Application.gTempFolderUnique, "XLS Merge.txt"))
+        Return jnDeleteFile(Path.Combine(jnMergeListingFolder(), "XLS Merge.txt"))
+    End Function
+
+    ''' <summary>The folder of the listings: the temporary folder the jobs export into (ReportRunner.RunJob.vb).</summary>
+    Private Function jnMergeListingFolder() As String
+        Return If(My.Application.gTempFolderUnique <> "", My.Application.gTempFolderUnique, Path.GetTempPath())
     End Function
 
     ''' <summary>Merges the batch's PDF outputs into one PDF in the start folder.</summary>
@@ -89,18 +94,14 @@ Partial Module ReportRunner
         Return jnQuickPDF.jnQuickPDF_MergeFileList(aFiles, Path.Combine(strStartDirectory, strBaseName & ".pdf"), "", "", "")
     End Function
 
-    ''' <summary>Merges the first sheet of each spreadsheet output into one workbook in the start folder.</summary>
+    ''' <summary>Merges the first sheet of each spreadsheet output into one workbook in the start folder (jnClassSmartXLS
+    ''' reads and writes the .xls kind under the name "&XLS", any other as .xlsx).</summary>
     Friend Function jnProcessMergeSpreadSheets(ByVal strListing As String, ByVal strExtension As String, ByVal aOutputs As ArrayList, ByVal strStartDirectory As String, ByVal strBaseName As String) As Boolean
         Dim aFiles As ArrayList = jnMergeOutputs("XLS", "XLSX")
         If aFiles.Count = 0 Then Return False
-        Dim strExt As String = If(strExtension <> "", strExtension, Path.GetExtension(CStr(aFiles(0))).TrimStart("."c))
+        Dim strExt As String = If(strExtension <> "", strExtension, Path.GetExtension(CStr(aFiles(0))).TrimStart("."c)).ToUpperInvariant()
         Dim strTarget As String = Path.Combine(strStartDirectory, strBaseName & "." & strExt.ToLowerInvariant())
-        File.Copy(CStr(aFiles(0)), strTarget, True)
-        Dim oXLS As New jnClassSmartXLS()
-        For i As Integer = 1 To aFiles.Count - 1
-            If Not oXLS.jnMergeWorksheets(strExt, strTarget, CShort(i), CStr(aFiles(i)), 0) Then Return False
-        Next
-        Return True
+        Return New jnClassSmartXLS().jnSmartXLS_MergeFileList(If(strExt = "XLS", "&XLS", strExt), aFiles, strTarget, "")
     End Function
 
     ''' <summary>A merge leaves no failure file in this program: only logged.</summary>

@@ -8,7 +8,8 @@
 '                             with one column more for each parameter (separator and quote from
 '                             CharacterSeparatedValuesFormatOptions, else comma and double quote)
 '   HTML32, HTML40            an HTML page; Xml an XML document; RichText, EditableRTF and WordForWindows RTF
-'   Excel, ExcelRecord        an Excel 2003 XML workbook (the nearest open format); ExcelRecord holds the rows only
+'   Excel, ExcelRecord        an Excel workbook (.xls, or .xlsx by the file name) through NPOI; ExcelRecord holds
+'                             the rows only
 '   CrystalReport, RPTR       the report definition with its current values (see ReportDefinitionFile.vb)
 '   NoFormat                  ExportException
 Imports System.Globalization
@@ -413,52 +414,42 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Return result.ToString()
         End Function
 
-        ''' <summary>An Excel 2003 XML workbook: title, parameters and selection (unless rowsOnly), then the rows.</summary>
+        ''' <summary>An Excel workbook (.xlsx where the file name says so, else .xls) with one sheet "Report": title,
+        ''' parameters and selection (unless rowsOnly), then the rows; numbers are number cells.</summary>
         Private Sub WriteWorkbook(ByVal document As ReportDocument, ByVal fileName As String, ByVal rowsOnly As Boolean)
-            Const Sheet As String = "urn:schemas-microsoft-com:office:spreadsheet"
-            Dim settings As New XmlWriterSettings With {.Indent = True, .Encoding = New UTF8Encoding(False)}
-            Using writer As XmlWriter = XmlWriter.Create(fileName, settings)
-                writer.WriteStartDocument()
-                writer.WriteProcessingInstruction("mso-application", "progid=""Excel.Sheet""")
-                writer.WriteStartElement("Workbook", Sheet)
-                writer.WriteAttributeString("xmlns", "ss", Nothing, Sheet)
-                writer.WriteStartElement("Worksheet", Sheet)
-                writer.WriteAttributeString("Name", Sheet, "Report")
-                writer.WriteStartElement("Table", Sheet)
-                Dim writeRow As Action(Of IEnumerable(Of Object)) =
-                    Sub(cells)
-                        writer.WriteStartElement("Row", Sheet)
-                        For Each cell As Object In cells
-                            Dim numeric As Boolean = TypeOf cell Is Decimal OrElse TypeOf cell Is Double OrElse TypeOf cell Is Integer OrElse TypeOf cell Is Long
-                            writer.WriteStartElement("Cell", Sheet)
-                            writer.WriteStartElement("Data", Sheet)
-                            writer.WriteAttributeString("Type", Sheet, If(numeric, "Number", "String"))
-                            writer.WriteString(ParameterText.FormatValue(cell))
-                            writer.WriteEndElement()
-                            writer.WriteEndElement()
-                        Next
-                        writer.WriteEndElement()
-                    End Sub
-                Dim parameters As List(Of KeyValuePair(Of String, String)) = ParameterLines(document)
-                If Not rowsOnly Then
-                    writeRow({Title(document)})
-                    For Each parameter In parameters
-                        writeRow({parameter.Key, parameter.Value})
+            Dim book As NPOI.SS.UserModel.IWorkbook = If(fileName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase),
+                                                         CType(New NPOI.XSSF.UserModel.XSSFWorkbook(), NPOI.SS.UserModel.IWorkbook), New NPOI.HSSF.UserModel.HSSFWorkbook())
+            Dim sheet As NPOI.SS.UserModel.ISheet = book.CreateSheet("Report")
+            Dim writeRow As Action(Of IEnumerable(Of Object)) =
+                Sub(cells)
+                    Dim row As NPOI.SS.UserModel.IRow = sheet.CreateRow(sheet.PhysicalNumberOfRows)
+                    For Each cell As Object In cells
+                        Dim target As NPOI.SS.UserModel.ICell = row.CreateCell(row.Cells.Count)
+                        If TypeOf cell Is Decimal OrElse TypeOf cell Is Double OrElse TypeOf cell Is Integer OrElse TypeOf cell Is Long Then
+                            target.SetCellValue(Convert.ToDouble(cell, CultureInfo.InvariantCulture))
+                        Else
+                            target.SetCellValue(ParameterText.FormatValue(cell))
+                        End If
                     Next
-                    If document.DataDefinition.RecordSelectionFormula <> "" Then writeRow({"Record selection", document.DataDefinition.RecordSelectionFormula})
-                    If document.DataDefinition.GroupSelectionFormula <> "" Then writeRow({"Group selection", document.DataDefinition.GroupSelectionFormula})
-                    writeRow({})
-                End If
-                Dim data As DataTable = document.GetData()
-                writeRow(data.Columns.Cast(Of DataColumn)().Select(Function(column) CObj(column.ColumnName)))
-                For Each row As DataRow In OrderedRows(document)
-                    writeRow(row.ItemArray)
+                End Sub
+            If Not rowsOnly Then
+                writeRow({Title(document)})
+                For Each parameter In ParameterLines(document)
+                    writeRow({parameter.Key, parameter.Value})
                 Next
-                writer.WriteEndElement()
-                writer.WriteEndElement()
-                writer.WriteEndElement()
-                writer.WriteEndDocument()
+                If document.DataDefinition.RecordSelectionFormula <> "" Then writeRow({"Record selection", document.DataDefinition.RecordSelectionFormula})
+                If document.DataDefinition.GroupSelectionFormula <> "" Then writeRow({"Group selection", document.DataDefinition.GroupSelectionFormula})
+                writeRow({})
+            End If
+            Dim data As DataTable = document.GetData()
+            writeRow(data.Columns.Cast(Of DataColumn)().Select(Function(column) CObj(column.ColumnName)))
+            For Each row As DataRow In OrderedRows(document)
+                writeRow(row.ItemArray)
+            Next
+            Using stream As New FileStream(fileName, FileMode.Create, FileAccess.Write)
+                book.Write(stream)
             End Using
+            book.Close()
         End Sub
 
     End Module

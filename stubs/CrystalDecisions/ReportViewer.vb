@@ -372,7 +372,7 @@ Namespace CrystalDecisions.Windows.Forms
                                                  ExportFormatType.Xml, ExportFormatType.CrystalReport}
             Using dialog As New SaveFileDialog With {
                 .Title = "Export Report", .FileName = document.Name,
-                .Filter = "PDF (*.pdf)|*.pdf|Word, RTF (*.doc)|*.doc|Rich Text (*.rtf)|*.rtf|Excel 2003 XML (*.xls)|*.xls|Excel 2003 XML, data only (*.xls)|*.xls|" &
+                .Filter = "PDF (*.pdf)|*.pdf|Word, RTF (*.doc)|*.doc|Rich Text (*.rtf)|*.rtf|Excel (*.xls)|*.xls|Excel, data only (*.xls)|*.xls|" &
                           "Separated values (*.csv)|*.csv|Tab separated (*.tsv)|*.tsv|Text (*.txt)|*.txt|HTML (*.htm)|*.htm|XML (*.xml)|*.xml|Report definition (*.rpt)|*.rpt"}
                 If dialog.ShowDialog(FindForm()) <> DialogResult.OK Then Return
                 Try
