@@ -66,14 +66,21 @@ Partial Class frmJob
         Return dt.Rows(oRow.Index)
     End Function
 
-    ''' <summary>Fills the lists of formats and destinations (in the order of their tables, which the window's code
-    ''' indexes by list position) and shows the job's fields.</summary>
+    ''' <summary>The formats the format list shows: the set slots of the format table, in its order.</summary>
+    Private ReadOnly Property jnJobFormats As Choice()
+        Get
+            If jnCrystalFormatTypes(52).Code Is Nothing Then jnLoadJNRRBStructures()
+            Return jnCrystalFormatTypes.Where(Function(oChoice) oChoice.Code IsNot Nothing).ToArray()
+        End Get
+    End Property
+
+    ''' <summary>Fills the lists of formats (those that are set) and destinations (in the order of its table, which the
+    ''' window's code indexes by list position) and shows the job's fields.</summary>
     Private Sub jnLoadJobIntoForm(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        If jnCrystalFormatTypes(52).Code Is Nothing Then jnLoadJNRRBStructures()
         bIsLoadingDropDowns = True
         ComboBoxOutputFormat.Items.Clear()
-        For Each oChoice As Choice In jnCrystalFormatTypes
-            ComboBoxOutputFormat.Items.Add(If(oChoice.Name, ""))
+        For Each oChoice As Choice In jnJobFormats
+            ComboBoxOutputFormat.Items.Add(oChoice.Name)
         Next
         ComboBoxDestination.Items.Clear()
         For Each oChoice As Choice In jnCrystalDestinationTypes
@@ -83,8 +90,9 @@ Partial Class frmJob
         Dim dr As DataRow = jnCurrentJobRow()
         If dr Is Nothing Then Exit Sub
         TextBoxReportFileName.Text = jnJobValue(dr, gc_strJobReportFile)
+        jnAnalyzeJobReport()
         jnLabelBurstFileName.Text = strBurstRSFile
-        ComboBoxOutputFormat.SelectedIndex = jnChoiceIndex(jnCrystalFormatTypes, jnJobValue(dr, gc_strJobFormat))
+        ComboBoxOutputFormat.SelectedIndex = jnChoiceIndex(jnJobFormats, jnJobValue(dr, gc_strJobFormat))
         ComboBoxDestination.SelectedIndex = jnChoiceIndex(jnCrystalDestinationTypes, jnJobValue(dr, gc_strJobDestinationType))
         TextBoxDestinationWhere.Text = jnJobValue(dr, gc_strJobDestination)
         Select Case jnJobValue(dr, gc_strJobLogonMode)
@@ -111,6 +119,23 @@ Partial Class frmJob
         TextBoxFTPOrSharepointDirectory.Text = jnJobValue(dr, gc_strJobFTPDirectory)
         TextBoxFTPOrSharepointID.Text = jnJobValue(dr, gc_strJobFTPID)
         TextBoxFTPOrSharepointPassword.Text = jnJobValue(dr, gc_strJobFTPPassword)
+    End Sub
+
+    ''' <summary>Reads the job's chosen report, as the burst settings and the advanced tables ask before they start: the
+    ''' report is analysed once it loads, and its parameters are there to set when it has any.</summary>
+    Friend Sub jnAnalyzeJobReport()
+        bReportAnalyzed = False
+        bParametersHaveBeenSetForViewing = False
+        If Not File.Exists(Trim(TextBoxReportFileName.Text)) Then Exit Sub
+        Using rpt As New CrystalDecisions.CrystalReports.Engine.ReportDocument()
+            Try
+                rpt.Load(Trim(TextBoxReportFileName.Text), CrystalDecisions.Shared.OpenReportMethod.OpenReportByDefault)
+                bReportAnalyzed = True
+                bParametersHaveBeenSetForViewing = rpt.DataDefinition.ParameterFields.Count > 0
+            Catch ex As Exception
+                jnLogError("Report not analysed: " & ex.Message)
+            End Try
+        End Using
     End Sub
 
     Private Shared Function jnChoiceIndex(ByVal choices As Choice(), ByVal strCode As String) As Integer
@@ -160,7 +185,7 @@ Partial Class frmJob
             jnFunctions.jnMsgBoxOKInformation("Choose the report file of the job.")
             Return False
         End If
-        If frm.ComboBoxOutputFormat.SelectedIndex < 0 OrElse jnCrystalFormatTypes(frm.ComboBoxOutputFormat.SelectedIndex).Code Is Nothing Then
+        If frm.ComboBoxOutputFormat.SelectedIndex < 0 Then
             jnFunctions.jnMsgBoxOKInformation("Choose the output format of the job.")
             Return False
         End If
@@ -200,7 +225,7 @@ Partial Class frmJob
 
     Private Sub jnWriteJobFields(ByVal frm As frmJob, ByVal dr As DataRow)
         dr(gc_strJobReportFile) = Trim(frm.TextBoxReportFileName.Text)
-        dr(gc_strJobFormat) = If(frm.ComboBoxOutputFormat.SelectedIndex >= 0, jnCrystalFormatTypes(frm.ComboBoxOutputFormat.SelectedIndex).Code, "")
+        dr(gc_strJobFormat) = If(frm.ComboBoxOutputFormat.SelectedIndex >= 0, jnJobFormats(frm.ComboBoxOutputFormat.SelectedIndex).Code, "")
         dr(gc_strJobDestinationType) = If(frm.ComboBoxDestination.SelectedIndex >= 0, jnCrystalDestinationTypes(frm.ComboBoxDestination.SelectedIndex).Code, "")
         dr(gc_strJobDestination) = Trim(frm.TextBoxDestinationWhere.Text)
         dr(gc_strJobLogonMode) = If(frm.RadioButtonSpecify.Checked, gc_strLogonSpecify, If(frm.RadioButtonUseGlobal.Checked, gc_strLogonUseGlobal, gc_strLogonNotRequired))
