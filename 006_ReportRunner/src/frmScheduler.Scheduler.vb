@@ -158,16 +158,19 @@ Partial Public Class frmScheduler
         Dim strTaskName As String = Trim(CStr(rowView(columnTaskName)))
         If MsgBox("Delete the schedule '" & strTaskName & "' and its task?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
         jnDeleteScheduledTask(strTaskName)
-        rowView.Delete()
-        jnSaveScheduleTable()
         LockEditing(True)
     End Sub
 
-    ''' <summary>Deletes the task of a schedule; a missing task is no error.</summary>
-    Friend Shared Sub jnDeleteScheduledTask(ByVal strTaskName As String)
+    ''' <summary>Deletes a scheduled run as the list shows it: its task (a missing task is no error) and its row of the
+    ''' schedule table, which is kept.</summary>
+    Friend Sub jnDeleteScheduledTask(ByVal strTaskName As String)
         Using ts As New TaskService()
             ts.RootFolder.DeleteTask(jnTaskNamePrefix & strTaskName, False)
         End Using
+        For Each row As DataRow In XMLGlobalSchedulerDataTable.Select()
+            If Trim(CStr(If(IsDBNull(row(columnTaskName)), "", row(columnTaskName)))) = strTaskName Then row.Delete()
+        Next
+        jnSaveScheduleTable()
     End Sub
 
     Private Sub JnButtonClose_Click(sender As Object, e As EventArgs) Handles JnButtonClose.Click
@@ -205,13 +208,9 @@ Partial Public Class frmScheduler
             Dim strBatchFile As String = Trim(CStr(If(IsDBNull(row(columnBatchFileName)), "", row(columnBatchFileName))))
             If Not File.Exists(strBatchFile) Then
                 strLog &= vbNewLine & CStr(row(columnTaskName)) & ": " & strBatchFile
-                If Not bAnalysisOnly Then
-                    jnDeleteScheduledTask(Trim(CStr(row(columnTaskName))))
-                    row.Delete()
-                End If
+                If Not bAnalysisOnly Then jnDeleteScheduledTask(Trim(CStr(row(columnTaskName))))
             End If
         Next
-        If Not bAnalysisOnly Then jnSaveScheduleTable()
         WriteLog(strLog)
         Return strLog
     End Function
