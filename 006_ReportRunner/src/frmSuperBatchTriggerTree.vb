@@ -60,7 +60,8 @@ Public Class frmSuperBatchTriggerTree
                 jnTreeViewNode.NodeSize = New Size(50, 65)
                 jnTreeViewNode.Text = gc_strGOOD
                 jnTreeViewNode.ImageAlignment = eImageAlignment.Near
-                jnReturnNodeGood = TreeGX1.Nodes.Add(jnTreeViewNode)
+                jnReturnNodeGood = parentNodeIn.Nodes.Add(jnTreeViewNode)
+                childNodeGood = jnTreeViewNode
                 strPreviousXMLFileName = strFullPathFileNameReturnGOOD
                 lCounterGood = lCounterGood + 1
             Else
@@ -77,7 +78,8 @@ Public Class frmSuperBatchTriggerTree
                 jnTreeViewNode.NodeSize = New Size(50, 65)
                 jnTreeViewNode.Text = gc_strBAD
                 jnTreeViewNode.ImageAlignment = eImageAlignment.Near
-                jnReturnNodeBad = TreeGX1.Nodes.Add(jnTreeViewNode)
+                jnReturnNodeBad = parentNodeIn.Nodes.Add(jnTreeViewNode)
+                childNodeBad = jnTreeViewNode
                 strPreviousBADXMLFileName = strFullPathFileNameReturnBad
                 lCounterBad = lCounterBad + 1
             Else
