@@ -7,9 +7,9 @@ Imports Xunit
 ' The batch jobs run through the program's own code: a batch of two jobs on the sample report, saved by the Batch
 ' window (jnSaveCurrentBatch) and read back as the window opens a batch; its jobs run from the first line behind the
 ' run's licence check (the per-job runner, ReportRunner.jnRunJobReport, as jnRunOneJob calls it), each export with its
-' own parameter values and its result written back into the batch file; and the runner's error paths. The burst window
-' keeps the groups chosen; the event rule buttons open no rule list without the event server licence. Module
-' ReportRunner and most members are Friend: they are reached by name.
+' own parameter values and its result written back into the batch file; the runner's error paths; the PDF and
+' spreadsheet merges of a run's outputs. The burst window keeps the groups chosen; the event rule buttons open no rule
+' list without the event server licence. Module ReportRunner and most members are Friend: they are reached by name.
 Public Class BatchTests
 
     Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
@@ -139,6 +139,60 @@ Public Class BatchTests
         Dim args As Object() = {batchFile, dt.Rows(0), "", "", False, "", False, "", False}
         Assert.True(CBool(RR("jnRunJobReport", args)), CStr(args(2)))
         Assert.NotEmpty(Directory.GetFiles(folder, "*.zip"))
+    End Sub
+
+    ''' <summary>Runs jobs of the sample report of one format into the folder (one a region, the region its description)
+    ''' behind the licence check, as the only outputs of the run; gives the files they wrote.</summary>
+    Private Shared Function RunJobsIntoFolder(ByVal folder As String, ByVal format As String, ParamArray regions As String()) As String()
+        RR("jnClear_jnRRBatchOutputFilesArrayList")
+        Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
+        For Each region As String In regions
+            AddJob(dt, folder, region)
+            dt.Rows(dt.Rows.Count - 1)(Column("gc_strJobFormat")) = format
+            dt.Rows(dt.Rows.Count - 1)(Column("gc_strJobDestination")) = folder
+        Next
+        For Each row As DataRow In dt.Rows
+            Dim args As Object() = {Path.Combine(folder, "Run.xml"), row, "", "", False, "", False, "", False}
+            Assert.True(CBool(RR("jnRunJobReport", args)), CStr(args(2)))
+        Next
+        Return Directory.GetFiles(folder)
+    End Function
+
+    <Fact>
+    Public Sub PdfMerge_JoinsThePdfOfEveryJobOfTheRun_EachJobOnOneReportInItsOwnFile()
+        Dim folder As String = NewFolder("batch")
+        Dim outputs As String() = RunJobsIntoFolder(folder, "PDF", "North", "South", "East")
+        Assert.Equal(3, outputs.Count(Function(f) f.EndsWith(".pdf")))
+        Dim modul As Type = Program.GetType("Report_Runner.ReportRunner")
+        SetMember(modul, "bPDFMerge", True)
+        Try
+            RR("jnDoPDFProcessing")
+        Finally
+            SetMember(modul, "bPDFMerge", False)
+        End Try
+        Dim merged As String = Directory.GetFiles(folder, "* merged.pdf").Single()
+        Assert.Equal(3, PdfSharp.Pdf.IO.PdfReader.Open(merged, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).PageCount)
+    End Sub
+
+    <Fact>
+    Public Sub XlsMerge_MakesOneWorkbookWithTheSheetOfEveryExcelJobOfTheRun()
+        Dim folder As String = NewFolder("batch")
+        Assert.Equal(2, RunJobsIntoFolder(folder, "EXL", "North", "South").Count(Function(f) f.EndsWith(".xls")))
+        Dim modul As Type = Program.GetType("Report_Runner.ReportRunner")
+        SetMember(modul, "bXLSMerge", True)
+        Try
+            RR("jnDoXLSProcessing", "EXL")
+        Finally
+            SetMember(modul, "bXLSMerge", False)
+        End Try
+        Using stream As FileStream = File.OpenRead(Directory.GetFiles(folder, "* merged.xls").Single())
+            Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook(stream)
+            Assert.Equal(2, book.NumberOfSheets)
+            Dim cells = Function(i As Integer) Enumerable.Range(0, book.GetSheetAt(i).LastRowNum + 1).Select(Function(r) book.GetSheetAt(i).GetRow(r)).
+                                                   Where(Function(r) r IsNot Nothing).SelectMany(Function(r) r.Cells).Select(Function(c) c.ToString()).ToList()
+            Assert.Contains("Abbott Supplies", cells(0))
+            Assert.Contains("Brightwater Ltd", cells(1))
+        End Using
     End Sub
 
     ''' <summary>The Batch window's default instance of a form (My.Forms).</summary>

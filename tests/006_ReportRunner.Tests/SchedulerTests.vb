@@ -2,11 +2,13 @@ Imports System.IO
 Imports System.Reflection
 Imports Microsoft.Win32.TaskScheduler
 Imports Report_Runner
+Imports System.Windows.Forms
 Imports Xunit
 
 ' The scheduler window's jobs run through the program's own code, on the Task Scheduler stand-in kept in a folder of
 ' the test: a weekly task of a saved batch listed by the window with its next run time and deleted with its schedule,
-' and the repair of the list against the tasks. The window's members are Friend or Private: they are reached by name.
+' the repair of the list against the tasks, and the trigger tree of a chain of follow-up batches. The window's members
+' are Friend or Private: they are reached by name.
 Public Class SchedulerTests
 
     Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
@@ -68,10 +70,31 @@ Public Class SchedulerTests
             Assert.Equal(DayOfWeek.Monday, nextRun.DayOfWeek)
             Assert.Equal(6, nextRun.Hour)
 
-            window.GetType().GetMethod("jnDeleteScheduledTask", AnyMember).Invoke(Nothing, New Object() {"Orders"})
+            Run(window, "jnDeleteScheduledTask", "Orders")
             Using ts As New TaskService()
                 Assert.Null(ts.GetTask(Prefix() & "Orders"))
             End Using
+            Run(window, "jnLoadScheduleTable")
+            Assert.Equal(0, CType(Member(window, "XMLGlobalSchedulerDataTable"), DataTable).Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TriggerTree_ShowsEachFollowUpBatchUnderTheBatchThatTriggersIt()
+        Dim folder As String = NewFolder("trigger")
+        For Each batch As String In {"A", "B", "C"}
+            File.WriteAllText(Path.Combine(folder, batch & ".xml"), "<NewDataSet />")
+        Next
+        File.WriteAllText(Path.Combine(folder, "A.ini"), "IfGoodRunTriggerThisBatch=B.xml" & vbCrLf)
+        File.WriteAllText(Path.Combine(folder, "B.ini"), "IfGoodRunTriggerThisBatch=C.xml" & vbCrLf)
+        Using tree As Form = CType(Activator.CreateInstance(Program.GetType("Report_Runner.frmSuperBatchTriggerTree"), True), Form)
+            SetMember(tree, "strStartingBatchXML", Path.Combine(folder, "A.xml"))
+            tree.Show()
+            Dim nodes As TreeNodeCollection = CType(Member(tree, "TreeGX1"), TreeView).Nodes
+            Assert.Equal(1, nodes.Count)
+            Assert.Equal(1, nodes(0).Nodes.Count)
+            Assert.Equal(1, nodes(0).Nodes(0).Nodes.Count)
+            Assert.Equal(0, nodes(0).Nodes(0).Nodes(0).Nodes.Count)
         End Using
     End Sub
 
