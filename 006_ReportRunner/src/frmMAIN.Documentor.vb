@@ -67,7 +67,7 @@ Partial Public Class frmMAINDocumentor
 
                 Else
 
-                    Call MESSAGE_BOX_SHOW("red", "A", "Error Connecting to Database.", .LastErrorMessage, "", "", ENUM_BUTTONS.OK, ENUM_ICONS.Error)
+                    Call MESSAGE_BOX_SHOW("red", "A", "Error Connecting to Database.", jnDatabase.LastErrorMessage, "", "", ENUM_BUTTONS.OK, ENUM_ICONS.Error)
 
                 End If
 
@@ -164,7 +164,7 @@ Partial Public Class frmMAINDocumentor
 
                     Else
 
-                        Call MESSAGE_BOX_SHOW("red", "A", "Error Connecting to Database.", .LastErrorMessage, "", "", ENUM_BUTTONS.OK, ENUM_ICONS.Error)
+                        Call MESSAGE_BOX_SHOW("red", "A", "Error Connecting to Database.", jnDatabase.LastErrorMessage, "", "", ENUM_BUTTONS.OK, ENUM_ICONS.Error)
 
                     End If
 
@@ -258,7 +258,7 @@ Partial Public Class frmMAINDocumentor
 
                     Else
 
-                        Call MESSAGE_BOX_SHOW("red", "A", "Error Connecting to Database.", .LastErrorMessage, "", "", ENUM_BUTTONS.OK, ENUM_ICONS.Error)
+                        Call MESSAGE_BOX_SHOW("red", "A", "Error Connecting to Database.", jnDatabase.LastErrorMessage, "", "", ENUM_BUTTONS.OK, ENUM_ICONS.Error)
 
                     End If
 

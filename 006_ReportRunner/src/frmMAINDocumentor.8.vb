@@ -195,14 +195,14 @@ Partial Public Class frmMAINDocumentor
 
             Dim dgvr As System.Windows.Forms.DataGridViewRow = jnDataGridViewXMainGrid.CurrentRow
             ' If there is no current row, this throws and is handled by the Catch below.
-            My.Forms.frmJNRRDReportsAssistant.strSingleReportKey = CStr(jnDataGridViewXMainGrid.Rows(dgvr.Index).Cells(CATEGORY_REPORT_DEFINITION_TABLESCHEMA_TABLENAME & ".ReportName").Value)
+            My.Forms.frmJNRRDReportsAssistant.strSingleReportKey = CStr(jnDataGridViewXMainGrid.Rows(dgvr.Index).Cells(jnDataGridViewHeaderedDocumentor.AbsOutFileName).Value)
 
-            Dim strFilteredReportsKeys As String = CStr(jnDataGridViewXMainGrid.Rows(0).Cells(REPORT_SCHEDULE_CONDITIONS_TABLESCHEMA_TABLENAME & ".FilterValue").Value)
+            Dim strFilteredReportsKeys As String = CStr(jnDataGridViewXMainGrid.Rows(0).Cells(jnDataGridViewHeaderedDocumentor.AbsOutFileName).Value)
 
             For idx As Integer = 0 To jnDataGridViewXMainGrid.RowCount - 1
 
                 ' Keys are joined with jnSpace(10) as the separator.
-                strFilteredReportsKeys = strFilteredReportsKeys & jnSpace(10) & CStr(jnDataGridViewXMainGrid.Rows(idx).Cells(REPORT_SCHEDULE_CONDITIONS_TABLESCHEMA_TABLENAME & ".FilterValue").Value)
+                strFilteredReportsKeys = strFilteredReportsKeys & jnSpace(10) & CStr(jnDataGridViewXMainGrid.Rows(idx).Cells(jnDataGridViewHeaderedDocumentor.AbsOutFileName).Value)
 
             Next idx
 

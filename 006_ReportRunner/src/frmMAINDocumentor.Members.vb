@@ -44,8 +44,6 @@ Partial Public Class frmMAINDocumentor
     Private Const gc_strDefaultSQLExecuteReport As String = "SELECT *"
     Private Const gc_strFromClause As String = " FROM rrDocumentor"
     Private Const gc_lngNull As Long = 0
-    Private Const CATEGORY_REPORT_DEFINITION_TABLESCHEMA_TABLENAME As String = "rrDocumentor"
-    Private Const REPORT_SCHEDULE_CONDITIONS_TABLESCHEMA_TABLENAME As String = "rrParameters"
     Private Const DeleteFileOrSubdirectoryField As String = "DirectoryName"
     Private Const SQLAND As String = "AND"
     Private Const DoService As Boolean = False
@@ -100,10 +98,11 @@ Partial Public Class frmMAINDocumentor
         End Get
     End Property
 
-    ' The sound a finished run plays; the window refreshes the list after a run only when it is the "next" sound.
+    ' The sound a finished documenting run goes on with: the "next" sound (SOUND_PLAY_START's), on which the window
+    ' refreshes the list and enables its buttons again.
     Private ReadOnly Property SOUND_COMPLETE_MESSAGE_SPEAK As String
         Get
-            Return jnMedia.Sound_Batch_Complete
+            Return jnMedia.Sound_Batch_Next_Yes
         End Get
     End Property
 
@@ -715,6 +714,9 @@ Partial Public Class frmMAINDocumentor
     End Enum
 
     Private NotInheritable Class jnDatabase
+        ''' <summary>Why the last connect failed, for the window's error box.</summary>
+        Friend Shared LastErrorMessage As String = ""
+
         ''' <summary>True when the database's server takes a connection.</summary>
         Friend Shared Function DATABASE_CONNECT(ByVal strType As String, ByVal strConnectionString As String) As Boolean
             Try
@@ -723,7 +725,8 @@ Partial Public Class frmMAINDocumentor
                 End Using
                 Return True
             Catch ex As Exception
-                Singletons.SelfReferenceHolder70.Log("SQLServer_Connect - " & ex.Message)
+                LastErrorMessage = "SQLServer_Connect - " & ex.Message
+                Singletons.SelfReferenceHolder70.Log(LastErrorMessage)
                 Return False
             End Try
         End Function
@@ -797,7 +800,10 @@ Partial Public Class frmMAINDocumentor
     Private Function DialogFileFolderSelect(ByVal oForm As frmMAINDocumentor, ByVal strFilter As String, ByVal strStartFolder As String, ByVal bFiles As Boolean, ByVal bFolders As Boolean, ByVal strPrompt As String, ByVal strSound As String, ByVal oImage As Image, ByVal strDefault As String, ByVal oArgs As Object, ByVal strTitle As String) As DialogResult
         oForm.FolderBrowserDialog1.SelectedPath = strStartFolder
         oForm.FolderBrowserDialog1.Description = strPrompt
-        Return oForm.FolderBrowserDialog1.ShowDialog(oForm)
+        Dim eResult As DialogResult = oForm.FolderBrowserDialog1.ShowDialog(oForm)
+        ' The chosen folder is the one Refresh Folder documents again (it reads it from its tooltip).
+        If eResult = DialogResult.OK Then oForm.ButtonItemRefreshDirectory.Tooltip = oForm.FolderBrowserDialog1.SelectedPath
+        Return eResult
     End Function
 
     Private Function DialogFileFolderCurrentName(ByVal oForm As frmMAINDocumentor) As String

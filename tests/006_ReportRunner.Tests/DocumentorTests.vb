@@ -4,10 +4,12 @@ Imports System.Xml
 Imports Report_Runner
 Imports Xunit
 
-' The documentor's job through the program's own code: a folder of reports documented by the documentor class as the
+' The documentor's jobs through the program's own code: a folder of reports documented by the documentor class as the
 ' Documentor window starts it (LoopDirectoryAndDocumentReports, the first line behind the window's licence check), each
-' report to its <report>.rpt.xml, with and without the subfolders. The class's members are Friend or Private: they
-' are reached by name.
+' report to its <report>.rpt.xml, with and without the subfolders; the window's Documentor Reports button opening the
+' reports assistant on the chosen report of the documented list; its Add Folder and Refresh Folder buttons, which stop
+' at the SQL Server connection (none is set here). The class's and window's members are Friend or Private: they are
+' reached by name.
 Public Class DocumentorTests
 
     Private Shared ReadOnly Program As Assembly = GetType(jnClassKKLicensingManager2030).Assembly
@@ -16,7 +18,7 @@ Public Class DocumentorTests
                                                                                    "..", "..", "..", "..", "..", "006_ReportRunner", "samples", "Sample.rpt"))
 
     ''' <summary>Documents the folder as the Documentor window does, closing each parameter dialog it opens.</summary>
-    Private Shared Sub Document(ByVal folder As String, ByVal folderOnly As Boolean)
+    Private Shared Function Document(ByVal folder As String, ByVal folderOnly As Boolean) As Object
         Dim documentor As Object = Activator.CreateInstance(Program.GetType("Report_Runner.jnClassReportRunnerDocumentor"), True)
         Using closer As New Windows.Forms.Timer With {.Interval = 200}
             AddHandler closer.Tick, Sub()
@@ -27,7 +29,8 @@ Public Class DocumentorTests
             closer.Start()
             documentor.GetType().GetMethod("LoopDirectoryAndDocumentReports", AnyMember).Invoke(documentor, New Object() {folder, folderOnly})
         End Using
-    End Sub
+        Return documentor
+    End Function
 
     ''' <summary>The values of every attribute in the XML file.</summary>
     Private Shared Function AttributeValues(ByVal file As String) As String()
@@ -35,6 +38,98 @@ Public Class DocumentorTests
         document.Load(file)
         Return document.SelectNodes("//@*").Cast(Of XmlAttribute)().Select(Function(a) a.Value).ToArray()
     End Function
+
+    ''' <summary>
+    ''' The Documentor window the documenting runs show their progress in (My.Forms.frmMAINDocumentor), with the
+    ''' documented-reports list kept in the folder; the data folder is set back after the test.
+    ''' </summary>
+    Private Shared Sub WithDocumentorWindow(ByVal folder As String, ByVal test As Action(Of Windows.Forms.Form))
+        Dim application As Object = Member(Program.GetType("Report_Runner.My.MyProject"), "Application")
+        Dim dataFolder As Object = Member(application, "gAppDataFolder")
+        SetMember(application, "gAppDataFolder", folder)
+        Try
+            test(CType(Member(Member(Program.GetType("Report_Runner.My.MyProject"), "Forms"), "frmMAINDocumentor"), Windows.Forms.Form))
+        Finally
+            SetMember(application, "gAppDataFolder", dataFolder)
+        End Try
+    End Sub
+
+    Private Shared Sub Click(ByVal window As Windows.Forms.Form, ByVal handler As String)
+        window.GetType().GetMethod(handler, AnyMember).Invoke(window, {window, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Runs the action while a timer answers each dialog as it opens: the answer gets the dialog, and the
+    ''' texts of the message boxes are returned in turn.</summary>
+    Private Shared Function Answering(ByVal answer As Action(Of Windows.Forms.Form), ByVal action As Action) As List(Of String)
+        Dim messages As New List(Of String)
+        Using answerer As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler answerer.Tick, Sub()
+                                           For Each box As Windows.Forms.Form In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.Modal).ToArray()
+                                               ' Mono's message box paints its text, which it keeps in msgbox_text.
+                                               Dim text As FieldInfo = box.GetType().GetField("msgbox_text", AnyMember)
+                                               If text IsNot Nothing Then messages.Add(CStr(text.GetValue(box)))
+                                               answer(box)
+                                           Next
+                                       End Sub
+            answerer.Start()
+            action()
+        End Using
+        Return messages
+    End Function
+
+    <Fact>
+    Public Sub DocumentorReports_OpensTheAssistantOnTheChosenReport()
+        Dim folder As String = NewFolder("documentor")
+        File.Copy(SampleReport, Path.Combine(folder, "Orders.rpt"))
+        File.Copy(SampleReport, Path.Combine(folder, "Returns.rpt"))
+        Dim keys As String() = Nothing
+        Dim messages As List(Of String) = Nothing
+        WithDocumentorWindow(folder, Sub(window)
+                                         ' The folder documented as Add Folder by Name does it, the list shown in the grid, the second report chosen.
+                                         Dim documentor As Object = Document(folder, True)
+                                         documentor.GetType().GetMethod("AppendAllDirectories", AnyMember).Invoke(documentor, Nothing)
+                                         Click(window, "ButtonItemRefresh_Click")
+                                         Dim grid As Windows.Forms.DataGridView = CType(Member(window, "jnDataGridView"), Windows.Forms.DataGridView)
+                                         grid.CurrentCell = grid.Rows(1).Cells(0)
+                                         messages = Answering(Sub(f)
+                                                                  If f.Name = "frmJNRRDReportsAssistant" Then keys = {CStr(Member(f, "strSingleReportKey")), CStr(Member(f, "strFilteredReportsKeys"))}
+                                                                  f.Close()
+                                                              End Sub, Sub() Click(window, "ButtonItemReports_Click"))
+                                     End Sub)
+
+        Assert.Empty(messages)
+        Assert.Equal(Path.Combine(folder, "Returns.rpt"), keys(0))
+        Assert.Contains(Path.Combine(folder, "Orders.rpt"), keys(1))
+        Assert.Contains(Path.Combine(folder, "Returns.rpt"), keys(1))
+    End Sub
+
+    <Fact>
+    Public Sub AddFolderThenRefreshFolder_SayWhyTheConnectFailedAndAskAgainForTheChosenFolder()
+        Dim folder As String = NewFolder("documentor")
+        File.Copy(SampleReport, Path.Combine(folder, "Orders.rpt"))
+        Dim messages As List(Of String) = Nothing
+        Dim buttons As DevComponents.DotNetBar.SubItemsCollection = Nothing
+        WithDocumentorWindow(folder, Sub(window)
+                                         Dim dialog As Windows.Forms.FolderBrowserDialog = CType(Member(window, "FolderBrowserDialog1"), Windows.Forms.FolderBrowserDialog)
+                                         buttons = CType(Member(window, "RibbonBarJobs"), DevComponents.DotNetBar.RibbonBar).Items
+                                         ' The folder is chosen in the folder dialog; Refresh Folder's question is answered Yes.
+                                         messages = Answering(Sub(f)
+                                                                  Dim choice As String = If(f.Controls.OfType(Of Windows.Forms.TreeView)().Any(), "OK", "Yes")
+                                                                  If choice = "OK" Then dialog.SelectedPath = folder
+                                                                  Dim button As Windows.Forms.Button = f.Controls.OfType(Of Windows.Forms.Button)().FirstOrDefault(Function(b) b.Text = choice)
+                                                                  If button IsNot Nothing Then button.PerformClick() Else f.Close()
+                                                              End Sub, Sub()
+                                                                           Click(window, "ButtonItemAddDirectory_Click")
+                                                                           Click(window, "ButtonItemRefreshDirectory_Click")
+                                                                       End Sub)
+                                     End Sub)
+
+        ' Each error box says why, Refresh Folder asks about the folder Add Folder chose, and the Reports buttons that
+        ' Refresh Folder turned off are on again.
+        Dim why As String = "SQLServer_Connect - The ConnectionString property has not been initialized."
+        Assert.Equal({why, folder, why}, messages)
+        Assert.All(buttons.Cast(Of DevComponents.DotNetBar.BaseItem)(), Sub(b) Assert.True(b.Enabled))
+    End Sub
 
     <Fact>
     Public Sub FolderOfTwoReports_Documented_GivesEachReportItsXmlWithParametersAndTables()
