@@ -222,7 +222,7 @@ Partial Public Class frmMireNiaAdminGMDashboard
         Dim oBottom As New FlowLayoutPanel() With {.Dock = DockStyle.Bottom, .Height = 96}
         Dim oLimits As New FlowLayoutPanel() With {.Dock = DockStyle.Fill}
         oLimits.Controls.AddRange(New Control() {Me.LabelXYellow, Me.SliderYellow, Me.LabelXRed, Me.SliderRed})
-        Me.GroupBox1.Size = New Size(340, 90)
+        Me.GroupBox1.Size = New Size(250, 90)
         Me.GroupBox1.Controls.Add(oLimits)
         Dim oShow As New FlowLayoutPanel() With {.Dock = DockStyle.Fill}
         oShow.Controls.AddRange(New Control() {Me.CheckBoxXReports, Me.CheckBoxXBatches, Me.CheckBoxXBoth})
@@ -232,7 +232,7 @@ Partial Public Class frmMireNiaAdminGMDashboard
         oRefresh.Controls.AddRange(New Control() {Me.SliderRefreshInterval, Me.LabelXRefreshSeconds, Me.LabelX1, Me.MaskedTextBoxSMSPhone, Me.ButtonTest, Me.ButtonClear, Me.LabelX2})
         Me.LabelXRefreshSeconds.AutoSize = True
         Me.LabelX2.AutoSize = True
-        Me.GroupBox3.Size = New Size(520, 90)
+        Me.GroupBox3.Size = New Size(560, 90)
         Me.GroupBox3.Controls.Add(oRefresh)
         oBottom.Controls.AddRange(New Control() {Me.GroupBox1, Me.GroupBox2, Me.GroupBox3})
 

@@ -5,9 +5,10 @@ Imports Report_Runner
 Imports Xunit
 
 ' The enterprise admin screens' jobs through their own code (nothing in the program opens these windows, so each is
-' created as its code is): the groups and users list loading the enterprise users file into its grid, and the report
-' editor checking a report's entries and handing them to the reports list. The windows' members are Friend or
-' Private: they are reached by name.
+' created as its code is): the groups and users list loading the enterprise users file into its grid, the report
+' editor checking a report's entries and handing them to the reports list, and the global monitoring dashboard showing
+' its SMS phone box and Test button at its own size. The windows' members are Friend or Private: they are reached by
+' name.
 Public Class AdminScreensTests
 
     Private Shared ReadOnly Program As Assembly = GetType(jnClassTwilio).Assembly
@@ -63,6 +64,23 @@ Public Class AdminScreensTests
         Finally
             SetGlobal("gViewerEnterpriseUsersFile", "")
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub Dashboard_AtItsOwnSize_ShowsTheSmsPhoneAndItsTestButton()
+        Using dashboard As Form = Window("frmMireNiaAdminGMDashboard")
+            CType(Member(dashboard, "Timer1"), Timer).Enabled = False
+            dashboard.Show()
+            For Each name As String In {"MaskedTextBoxSMSPhone", "ButtonTest"}
+                Dim control As Control = CType(Member(dashboard, name), Control)
+                Dim shown As Rectangle = control.RectangleToScreen(control.ClientRectangle)
+                Dim parent As Control = control.Parent
+                While parent IsNot Nothing
+                    Assert.True(parent.RectangleToScreen(parent.ClientRectangle).Contains(shown), name & " lies outside its " & parent.GetType().Name)
+                    parent = parent.Parent
+                End While
+            Next
+        End Using
     End Sub
 
     <Fact>
