@@ -1,7 +1,7 @@
 ' The Master console's designer code, which its designer files declare but do not hold: the controls the code uses, in
 ' a plain layout (the ribbon with its Home, Enterprise Viewer, Global Monitoring, Passwords and About tabs at the top;
-' the sign-on pane and the task log in the middle; the status bar at the bottom). The handlers are wired at the end of
-' InitializeComponent.
+' the sign-on pane and the task log in the middle, with the message line and progress bar under the log; the status bar
+' at the bottom). The handlers are wired at the end of InitializeComponent.
 Partial Public Class frmMAINMireNiaMaster
 
     ' The same controls under the other names the console's code reads them by.
@@ -24,6 +24,10 @@ Partial Public Class frmMAINMireNiaMaster
     Friend WithEvents panelSearchCurrentFiles As System.Windows.Forms.Panel
     Friend WithEvents panelSearchCurrentFilesResults As System.Windows.Forms.Panel
     Friend WithEvents panelLeftReverseSearchList As System.Windows.Forms.Panel
+    ' The progress bar and message line that the admin lists update on the main window (frmMain), which finds them by
+    ' late binding: they are Public.
+    Public WithEvents JnProgressBarUpdatePercent As DevComponents.DotNetBar.Controls.ProgressBarX
+    Public WithEvents JnLabelReportRunnerStartup As jnWindowsControlsLibrary.jnLabelControl
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
@@ -127,6 +131,8 @@ Partial Public Class frmMAINMireNiaMaster
         Me.panelSearchCurrentFiles = New System.Windows.Forms.Panel()
         Me.panelSearchCurrentFilesResults = New System.Windows.Forms.Panel()
         Me.panelLeftReverseSearchList = New System.Windows.Forms.Panel()
+        Me.JnProgressBarUpdatePercent = New DevComponents.DotNetBar.Controls.ProgressBarX()
+        Me.JnLabelReportRunnerStartup = New jnWindowsControlsLibrary.jnLabelControl()
         Me.BarBottomStatusBar = New DevComponents.DotNetBar.Bar()
         Me.lblBarStatus = New DevComponents.DotNetBar.LabelItem()
         Me.LabelItemBeginSpace = New DevComponents.DotNetBar.LabelItem()
@@ -254,9 +260,18 @@ Partial Public Class frmMAINMireNiaMaster
         Me.panelSearchCurrentFiles.Visible = False
         Me.panelSearchCurrentFilesResults.Visible = False
         Me.panelLeftReverseSearchList.Visible = False
+        ' Under the task log: the message line, and the progress bar, shown while a list is saved.
+        Me.JnProgressBarUpdatePercent.Dock = DockStyle.Right
+        Me.JnProgressBarUpdatePercent.Width = 300
+        Me.JnProgressBarUpdatePercent.Visible = False
+        Me.JnLabelReportRunnerStartup.Dock = DockStyle.Fill
+        Me.JnLabelReportRunnerStartup.Text = ""
+        Dim oProgress As New Panel() With {.Dock = DockStyle.Bottom, .Height = 24}
+        oProgress.Controls.AddRange(New Control() {Me.JnLabelReportRunnerStartup, Me.JnProgressBarUpdatePercent})
         Me.PanelBackgroundColor.Dock = DockStyle.Fill
         Me.PanelBackgroundColor.Controls.Add(Me.RichTextBoxLog)
         Me.PanelBackgroundColor.Controls.Add(Me.LabelLog)
+        Me.PanelBackgroundColor.Controls.Add(oProgress)
         Me.PanelBackgroundColor.Controls.Add(Me.panelSearchCurrentFiles)
         Me.PanelBackgroundColor.Controls.Add(Me.panelSearchCurrentFilesResults)
         Me.PanelBackgroundColor.Controls.Add(Me.panelLeftReverseSearchList)
