@@ -120,9 +120,9 @@ Partial Public Class jnClassReportRunnerDocumentor
             If Not ExecuteCommand("" & _DatabaseOwner & "" & Replace(strReportFileNameLong, "'", "''") & "", True) Then
                 Exit Do
             End If
-            ' A key of zero or less means no record is left for this name, which is the normal way
-            ' out of the loop.
-            If CInt(_LastReturnValue) <= 0 Then
+            ' No row (the value stays empty) or a key of zero or less means no record is left for
+            ' this name, which is the normal way out of the loop.
+            If Val(_LastReturnValue) <= 0 Then
                 Exit Do
             End If
             Dim iReportKey As Integer = CInt(_LastReturnValue)
