@@ -110,8 +110,12 @@ Public Class frmEventsEditorFiles
         Dim strShortenFileName As String = ""
 
         ' The starting folder comes from the batch path stored on the list form, not from the text
-        ' box.
-        SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(frmEventsListFiles.strRunThisBatch)
+        ' box; a rule with no batch yet starts in the batches folder.
+        If System.IO.Path.IsPathRooted(Trim(frmEventsListFiles.strRunThisBatch)) Then
+            SaveFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(frmEventsListFiles.strRunThisBatch)
+        Else
+            SaveFileDialog1.InitialDirectory = _objGeneralSettings.gAppDataBatchesFolder
+        End If
 
         SaveFileDialog1.FileName = ""
         SaveFileDialog1.Title = "Select a Batch File"

@@ -52,26 +52,30 @@ Public Class frmEventsListFiles
         ' The edit dialog reports back through the Friend fields. An empty strRuleName after
         ' it closes means nothing is added.
         If strRuleName <> "" Then
-            ' AddNew moves Position to the new row, so every jnDataView.Item(Position) below
-            ' writes into it.
+            ' The rule is written into the row AddNew returns: on the view sorted by Rulename,
+            ' the row at Position can be another rule.
             Dim objNewRow As Object = BindingSourceEventsFileRules.AddNew()
             Dim strNewGUID As String = Guid.NewGuid().ToString
             ' After EndEdit commits the row, the sorted view may move it away from Position.
             ' This GUID is how jnResetGridToCurrentRecord finds the row again.
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("PrimaryKey") = strNewGUID
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("RecordType") = 0
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("Rulename") = strRuleName
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("WatchThisFileName") = strWatchThisFileName
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("RunThisBatch") = strRunThisBatch
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("FlagMoveFile") = strFlagMoveFile
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("MoveToThisDirectory") = strMoveToThisDirectory
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("DeleteFileYesNo") = strFlagDeleteFile
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("RenameFileYesNo") = strFlagRenameFile
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("ActiveInactiveStatus") = strStatus
+            objNewRow("PrimaryKey") = strNewGUID
+            objNewRow("RecordType") = 0
+            objNewRow("Rulename") = strRuleName
+            objNewRow("WatchThisFileName") = strWatchThisFileName
+            objNewRow("RunThisBatch") = strRunThisBatch
+            objNewRow("FlagMoveFile") = strFlagMoveFile
+            objNewRow("MoveToThisDirectory") = strMoveToThisDirectory
+            objNewRow("DeleteFileYesNo") = strFlagDeleteFile
+            objNewRow("RenameFileYesNo") = strFlagRenameFile
+            objNewRow("ActiveInactiveStatus") = strStatus
             ' The date text follows the current culture's short date and long time formats.
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("DateCreated") = Now.ToShortDateString & " " & Now.ToLongTimeString
-            jnDataView.Item(BindingSourceEventsFileRules.Position)("DateLastRun") = Now.ToShortDateString & " " & Now.ToLongTimeString
+            objNewRow("DateCreated") = Now.ToShortDateString & " " & Now.ToLongTimeString
+            objNewRow("DateLastRun") = Now.ToShortDateString & " " & Now.ToLongTimeString
+            objNewRow.EndEdit()
             BindingSourceEventsFileRules.EndEdit()
+            ' Mono's view reports the committed row as added a second time: the grid is rebuilt
+            ' from the view, so it shows no empty row.
+            CType(BindingContext(jnDataView), CurrencyManager).Refresh()
             BindingSourceEventsFileRules.MoveLast()
             DataGridViewEvents.Refresh()
             DataGridViewEvents.Refresh()

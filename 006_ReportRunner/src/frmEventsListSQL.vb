@@ -47,10 +47,10 @@ Public Class frmEventsListSQL
 
         If String.IsNullOrWhiteSpace(strRuleName) = False Then
             Dim BlankRecordItem As DataRowView = jnDataView.AddNew()
-            ' The current time as text is passed as the search value. When no GUID equals it, the
-            ' first row is selected.
-            Dim xstr As String = Date.Now.ToString
+            ' The new rule's key, by which the grid selects it again.
+            Dim xstr As String = Guid.NewGuid().ToString
 
+            BlankRecordItem("GUID") = xstr
             BlankRecordItem("RuleName") = strRuleName
             BlankRecordItem("TriggerBatchQuery") = strTriggerBatchQuery
             BlankRecordItem("RunThisBatch") = strRunThisBatch
@@ -63,6 +63,9 @@ Public Class frmEventsListSQL
             BlankRecordItem("DateCreated") = Date.Now.ToString(dateFormatDataView)
             BlankRecordItem("DateLastUpdated") = Date.Now.ToString(dateFormatDataView)
             BlankRecordItem.EndEdit()
+            ' Mono's view reports the committed row as added a second time: the grid is rebuilt
+            ' from the view, so it shows no empty row.
+            CType(BindingContext(jnDataView), CurrencyManager).Refresh()
 
             jnResetGridToCurrentRecord(xstr)
         End If
@@ -90,8 +93,6 @@ Public Class frmEventsListSQL
 
             strRuleName = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("RuleName"))
             strTriggerBatchQuery = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("TriggerBatchQuery"))
-            ' RunThisBatch is captured as text before the row value is normalised below, so the
-            ' editor sees the stored text.
             strRunThisBatch = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("RunThisBatch"))
             strPreBatchQuery = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("PreBatchQuery"))
             strAfterBatchQuery = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("AfterBatchQuery"))
@@ -99,14 +100,6 @@ Public Class frmEventsListSQL
             strTimeEnd = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("TimeEnd"))
             strStatus = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("Status"))
 
-            ' Rewrites the row's RunThisBatch as a CheckState. The edit further down overwrites it
-            ' again with strRunThisBatch.
-            If CBool(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("RunThisBatch")) = True Then
-                jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("RunThisBatch") = CheckState.Checked
-            End If
-            If CBool(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("RunThisBatch")) = False Then
-                jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("RunThisBatch") = CheckState.Unchecked
-            End If
             strDateCreated = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("DateCreated"))
             strDateLastUpdated = CStr(jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("DateLastUpdated"))
 
@@ -128,6 +121,7 @@ Public Class frmEventsListSQL
                 frmEdit.TimeStart.Text = strTimeStart
             End If
             frmEdit.TimeEnd.Text = strTimeEnd
+            frmEdit.CheckBoxCanONLYRunBetween.Checked = (strTimeStart <> "")
             frmEdit.SwitchButtonEnableDisable.Value = (strStatus = "Active")
             frmEdit.TextBoxDateCreated.Text = strDateCreated
             frmEdit.TextBoxDateLastUpdated.Text = strDateLastUpdated
@@ -246,6 +240,10 @@ Public Class frmEventsListSQL
         ' The view is disposed before the write. The table, not the view, is what goes to the
         ' file, and the form closes right after.
         jnDataView.Dispose()
+        ' Only rules are saved: a row with no rule name is the grid's new-row line.
+        For Each drowBlank As DataRow In XMLEventsSQLRulesDataTable.Select("ISNULL(RuleName, '') = ''")
+            XMLEventsSQLRulesDataTable.Rows.Remove(drowBlank)
+        Next
 
         intLoopCount = 0
         ' Tries the write up to 3 times with a 0.5 second pause after each failure. The form

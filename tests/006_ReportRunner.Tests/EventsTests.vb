@@ -103,7 +103,7 @@ Public Class EventsTests
     ' File rules
 
     <Fact>
-    Public Sub FileRuleList_NewRuleFromTheEditor_IsSavedWhenTheListCloses()
+    Public Sub FileRuleList_NewRulesFromTheEditor_AreSavedWhenTheListCloses()
         Dim settings As String = NewSettings()
         Dim batch As String = Path.Combine(settings, "Orders.xml")
         Dim list As Form = DefaultForm("frmEventsListFiles")
@@ -119,12 +119,21 @@ Public Class EventsTests
                                                            Click(editor, "JnButtonOK")
                                                        End Sub)
         Click(list, "JnButtonNew")
+        ' A second rule, listed before the first by name.
+        WhenShown(DefaultForm("frmEventsEditorFiles"), Sub(editor)
+                                                           Control(editor, "TextBoxRuleName").Text = "Invoices arrived"
+                                                           CType(Control(editor, "SwitchButtonEnableDisable"), CheckBox).Checked = False
+                                                           Click(editor, "JnButtonOK")
+                                                       End Sub)
+        Click(list, "JnButtonNew")
+        Assert.Equal(2, CType(Control(list, "DataGridViewEvents"), DataGridView).Rows.Count)
         Click(list, "JnButtonCloseGC")
 
         Dim saved As New DataSet
         saved.ReadXml(Path.Combine(settings, "XMLEventsFileRules.xml"))
-        Dim rule As DataRow = saved.Tables(0).Rows.Cast(Of DataRow)().Single()
-        Assert.Equal("Orders arrived", rule("Rulename"))
+        Assert.Equal({"Orders arrived", "Invoices arrived"}, saved.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Rulename"))).ToArray())
+        Assert.Equal(2, saved.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("PrimaryKey"))).Distinct().Count())
+        Dim rule As DataRow = saved.Tables(0).Rows(0)
         Assert.Equal("/data/in/orders.csv", rule("WatchThisFileName"))
         Assert.Equal(batch, rule("RunThisBatch"))
         Assert.Equal("1", rule("FlagMoveFile"))
@@ -155,6 +164,30 @@ Public Class EventsTests
         Assert.False(list.IsDisposed)
         Assert.True(list.Visible)
         Assert.Equal("Unsaved", CType(Member(list, "XMLEventsFileRulesDataTable"), DataTable).Rows(0)("Rulename"))
+        list.Close()
+        DisposeDefaultForm("frmEventsListFiles")
+    End Sub
+
+    <Fact>
+    Public Sub FileRuleEditor_BrowseForTheBatchOfANewRule_StartsInTheBatchesFolder()
+        NewSettings()
+        Dim batches As String = NewFolder("batches")
+        SetMember(MyApplication, "gAppDataBatchesFolder", batches)
+        Dim list As Form = DefaultForm("frmEventsListFiles")
+        list.Show()
+        Application.DoEvents()
+        Dim startedIn As String = Nothing
+        WhenShown(DefaultForm("frmEventsEditorFiles"), Sub(editor)
+                                                           WhenModalShown("DialogForm", Sub(dialog)
+                                                                                            startedIn = CType(Member(editor, "SaveFileDialog1"), FileDialog).InitialDirectory
+                                                                                            dialog.Close()
+                                                                                        End Sub)
+                                                           Click(editor, "JnButtonBrowseBatchTemplate")
+                                                           Click(editor, "JnButtonCancel")
+                                                       End Sub)
+        Click(list, "JnButtonNew")
+
+        Assert.Equal(batches, startedIn)
         list.Close()
         DisposeDefaultForm("frmEventsListFiles")
     End Sub
@@ -273,9 +306,8 @@ Public Class EventsTests
     End Sub
 
     <Fact>
-    Public Sub SqlRuleList_NewRuleFromTheEditor_IsSavedWithItsQueriesTimeWindowAndStatus()
+    Public Sub SqlRuleList_NewRuleFromTheEditor_IsSavedWithItsKeyQueriesTimeWindowAndStatus()
         Dim settings As String = NewSettings()
-        WriteSqlRules(settings, SqlRule("Nightly", "", "", "", "", "", "", "Active"))
         Dim list As Form = DefaultForm("frmEventsListSQL")
         list.Show()
         Application.DoEvents()
@@ -296,14 +328,40 @@ Public Class EventsTests
 
         Dim saved As New DataSet
         saved.ReadXml(Path.Combine(settings, "XMLEventsSQLRules.xml"))
-        Assert.Equal({"Nightly", "Orders ready"}, saved.Tables(0).Rows.Cast(Of DataRow)().Select(Function(saved_rule) CStr(saved_rule("RuleName"))).ToArray())
-        Dim rule As DataRow = saved.Tables(0).Rows(1)
+        ' Only the rule is saved, not the grid's new-row line.
+        Dim rule As DataRow = saved.Tables(0).Rows.Cast(Of DataRow)().Single()
+        Assert.Equal("Orders ready", rule("RuleName"))
+        Assert.True(Guid.TryParse(CStr(rule("GUID")), Nothing))
         Assert.Equal("/batches/orders.xml", rule("RunThisBatch"))
         Assert.EndsWith("select 1", CStr(rule("TriggerBatchQuery")))
         Assert.EndsWith("update orders set status = 'done'", CStr(rule("AfterBatchQuery")))
         Assert.Equal("08:00", rule("TimeStart"))
         Assert.Equal("18:00", rule("TimeEnd"))
         Assert.Equal("Active", rule("Status"))
+        DisposeDefaultForm("frmEventsListSQL")
+    End Sub
+
+    <Fact>
+    Public Sub SqlRuleList_EditedRule_TakesItsNewBatchAndKeepsItsTimeWindow()
+        Dim settings As String = NewSettings()
+        WriteSqlRules(settings, SqlRule("Nightly", "", "/batches/nightly.xml", "", "", "08:00", "18:00", "Active"), SqlRule("Weekly", "", "/batches/weekly.xml", "", "", "", "", "Active"))
+        Dim list As Form = DefaultForm("frmEventsListSQL")
+        list.Show()
+        Application.DoEvents()
+        WhenModalShown("frmEventsEditorSQL", Sub(editor)
+                                                 Control(editor, "TextBoxBatchTemplate").Text = "/batches/nightly2.xml"
+                                                 AnswerNextMessageBox("Yes")
+                                                 Click(editor, "JnButtonOK")
+                                             End Sub)
+        Click(list, "JnButtonEdit")
+        Click(list, "JnButtonCloseGC")
+
+        Dim saved As New DataSet
+        saved.ReadXml(Path.Combine(settings, "XMLEventsSQLRules.xml"))
+        Dim rules As DataRow() = saved.Tables(0).Rows.Cast(Of DataRow)().ToArray()
+        Assert.Equal({"/batches/nightly2.xml", "/batches/weekly.xml"}, rules.Select(Function(rule) CStr(rule("RunThisBatch"))).ToArray())
+        Assert.Equal("08:00", rules(0)("TimeStart"))
+        Assert.Equal("18:00", rules(0)("TimeEnd"))
         DisposeDefaultForm("frmEventsListSQL")
     End Sub
 
