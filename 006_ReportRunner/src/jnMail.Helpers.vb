@@ -185,11 +185,12 @@ Partial Module jnMail
             Return If(intField >= 1 AndAlso intField <= astrFields.Length, astrFields(intField - 1), "")
         End Function
 
+        ''' <summary>The entries, each once; a blank entry (a To, CC or BCC box left empty) is no recipient and is left out.</summary>
         Friend Shared Function RemoveDuplicates(ByVal alList As ArrayList, ByVal bIgnoreCase As Boolean) As ArrayList
             Dim alUnique As New ArrayList
             Dim colSeen As New HashSet(Of String)(If(bIgnoreCase, StringComparer.OrdinalIgnoreCase, StringComparer.Ordinal))
             For Each objItem As Object In alList
-                If colSeen.Add(Convert.ToString(objItem)) Then alUnique.Add(objItem)
+                If Trim(Convert.ToString(objItem)) <> "" AndAlso colSeen.Add(Convert.ToString(objItem)) Then alUnique.Add(objItem)
             Next
             Return alUnique
         End Function
@@ -222,6 +223,33 @@ Partial Module jnMail
     End Class
 
 End Module
+
+' The mail sender shows its progress in the SMTP group of the main window (frmMain.grpSMTP.lblSMTPStatus). In the
+' editions whose windows open the send-a-mail window (Viewer, Documentor, Master console) that is the window's status
+' label.
+Partial Public Class frmMAINViewer
+    Public ReadOnly Property grpSMTP As Object
+        Get
+            Return New With {Key .lblSMTPStatus = lblBarStatus}
+        End Get
+    End Property
+End Class
+
+Partial Public Class frmMAINDocumentor
+    Public ReadOnly Property grpSMTP As Object
+        Get
+            Return New With {Key .lblSMTPStatus = lblBarStatus}
+        End Get
+    End Property
+End Class
+
+Partial Public Class frmMAINMireNiaMaster
+    Public ReadOnly Property grpSMTP As Object
+        Get
+            Return New With {Key .lblSMTPStatus = lblBarStatus}
+        End Get
+    End Property
+End Class
 
 Partial Friend Class modCommon
     ''' <summary>True when the text holds the other text (a blank one is held by every text).</summary>

@@ -197,7 +197,7 @@ Public Class ViewerTests
                                             CType(Member(mail, "TextBoxFromName"), Control).Text = "Report Viewer"
                                             CType(Member(mail, "TextBoxToAddress"), Control).Text = "boss@example.test"
                                             CType(Member(mail, "TextBoxCCAddress"), Control).Text = "sales@example.test"
-                                            CType(Member(mail, "TextBoxBCCAddress"), Control).Text = "archive@example.test"
+                                            ' the BCC box is left blank, as most mails leave it
                                             CType(Member(mail, "TextBoxSubject"), Control).Text = subject
                                             CType(Member(mail, "JnButtonSend"), Button).PerformClick()
                                             sent = CType(Member(mail, "LabelSuccessfulEmail"), Control).Text <> ""
@@ -210,6 +210,7 @@ Public Class ViewerTests
                 Dim delivered As String() = Directory.GetFiles(Path.Combine(mailbox, "new")).Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains(subject)).ToArray()
                 Assert.Single(delivered)
                 Assert.Contains("boss@example.test", delivered(0))
+                Assert.Contains("Cc: sales@example.test", delivered(0))
                 Assert.Contains("Sample.PDF", delivered(0))
                 ' The attachment is the report exported to PDF with the run's values.
                 Dim part As String = delivered(0).Substring(delivered(0).IndexOf("Content-Transfer-Encoding: base64", delivered(0).IndexOf("application/pdf")))
@@ -223,6 +224,24 @@ Public Class ViewerTests
                 server.Kill()
             End Try
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub SendAMail_AFailedSend_IsReportedOnTheViewersStatusBar()
+        Dim window As Form = StartViewer("West", "2024-01-01")
+        Try
+            Dim mail As Type = Program.GetType("Report_Runner.jnMail")
+            CallMember(mail, "jnClearMailSettings")
+            SetMember(mail, "strMailServer", "127.0.0.1")
+            SetMember(mail, "intPort", FreePort())
+            SetMember(mail, "strMailFromAddress", "reports@example.test")
+            CType(Member(mail, "strMailArrayListTo"), ArrayList).Add("boss@example.test")
+
+            Assert.False(CBool(CallMember(mail, "Chilkat_SMTP", "", "The report", "", "", False, False, "", "", False)))
+            Assert.Equal("E-mail failed", CStr(Member(Member(window, "lblBarStatus"), "Text")))
+        Finally
+            CloseWindows()
+        End Try
     End Sub
 
     <Fact>
