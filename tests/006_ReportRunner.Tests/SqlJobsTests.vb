@@ -60,9 +60,9 @@ Public Class SqlJobsTests
     End Property
 
     ''' <summary>
-    ''' Answers the dialogs a job opens, as a user does: a message box is read (its text added to the list) and closed;
-    ''' any other dialog (the folder dialog, a report's parameter list) is answered OK, the folder dialog with the folder
-    ''' given.
+    ''' Answers the dialogs a job opens, as a user does: a message box is read (its text added to the list) and answered
+    ''' Yes where it asks, else closed; any other dialog (the folder dialog, a report's parameter list) is answered OK, the
+    ''' folder dialog with the folder given.
     ''' </summary>
     Private Shared Function Answering(ByVal folderDialog As FolderBrowserDialog, ByVal folder As String, ByVal messages As List(Of String)) As Timer
         Dim timer As New Timer With {.Interval = 100}
@@ -71,7 +71,8 @@ Public Class SqlJobsTests
                                        Dim text As FieldInfo = open.GetType().GetField("msgbox_text", AnyMember)
                                        If text IsNot Nothing Then
                                            messages.Add(CStr(text.GetValue(open)))
-                                           open.Close()
+                                           Dim yes As Button = open.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Yes")
+                                           If yes IsNot Nothing Then yes.PerformClick() Else open.Close()
                                        ElseIf folderDialog IsNot Nothing Then
                                            folderDialog.SelectedPath = folder
                                            open.DialogResult = DialogResult.OK
@@ -96,7 +97,7 @@ Public Class SqlJobsTests
     ''' Runs a Documentor ribbon job with the Documentor's connection settings pointed at the stand-in. The job saves the
     ''' settings, so they are put back and saved again after it.
     ''' </summary>
-    Private Shared Function RunDocumentorJob(ByVal sql As StandIn, ByVal handler As String, ByVal folder As String) As String()
+    Private Shared Function RunDocumentorJob(ByVal sql As StandIn, ByVal folder As String, ByVal ParamArray handlers As String()) As String()
         Dim names As String() = {"jnREPORTRUNNERCONNECTIONSTRING", "jnREPORTRUNNERDATABASEOWNER"}
         Dim earlier As Object() = names.Select(Function(n) Settings(n)).ToArray()
         Settings(names(0)) = sql.ConnectionString
@@ -104,7 +105,9 @@ Public Class SqlJobsTests
         Try
             Using documentor As Form = NewWindow("frmMAINDocumentor")
                 Using answer As Timer = Answering(CType(Member(documentor, "FolderBrowserDialog1"), FolderBrowserDialog), folder, New List(Of String))
-                    Invoke(documentor, handler)
+                    For Each handler As String In handlers
+                        Invoke(documentor, handler)
+                    Next
                 End Using
             End Using
         Finally
@@ -126,7 +129,7 @@ Public Class SqlJobsTests
     Public Sub Documentor_AddFolder_WritesEachReportsRow()
         Dim folder As String = ReportsFolder()
         Using sql As New StandIn()
-            AssertEachReportsRow(RunDocumentorJob(sql, "ButtonItemAddDirectory_Click", folder), folder)
+            AssertEachReportsRow(RunDocumentorJob(sql, folder, "ButtonItemAddDirectory_Click"), folder)
         End Using
     End Sub
 
@@ -134,7 +137,16 @@ Public Class SqlJobsTests
     Public Sub Documentor_AddFolderAndSubfolders_WritesEachReportsRow()
         Dim folder As String = ReportsFolder()
         Using sql As New StandIn()
-            AssertEachReportsRow(RunDocumentorJob(sql, "ButtonItemAddDirectoryAndSubDirectoriesRecursively_Click", folder), folder)
+            AssertEachReportsRow(RunDocumentorJob(sql, folder, "ButtonItemAddDirectoryAndSubDirectoriesRecursively_Click"), folder)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Documentor_RefreshFolder_WritesTheRowsOfTheFolderAddFolderChoseAgain()
+        Dim folder As String = ReportsFolder()
+        Using sql As New StandIn()
+            Dim statements As String() = RunDocumentorJob(sql, folder, "ButtonItemAddDirectory_Click", "ButtonItemRefreshDirectory_Click")
+            Assert.Equal(2, statements.Count(Function(s) s.StartsWith("INSERT INTO dbo.rrDocumentor VALUES ('" & Path.Combine(folder, "Orders.rpt") & "'")))
         End Using
     End Sub
 
