@@ -13,15 +13,6 @@ Public Class AdminScreensTests
 
     Private Shared ReadOnly Program As Assembly = GetType(jnClassTwilio).Assembly
 
-    Private Shared Function Window(ByVal name As String) As Form
-        Return CType(Activator.CreateInstance(Program.GetType("Report_Runner." & name), True), Form)
-    End Function
-
-    Private Shared Sub SetGlobal(ByVal name As String, ByVal value As Object)
-        Dim application As Object = Program.GetType("Report_Runner.My.MyProject").GetProperty("Application", AnyMember).GetValue(Nothing)
-        application.GetType().GetField(name, AnyMember).SetValue(application, value)
-    End Sub
-
     ''' <summary>The reports list the report editor writes to (My.Forms.frmMireNiaAdminReportsList).</summary>
     Private Shared Function ReportsList() As Object
         Dim forms As Object = Program.GetType("Report_Runner.My.MyProject").GetProperty("Forms", AnyMember).GetValue(Nothing)
@@ -29,7 +20,7 @@ Public Class AdminScreensTests
     End Function
 
     Private Shared Function NewReportEditor(ByVal reportFile As String, ByVal tags As String) As Form
-        Dim editor As Form = Window("frmMireNiaAdminReportsEditor")
+        Dim editor As Form = NewWindow("frmMireNiaAdminReportsEditor")
         editor.Show()
         CType(Member(editor, "TextBoxFileName"), Control).Text = reportFile
         CType(Member(editor, "TextBoxName"), Control).Text = "Sales"
@@ -51,7 +42,7 @@ Public Class AdminScreensTests
         users.WriteXml(usersFile)
         SetGlobal("gViewerEnterpriseUsersFile", usersFile)
         Try
-            Using list As Form = Window("frmMireNiaAdminGroupsAndUsersList")
+            Using list As Form = NewWindow("frmMireNiaAdminGroupsAndUsersList")
                 list.Show()
                 Dim grid As DataGridView = CType(Member(list, "DataGridViewGroupsAndUsers"), DataGridView)
                 Assert.Equal({"alice", "bob"}, grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("UserId").Value)).ToArray())
@@ -68,7 +59,7 @@ Public Class AdminScreensTests
 
     <Fact>
     Public Sub Dashboard_AtItsOwnSize_ShowsTheSmsPhoneAndItsTestButton()
-        Using dashboard As Form = Window("frmMireNiaAdminGMDashboard")
+        Using dashboard As Form = NewWindow("frmMireNiaAdminGMDashboard")
             CType(Member(dashboard, "Timer1"), Timer).Enabled = False
             dashboard.Show()
             For Each name As String In {"MaskedTextBoxSMSPhone", "ButtonTest"}

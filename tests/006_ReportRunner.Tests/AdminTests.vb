@@ -13,9 +13,6 @@ Public Class AdminTests
 
     Private Shared ReadOnly Program As Assembly = GetType(jnClassTwilio).Assembly
 
-    Private Shared Function Window(ByVal name As String) As Windows.Forms.Form
-        Return CType(Activator.CreateInstance(Program.GetType("Report_Runner." & name), True), Windows.Forms.Form)
-    End Function
 
     Private Shared Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args As Object()) As Object
         Return target.GetType().GetMethod(name, AnyMember).Invoke(target, args)
@@ -74,7 +71,7 @@ Public Class AdminTests
         ApplicationField("gViewerEnterpriseUsersFile").SetValue(TheApplication(), usersFile)
 
         Try
-            Using console As Windows.Forms.Form = Window("frmMAINMireNiaMaster")
+            Using console As Windows.Forms.Form = NewWindow("frmMAINMireNiaMaster")
                 Invoke(console, "ButtonItemAdminDefineUsers_Click", console, EventArgs.Empty)
             End Using
         Finally
@@ -90,13 +87,13 @@ Public Class AdminTests
         Dim userID As String = "user-" & Guid.NewGuid().ToString("N")
         Program.GetType("Report_Runner.CRViewer+Environment").GetField("gnOptionsAndSettingsMode", AnyMember).SetValue(Nothing, 0)
         Try
-            Using options As Windows.Forms.Form = Window("frmOptionsAndSettings")
+            Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
                 options.Show()
                 Member(options, "TextBoxZentalinUserID").Text = userID
                 Invoke(options, "JnButtonOK_Click", options, EventArgs.Empty)
             End Using
 
-            Using options As Windows.Forms.Form = Window("frmOptionsAndSettings")
+            Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
                 options.Show()
                 Assert.Equal(userID, CStr(Member(options, "TextBoxZentalinUserID").Text))
                 options.Close()
@@ -123,7 +120,7 @@ Public Class AdminTests
                 running.Rows.Add("Overdue.rpt", Now.AddSeconds(-500), Now.AddSeconds(-400), "S2", "alice", "")
                 running.Rows.Add("Stuck.rpt", Now.AddSeconds(-2000), Now.AddSeconds(-1000), "S3", "alice", "")
 
-                Using dashboard As Windows.Forms.Form = Window("frmMireNiaAdminGMDashboard")
+                Using dashboard As Windows.Forms.Form = NewWindow("frmMireNiaAdminGMDashboard")
                     Member(dashboard, "Timer1").Enabled = False
                     Dim grid As Windows.Forms.DataGridView = CType(Member(dashboard, "DataGridViewXReportList"), Windows.Forms.DataGridView)
                     dashboard.Show()

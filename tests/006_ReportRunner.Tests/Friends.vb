@@ -21,6 +21,17 @@ Friend Module Friends
         If p IsNot Nothing Then p.SetValue(obj, value) Else t.GetField(name, AnyMember).SetValue(obj, value)
     End Sub
 
+    ''' <summary>A new window of the program, by its class name.</summary>
+    Friend Function NewWindow(ByVal name As String) As Windows.Forms.Form
+        Return CType(Activator.CreateInstance(GetType(Report_Runner.jnClassTwilio).Assembly.GetType("Report_Runner." & name), True), Windows.Forms.Form)
+    End Function
+
+    ''' <summary>Sets a global of the program (a field of My.Application).</summary>
+    Friend Sub SetGlobal(ByVal name As String, ByVal value As Object)
+        Dim application As Object = GetType(Report_Runner.jnClassTwilio).Assembly.GetType("Report_Runner.My.MyProject").GetProperty("Application", AnyMember).GetValue(Nothing)
+        application.GetType().GetField(name, AnyMember).SetValue(application, value)
+    End Sub
+
     Friend Function NewFolder(ByVal prefix As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), prefix & "-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)

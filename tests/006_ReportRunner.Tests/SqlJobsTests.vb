@@ -40,15 +40,6 @@ Public Class SqlJobsTests
         End Sub
     End Class
 
-    Private Shared Function NewWindow(ByVal name As String) As Form
-        Return CType(Activator.CreateInstance(Program.GetType("Report_Runner." & name), True), Form)
-    End Function
-
-    Private Shared Sub SetGlobal(ByVal name As String, ByVal value As Object)
-        Dim application As Object = Program.GetType("Report_Runner.My.MyProject").GetProperty("Application", AnyMember).GetValue(Nothing)
-        application.GetType().GetField(name, AnyMember).SetValue(application, value)
-    End Sub
-
     Private Shared Sub Invoke(ByVal target As Object, ByVal name As String)
         target.GetType().GetMethod(name, AnyMember).Invoke(target, {target, EventArgs.Empty})
     End Sub
