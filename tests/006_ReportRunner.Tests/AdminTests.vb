@@ -37,26 +37,6 @@ Public Class AdminTests
     Private Shared ReadOnly TwilioServerProgram As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory,
                                                                                          "..", "..", "..", "..", "..", "stubs", "TwilioServer", "bin", "Debug", "net48", "TwilioServer.exe"))
 
-    Private Shared Sub WaitForPort(ByVal port As Integer)
-        For attempt As Integer = 1 To 100
-            Try
-                Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
-                    Return
-                End Using
-            Catch ex As Net.Sockets.SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
-    End Sub
-
-    Private Shared Function FreePort() As Integer
-        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
-        listener.Stop()
-        Return port
-    End Function
-
     <Fact>
     Public Sub DefineUsers_OpensTheUsersFileInTheEditorAndKeepsItsChanges()
         Dim folder As String = NewFolder("admin")

@@ -32,6 +32,28 @@ Friend Module Friends
         application.GetType().GetField(name, AnyMember).SetValue(application, value)
     End Sub
 
+    ''' <summary>A port of this machine that no one listens on now.</summary>
+    Friend Function FreePort() As Integer
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+        Return port
+    End Function
+
+    ''' <summary>Waits up to 10 seconds for a server to listen on the port.</summary>
+    Friend Sub WaitForPort(ByVal port As Integer)
+        For attempt As Integer = 1 To 100
+            Try
+                Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
+                    Return
+                End Using
+            Catch ex As Net.Sockets.SocketException
+                Threading.Thread.Sleep(100)
+            End Try
+        Next
+    End Sub
+
     Friend Function NewFolder(ByVal prefix As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), prefix & "-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)

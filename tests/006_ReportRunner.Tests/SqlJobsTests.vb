@@ -21,10 +21,7 @@ Public Class SqlJobsTests
         Private ReadOnly _server As SqlServer.SqlServer
 
         Friend Sub New()
-            Dim free As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-            free.Start()
-            Dim port As Integer = CType(free.LocalEndpoint, Net.IPEndPoint).Port
-            free.Stop()
+            Dim port As Integer = FreePort()
             _server = New SqlServer.SqlServer(port, Record)
             _server.Start()
             ConnectionString = "Server=127.0.0.1," & port & ";User ID=sa;Password=any;Connect Timeout=5"

@@ -401,24 +401,4 @@ Public Class ViewerTests
         End Try
     End Sub
 
-    Private Shared Function FreePort() As Integer
-        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        listener.Start()
-        Dim port As Integer = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
-        listener.Stop()
-        Return port
-    End Function
-
-    Private Shared Sub WaitForPort(ByVal port As Integer)
-        For attempt As Integer = 1 To 100
-            Try
-                Using client As New Net.Sockets.TcpClient("127.0.0.1", port)
-                    Return
-                End Using
-            Catch ex As Net.Sockets.SocketException
-                Threading.Thread.Sleep(100)
-            End Try
-        Next
-    End Sub
-
 End Class
