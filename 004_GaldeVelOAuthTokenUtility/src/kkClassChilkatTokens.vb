@@ -233,7 +233,11 @@ Public Class kkClassChilkatTokens
 
         ' Store the new tokens in the JSON
         JSONObject1.UpdateString("access_token", OAuth2Thing.AccessToken)
-        JSONObject1.UpdateString("expires_on", DateTimeOffset.UtcNow.AddSeconds(Val(JSONObject1.StringOf("expires_in"))).ToString("yyyy-MM-dd HH:mm:ss.fffZ"))
+        ' The expiry comes from the provider's answer, as in kkGetNEWToken.
+        Dim JSONAnswer As New Chilkat.JsonObject()
+        JSONAnswer.Load(OAuth2Thing.AccessTokenResponse)
+        JSONObject1.UpdateString("expires_in", JSONAnswer.StringOf("expires_in"))
+        JSONObject1.UpdateString("expires_on", DateTimeOffset.UtcNow.AddSeconds(Val(JSONAnswer.StringOf("expires_in"))).ToString("yyyy-MM-dd HH:mm:ss.fffZ"))
         ' If the provider returns no new refresh token, the saved one is kept so later refreshes
         ' still work. Other fields in the file stay as they were.
         If OAuth2Thing.RefreshToken.Trim <> "" Then

@@ -10,6 +10,14 @@ Partial Public Class frmMAINDocumentor
 
 #Region "State"
 
+    ' Copied by each report viewer window when it opens (frmCrystalViewer reads them through frmMain), as on the Viewer.
+    Public bEnableClickAndCopyToClipboard As Boolean = False
+    Public bEnableViewerRightClickAutoRefresh As Boolean = False
+    Public bHideViewerToolBarOnMaximize As Boolean = False
+    Public bHideViewerStatusBarOnMaximize As Boolean = False
+    Public strShowAlerts As String = ""
+    Public bSuppressParameterRefreshPrompt As Boolean = False
+
     ' Set only by a licensed logon (jnLogonRRDUnified); it enables the automatic e-mail.
     Private gLicenseCanViewDocumentor As Boolean = False
     Private gb_go_live As Boolean = False

@@ -9,6 +9,14 @@ Partial Public Class frmMAINMireNiaMaster
 
 #Region "Licence, logon and permissions"
 
+    ' Copied by each report viewer window when it opens (frmCrystalViewer reads them through frmMain), as on the Viewer.
+    Public bEnableClickAndCopyToClipboard As Boolean = False
+    Public bEnableViewerRightClickAutoRefresh As Boolean = False
+    Public bHideViewerToolBarOnMaximize As Boolean = False
+    Public bHideViewerStatusBarOnMaximize As Boolean = False
+    Public strShowAlerts As String = ""
+    Public bSuppressParameterRefreshPrompt As Boolean = False
+
     ''' <summary>The Windows user the console runs for.</summary>
     Private ReadOnly p_gWinNT_User As New jnWinNTUser()
 

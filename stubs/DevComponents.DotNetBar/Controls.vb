@@ -65,6 +65,20 @@ Namespace DevComponents.DotNetBar
         Public Property ColorTable As eButtonColor
         Public Property Style As eDotNetBarStyle
 
+        Private Shared ReadOnly _tips As New ToolTip()
+        Private _tooltip As String = ""
+
+        ''' <summary>The text shown when the pointer rests on the button.</summary>
+        Public Property Tooltip As String
+            Get
+                Return _tooltip
+            End Get
+            Set(value As String)
+                _tooltip = If(value, "")
+                _tips.SetToolTip(Me, _tooltip)
+            End Set
+        End Property
+
         Public Sub New()
             TextImageRelation = TextImageRelation.ImageBeforeText
         End Sub

@@ -42,9 +42,10 @@ Public Class WindowTests
         Return Find(Of ListView)("listView_Main").Items.Cast(Of ListViewItem)().Select(Function(item) item.Text).ToList()
     End Function
 
-    ' A token answer of the provider whose token ends in the given minutes, as the token file holds it.
+    ' A token answer of the provider whose token ends in the given minutes (also its expires_in), as the token file holds it.
     Private Function WriteTokenFile(ByVal minutes As Integer) As JObject
         Dim token As JObject = JObject.Parse(FirstGrant(_server, ClientId, ClientSecret))
+        token("expires_in") = minutes * 60
         token("expires_on") = DateTimeOffset.UtcNow.AddMinutes(minutes).ToString("yyyy-MM-dd HH:mm:ss.fffZ")
         File.WriteAllText(_tokenFile, token.ToString())
         Return token
@@ -86,7 +87,8 @@ Public Class WindowTests
         Dim renewed As JObject = JObject.Parse(File.ReadAllText(_tokenFile))
         Assert.NotEqual(CStr(before("access_token")), CStr(renewed("access_token")))
         Assert.NotEqual(CStr(before("refresh_token")), CStr(renewed("refresh_token")))
-        ' 005 reads access_token and expires_on, 006 access_token.
+        ' 005 reads access_token and expires_on, 006 access_token; both expiry fields come from the provider's answer.
+        Assert.Equal("3600", CStr(renewed("expires_in")))
         Assert.InRange(DateTimeOffset.Parse(CStr(renewed("expires_on"))), DateTimeOffset.Now.AddMinutes(55), DateTimeOffset.Now.AddMinutes(65))
         Assert.Equal(CStr(renewed("access_token")), Find(Of TextBox)("TextBoxAccessToken").Text)
         Assert.Equal(0, _messageBoxes)
