@@ -236,7 +236,7 @@ Public Class kkClassChilkatTokens
         ' The expiry comes from the provider's answer, as in kkGetNEWToken.
         Dim JSONAnswer As New Chilkat.JsonObject()
         JSONAnswer.Load(OAuth2Thing.AccessTokenResponse)
-        JSONObject1.UpdateString("expires_in", JSONAnswer.StringOf("expires_in"))
+        JSONObject1.UpdateInt("expires_in", JSONAnswer.IntOf("expires_in"))
         JSONObject1.UpdateString("expires_on", DateTimeOffset.UtcNow.AddSeconds(Val(JSONAnswer.StringOf("expires_in"))).ToString("yyyy-MM-dd HH:mm:ss.fffZ"))
         ' If the provider returns no new refresh token, the saved one is kept so later refreshes
         ' still work. Other fields in the file stay as they were.

@@ -198,13 +198,14 @@ Partial Module ReportRunner
             Dim intParameter As Integer = 0
             For Each oParameter As KeyValuePair(Of String, String) In jnParseJobParameters(jnJobValue(drJob, gc_strJobParameters))
                 Dim position As Integer = oParameter.Value.IndexOf("..")
+                Dim kind As ParameterValueKind = rpt.DataDefinition.ParameterFields(oParameter.Key).ParameterValueKind
                 If position >= 0 Then
                     Dim oRange As New ParameterRangeValue()
-                    oRange.StartValue = oParameter.Value.Substring(0, position)
-                    oRange.EndValue = oParameter.Value.Substring(position + 2)
+                    oRange.StartValue = jnParameterOfKind(oParameter.Value.Substring(0, position), kind)
+                    oRange.EndValue = jnParameterOfKind(oParameter.Value.Substring(position + 2), kind)
                     rpt.SetParameterValue(oParameter.Key, oRange)
                 Else
-                    rpt.SetParameterValue(oParameter.Key, oParameter.Value)
+                    rpt.SetParameterValue(oParameter.Key, jnParameterOfKind(oParameter.Value, kind))
                 End If
                 intParameter += 1
                 If intParameter <= 30 Then jnSetParameterVariable(intParameter, oParameter.Value)
@@ -265,16 +266,26 @@ Partial Module ReportRunner
     End Function
 
     ''' <summary>The name of a job's output, without extension: the file its destination names, else the report's name
-    ''' with the job's description (its position where it has none), so that two jobs of one batch on one report
-    ''' write two files.</summary>
+    ''' with the job's description and its position, so that two jobs of one batch on one report (a clone keeps the
+    ''' description) write two files.</summary>
     Private Function jnJobOutputName(ByVal drJob As DataRow, ByVal strReportFile As String, ByVal strWhere As String) As String
         If strWhere <> "" AndAlso Not Directory.Exists(strWhere) AndAlso Path.GetExtension(strWhere) <> "" Then Return Path.GetFileNameWithoutExtension(strWhere)
         Dim strJob As String = jnJobValue(drJob, gc_strJobDescription)
-        If strJob = "" Then strJob = jnJobValue(drJob, gc_strJobPosition)
+        strJob = If(strJob = "", "", strJob & "_") & jnJobValue(drJob, gc_strJobPosition)
         For Each chInvalid As Char In Path.GetInvalidFileNameChars()
             strJob = strJob.Replace(chInvalid, "_"c)
         Next
         Return xFS.GetBaseName(strReportFile) & If(strJob <> "", "_" & strJob, "")
+    End Function
+
+    ''' <summary>A job's parameter text as the kind of the report's parameter (number, date, boolean; else text).</summary>
+    Private Function jnParameterOfKind(ByVal strValue As String, ByVal kind As ParameterValueKind) As Object
+        Select Case kind
+            Case ParameterValueKind.NumberParameter, ParameterValueKind.CurrencyParameter : Return CDec(Val(strValue))
+            Case ParameterValueKind.DateParameter, ParameterValueKind.DateTimeParameter, ParameterValueKind.TimeParameter : Return CDate(strValue)
+            Case ParameterValueKind.BooleanParameter : Return CBool(strValue)
+            Case Else : Return strValue
+        End Select
     End Function
 
     Private Function jnJobFailed(ByVal strStatus As String, ByVal bShowErrors As Boolean) As Boolean

@@ -87,6 +87,15 @@ Namespace Chilkat
 
         ''' <summary>Sets a string at the path, making the objects and array elements on the way.</summary>
         Public Function UpdateString(ByVal jsonPath As String, ByVal value As String) As Boolean
+            Return Update(jsonPath, New JValue(value))
+        End Function
+
+        ''' <summary>Sets a whole number at the path, as UpdateString does a string.</summary>
+        Public Function UpdateInt(ByVal jsonPath As String, ByVal value As Integer) As Boolean
+            Return Update(jsonPath, New JValue(value))
+        End Function
+
+        Private Function Update(ByVal jsonPath As String, ByVal value As JValue) As Boolean
             Try
                 Dim parts As List(Of PathPart) = Parse(jsonPath)
                 If parts.Count = 0 Then Return False
@@ -98,7 +107,7 @@ Namespace Chilkat
                     If obj Is Nothing Then Return False
                     If p.Index < 0 Then
                         If last Then
-                            obj(p.Name) = New JValue(value)
+                            obj(p.Name) = value
                         Else
                             If TypeOf obj(p.Name) IsNot JObject Then obj(p.Name) = New JObject()
                             current = CType(obj(p.Name), JObject)
@@ -110,7 +119,7 @@ Namespace Chilkat
                             arr.Add(If(last, CType(New JValue(""), JToken), New JObject()))
                         Loop
                         If last Then
-                            arr(p.Index) = New JValue(value)
+                            arr(p.Index) = value
                         Else
                             If TypeOf arr(p.Index) IsNot JObject Then arr(p.Index) = New JObject()
                             current = CType(arr(p.Index), JObject)

@@ -102,6 +102,25 @@ Public Class BatchTests
     End Sub
 
     <Fact>
+    Public Sub Run_ANumberParameterFiltersAsANumber()
+        Dim folder As String = NewFolder("batch")
+        Dim report As String = Path.Combine(folder, "Amounts.rpt")
+        ' The sample report with its Region parameter made the Number MinAmount, the least amount of an order.
+        File.WriteAllLines(report, File.ReadAllLines(SampleReport).Where(Function(line) Not line.StartsWith("Default=")).
+            Select(Function(line) If(line = "Name=Region", "Name=MinAmount", If(line = "Type=String", "Type=Number",
+                If(line.StartsWith("RecordSelection="), "RecordSelection={Orders.Amount} >= {?MinAmount}", line)))))
+        Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
+        AddJob(dt, folder, "North")
+        dt.Rows(0)(Column("gc_strJobReportFile")) = report
+        dt.Rows(0)(Column("gc_strJobParameters")) = "MinAmount=1000;FromDate=2024-01-01"
+        Dim args As Object() = {Path.Combine(folder, "Run.xml"), dt.Rows(0), "", "", False, "", False, "", False}
+        Assert.True(CBool(RR("jnRunJobReport", args)), CStr(args(2)))
+        Dim output As String = File.ReadAllText(Path.Combine(folder, "North.csv"))
+        Assert.Contains("Abbott Supplies", output)
+        Assert.DoesNotContain("Dunmore Farms", output)
+    End Sub
+
+    <Fact>
     Public Sub Runner_MissingReportOrUnknownFormat_FailsWithItsStatus_AndAJobTurnedOffIsSkipped()
         Dim folder As String = NewFolder("batch")
         Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
@@ -141,8 +160,8 @@ Public Class BatchTests
         Assert.NotEmpty(Directory.GetFiles(folder, "*.zip"))
     End Sub
 
-    ''' <summary>Runs jobs of the sample report of one format into the folder (one a region, the region its description)
-    ''' behind the licence check, as the only outputs of the run; gives the files they wrote.</summary>
+    ''' <summary>Runs jobs of the sample report of one format into the folder (one a region, all with one description, as
+    ''' OK and Clone leaves it) behind the licence check, as the only outputs of the run; gives the files they wrote.</summary>
     Private Shared Function RunJobsIntoFolder(ByVal folder As String, ByVal format As String, ParamArray regions As String()) As String()
         RR("jnClear_jnRRBatchOutputFilesArrayList")
         Dim dt As DataTable = CType(RR("jnNewBatchDataTable"), DataTable)
@@ -150,6 +169,7 @@ Public Class BatchTests
             AddJob(dt, folder, region)
             dt.Rows(dt.Rows.Count - 1)(Column("gc_strJobFormat")) = format
             dt.Rows(dt.Rows.Count - 1)(Column("gc_strJobDestination")) = folder
+            dt.Rows(dt.Rows.Count - 1)(Column("gc_strJobDescription")) = "Orders"
         Next
         For Each row As DataRow In dt.Rows
             Dim args As Object() = {Path.Combine(folder, "Run.xml"), row, "", "", False, "", False, "", False}
@@ -259,6 +279,19 @@ Public Class BatchTests
         Next
         Assert.Equal("North", CStr(view(0)("NO BREAK")))
         Assert.True(CBool(Member(job, "bBurstSettingsSet")))
+    End Sub
+
+    <Fact>
+    Public Sub Exit_RunsTheBatchWindowsClosingStepsToTheEnd()
+        Dim window As Form = NewWindow("frmMAINBatch")
+        Try
+            Dim closing As New FormClosingEventArgs(CloseReason.UserClosing, False)
+            window.GetType().GetMethod("frmMain_FormClosing", AnyMember).Invoke(window, New Object() {window, closing})
+            Assert.False(closing.Cancel)
+            Assert.StartsWith("There was a closing error", CStr(CallByName(Member(window, "ButtonLogon"), "Tooltip", CallType.Get)))
+        Finally
+            window.Dispose()
+        End Try
     End Sub
 
     <Fact>

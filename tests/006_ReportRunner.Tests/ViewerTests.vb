@@ -148,6 +148,22 @@ Public Class ViewerTests
     End Sub
 
     <Fact>
+    Public Sub View_FromTheDocumentorAndTheMasterConsole_OpensTheViewerWindowOnTheReport()
+        For Each edition As String In {"frmMAINDocumentor", "frmMAINMireNiaMaster"}
+            Dim window As Form = StartViewer("North", "2024-02-01")
+            ' The viewer window copies its settings from the edition's window, the program's main window.
+            CType(Member(MyApplication, "ApplicationContext"), ApplicationContext).MainForm = NewWindow(edition)
+            Try
+                Dim viewer As Form = ViewTheReport(window, SampleReport)
+                Assert.True(viewer IsNot Nothing AndAlso viewer.Visible, edition)
+                Assert.Equal("Orders by Region", ViewerDocument(viewer).SummaryInfo.ReportTitle)
+            Finally
+                CloseWindows()
+            End Try
+        Next
+    End Sub
+
+    <Fact>
     Public Sub PrintOnly_TheReportListsPrintOnlyItemPrintsTheReportToAFile()
         Dim window As Form = StartViewer("East", "2024-01-01")
         Try
