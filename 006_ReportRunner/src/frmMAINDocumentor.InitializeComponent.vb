@@ -368,8 +368,8 @@ Partial Public Class frmMAINDocumentor
         Me.RibbonStrip_dW_VIEW.Items.Add(Me.ButtonItemViewPSR)
         Me.RibbonStrip_RR_MAINT.Items.Add(Me.ButtonItemUploadAllRecordsToProduction)
         Me.ButtonStripDocumentation.Items.Add(Me.ButtonItemEmulateDocX)
-        Me.RibbonPanel1.Controls.AddRange(New Control() {Me.ribbonStyleCustomization, Me.RibbonBarDebug, Me.RibbonBarReportsAndSettings, Me.RibbonBarJobs})
         Me.RibbonPanel1.Controls.AddRange(New Control() {Me.RibbonStrip_dW_VIEW, Me.RibbonStrip_PSR_VIEW, Me.RibbonStrip_Proofs, Me.RibbonStrip_DR_MGT, Me.RibbonStrip_RR_MAINT, Me.RibbonStrip_New_DR, Me.RibbonStrip_Copy_DR, Me.RibbonStrip_Rename_DR, Me.RibbonStrip_Delete_DR, Me.RibbonStrip_Edit_DW, Me.RibbonStripBatchMaint, Me.RibbonStripColumnBatchMaint, Me.ribbonStripBatchSetup, Me.RibbonStripMassEmailAllBatches})
+        Me.RibbonPanel1.Controls.AddRange(New Control() {Me.ribbonStyleCustomization, Me.RibbonBarDebug, Me.RibbonBarReportsAndSettings, Me.RibbonBarJobs})
         Me.RibbonPanel2.Controls.AddRange(New Control() {Me.RibbonBarLinks, Me.RibbonBarTechSupport, Me.RibbonBarHelp1})
         Me.RibbonPanel4.Controls.AddRange(New Control() {Me.ButtonStripDocumentation, Me.RibbonBarAbout, Me.RibbonBarCompany, Me.RibbonBarLicensing})
         For Each oBar As Control In Me.RibbonPanel1.Controls

@@ -101,7 +101,7 @@ Namespace DevComponents.DotNetBar
         End Property
     End Class
 
-    ''' <summary>A group of items on a ribbon tab, with its title under them.</summary>
+    ''' <summary>A group of items on a ribbon tab, stacked in columns as a ribbon group, with its title under them.</summary>
     Public Class RibbonBar
         Inherits Control
         Implements IItemHost
@@ -114,6 +114,8 @@ Namespace DevComponents.DotNetBar
             _items = New SubItemsCollection(Me)
             SetStyle(ControlStyles.SupportsTransparentBackColor, True)
             Strip.BackColor = Color.Transparent
+            Strip.LayoutStyle = ToolStripLayoutStyle.Flow
+            CType(Strip.LayoutSettings, FlowLayoutSettings).FlowDirection = FlowDirection.TopDown
             Controls.Add(Strip)
             Controls.Add(_title)
         End Sub
@@ -140,7 +142,7 @@ Namespace DevComponents.DotNetBar
         Friend Sub RefreshItems() Implements IItemHost.RefreshItems
             Strip.ShowItems(_items)
             If Dock = DockStyle.Left OrElse Dock = DockStyle.Right OrElse Dock = DockStyle.None Then
-                Dim wanted As Integer = Strip.GetPreferredSize(Size.Empty).Width + 4
+                Dim wanted As Integer = Strip.GetPreferredSize(New Size(0, Strip.Height)).Width + 4
                 If wanted > Width Then Width = wanted
             End If
         End Sub

@@ -78,6 +78,19 @@ Public Class DocumentorTests
     End Function
 
     <Fact>
+    Public Sub HomeTab_MainBarsComeBeforeTheStripsWithinA1600Window()
+        Using window As Windows.Forms.Form = NewWindow("frmMAINDocumentor")
+            window.Size = New Drawing.Size(1600, 1000)
+            Dim panel As Windows.Forms.Control = CType(Member(window, "RibbonPanel1"), Windows.Forms.Control)
+            panel.PerformLayout()
+            Dim bars As Windows.Forms.Control() = {"RibbonBarJobs", "RibbonBarReportsAndSettings", "RibbonBarDebug", "ribbonStyleCustomization"}.Select(Function(n) CType(Member(window, n), Windows.Forms.Control)).ToArray()
+            Dim strips As Integer = panel.Controls.Cast(Of Windows.Forms.Control)().Except(bars).Min(Function(c) c.Left)
+            ' Jobs, Reports and Settings (Documentor Reports), Debug and style, left of every strip and inside the window.
+            Assert.All(bars, Sub(b) Assert.True(b.Right <= strips AndAlso b.Right <= 1600, b.Right & " " & strips))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DocumentorReports_OpensTheAssistantOnTheChosenReport()
         Dim folder As String = NewFolder("documentor")
         File.Copy(SampleReport, Path.Combine(folder, "Orders.rpt"))
