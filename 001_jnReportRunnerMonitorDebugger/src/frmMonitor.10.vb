@@ -95,6 +95,7 @@ Partial Public Class frmMonitor
 
 
         Dim cRow As DataGridViewRow = Me.DataGridViewX2EventServer.CurrentRow
+        If cRow Is Nothing Then Exit Sub
 
         ' The path is the directory, the column 0 text before "|", then the uppercased status
         ' detail as the file name. The directory must end with a separator.
