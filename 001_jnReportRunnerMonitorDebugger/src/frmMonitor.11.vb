@@ -69,13 +69,12 @@ Partial Public Class frmMonitor
 #Region " CHECK FOR MATCH PROFILE AND EXLUSIONS  "
 
             If Helpers.HasProfileName(strGoodBad) Then
-                If Helpers.ExtractProfileID(strGoodBad).Contains("Event_001") Then
+                ' Event # Bad is set when the ID contains Event_000 or Event_002, whether or not
+                ' it also contains Event_001.
+                If Helpers.ExtractProfileID(strGoodBad).Contains("Event_000") Or Helpers.ExtractProfileID(strGoodBad).Contains("Event_002") Then
+                    strCriticality = "Event # Bad"
+                ElseIf Helpers.ExtractProfileID(strGoodBad).Contains("Event_001") Then
                     strCriticality = "Event #001"
-                    ' Event # Bad is set only when the ID also contains Event_001; Event_000 or
-                    ' Event_002 alone gives No Profile ID Found.
-                    If Helpers.ExtractProfileID(strGoodBad).Contains("Event_000") Or Helpers.ExtractProfileID(strGoodBad).Contains("Event_002") Then
-                        strCriticality = "Event # Bad"
-                    End If
                 Else
                     strCriticality = "No Profile ID Found"
                 End If

@@ -285,7 +285,7 @@ Public Class EventServerAndViewerTests
             Assert.Equal({"No Profile ID Found | Payroll.viewer", "Event # Bad | Sales_Event_001_Event_002.viewer"}, rows.Select(Function(r) r.Substring(r.IndexOf(" | ") + 3)).ToArray())
             Monitor.WriteLog(Monitor.ViewerDirectory, "Stock_Event_002.viewer", "viewed")
             m.Click("JnButtonRefreshViewer")
-            Assert.Contains(m.GridRows("jnDataGridViewer"), Function(r) r.EndsWith("No Profile ID Found | Stock_Event_002.viewer"))
+            Assert.Contains(m.GridRows("jnDataGridViewer"), Function(r) r.EndsWith("Event # Bad | Stock_Event_002.viewer"))
         End Using
     End Sub
 
