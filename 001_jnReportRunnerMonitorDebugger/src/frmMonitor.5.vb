@@ -28,6 +28,7 @@ Partial Public Class frmMonitor
 
         ' This shows the parent folder of ExeDirectory, not ExeDirectory itself.
         LabelExeDirectory.Text = Path.GetDirectoryName(ExeDirectory)
+        ExeDirectory = Path.GetDirectoryName(ExeDirectory)
 
         ' Both log paths share this combined base and differ only by the appended suffix. Because
         ' the suffix is joined with & rather than Path.Combine, it must carry its own separator.

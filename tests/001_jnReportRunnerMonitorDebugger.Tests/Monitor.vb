@@ -12,7 +12,7 @@ Friend NotInheritable Class Monitor
     Implements IDisposable
 
     Friend Shared ReadOnly BinDirectory As String = Path.GetDirectoryName(GetType(frmMonitor).Assembly.Location)
-    Friend Shared ReadOnly Root As String = BinDirectory & "s10795"
+    Friend Shared ReadOnly Root As String = Path.GetDirectoryName(BinDirectory & "s10795")
     Private Shared ReadOnly Base As String = Path.Combine(Root, "s10815", "s10832")
     Friend Shared ReadOnly BatchDirectory As String = Path.Combine(Base, "s10863") & "s10882"
     Friend Shared ReadOnly ViewerDirectory As String = Path.Combine(Base, "s10863") & "s10935"
@@ -23,7 +23,7 @@ Friend NotInheritable Class Monitor
 
     ''' <summary>Makes the log folders afresh (the batch one only when asked), then opens the window.</summary>
     Friend Sub New(Optional bMakeBatchDirectory As Boolean = True, Optional prepare As Action = Nothing)
-        If Directory.Exists(Root) Then Directory.Delete(Root, True)
+        If Directory.Exists(Base) Then Directory.Delete(Base, True)
         Directory.CreateDirectory(Path.Combine(Base, "s10863") & "s10990")
         Directory.CreateDirectory(Path.Combine(Base, "s10863") & "s11059")
         Directory.CreateDirectory(ViewerDirectory)
