@@ -105,6 +105,7 @@ Partial Public Class frmMonitor
 
     Private Sub DataGridViewX1_DoubleClick(sender As Object, e As EventArgs) Handles DataGridViewBatch.DoubleClick
         Dim ORow As DataGridViewRow = DataGridViewBatch.CurrentRow
+        If ORow Is Nothing Then Exit Sub
 
         ' An empty run-date cell leaves no folder name to add to the batch log path.
         If CStr(DataGridViewBatch.Rows(ORow.Index).Cells(c_iBatchLogRunDateTimeColumn).Value) <> "" Then
