@@ -87,7 +87,7 @@ Module jnFunctionsMonitorDebugger
         ' "*" act as regex syntax, not as literal separators.
         ArrayStrings = Regex.Split(strStringIn, chrDelimit, RegexOptions.IgnoreCase)
         ' A blank or whitespace-only input always gives "".
-        If (ArrayStrings.Count < lngIndex) = msgFalse And Trim(strStringIn) <> "" Then jnGetDelimitedWordCaseIgnoreCase = LCase(ArrayStrings(lngIndex)) Else jnGetDelimitedWordCaseIgnoreCase = ""
+        If (ArrayStrings.Count <= lngIndex) = msgFalse And Trim(strStringIn) <> "" Then jnGetDelimitedWordCaseIgnoreCase = LCase(ArrayStrings(lngIndex)) Else jnGetDelimitedWordCaseIgnoreCase = ""
 
     End Function
 
@@ -145,9 +145,10 @@ Module jnFunctionsMonitorDebugger
         If intSecondsToWait > msgZero Then intSecondsToWait = intSecondsToWait * msgOneThousand Else intSecondsToWait = msgOneThousand
         sngStart = Microsoft.VisualBasic.DateAndTime.Timer
         sngEnd = Microsoft.VisualBasic.DateAndTime.Timer
-        Do Until sngEnd - sngStart >= intSecondsToWait
+        Do Until (sngEnd - sngStart) * msgOneThousand >= intSecondsToWait
 
             sngEnd = Microsoft.VisualBasic.DateAndTime.Timer
+            If sngEnd < sngStart Then sngEnd = sngEnd + 86400.0F
             Call jnSleep(msgSleepTime)
             ' Longer waits poll in 100 ms steps and shorter ones in 50 ms steps, so the loop does
             ' not spin.
