@@ -58,10 +58,10 @@ Public Class CommandLineTests
     End Sub
 
     <Fact>
-    Public Sub ASingleFieldWithoutASeparatorIsNotApplied()
+    Public Sub ASingleFieldWithoutASeparatorIsApplied()
         RunCommandLine("Documents", _site.LocalFile("nightly.csv", "a;b"), "Title|Nightly run")
         Assert.True(File.Exists(Path.Combine(_site.LibraryFolder, "nightly.csv")))
-        Assert.Null(_site.FieldsOf("nightly.csv"))
+        Assert.Equal("Nightly run", _site.FieldsOf("nightly.csv")("Title").ToString())
     End Sub
 
 End Class

@@ -86,9 +86,9 @@ Namespace My
                             Dim bFieldError As Boolean = False
                             Dim sArrayFields As New ArrayList
                             jnSplitStringToArrayListPassed(sFields, ";", sArrayFields)
-                            ' Only runs when FIELDS splits into at least two entries; a single
-                            ' entry without ";" is not applied.
-                            If sArrayFields.Count > 1 Then
+                            ' Runs when FIELDS splits into at least one entry; a single
+                            ' entry without ";" is applied too.
+                            If sArrayFields.Count > 0 Then
                                 For iField As Integer = 0 To sArrayFields.Count - 1
                                     ' The item path joins the list and the file name, e.g. "Docs"
                                     ' and "C:\out\report.pdf" give "Docs/report.pdf".
