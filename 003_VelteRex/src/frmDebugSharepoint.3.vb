@@ -229,7 +229,7 @@ Partial Public Class frmDebugSharepoint
         Else
 
             ShowDebugInfo(objJNClassSharepoint.LastValue)
-            ShowStatusDone()
+            Call UploadFile()
 
         End If
 
