@@ -826,7 +826,7 @@ Partial Class frmDebugSharepoint
         '
         'frmDebugSharepoint
         '
-        Me.CancelButton = Me.cmdSharepointConnect
+        Me.CancelButton = Nothing
         Me.ClientSize = New System.Drawing.Size(1990, 650)
         Me.Controls.Add(Me.PanelEx1)
         Me.Controls.Add(Me.ExpandableSplitter1)
