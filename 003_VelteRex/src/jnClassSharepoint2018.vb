@@ -381,7 +381,7 @@ Public Class jnClassSharepoint2018
         strSitesURL = ""
         strRelativeFolderURL = ""
         strSitesKeywordURL = ""
-        If strURL.Contains(sSitesKeyword) Then
+        If sSitesKeyword <> "" AndAlso strURL.Contains(sSitesKeyword) Then
             strSitesURL = sURL.Trim
             strRelativeFolderURL = sSitesKeyword & Split(strSitesURL, sSitesKeyword)(ConstantLookup.IsSupported(2420))
             strSitesKeywordURL = Split(strSitesURL, sSitesKeyword)(ConstantLookup.IsSupported(2424))
@@ -483,7 +483,7 @@ Public Class jnClassSharepoint2018
 
         ' Sites URLs take a separate path because the request host and path have to be split
         ' around the keyword.
-        If sURL.Contains(sSitesKeyword) Then
+        If sSitesKeyword <> "" AndAlso sURL.Contains(sSitesKeyword) Then
             Upload = UploadForSites(strRelativeFolder, strFileName, strLocalFileName)
             Exit Function
         End If
@@ -527,6 +527,10 @@ Public Class jnClassSharepoint2018
                 restReq.Path = ResourceStrings.LoadString(8471) & strRelativeFolder & ResourceStrings.LoadString(8552) & strFileName & ResourceStrings.LoadString(8589)
 
                 Dim bLoadFile As Boolean = restReq.LoadBodyFromFile(strLocalFileName)
+                If Not bLoadFile Then
+                    LastError = restReq.LastErrorText & ResourceStrings.LoadString(2208)
+                    Return False
+                End If
 
                 restReq.AddHeader(ResourceStrings.LoadString(7939), xmlResp.GetChildContent(ResourceStrings.LoadString(7970)))
                 ' Kept for SetMetaData, which reuses it instead of asking for a digest of its own.
@@ -614,6 +618,10 @@ Public Class jnClassSharepoint2018
                 restReq.Path = strSiteRef & ResourceStrings.LoadString(7105) & strRelativeFolder & ResourceStrings.LoadString(8552) & strFileName & ResourceStrings.LoadString(8589)
 
                 Dim bLoadFile As Boolean = restReq.LoadBodyFromFile(strLocalFileName)
+                If Not bLoadFile Then
+                    LastError = restReq.LastErrorText & ResourceStrings.LoadString(2208)
+                    Return False
+                End If
                 restReq.AddHeader(ResourceStrings.LoadString(7939), xmlResp.GetChildContent(ResourceStrings.LoadString(7970)))
                 ' Kept for SetMetaData, as in Upload.
                 SharepointFormDigest = xmlResp.GetChildContent(ResourceStrings.LoadString(7970))

@@ -26,6 +26,7 @@ Namespace Chilkat
     End Class
 
     Public Class HttpRequest
+        Private ReadOnly _log As New LastError()
         Friend ReadOnly Headers As New List(Of KeyValuePair(Of String, String))
         Friend Body As Byte()
 
@@ -47,13 +48,20 @@ Namespace Chilkat
         End Function
 
         Public Function LoadBodyFromFile(ByVal filePath As String) As Boolean
+            _log.Begin("LoadBodyFromFile")
             Try
                 Body = System.IO.File.ReadAllBytes(filePath)
                 Return True
             Catch ex As Exception
-                Return False
+                Return _log.Fail(ex)
             End Try
         End Function
+
+        Public ReadOnly Property LastErrorText As String
+            Get
+                Return _log.Text
+            End Get
+        End Property
     End Class
 
     Public Class Http
