@@ -72,7 +72,7 @@ Module jnFunctions
                                     ByVal chrDelimit As String) As String
         Dim aWords() As String
         Dim ioRegex As System.Text.RegularExpressions.Regex
-        ioRegex = New System.Text.RegularExpressions.Regex(chrDelimit, System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+        ioRegex = New System.Text.RegularExpressions.Regex(System.Text.RegularExpressions.Regex.Escape(chrDelimit), System.Text.RegularExpressions.RegexOptions.IgnoreCase)
         If (jnIsStringFoundInAnotherString(strStringIn, chrDelimit) = 0 And lngIndex > 0) Then
             Return ""
         End If
@@ -268,7 +268,7 @@ Module jnFunctions
                 strDecrypted = jnSaltedDecryptValue(strLogin.Replace("<legacy>", ""), strSaltPassed, True)
             ElseIf jnLeftOfString(strLogin, 8) = "<prefix>" Then
                 Dim strRandomSalt As String = jnGetDelimitedWord(strLogin.Replace("<prefix>", ""), 1, "<separator>")
-                strDecrypted = jnSaltedDecryptValue(strLogin.Replace("<prefix>" & strRandomSalt & "<separator>", ""), strRandomSalt & strSaltPassed, False)
+                strDecrypted = jnSaltedDecryptValue(strLogin.Replace("<prefix>" & strRandomSalt & "<separator>", ""), strRandomSalt, False)
             End If
         Catch ex As Exception
             strDecrypted = "<decrypt error>" & strLogin
