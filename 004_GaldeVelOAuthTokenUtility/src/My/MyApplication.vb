@@ -9,10 +9,9 @@ Namespace My
         Public bShowForm As Boolean = True
 
         ''' <summary>
-        ''' Being Async Sub, this handler returns to its caller at the first Await, before the token
-        ''' request finishes.
+        ''' This handler waits for the token request to finish before it returns to its caller.
         ''' </summary>
-        Private Async Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
+        Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             Dim strStartupArg As String
             Dim strOptionalArg As String
             Dim strWhichStartupArg As String
@@ -68,6 +67,7 @@ Namespace My
                         MessageBox.Show(strMessage, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         Environment.ExitCode = 2
                         kkutil.ConfigAddToLogFile(strLogFileName, "" & strMessage)
+                        e.Cancel = True
                         Exit Sub
                     End If
                 ElseIf strRetValCode = UCase("") AndAlso Not kkutil.IsEnvironmentReady() Then
@@ -75,6 +75,7 @@ Namespace My
                     strMessage = "" & String.Format("", strErrorText) & ""
                     Environment.ExitCode = 3
                     kkutil.ConfigAddToLogFile(strLogFileName, "" & strMessage)
+                    e.Cancel = True
                     Exit Sub
                 End If
 
@@ -89,6 +90,7 @@ Namespace My
                     My.Forms.frmDebugTokens.strLogFileName = strLogFileName
                 ElseIf strRetValCode = "" Then
                     ' get an access token
+                    bShowForm = False
                     kkutil.ConfigAddToLogFile(strLogFileName, "")
                     kkutil.ConfigAddToLogFile(strLogFileName, "" & strProjectCode)
                     ' The value found for the project code becomes the key for the four lookups
@@ -97,13 +99,14 @@ Namespace My
                     If strRetVal = "" Then
                         Environment.ExitCode = 4
                         kkutil.ConfigAddToLogFile(strLogFileName, "" & Replace(strOptionalArg, "", "") & "")
+                        e.Cancel = True
                         Exit Sub
                     End If
 
                     k = New kkClassTokens(kkutil.GetJsonValue(strOptionalArg, strRetVal, "", ""), kkutil.GetJsonValue(strOptionalArg, strRetVal, "", ""), kkutil.GetJsonValue(strOptionalArg, strRetVal, "", ""), kkutil.GetJsonValue(strOptionalArg, strRetVal, "", ""), strProjectCode, strRetVal)
 
                     ' k is disposed on both the failure and success paths before returning.
-                    If Not Await k.GetAccessTokenFromEXEAsync() Then
+                    If Not System.Threading.Tasks.Task.Run(Function() k.GetAccessTokenFromEXEAsync()).GetAwaiter().GetResult() Then
                         Environment.ExitCode = 5
                         kkutil.ConfigAddToLogFile(strLogFileName, "" & k._LastError)
                         If k IsNot Nothing Then
