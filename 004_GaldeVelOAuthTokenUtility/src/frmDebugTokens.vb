@@ -119,6 +119,7 @@ Partial Public Class frmDebugTokens
 
         Catch Err As Exception
             Utilities.FlushMemory()
+            MsgBox(Err.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 #End Region
