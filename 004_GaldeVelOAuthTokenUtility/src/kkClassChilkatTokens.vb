@@ -172,6 +172,10 @@ Public Class kkClassChilkatTokens
         _LastValue = String.Concat("Returned value is ", JSON.Emit().ToString)
         'Output whole JSON to file
         Dim JSONSuccess As Boolean = New Chilkat.FileAccess().WriteEntireTextFile(_kkJSONFileName, JSON.Emit(), "utf-8", False)
+        If Not JSONSuccess Then
+            _LastError = "Could not write token file " + _kkJSONFileName
+            Return False
+        End If
         'Save the radical name in Tokens.INI
         INICopySection(_kkTokensINIFileName, "JSONRadicalName", _kkJSONFileName, _kkCommandINIGroup)
         Return True
@@ -247,8 +251,11 @@ Public Class kkClassChilkatTokens
         Dim SBSource As New Chilkat.StringBuilder()
         JSONObject1.EmitCompact = False
         Dim emitted As Boolean = JSONObject1.EmitSb(SBSource)
-        SBSource.WriteFile(_kkJSONFileName, "utf-8", False)
-        _LastValue = String.Concat("The BODY is ", JSONObject1.EmitSb(SBSource).ToString)
+        If Not SBSource.WriteFile(_kkJSONFileName, "utf-8", False) Then
+            _LastError = "Could not write token file " + _kkJSONFileName
+            Return False
+        End If
+        _LastValue = String.Concat("The BODY is ", SBSource.GetAsString())
         Return True
     End Function
 
