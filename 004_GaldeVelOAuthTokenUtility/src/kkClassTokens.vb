@@ -260,12 +260,13 @@ Public Class kkClassTokens
     Private Function GetCurrentWindowsUser() As String
         Dim strWindowsUser As String
         Try
-            Dim kkCurrentWindowsUser As System.Security.Principal.WindowsIdentity = System.Security.Principal.WindowsIdentity.GetCurrent
+            Using kkCurrentWindowsUser As System.Security.Principal.WindowsIdentity = System.Security.Principal.WindowsIdentity.GetCurrent
             If kkCurrentWindowsUser.Name.Contains("\") Then
                 strWindowsUser = kkCurrentWindowsUser.Name
             Else
                 strWindowsUser = String.Concat(Environment.MachineName, "\", kkCurrentWindowsUser.Name)
             End If
+            End Using
         Catch ex As System.Security.SecurityException
             Me.SetError(TokenError.CannotGetWindowsUser, "SecurityException attempting to retrieve current Windows user name:" & ex.Message)
             strWindowsUser = String.Empty
