@@ -121,9 +121,11 @@ Module RunnerSettings
       jnAppendDateToFile(strTokenFile)
 
       Dim myJNMuxtex As jnClassMutex = SingletonHolder016.Invoke()
+      Try
       myJNMuxtex._MutexName = StringPool.ReadString(22412)
       myJNMuxtex._WaitTimeInSeconds = ConstantPool.ReadInt32(3664)
       If myJNMuxtex.Wait_In_MS() Then
+        Try
 
         Dim lngResult As Long
 
@@ -157,12 +159,16 @@ Module RunnerSettings
 
         ' The lock is released only when it was acquired, but the mutex is disposed on both
         ' branches.
+        Finally
         InstanceHolder39.Execute(myJNMuxtex, ConstantPool.ReadInt32(3696) <> 0)
+        End Try
       Else
         jnSleepSeconds(jnGetRandomSecondsOr5())
       End If
+      Finally
       SingletonHolder0502.Execute(myJNMuxtex)
       myJNMuxtex = Nothing
+      End Try
 
     End If
   End Sub
