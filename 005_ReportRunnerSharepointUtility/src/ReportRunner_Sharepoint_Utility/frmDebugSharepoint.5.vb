@@ -77,12 +77,14 @@ Partial Public Class frmDebugSharepoint
                     WriteINI(strJNSharepointUtilityINILocation, "SharepointLocationsUPLOAD", "SiteFolder", Trim(TextBoxSiteFolder.Text))
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
             End Try
         End If
     End Sub
 
     Private Sub TextBoxSiteFolder_TextChanged(sender As Object, e As EventArgs) Handles TextBoxSiteFolder.TextChanged
-        TextBoxSiteFolder.Text = Trim(TextBoxSiteFolder.Text)
+        Dim strTrimmed As String = LTrim(TextBoxSiteFolder.Text)
+        If strTrimmed <> TextBoxSiteFolder.Text Then TextBoxSiteFolder.Text = strTrimmed
     End Sub
 
     Private Sub ButtonBrowseJSONTokens_Click(sender As Object, e As EventArgs) Handles ButtonBrowseJSONTokens.Click
