@@ -41,10 +41,10 @@ Public Class jnClassMutex
 
         'create the mutex object and grant access to it
         Try
-            ' The Everyone group gets Synchronize only, so copies under other accounts can wait on
-            ' this mutex.
+            ' The Everyone group gets Synchronize and Modify, so copies under other accounts can open,
+            ' wait on and release this mutex.
             Dim MySID As New SecurityIdentifier(WellKnownSidType.WorldSid, Nothing)
-            Dim MySIDMutexAccessRule As New MutexAccessRule(MySID, MutexRights.Synchronize, AccessControlType.Allow)
+            Dim MySIDMutexAccessRule As New MutexAccessRule(MySID, MutexRights.Synchronize Or MutexRights.Modify, AccessControlType.Allow)
 
             ' With no name, no mutex is created and the lock counts as taken.
             If _MutexName.Trim() = "" Then
@@ -52,17 +52,17 @@ Public Class jnClassMutex
                 GoTo SetOpenStatus
             End If
 
-            jnSetLockMessageUserID()
+            Dim bCreatedNew As Boolean = False
             ' The mutex is not owned on creation; ownership comes only from WaitOne below, and an
             ' existing mutex of the same name is opened instead.
-            jnMutex = New System.Threading.Mutex(False, strMutexID)
+            jnMutex = New System.Threading.Mutex(False, strMutexID, bCreatedNew)
 
             'set the access rule on the mutex
             Dim MySecurity As MutexSecurity
             MySecurity = New MutexSecurity()
             MySecurity.AddAccessRule(MySIDMutexAccessRule)
             ' Any failure in this block returns False and skips the wait.
-            jnMutex.SetAccessControl(MySecurity)
+            If bCreatedNew Then jnMutex.SetAccessControl(MySecurity)
 
         Catch ex As Exception
             jnGetLock = False  'there is an unknown problem blocking process
@@ -76,7 +76,7 @@ Public Class jnClassMutex
             jnGetLock = jnMutex.WaitOne(_WaitTimeInSeconds * 1000)
         Catch exAbandoned As AbandonedMutexException
 
-            jnGetLock = False
+            jnGetLock = True
 
         End Try
 
@@ -157,12 +157,12 @@ SetOpenStatus:
         If bClearINIOfLock = True Then jnClearLockID()
         ' ReleaseMutex only succeeds on the thread that got the lock through WaitOne; otherwise it
         ' throws.
-        jnMutex.ReleaseMutex() 'release the mutex here once all work compiling is done
+        If jnMutex IsNot Nothing Then jnMutex.ReleaseMutex() 'release the mutex here once all work compiling is done
     End Sub
 
     'this is to prevent mutex leak if it is needed, the close should be called at the end of the script
     Friend Sub jnClose()
-        If bLiveMutexOpen = True Then
+        If bLiveMutexOpen = True AndAlso jnMutex IsNot Nothing Then
             jnMutex.Close() 'close it if a INI lock is present
         End If
         jnMutex = Nothing     'make sure the mutex is destroyed at the end of the script or thread.
