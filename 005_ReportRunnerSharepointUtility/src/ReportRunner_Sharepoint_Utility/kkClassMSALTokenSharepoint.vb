@@ -731,6 +731,10 @@ Namespace ReportRunner_Sharepoint_Utility
             SetError(49156, "No default drive set")
             Return False
         End Function
+        ' Each segment escaped for the URL, so a "#", "%" or "?" in a name stays part of the path.
+        Private Shared Function EscapePath(ByVal strPath As String) As String
+            Return String.Join("/", Array.ConvertAll(strPath.Split("/"c), AddressOf Uri.EscapeDataString))
+        End Function
         Private Function NormalizeFolderPath(ByVal inputPath As String) As String
             '
             '  Ensure an appropriate input path was sent to this function
@@ -839,7 +843,7 @@ Namespace ReportRunner_Sharepoint_Utility
 
                     ' Every prefix is checked in order so that parents exist before children.
                     ' "A/B/C" checks "A", then "A/B", then "A/B/C".
-                    Dim url As String = String.Format("{0}/drives/{1}/root:/{2}", _GRAPH_API_BASE, _driveId, currentPath)
+                    Dim url As String = String.Format("{0}/drives/{1}/root:/{2}", _GRAPH_API_BASE, _driveId, EscapePath(currentPath))
                     Dim response As String = MakeGetRequest(url, accessToken)
 
                     If response Is Nothing Then
@@ -863,7 +867,7 @@ Namespace ReportRunner_Sharepoint_Utility
                             If String.IsNullOrEmpty(parentPath) Then
                                 parentUrl = String.Format("{0}/drives/{1}/root/children", _GRAPH_API_BASE, _driveId)
                             Else
-                                parentUrl = String.Format("{0}/drives/{1}/root:/{2}:/children", _GRAPH_API_BASE, _driveId, parentPath)
+                                parentUrl = String.Format("{0}/drives/{1}/root:/{2}:/children", _GRAPH_API_BASE, _driveId, EscapePath(parentPath))
                             End If
 
                             Dim folderData As New Dictionary(Of String, Object)
@@ -942,7 +946,7 @@ Namespace ReportRunner_Sharepoint_Utility
 
                 ' Example: folder "Reports/Monthly" with file "sales.pdf" gives
                 ' ".../drives/{id}/root:/Reports/Monthly/sales.pdf:/content".
-                Dim url As String = String.Format("{0}/drives/{1}/root:/{2}:/content", _GRAPH_API_BASE, _driveId, remoteFilePath)
+                Dim url As String = String.Format("{0}/drives/{1}/root:/{2}:/content", _GRAPH_API_BASE, _driveId, EscapePath(remoteFilePath))
                 ' The whole file is read into memory and sent as one PUT body.
                 Dim uploadBytes As Byte() = File.ReadAllBytes(_uploadFilePath)
                 '
@@ -975,13 +979,13 @@ Namespace ReportRunner_Sharepoint_Utility
                 DebugOutput(String.Format("Setting properties for file path: {0}", filePath))
 
                 ' The drive lookup in GetListId needs only the drive ID. Its fallback and the
-                ' PATCH URL below use _siteId exactly as it is currently set.
-                If Not GetListId() Then
+                ' PATCH URL below use _siteId, which is resolved here when it is not yet set.
+                If Not ResolveSiteId() OrElse Not GetListId() Then
                     SetError(100, String.Format("Failed to get ID for list: {0} ({1})", _driveName, LastError))
                     Return 1
                 End If
 
-                Dim getFileUrl As String = String.Format("{0}/drives/{1}/root:/{2}?$expand=listItem", _GRAPH_API_BASE, _driveId, filePath)
+                Dim getFileUrl As String = String.Format("{0}/drives/{1}/root:/{2}?$expand=listItem", _GRAPH_API_BASE, _driveId, EscapePath(filePath))
                 Dim getFileResponse As String = MakeGetRequest(getFileUrl, accessToken)
 
                 ' Any failure to read the list item falls back to a PATCH on the drive item path.
@@ -1068,7 +1072,7 @@ Namespace ReportRunner_Sharepoint_Utility
                     Dim jsonData As String = JsonConvert.SerializeObject(propertiesData)
                     DebugOutput(String.Format("Updating file properties via DriveItem with data: {0}", jsonData))
 
-                    Dim updateUrl As String = String.Format("{0}/drives/{1}/root:/{2}", _GRAPH_API_BASE, _driveId, filePath)
+                    Dim updateUrl As String = String.Format("{0}/drives/{1}/root:/{2}", _GRAPH_API_BASE, _driveId, EscapePath(filePath))
                     Dim updateResponse As String = MakePatchRequest(updateUrl, jsonData, accessToken)
 
                     If updateResponse IsNot Nothing Then
@@ -1086,10 +1090,10 @@ Namespace ReportRunner_Sharepoint_Utility
 
                 ' No properties to set
                 DebugOutput("No properties to set via DriveItem API")
-                ' This returns 0 while LastError holds 49185, so callers must judge success by the
-                ' return code and not by LastError being empty.
+                ' This returns 2 with LastError holding 49185, because a requested property was
+                ' not applied.
                 SetError(49185, "The file was uploaded, but no properties could be set via the DriveItem API")
-                Return 0
+                Return 2
             Catch ex As Exception
                 DebugOutput(String.Format("Error setting file properties via DriveItem: {0}", ex.Message))
                 SetError(49169, String.Format("Error setting file properties via DriveItem: {0}", ex.Message))  'succinct error message in interactive logs
@@ -1335,14 +1339,14 @@ Namespace ReportRunner_Sharepoint_Utility
                 If String.IsNullOrEmpty(normalizedPath) Then
                     url = String.Format("{0}/drives/{1}/root/children", _GRAPH_API_BASE, _driveId)
                 Else
-                    url = String.Format("{0}/drives/{1}/root:/{2}:/children", _GRAPH_API_BASE, _driveId, normalizedPath)
+                    url = String.Format("{0}/drives/{1}/root:/{2}:/children", _GRAPH_API_BASE, _driveId, EscapePath(normalizedPath))
                 End If
 
                 DebugOutput(String.Format("Listing folders on drive {0} in path {1} using API URL: {2}", _driveName, normalizedPath, url))
 
                 Dim response As String = MakeGetRequest(url, accessToken)
 
-                If response IsNot Nothing Then
+                Do While response IsNot Nothing
                     Dim data As Dictionary(Of String, Object) = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(response)
 
                     If data.ContainsKey("value") Then
@@ -1381,10 +1385,12 @@ Namespace ReportRunner_Sharepoint_Utility
                             End If
                         Next
                     End If
-                    Return 0
-                Else
-                    Return 1
-                End If
+                    If Not data.ContainsKey("@odata.nextLink") Then
+                        Return 0
+                    End If
+                    response = MakeGetRequest(data("@odata.nextLink").ToString(), accessToken)
+                Loop
+                Return 1
             Catch ex As Exception
                 SetError(49176, String.Format("Error listing folders on drive {0} in path {1}: {2}", _driveName, normalizedPath, ex.Message))  'succinct error message in interactive logs
                 Return 1
@@ -1427,14 +1433,14 @@ Namespace ReportRunner_Sharepoint_Utility
                 If String.IsNullOrEmpty(normalizedPath) Then
                     url = String.Format("{0}/drives/{1}/root/children", _GRAPH_API_BASE, _driveId)
                 Else
-                    url = String.Format("{0}/drives/{1}/root:/{2}:/children", _GRAPH_API_BASE, _driveId, normalizedPath)
+                    url = String.Format("{0}/drives/{1}/root:/{2}:/children", _GRAPH_API_BASE, _driveId, EscapePath(normalizedPath))
                 End If
 
                 DebugOutput(String.Format("Listing files on drive {0} in path {1} using API URL: {2}", _driveName, normalizedPath, url))
 
                 Dim response As String = MakeGetRequest(url, accessToken)
 
-                If response IsNot Nothing Then
+                Do While response IsNot Nothing
                     Dim data As Dictionary(Of String, Object) = JsonConvert.DeserializeObject(Of Dictionary(Of String, Object))(response)
 
                     If data.ContainsKey("value") Then
@@ -1466,11 +1472,12 @@ Namespace ReportRunner_Sharepoint_Utility
                             End If
                         Next
                     End If
-
-                    Return 0
-                Else
-                    Return 1
-                End If
+                    If Not data.ContainsKey("@odata.nextLink") Then
+                        Return 0
+                    End If
+                    response = MakeGetRequest(data("@odata.nextLink").ToString(), accessToken)
+                Loop
+                Return 1
             Catch ex As Exception
                 SetError(49178, String.Format("Error listing files ({0}): {1}", ex.GetType().Name, ex.Message))  'succinct error message in interactive logs
                 Return 1
