@@ -71,9 +71,12 @@ Namespace My
                     gViewerEnterprise_LMODE = gLoginEnterprise_TYPEAD
                     gViewerEnterprise_LSERVER = GetXMLValue(Path.Combine(gRAIDEnvVar, gTransmitterOutputXMLFile), "LSERVER", gLoginEnterprise, "")
                     gViewerEnterprise_LBASE_DN = GetXMLValue(Path.Combine(gRAIDEnvVar, gTransmitterOutputXMLFile), "LBASE_DN", gLoginEnterprise, "")
-                    ' LPORT must hold a number; CInt throws InvalidCastException on an empty or
-                    ' non-numeric value.
-                    gViewerEnterprise_LPORT = CInt(GetXMLValue(Path.Combine(gRAIDEnvVar, gTransmitterOutputXMLFile), "LPORT", gLoginEnterprise, ""))
+                    ' LPORT is taken only when it holds a number; an empty or non-numeric value
+                    ' leaves the previous port in place.
+                    Dim lPort As Integer
+                    If Integer.TryParse(Trim(GetXMLValue(Path.Combine(gRAIDEnvVar, gTransmitterOutputXMLFile), "LPORT", gLoginEnterprise, "")), lPort) Then
+                        gViewerEnterprise_LPORT = lPort
+                    End If
                     gViewerEnterprise_LID = GetXMLValue(Path.Combine(gRAIDEnvVar, gTransmitterOutputXMLFile), "LID", gLoginEnterprise, "")
                     gViewerEnterprise_LPW = GetXMLValue(Path.Combine(gRAIDEnvVar, gTransmitterOutputXMLFile), "LPW", gLoginEnterprise, "")
                     ' Only values whose first seven characters trim to "ENCODED" go through
