@@ -165,9 +165,12 @@ Namespace My
             Catch
 
             End Try
-            ' Runs outside every Try, after both error branches, so the splash screen is ended
+            ' Runs after both error branches, in its own Try, so the splash screen is ended
             ' whichever branch ran.
-            jnCommon().jnEndSplashScreen()
+            Try
+                jnCommon().jnEndSplashScreen()
+            Catch
+            End Try
             Try
 
                 ' If this cleanup throws, the process ends at once, so the log prompt and the
