@@ -103,8 +103,8 @@ Partial Module NewsXmlLoader
         Dim datNewFieldTable As DataTable
 
         datNewFieldTable = New DataTable
-        ' A read failure here is outside the Try and goes to the caller. Only write failures are
-        ' logged.
+        ' A read failure here is outside the Try and goes to the caller. A write failure is logged,
+        ' then goes to the caller too.
         datNewFieldTable = CfXMLTable(strOldGlobalParTable)
 
 
@@ -134,6 +134,7 @@ Partial Module NewsXmlLoader
 
         Catch ex As Exception
             Dim bolUnused As Boolean = LogError(AddSpacesToSentence(6634, True) & strNewGlobalParametersTable & AddSpacesToSentence(0, True) & ex.ToString)
+            Throw
 
         End Try
 
