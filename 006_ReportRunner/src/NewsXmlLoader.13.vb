@@ -143,7 +143,7 @@ Partial Module NewsXmlLoader
           ' last queued row.
           With drFinal
 
-            Dim strReportParmNumber As String = CStr(dv.Item(intDvCount).Item("ReportParmNumber")) & ""
+            Dim strReportParmNumber As String = dv.Item(intDvCount).Item("ReportParmNumber").ToString & ""
             ' Val gives 0 for blank or non-numeric text, so those fall back to Parm1Value. A
             ' number above gParmMax names a column that does not exist.
             If Val(strReportParmNumber) = 0 Then strReportParmNumber = "1"
@@ -178,26 +178,26 @@ Partial Module NewsXmlLoader
               ' Kept untrimmed, unlike RecipEmail.
               .Item("RecipPfEmail") = CStr(dv.Item(intDvCount).Item("Recipient"))
 
-              .Item("SubFromInit") = Trim(CStr(dv.Item(intDvCount).Item("Parm4Value1")) & "")
-              .Item("SubToInit") = Trim(CStr(dv.Item(intDvCount).Item("Parm5Value1")) & "")
+              .Item("SubFromInit") = Trim(dv.Item(intDvCount).Item("Parm4Value1").ToString & "")
+              .Item("SubToInit") = Trim(dv.Item(intDvCount).Item("Parm5Value1").ToString & "")
 
-              .Item("Subject") = CStr(dv.Item(intDvCount).Item("Subject")) & ""
+              .Item("Subject") = dv.Item(intDvCount).Item("Subject").ToString & ""
 
               .Item("ActualRecipSet") = CStr(dv.Item(intDvCount).Item("ActualRecipSet"))
 
-              .Item("AppFileName") = CStr(dv.Item(intDvCount).Item("ApplicationFile")) & ""
+              .Item("AppFileName") = dv.Item(intDvCount).Item("ApplicationFile").ToString & ""
 
-              .Item("Parm1Value") = CStr(dv.Item(intDvCount).Item("Value")) & ""
-              .Item("Parm2Value") = CStr(dv.Item(intDvCount).Item("Value1")) & ""
-              .Item("Parm3Value") = CStr(dv.Item(intDvCount).Item("Value2")) & ""
-              .Item("Parm4Value") = CStr(dv.Item(intDvCount).Item("Value3")) & ""
-              .Item("Parm5Value") = CStr(dv.Item(intDvCount).Item("Value4")) & ""
+              .Item("Parm1Value") = dv.Item(intDvCount).Item("Value").ToString & ""
+              .Item("Parm2Value") = dv.Item(intDvCount).Item("Value1").ToString & ""
+              .Item("Parm3Value") = dv.Item(intDvCount).Item("Value2").ToString & ""
+              .Item("Parm4Value") = dv.Item(intDvCount).Item("Value3").ToString & ""
+              .Item("Parm5Value") = dv.Item(intDvCount).Item("Value4").ToString & ""
 
             End If
 
             '<category xml="GroupNameXML">
 
-            .Item("GroupNameValue") = CStr(dv.Item(intDvCount).Item("GroupNameXML")) & ""
+            .Item("GroupNameValue") = dv.Item(intDvCount).Item("GroupNameXML").ToString & ""
 
 
           End With 'drFinal
