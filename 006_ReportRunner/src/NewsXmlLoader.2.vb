@@ -113,7 +113,7 @@ Partial Module NewsXmlLoader
             For colIndex = 0 To objDataView.Table.Columns.Count - 1
                 Dim thisItem As String = objDataView.Table.Columns(colIndex).ColumnName
                 ' Empty values are skipped, so those columns keep the new row's defaults.
-                If CStr(rowBatchDef.Item(thisItem)) <> "" Then
+                If Not rowBatchDef.IsNull(thisItem) AndAlso CStr(rowBatchDef.Item(thisItem)) <> "" Then
                     If rowBatchDef.Item(thisItem).GetType.ToString = "System.String" Then
                         rowNew(thisItem) = CStr(rowBatchDef.Item(thisItem))
                     Else
