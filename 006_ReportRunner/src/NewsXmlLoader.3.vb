@@ -104,7 +104,7 @@ Partial Module NewsXmlLoader
                 If Trim(strC) <> DataColumns(ParameterColumnName) And Trim(strC) <> DataColumns(RawParameterColumnName) Then
                     ' Blank or whitespace-only values are skipped, which leaves that column at its
                     ' default.
-                    If Trim(CStr(x.Item(strC))) <> "" Then
+                    If Not IsDBNull(x.Item(strC)) AndAlso Trim(CStr(x.Item(strC))) <> "" Then
                         ' Only values whose runtime type name equals gDT are trimmed. Other types
                         ' are copied unchanged.
                         If x.Item(strC).GetType.ToString = gDT Then
@@ -115,7 +115,7 @@ Partial Module NewsXmlLoader
                     End If
                 End If
             Next
-            If CStr(rP.Item("ParameterEntered")) = "" Then
+            If IsDBNull(rP.Item("ParameterEntered")) OrElse CStr(rP.Item("ParameterEntered")) = "" Then
                 rP.Item("ParameterEntered") = Guid.NewGuid()
             End If
             ' Any stored default is replaced by the 1-based row position. The third row gets 3.
