@@ -77,8 +77,8 @@ Partial Module NewsXmlLoader
                     ' Column names are the history ID in hex, so ID 255 reads column "FF".
                     strJobCode = Hex(.Rows(j)("ReportHistoryID"))
 
-                    If (strJobCode > F0.gJobCodeBookmark.LastHistoryID _
-                        And strJobCode <= F0.gJobCodeBookmark.LastHistoryID + lJobCodeAverage) Then
+                    If (CLng(.Rows(j)("ReportHistoryID")) > F0.gJobCodeBookmark.LastHistoryID _
+                        And CLng(.Rows(j)("ReportHistoryID")) <= F0.gJobCodeBookmark.LastHistoryID + lJobCodeAverage) Then
 
                         strTest = jnDataTable.ReadStringValueFromDataRow(drReportSchedule, strJobCode)
 
