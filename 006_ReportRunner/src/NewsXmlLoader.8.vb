@@ -43,7 +43,7 @@ Partial Module NewsXmlLoader
                     If Mid(strN, 1, 5) = "Table" Then
                         xrow_value = xRows.Item(lngX)
                         ' Empty values are skipped, so those cells stay DBNull.
-                        If Not xrow_value = "" Then xRow(strN) = xrow_value
+                        If Not IsDBNull(xrow_value) AndAlso Not xrow_value = "" Then xRow(strN) = xrow_value
                     End If
                 Next
 
