@@ -90,11 +90,11 @@ Partial Module NewsXmlLoader
             ' The loop runs once per listed value. For example, three values give positions 1 to
             ' 3, each written as text to Value_AsOf and as a number to Interest.
             For intBurstTemp As Integer = 1 To intLastThisRecord
-                XMLTempDataTable.ImportRow(drTempXMLRecord)
                 drTempXMLRecord.Item("Table1_Name_" & intParameter) = Trim(GetParmsValue(strParameter, intBurstTemp, ""))
                 drTempXMLRecord.Item("Name_As_Of") = gAsOf.ToString
                 drTempXMLRecord.Item("Value_AsOf") = CStr(intBurstTemp)
                 drTempXMLRecord.Item("Interest") = intBurstTemp
+                XMLTempDataTable.ImportRow(drTempXMLRecord)
             Next intBurstTemp
             Dim bRecordsDone As Boolean = LogThis("Parameter burst records are built.")
             Return bError = True
@@ -120,10 +120,8 @@ Partial Module NewsXmlLoader
             Dim strNumberField As String = gNumberField
             ' Check to see if this burst has the gNumberField
             Dim bCheck As Boolean = CBool(InStr(strXML, strNumberField))
+            If Not bCheck Then Exit Try
             Dim strIt As String = UCase(strNumberField)
-            If File.Exists(strNumberField) Then
-                Kill(strNumberField)
-            End If
             ' The name is upper-cased first, so matching ignores case. Any name not listed, or any
             ' exception, leaves the result False.
             Select Case strIt
