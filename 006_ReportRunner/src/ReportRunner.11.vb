@@ -207,6 +207,8 @@ Partial Module ReportRunner
                             oTextFile.jnNETStandardFileWriteLine(Now.ToString("yyyy-MM-dd HH:mm:ss") & ", " & strXREFLine & ";", strXrefLogFileName)
                         Else
 
+                            oMutex.jnGlobalNamedMutexUnlock()
+                            oMutex.Dispose()
                             Return jnEnumerations.jnEnum_jnBoolean.jnFalse
                         End If
                         'END Write the XREF log file entry
