@@ -127,7 +127,7 @@ Partial Module ReportRunner
 
         jnJNRRLogFileUpdate("Sent MonthNewestFilesNamed (for deleting older than) = " + strMonthNewestFilesNamed)
 
-        strFilesFound = Directory.GetFiles(gc_oCoreProgramGlobalSettings.gTempFolder)
+        strFilesFound = Directory.GetFiles(strFileDirectory)
 
         lngTotalFilesDeleted = 0
 
