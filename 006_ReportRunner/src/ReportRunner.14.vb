@@ -44,7 +44,7 @@ Partial Module ReportRunner
                     strContent = jnReplace(strContent, jnGlobals.gjnConstantEndHeaderFooter2Tag, "")
                     strContent = jnReplace(strContent, jnGlobals.gjnConstantEndHeaderFooterTag, "")
                     strContent = jnReplace(strContent, jnNewsletterHandler.constHeader_Text, strHeader)
-                    strContent = jnReplace(strContent, jnNewsletterHandler.constFooter_Text, "")
+                    If strFooter = "" Then strContent = jnReplace(strContent, jnNewsletterHandler.constFooter_Text, "")
                     ' Sections marked as not part of the header or footer become HTML comments, so
                     ' they do not show when a header is given.
                     strContent = jnReplace(strContent, jnNewsletterHandler.constStartNotHeaderFooterTag, "<!--")
