@@ -37,7 +37,7 @@ Partial Module ReportRunner
         strBatchDefaultSourceFile = Replace(strBatchDefaultSourceFile, gstrBATCH_FAILED_FILE_PATH, "")
         strBatchDefaultSourceFile = Replace(strBatchDefaultSourceFile, gstrPARENT_BATCH_ARCHIVE_FILE_PATH, "")
         strBatchDefaultSourceFile = Replace(strBatchDefaultSourceFile, gstrPARENT_BATCH_FAILED_FILE_PATH, "")
-        strBatchDefaultSourceFile = strBatchDefaultSourceFile & "\"
+        strBatchDefaultSourceFile = gstrBATCH_FILE_PATH & strBatchDefaultSourceFile & "\"
 
         ' Keeps the trailing backslash, so "D:\X\a.xml" gives "D:\X\".
         strXMLDefaultSourceFile = Left(strToTempXMLFileName, InStrRev(strToTempXMLFileName, "\"))
@@ -61,9 +61,9 @@ Partial Module ReportRunner
 
         strXMLDefaultTempSourceFile = Left(strToTempXMLFileName, InStrRev(strToTempXMLFileName, "\") - 1) & "\"
 
-        ' Overrides the mapped values above, so every batch copies into the root of the progress
-        ' folder rather than a matching subfolder.
-        strBatchDefaultTempSourceFile = gstrPROGRESS_BATCH_FILE_PATH & "\"
+        ' Keeps the mapped batch folder, so each batch copies into its matching subfolder of the
+        ' progress folder, while the XML value points at the root of the progress folder.
+        strBatchDefaultTempSourceFile = strBatchDefaultTempSourceFile & "\"
         strXMLDefaultTempSourceFile = gstrPROGRESS_BATCH_FILE_PATH & "\"
 
         Dim strBatchDefaultTempSourceFileUC As String
