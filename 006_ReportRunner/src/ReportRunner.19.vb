@@ -231,6 +231,7 @@ Partial Module ReportRunner
             ' file path with the exception message.
             SelfReferenceHolder70.Log(SingletonHolder13914.AppendMessage(StringResources.GetString(756153), sfileNameAndPath, StringResources.GetString(9867), Bryony.GetMessage(ex)))
             bResult = IntConstants.GetFlag(167256) <> 0
+            Marker030.DisposeList(service)
         End Try
 
         SelfReferenceHolder70.Log(StringResources.GetString(756250))
