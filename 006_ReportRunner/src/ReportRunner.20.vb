@@ -47,13 +47,13 @@ Partial Module ReportRunner
             For Each oTask As Microsoft.Win32.TaskScheduler.Task In taskFolder.Tasks
 
                 If oTask.Name = strTaskID Then
-                    ' Asks for at most one run time between Date.MinValue and now; an empty array
-                    ' leaves both last-run fields empty.
-                    Dim arrLastScheduledRunTimes() As DateTime = oTask.GetRunTimes(Date.MinValue, Date.Now.ToLocalTime, 1)
+                    ' Asks for the run times between Date.MinValue and now and uses the latest; an
+                    ' empty array leaves both last-run fields empty.
+                    Dim arrLastScheduledRunTimes() As DateTime = oTask.GetRunTimes(Date.MinValue, Date.Now.ToLocalTime)
                     Try
                         If arrLastScheduledRunTimes.LongCount > 0 Then
-                            strLastScheduledRunTime = arrLastScheduledRunTimes(0).ToShortTimeString
-                            strLastScheduledRunDate = arrLastScheduledRunTimes(0).ToShortDateString
+                            strLastScheduledRunTime = arrLastScheduledRunTimes(arrLastScheduledRunTimes.Length - 1).ToShortTimeString
+                            strLastScheduledRunDate = arrLastScheduledRunTimes(arrLastScheduledRunTimes.Length - 1).ToShortDateString
                         Else
                             strLastScheduledRunTime = ""
                             strLastScheduledRunDate = ""
@@ -135,7 +135,7 @@ Partial Module ReportRunner
 
             Next
 
-            jnReleaseTaskServiceAndTaskFolder(ts, Nothing)
+            jnReleaseTaskServiceAndTaskFolder(ts, taskFolder)
         Catch ex As Exception
             jnGeneralErrorHandler()
         End Try
