@@ -78,14 +78,14 @@ Partial Module ReportRunner
 
             Next
 
-            taskService.Dispose()
-
             Dim tmp1 As String = jnSystemVariablesFindTempDirectory() & "Scheduled Tasks Information.txt"
             jnFileWriteContentsOverWrite(tmp1, r1, False)
             jnFileOpenWithDefaultApplication(tmp1, False)
 
         Catch ex As Exception
             jnErrorMessage("Scheduled Tasks Information Error. Message: " & ex.Message)
+        Finally
+            taskService.Dispose()
         End Try
 
         ' Always returns True; failures are reported through jnErrorMessage instead.
