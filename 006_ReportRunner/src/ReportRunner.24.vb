@@ -98,9 +98,14 @@ Partial Module ReportRunner
                     Else
                         LogActivity("Emergency Notification System: certificate found")
                         Dim bCertSet As Boolean = mailEMN.SetSigningCert(y)
-                        LogActivity("Emergency Notification System: signing certificate set")
-                        LogSigningDetails(GetSigningContext(), mailEMN)
-                        LogActivity("Emergency Notification System: email signed")
+                        If Not bCertSet Then
+                            LogActivity("Emergency Notification System: the signing certificate could not be set: " & mailEMN.LastErrorText)
+                            bSendIt = False
+                        Else
+                            LogActivity("Emergency Notification System: signing certificate set")
+                            LogSigningDetails(GetSigningContext(), mailEMN)
+                            LogActivity("Emergency Notification System: email signed")
+                        End If
                     End If
                 End If
             Else
@@ -146,9 +151,16 @@ Partial Module ReportRunner
                 strTF2 = gMireNiaFolder & "\Token.txt"
                 Dim strTF As String
                 strTF = System.IO.Path.GetDirectoryName(Application.ExecutablePath) & "\FREISYS.EXE"
-                Dim x As String = "/TOKEN " & strTF2 & " /TOKENFILE " & strTokenFile & " /LOGFILE " & strProductLogFileName
+                Dim x As String = "/TOKEN """ & strTF2 & """ /TOKENFILE """ & strTokenFile & """ /LOGFILE """ & strProductLogFileName & """"
                 Dim p As System.Diagnostics.Process = New System.Diagnostics.Process()
-                Dim p2 As System.Diagnostics.Process = Process.Start(strTF, x)
+                Dim p2 As System.Diagnostics.Process
+                Try
+                    p2 = Process.Start(strTF, x)
+                Catch ex As Exception
+                    Call CLASS_MUTEX.ReleaseTheMutex(False)
+                    CLASS_MUTEX.Dispose()
+                    Throw
+                End Try
                 ' This blocks without a timeout until FREISYS exits, and the named mutex is
                 ' held the whole time.
                 p2.WaitForExit()

@@ -17,6 +17,7 @@ Namespace Chilkat
         Private _textBody As String
         Private _htmlBody As String
         Private _signingCert As Cert
+        Private ReadOnly _log As New LastError()
 
         Public Property FromName As String = ""
         Public Property FromAddress As String = ""
@@ -25,6 +26,12 @@ Namespace Chilkat
         Public Property Charset As String = "utf-8"
         Public Property ReturnReceipt As Boolean
         Public Property SendSigned As Boolean
+
+        Public ReadOnly Property LastErrorText As String
+            Get
+                Return _log.Text
+            End Get
+        End Property
         ' Related items are always sent with a Content-ID and a Content-Location, so both kinds of HTML reference resolve.
         ' Set on a message read from a POP3 server.
         Public Property Uidl As String = ""
@@ -163,8 +170,10 @@ Namespace Chilkat
         End Function
 
         Public Function SetSigningCert(ByVal cert As Cert) As Boolean
+            _log.Begin("SetSigningCert")
             _signingCert = cert
-            Return cert IsNot Nothing AndAlso cert.PrivateKey IsNot Nothing
+            If cert Is Nothing OrElse cert.PrivateKey Is Nothing Then Return _log.Fail("The certificate has no private key.")
+            Return True
         End Function
 
         Public Sub Dispose()
