@@ -121,9 +121,9 @@ Partial Module ReportRunner
                     jnWriteLog(jnRepFmt(nsma.s3634, nsu.s1845, jnLong2String(jnLongerThanZero(jnCrystal.pCrystalID)), jnLong2String(jnLongerThanZero(jnCrystal.pCrystalPassword)), jnLong2String(jnLongerThanZero(jnCrystal.pCrystalDSN)) & nsu.s512))
                 End If
 
-                ' An ID longer than nlm.lMax1 or a password longer than nlm.lMax500 is logged by
-                ' length only and halts processing with code 4.
-                If jnLongerThanZero(jnCrystal.pCrystalID) > nlm.lMax1 Or jnLongerThanZero(jnCrystal.pCrystalPassword) > nlm.lMax500 Then
+                ' An ID longer than nlm.lMax1 together with a password longer than nlm.lMax500 is
+                ' logged by length only and halts processing with code 4.
+                If jnLongerThanZero(jnCrystal.pCrystalID) > nlm.lMax1 And jnLongerThanZero(jnCrystal.pCrystalPassword) > nlm.lMax500 Then
                     jnWriteLog(jnRepFmt(nsma.s3650, nsu.s1845, jnLong2String(jnLongerThanZero(jnCrystal.pCrystalID)), jnLong2String(jnLongerThanZero(jnCrystal.pCrystalPassword))))
                     jnHaltProcessing(4)
                 End If
