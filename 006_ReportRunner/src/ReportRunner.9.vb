@@ -81,8 +81,9 @@ Partial Module ReportRunner
                 Exit Do
             End If
             Dim blInUseLogged As Boolean = jnSchedulerLogger("File is in use.")
-            ' No wait is taken between attempts; only jnApplicationDoEvents runs before the
-            ' next move.
+            ' A short wait is taken between attempts, then jnApplicationDoEvents runs before
+            ' the next move.
+            System.Threading.Thread.Sleep(1000)
             jnApplicationDoEvents()
             jnSchedulerLogger("Retrying...")
         Loop
