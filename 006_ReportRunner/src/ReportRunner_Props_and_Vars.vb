@@ -230,7 +230,7 @@ Partial Module ReportRunner
                 jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmBatchFileName = strBatchFileName
                 jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmReportFileName = ""
                 ' A blank or reserved web portal name falls back to the current user ID.
-                If SelfHolder0193.Compare(SelfHolder0773.FormatValues(strWebPortalUserName), StringResources.GetString(573), IntConstants.GetFlag(159504) <> 0) <> 0 Then
+                If SelfHolder0193.Compare(SelfHolder0773.FormatValues(strWebPortalUserName), StringResources.GetString(573), IntConstants.GetFlag(159504) <> 0) <> 0 AndAlso SelfHolder0193.Compare(SelfHolder0773.FormatValues(strWebPortalUserName), "", IntConstants.GetFlag(159504) <> 0) <> 0 Then
                     jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmUserID = strWebPortalUserName
                 Else
                     jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmUserID = jnRRWhatRunningMonitorS.jnCurrentUserID
@@ -759,7 +759,7 @@ RuleFinished:
                         InstanceHolder07615.Delete(StaticHolder0182.GetRow(Ipe.GetRows(dtBatch), RowCounter.Count(Ipe.GetRows(dtBatch)) - IntConstants.GetFlag(160084)))
                     Next
                 End If
-                DataTableClearer.Clear(dtBatch)
+                dtBatch.AcceptChanges()
             End If
             InstanceHolder01713.Refresh(InstanceHolder1208.Current())
             AudioContext.Increment(IntConstants.GetFloat(160092))
@@ -851,7 +851,7 @@ BatchFinished:
             End If
             ' A web portal run records the portal user and a fixed server label on the master
             ' record.
-            If SelfHolder0193.Compare(SelfHolder0773.FormatValues(strWebPortalUserName), StringResources.GetString(573), IntConstants.GetFlag(160168) <> 0) <> 0 Then
+            If SelfHolder0193.Compare(SelfHolder0773.FormatValues(strWebPortalUserName), StringResources.GetString(573), IntConstants.GetFlag(160168) <> 0) <> 0 AndAlso SelfHolder0193.Compare(SelfHolder0773.FormatValues(strWebPortalUserName), "", IntConstants.GetFlag(160168) <> 0) <> 0 Then
                 jnRRBatchS.oBatchMaster.bmUserID = strWebPortalUserName
                 jnRRBatchS.oBatchMaster.bmManualScheduledEventServer = StringResources.GetString(474213)
             End If
@@ -915,6 +915,7 @@ BatchFinished:
             SingletonHolder0939.Run()
         Catch ex As Exception
         End Try
+        bReturnValue = Holder0422.GetCode() <> 1
         Return bReturnValue
     End Function
 
