@@ -2,8 +2,8 @@ Public Class ctrlParmBoolean
     Public intParameterID As Integer
 
     Private Sub chkInclude_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkInclude.CheckedChanged
-        ' False equals 0, so a clear box enables both buttons.
-        If chkInclude.Checked = 0 Then
+        ' A ticked box enables both buttons.
+        If chkInclude.Checked Then
             OptYes.Enabled = True
             OptNo.Enabled = True
         Else
