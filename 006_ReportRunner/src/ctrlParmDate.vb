@@ -55,7 +55,7 @@ Public Class ctrlParmDate
 
     Private Sub ctrlParmDate_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If dtFrom.Tag & "" <> "" Then
-            cboFrom.SelectedValue = dtFrom.Tag
+            cboFrom.SelectedItem = CStr(dtFrom.Tag)
         End If
 
         ValidateChildren()
