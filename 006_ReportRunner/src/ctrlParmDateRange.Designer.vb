@@ -68,7 +68,7 @@ Partial Class ctrlParmDateRange
         '
         Me.cboThru.FormattingEnabled = True
         Me.Highlighter1.SetHighlightOnFocus(Me.cboThru, True)
-        Me.cboThru.Location = New System.Drawing.Point(20, 17)
+        Me.cboThru.Location = New System.Drawing.Point(20, 47)
         Me.cboThru.Name = "cboThru"
         Me.cboThru.Size = New System.Drawing.Size(83, 21)
         Me.cboThru.TabIndex = 8
@@ -95,7 +95,7 @@ Partial Class ctrlParmDateRange
         '
         Me.cboFrom.FormattingEnabled = True
         Me.Highlighter1.SetHighlightOnFocus(Me.cboFrom, True)
-        Me.cboFrom.Location = New System.Drawing.Point(20, 47)
+        Me.cboFrom.Location = New System.Drawing.Point(20, 17)
         Me.cboFrom.Name = "cboFrom"
         Me.cboFrom.Size = New System.Drawing.Size(83, 21)
         Me.cboFrom.TabIndex = 11
