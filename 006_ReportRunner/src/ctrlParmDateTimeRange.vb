@@ -51,8 +51,8 @@ Public Class ctrlParmDateTimeRange
 
     Private Sub cboFrom_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboFrom.SelectedIndexChanged
         If Trim(cboFrom.Text) <> "" Then
-            dtFrom.Enabled = True
-            TimeFrom.Enabled = True
+            dtFrom.Enabled = chkInclude.Checked
+            TimeFrom.Enabled = chkInclude.Checked
             ' Tag holds a prompt naming the choice, and blank text clears it.
             dtFrom.Tag = "" & cboFrom.Text & " must be filled '''??? NOT TRANSLATABLE"
 
@@ -68,8 +68,8 @@ Public Class ctrlParmDateTimeRange
 
     Private Sub cboThru_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboThru.SelectedIndexChanged
         If Trim(cboThru.Text) <> "" Then
-            dtThru.Enabled = True
-            TimeThru.Enabled = True
+            dtThru.Enabled = chkInclude.Checked
+            TimeThru.Enabled = chkInclude.Checked
             dtThru.Tag = "" & cboThru.Text & " must be filled '''??? NOT TRANSLATABLE"
 
             Exit Sub
