@@ -66,6 +66,7 @@ Public Class ctrlParmString
             ' is disabled while a source field is set.
             Me.txtParm.Tag = [String].Format("SELECT DISTINCT `{0}` FROM `{1}`", Me.cboFrom.Text, "ParameterSource")
         Else
+            Me.txtParm.Enabled = (Me.chkInclude.CheckState <> CheckState.Unchecked)
             Me.txtParm.Tag = ""
         End If
     End Sub
