@@ -33,8 +33,8 @@ Public Class ctrlParmStringMultiple
             Me.txtParm.Enabled = True
             Me.cmdBrowse.Enabled = True
         End If
-        ' This runs after the enables above, so non-blank cboFrom text turns txtParm back on even
-        ' when unchecked.
+        ' This runs after the enables above; non-blank cboFrom text enables txtParm only while
+        ' chkInclude is checked.
         cboFrom_SelectedIndexChanged(Me, Nothing)
     End Sub
 
@@ -62,7 +62,7 @@ Public Class ctrlParmStringMultiple
 
     Private Sub cboFrom_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboFrom.SelectedIndexChanged
         If Trim(Me.cboFrom.Text) <> "" Then
-            Me.txtParm.Enabled = True
+            Me.txtParm.Enabled = Me.chkInclude.Checked
             Me.txtParm.Tag = "" & Me.cboFrom.Text & ""
         Else
             Me.txtParm.Tag = ""
