@@ -55,7 +55,7 @@ Public Class ctrlParmStringRange
 
 
     Private Sub chkInclude_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkInclude.CheckedChanged
-        If chkInclude.Checked = False Then
+        If chkInclude.Checked = True Then
             txtFrom.Enabled = True
             cboFrom.Enabled = True
             cmdFrom.Enabled = True
