@@ -32,8 +32,9 @@ Partial Public Class frmAnalyzeFindReplace
 #Region " Find and Replace on Update Remittance Code"
 
     Private Sub JnButtonReplace_Click(sender As Object, e As EventArgs)
-        ' The box must hold an integer; empty or non-numeric text makes Convert.ToInt32 throw.
-        If Convert.ToInt32(JnTextBoxNumberUpdates.Text) = 0 Then
+        ' Empty or non-numeric text in the box is treated the same as '0' updates.
+        Dim iEnteredUpdates As Integer
+        If Not Integer.TryParse(JnTextBoxNumberUpdates.Text, iEnteredUpdates) OrElse iEnteredUpdates = 0 Then
             LogThis("Cancelling Update Remittance Code Report as there are '0' updates")
             Exit Sub
         Else
@@ -61,6 +62,7 @@ Partial Public Class frmAnalyzeFindReplace
         End If
 
         Dim bCancelled As Boolean
+        Dim bRowFailed As Boolean
 
         ' The stored procedure gets the count, find and replace values before any row is scanned,
         ' so they are saved even if every row later fails.
@@ -96,9 +98,8 @@ Partial Public Class frmAnalyzeFindReplace
             ' runs.
             System.Windows.Forms.Application.DoEvents()
 
-            ' A row is picked only when the find string occurs in the upper-cased cell text, so a
-            ' find string with lower-case letters matches no row.
-            If InStr(UCase(Me.ugLog.JnDataGridView1.Item(0, i).Value), strFindString) Then
+            ' A row is picked when the find string occurs in the cell text, ignoring case.
+            If InStr(UCase(Me.ugLog.JnDataGridView1.Item(0, i).Value), UCase(strFindString)) Then
                 iTempNumberUpdates += 1
                 ggProgress.JnTextBoxProgress1.AppendText("Updated Row " & i & ": " & FixNull(Me.ugLog.JnDataGridView1.Item(0, i).Value, "") & vbCrLf)
 
@@ -108,8 +109,8 @@ Partial Public Class frmAnalyzeFindReplace
 
                 Try
                     strStringReplaced = ConvertToJsonAndParseForCode(FixNull(Me.ugLog.JnDataGridView1.Item(0, i).Value))
-                    ' Replace is case-sensitive here, unlike the upper-cased test above.
-                    strStringReplaced = Replace(strStringReplaced, strFindString, strReplacementString) ' do the replacement here
+                    ' Replace ignores case here, like the test above.
+                    strStringReplaced = Replace(strStringReplaced, strFindString, strReplacementString, 1, -1, CompareMethod.Text) ' do the replacement here
 
                     Select Case (CheckIfIsJson(strStringReplaced))
                         Case True
@@ -117,22 +118,24 @@ Partial Public Class frmAnalyzeFindReplace
                         Case False
                             Call RunThis("Save the updated line from the log to the BOMGAR", strStringReplaced, False)
                     End Select
+
+                    strUpdateLog = strUpdateLog & vbCrLf & vbCrLf & "Replaced " & strFindString & " with " & strReplacementString & " to have this: '" & strStringReplaced & "'"
                 Catch ex As Exception
                     ' A failure on one row does not stop the loop; the remaining rows are still
-                    ' tried, and the final message reports a cancellation.
-                    bCancelled = True
+                    ' tried.
+                    bRowFailed = True
                     sLines(1) = ReplacementToLookFor(strFindString, strReplacementString, "Error", FixNull(Me.ugLog.JnDataGridView1.Item(0, i).Value, ""))
                     System.Windows.Forms.Application.DoEvents()
-                    ShowMessage("Here: " & sLines(1), bCancelled)
+                    ShowMessage("Here: " & sLines(1), bRowFailed)
                     LogThis(sLines(1))
                 End Try
-
-                strUpdateLog = strUpdateLog & vbCrLf & vbCrLf & "Replaced " & strFindString & " with " & strReplacementString & " to have this: '" & strStringReplaced & "'"
 
             End If
 
             If ReportRunner.bCancelButtonPressed Then
                 LogThis("Cancel Pressed - waiting to cancel this process during the next line update.")
+                bCancelled = True
+                Exit For
             End If
 
         Next
