@@ -59,7 +59,8 @@ Partial Public Class frmAnalyzeFindReplace
                             Try
                                 ' The "/select," switch opens Explorer on the containing folder
                                 ' with this file highlighted.
-                                Dim p As Process = System.Diagnostics.Process.Start(GetExplorerPath(), "/select," & Trim(FileLocationForTxtFile))
+                                Using p As Process = System.Diagnostics.Process.Start(GetExplorerPath(), "/select," & Trim(FileLocationForTxtFile))
+                                End Using
                             Catch ex As Exception
                                 ShowError("Unable to open the file location")
                             End Try
