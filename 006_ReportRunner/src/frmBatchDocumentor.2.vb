@@ -8,6 +8,7 @@ Imports DevComponents.Tree
 Imports jnWindowsControlsLibrary
 Imports CrystalDecisions.Shared
 Imports Microsoft.Win32
+Imports System.Collections.Generic
 
 Partial Public Class frmBatchDocumentor
     Inherits DevComponents.DotNetBar.Office2007Form
@@ -195,12 +196,16 @@ Partial Public Class frmBatchDocumentor
             '* strOutputFileName to frmMain.strCSVFileURL file.
             '********************************************************************************
 
-            For intEachReport As Integer = 0 To frmMain.iReportCount.Count - 1
+            Dim lstBatchMembers As New List(Of String)
+            For Each oBatchMember As Object In frmMain.iReportCount
+                lstBatchMembers.Add(CStr(oBatchMember))
+            Next
+            For intEachReport As Integer = 0 To lstBatchMembers.Count - 1
                 ' Set up variables that change each report
                 Dim strCurrentMember As String
                 ' A VB For loop evaluates its upper bound once, on entry, so the pass count is
                 ' fixed by the Count at that moment.
-                strCurrentMember = frmMain.iReportCount.Item(intEachReport)
+                strCurrentMember = lstBatchMembers.Item(intEachReport)
 
                 ' An error in one member shows a message box that closes after three seconds,
                 ' and the loop then carries on with the next member. One failing report does
@@ -331,6 +336,9 @@ Partial Public Class frmBatchDocumentor
                     Application.DoEvents()
                 End Try
             Next
+
+            oDocument.Close()
+            oDocument.Dispose()
 
             ' After the loop the location is set to Crystal DDS, so the final table load reads
             ' the report's own tables.
