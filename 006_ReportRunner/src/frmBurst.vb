@@ -73,7 +73,7 @@ Public Class frmBurst
         TextBoxBurstFileName.Text = jTool.jnRetrieveTagString(jnR.myLayout(DBSearches.iBurstSearchID).strBurstRSFile)
         TextBoxEmailField.Text = ""
         TextBoxGroupField.Text = CStr(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstDataView(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstBindingSource.Position)("GROUP_FIELD"))
-        TextBoxModeAllSelectedOrNone.Text = UCase(CStr(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstDataView(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstBindingSource.Position)("GROUP_BREAK")))
+        TextBoxModeAllSelectedOrNone.Text = UCase(CStr(jnR.myLayout(DBSearches.iBurstSearchID).jnBurstDataView(0)("GROUP_BREAK")))
         If ReportRunner.vBurstEmailFound Then
             TextBoxEmailField.Text = "email_address"
             JnLabelControlGH.Text = "Groups That Will Be Burst And Sent Based On Database Email Address"
@@ -112,7 +112,7 @@ Public Class frmBurst
         Next
         Dim bLogPosition As Boolean = jTool.jnWriteLog("jnSetBurstLayouts Position")
 
-        ' The group field and mode text above were read at the old position. From here on, row 0
+        ' The group field above was read at the old position. From here on, row 0
         ' is used.
         jnR.myLayout(DBSearches.iBurstSearchID).jnBurstBindingSource.Position = 0
 
@@ -142,10 +142,10 @@ Public Class frmBurst
         If e.RowIndex >= 0 Then
             If e.ColumnIndex >= 0 Then
 
-                If e.ColumnIndex = 1 And Trim(CStr(Me.DataGridViewBurst(intGroupsAvailableColumn, e.RowIndex).Value)) <> "" Then
+                If e.ColumnIndex = intGroupsAvailableColumn And Trim(CStr(Me.DataGridViewBurst(intGroupsAvailableColumn, e.RowIndex).Value)) <> "" Then
                     Me.DataGridViewBurst(intGroupsSelectedColumn, e.RowIndex).Value = Me.DataGridViewBurst(intGroupsAvailableColumn, e.RowIndex).Value
                     Me.DataGridViewBurst(intGroupsAvailableColumn, e.RowIndex).Value = ""
-                ElseIf e.ColumnIndex = 2 And Trim(CStr(Me.DataGridViewBurst(intGroupsSelectedColumn, e.RowIndex).Value)) <> "" Then
+                ElseIf e.ColumnIndex = intGroupsSelectedColumn And Trim(CStr(Me.DataGridViewBurst(intGroupsSelectedColumn, e.RowIndex).Value)) <> "" Then
                     Me.DataGridViewBurst(intGroupsAvailableColumn, e.RowIndex).Value = Me.DataGridViewBurst(intGroupsSelectedColumn, e.RowIndex).Value
                     Me.DataGridViewBurst(intGroupsSelectedColumn, e.RowIndex).Value = ""
                 End If
