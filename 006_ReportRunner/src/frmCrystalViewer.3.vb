@@ -55,12 +55,13 @@ Partial Public Class frmCrystalViewer
                     End If
                 End If
 
-                ' This line is reached only if every step above succeeds. If one throws, the flag
-                ' keeps its earlier value, and the close is cancelled unless it was already True.
+                ' This line is reached only if every step above succeeds. If one throws, the catch
+                ' below sets the flag for a user close, so the window still closes.
                 bCloseButtonPressed = True
             End If
         Catch ex As Exception
             SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(525255), Bryony.GetMessage(ex)))
+            If e.CloseReason = CloseReason.UserClosing Then bCloseButtonPressed = True
         End Try
 
         ' This also cancels closes from other sources, such as code or shutdown, unless
