@@ -63,6 +63,8 @@ Partial Public Class frmCrystalViewer
                 bReportLoaded = True
             Catch ex As System.Exception
                 SelfReferenceHolder70.Log(ResourceStrings.GetString(526719) & jnCrystal.pCrystalFileName & ResourceStrings.GetString(9867) & ex.Message)
+                crReportDocument.Close()
+                crReportDocument.Dispose()
             End Try
 
             If bReportLoaded Then
