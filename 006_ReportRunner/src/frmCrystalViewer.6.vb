@@ -67,7 +67,7 @@ Partial Public Class frmCrystalViewer
                 Me.lblViewerAutoCloseCountdownTimer.Visible = False
             Else
                 intMinutesInit = Me.intEnableAutoCloseViewerWindowsAtHowManyMinutes - 1 ' 1 minute
-                Me.cmdViewerAutoCloseCountdownTimer.Enabled = pbGetINISettingBoolean(constCrystalShowCountDownTimer, constCrystalDisplayCountDownTimer)
+                Me.cmdViewerAutoCloseCountdownTimer.Visible = pbGetINISettingBoolean(constCrystalShowCountDownTimer, constCrystalDisplayCountDownTimer)
                 Me.lblViewerAutoCloseCountdownTimer.Visible = True
             End If
 
@@ -160,7 +160,6 @@ Partial Public Class frmCrystalViewer
                     ' first refresh has a baseline to compare against. CType throws if
                     ' ReportSource is not a ReportDocument.
                     Dim strTempFile As String = IO.Path.GetTempFileName()
-                    Dim rptDocument As New ReportDocument
                     CType(Me.CrystalReportViewer1.ReportSource, ReportDocument).ExportToDisk(ExportFormatType.CharacterSeparatedValues, strTempFile)
                     strPreviousTempFileForBuzzerCheck = strTempFile
                 End If
