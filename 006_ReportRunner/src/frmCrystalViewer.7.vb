@@ -149,7 +149,7 @@ Partial Public Class frmCrystalViewer
         'get selected prompt
         If Not gbRunningCommandLine Then
             ' Command-line runs skip prompt selection so no dialog blocks them.
-            Call selectPrompt(CStr(g_SelectedTab), Me, Nothing)
+            Call selectPrompt(g_SelectedTab.ToString(), Me, Nothing)
         End If
     End Sub
 
