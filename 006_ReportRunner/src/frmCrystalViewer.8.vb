@@ -111,13 +111,13 @@ Partial Public Class frmCrystalViewer
                 End If
 
                 ' Uses > 60 while the notification uses >= 60, so 60 takes the else branch: 9
-                ' minutes and 60 seconds for 10, and 59 and 60 for 60. A value of 120 gives 0
-                ' minutes and 2 seconds.
+                ' minutes and 60 seconds for 10, and 59 and 60 for 60. A value of 120 gives 119
+                ' minutes and 60 seconds.
                 If CInt(strRefreshValue) > 60 Then
 
-                    intMinutesInit = 0
+                    intMinutesInit = CInt(strRefreshValue) - 1
 
-                    intSecondsInit = CInt(Math.Round(CInt(CInt(strRefreshValue) / 60)))
+                    intSecondsInit = 60
 
                 Else
 
@@ -165,7 +165,6 @@ Partial Public Class frmCrystalViewer
             If jnCrystal.pCrystalBuzzIfReportChangesDuringRefresh Then
 
                 Dim strSubTempReportPDF As String = Get_Temp_ReportFullPath()
-                Dim rptBuzzerCheck As ReportDocument = New ReportDocument()
 
                 Call My_Crystal_Export_To_File(CType(CrystalReportViewer1.ReportSource, ReportDocument), ExportFormatType.PortableDocFormat, strSubTempReportPDF)
 
@@ -186,11 +185,16 @@ Partial Public Class frmCrystalViewer
 
         Else
 
-            ' Seconds run from 60 down to 1. At 1 they wrap to 60 and a minute is taken, so the
-            ' display never shows 0.
+            ' Seconds run from 60 down to 1. At 1 they wrap to 60 and a minute is taken, except in
+            ' the last minute, where they reach 0 and the next tick refreshes.
             If intSeconds > 1 Then
 
                 intSeconds = intSeconds - 1
+
+            ElseIf intMinutes <= 0 Then
+
+                intMinutes = 0
+                intSeconds = 0
 
             ElseIf intSeconds <= 1 Then
 
