@@ -120,22 +120,29 @@ Partial Public Class frmCrystalViewerExportOptions
 
                     Call gbWriteToLog("EXPORT - CREATING THE SPEECH FILE")
 
+                    Dim objSpeech As jnClassSpeech = Nothing
+
                     Try
 
-                        Dim objSpeech As New jnClassSpeech
+                        objSpeech = New jnClassSpeech
 
                         ' The text must be read before Speak runs, because the speech output
                         ' goes to the same path as the exported work file.
                         objSpeech.TextToSpeak = gStripForSpeech(IO.File.ReadAllText(objCrDiskFileDestinationOptions.DiskFileName))
                         objSpeech.OutputFileName = objCrDiskFileDestinationOptions.DiskFileName
                         objSpeech.Speak()
-                        objSpeech.Dispose()
 
                     Catch exSpeech As Exception
 
                         Call gbWriteToLog("EXPORT - SPEECH ERROR - " & exSpeech.Message)
 
                         Cancel = gFalse
+
+                        Return Cancel
+
+                    Finally
+
+                        If objSpeech IsNot Nothing Then objSpeech.Dispose()
 
                     End Try
 
