@@ -93,6 +93,9 @@ Partial Public Class frmCrystalViewerSendAMail
             My.Forms.frmPleaseWait.Hide()
             My.Forms.frmPleaseWait.Close()
             jnMessageBox.Info("")
+        Else
+            My.Forms.frmPleaseWait.Hide()
+            My.Forms.frmPleaseWait.Close()
         End If
     End Sub
 
