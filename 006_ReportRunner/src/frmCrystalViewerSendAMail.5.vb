@@ -35,7 +35,7 @@ Partial Public Class frmCrystalViewerSendAMail
 
         If gobjViewerEnterprise.gbViewerEnterpriseUsesActiveDirectory Then
             Me.JnTextBoxEmailCComments.Text = gobjActiveDirectory.ConvertCommaSeparatedClistToEmailCCList(StringCurrentUserGetEmailCCList.Trim)
-            Me.JnTextBoxEmailSubject.Text = goCurrentUser.strFirstName & " " & goCurrentUser.strLastName & " sends " & Me.JnTextBoxPrefix.Text.Trim
+            Me.JnTextBoxEmailSubject.Text = goCurrentUser.strFirstName & " " & goCurrentUser.strLastName & " sends " & Functions.GetDBOptionValue("MakeAttachment_Prefix", "Viewer", goCurrentUser.ID).Trim
         Else
             Me.JnTextBoxEmailCComments.Text = gobjActiveDirectory.ConvertCommaSeparatedClistToEmailCCList(Functions.GetDBOptionValue("Email_CC_List", "Viewer", goCurrentUser.ID).Trim)
             Me.JnTextBoxEmailSubject.Text = Functions.GetDBOptionValue("Email_Subject", "Viewer", goCurrentUser.ID).Trim
