@@ -82,7 +82,7 @@ Partial Class frmCrystalViewerSendAMail
         Dim lPrinterFile As String = goMod.gcFso.BuildPath(goMod.gAppSettingsFolder, "Constants\EmailTemplates.dat")
         ' The file is only rewritten when its current contents differ; otherwise the method ends
         ' silently.
-        If Not goMod.gcStr.StringsEqual(goMod.gcIo.ReadTextFile(lPrinterFile), goMod.gcArr.ArrayToString(lTemplatesArr)) Then
+        If Not goMod.gcStr.StringsEqual(goMod.gcIo.ReadTextFile(lPrinterFile), lMessage) Then
             ' On a failed write, the failure is logged and the user is warned, and the template is
             ' not kept.
             If Not goMod.gcIo.WriteTextFileEx(lPrinterFile, lMessage) Then
