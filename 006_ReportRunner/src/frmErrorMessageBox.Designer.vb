@@ -143,7 +143,7 @@ Partial Class frmErrorMessageBox
         Me.txtActionBox.CausesValidation = False
         Me.txtActionBox.Font = New System.Drawing.Font("Segoe UI", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtActionBox.ForeColor = System.Drawing.Color.Black
-        Me.txtActionBox.Location = New System.Drawing.Point(305, 31)
+        Me.txtActionBox.Location = New System.Drawing.Point(7, 31)
         Me.txtActionBox.Name = "txtActionBox"
         Me.txtActionBox.ReadOnly = True
         Me.txtActionBox.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.Vertical
