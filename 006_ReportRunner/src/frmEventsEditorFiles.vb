@@ -20,9 +20,9 @@ Public Class frmEventsEditorFiles
     End Sub
     Private Sub frmEventsEditor_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
-        ' Only the Cancel button sets "Cancel", so closing through OK or the window's close box
-        ' both reach this prompt when warnings are on. Answering No keeps the form open.
-        If strLastButton <> "Cancel" Then
+        ' The Cancel and OK buttons both set strLastButton, so only closing through the window's
+        ' close box reaches this prompt when warnings are on. Answering No keeps the form open.
+        If strLastButton <> "Cancel" AndAlso strLastButton <> "OK" Then
             If GetSetting(_RegSection, _RegSectionGeneral, _RegUseWarnings) = _UseWarnings Then
                 Dim strResponse As MsgBoxResult = MsgBox("Are you sure you want to Quit and lose your changes?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.Exclamation, GetSetting(_RegSection, _RegSectionGeneral, _RegAppName))
                 If strResponse = MsgBoxResult.No Then ' User chose No.
@@ -65,7 +65,7 @@ Public Class frmEventsEditorFiles
             End If
         End If
 
-        strLastButton = ""
+        strLastButton = "OK"
 
         ' Values go back through shared fields on frmEventsListFiles. The move directory is saved
         ' even when Move is not checked.
@@ -191,9 +191,10 @@ Public Class frmEventsEditorFiles
 
         Dim dlgResult As DialogResult = FolderBrowseDialog1.ShowDialog()
 
-        ' If the user cancels, SelectedPath still holds the starting folder, so the box is set to
-        ' that folder.
-        Dim strFullDirectoryName As String = FolderBrowseDialog1.SelectedPath
+        ' If the user cancels, SelectedPath still holds the starting folder, so it is only used
+        ' when the user clicks OK.
+        Dim strFullDirectoryName As String = ""
+        If dlgResult = DialogResult.OK Then strFullDirectoryName = FolderBrowseDialog1.SelectedPath
 
         If Trim(strFullDirectoryName) <> "" Then
             StrShortenDirectory = strFullDirectoryName
