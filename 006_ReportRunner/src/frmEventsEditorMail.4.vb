@@ -59,7 +59,7 @@ Partial Public Class frmEventsEditorMail
         If strReturn <> "" Then
 
             ' Every occurrence of resource 244091 is removed from the chosen path.
-            JnTextBoxToken.Text = strReturn.Replace(ResourceStrings.GetString(244091), "")
+            JnTextBoxJsonFile.Text = strReturn.Replace(ResourceStrings.GetString(244091), "")
 
         End If
 
@@ -168,7 +168,7 @@ Partial Public Class frmEventsEditorMail
         ' The token goes through AccessSecureStrEx before it is stored.
         strView(SettingsReader.GetFlag(52732))(ResourceStrings.GetString(236096)) = AccessSecureStrEx(Trim(JnTextBoxToken.Text), "")
         strView(SettingsReader.GetFlag(52736))(ResourceStrings.GetString(217497)) = Trim(JnTextBoxPort.Text)
-        strView(SettingsReader.GetFlag(52740))(ResourceStrings.GetString(236167)) = Trim(JNLabel31.Text)
+        strView(SettingsReader.GetFlag(52740))(ResourceStrings.GetString(236167)) = Trim(JnTextBoxServer.Text)
 
         ' create a new POP3 class instance
         Dim jnClassMail As jnClassMailParseAndRun = New jnClassMailParseAndRun()
