@@ -617,7 +617,7 @@ Partial Public Class frmEventsEditorSQL
         '
         'SuperTabControl1
         '
-        Me.SuperTabControl1.ActiveTabIndex = 7
+        Me.SuperTabControl1.ActiveTabIndex = 0
         Me.SuperTabControl1.BackColor = System.Drawing.SystemColors.Control
         Me.SuperTabControl1.CanReorderTabs = True
         Me.SuperTabControl1.ColorScheme.TabBackground2 = System.Drawing.Color.FromArgb(CType(CType(236, Byte), Integer), CType(CType(246, Byte), Integer), CType(CType(255, Byte), Integer))
@@ -637,7 +637,7 @@ Partial Public Class frmEventsEditorSQL
         Me.SuperTabControl1.Name = "SuperTabControl1"
         Me.SuperTabControl1.ReorderTabsEnabled = True
         Me.SuperTabControl1.SelectedTabFont = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold)
-        Me.SuperTabControl1.SelectedTabIndex = 7
+        Me.SuperTabControl1.SelectedTabIndex = 0
         Me.SuperTabControl1.Size = New System.Drawing.Size(656, 660)
         Me.SuperTabControl1.TabFont = New System.Drawing.Font("Arial", 10.0!, System.Drawing.FontStyle.Bold)
         Me.SuperTabControl1.TabIndex = 49
