@@ -47,18 +47,28 @@ Partial Public Class frmEventsEditorSQL
         Dim mes As String = ""
 
         Master_SqlConnection = jasoncsharptools.jnSqlHelper.JnSqlConnection(JnTextBoxPreBatchConnection.Text, JnTextBoxPreBatchDatabaseName.Text, JnTextBoxPreBatchServerName.Text, JnTextBoxPreBatchUid.Text, JnTextBoxPreBatchPwd.Text, JnCheckboxPreBatchWindowsAuth.Checked, mes)
+        If mes <> "" Then
+            Msgbox(mes)
+            Exit Sub
+        End If
         Master_SqlCommand = jasoncsharptools.jnSqlHelper.JnSQLCommand(Master_SqlConnection, JnTextBoxPreBatchQuery.Text)
-        dr = Master_SqlCommand.ExecuteReader
-        While dr.Read
-            Try
-                ' Only column 0 of each row is read. A value that cannot be appended is skipped,
-                ' and reading goes on with the next row.
-                S.AppendLine(dr.GetValue(0))
-            Catch
-            End Try
+        Try
+            dr = Master_SqlCommand.ExecuteReader
+            While dr.Read
+                Try
+                    ' Only column 0 of each row is read. A value that cannot be appended is skipped,
+                    ' and reading goes on with the next row.
+                    S.AppendLine(dr.GetValue(0))
+                Catch
+                End Try
 
-        End While
-        dr.Close()
+            End While
+            dr.Close()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            Master_SqlCommand.Dispose()
+            Master_SqlConnection.Close()
+        End Try
 
         ' Pre-batch results are shown before the post-batch query starts. If the query returns no
         ' rows, the box is empty.
@@ -66,16 +76,26 @@ Partial Public Class frmEventsEditorSQL
 
 
         Master_SqlConnection = jasoncsharptools.jnSqlHelper.JnSqlConnection(JnTextBoxPostBatchConnection.Text, JnTextBoxPostBatchDatabaseName.Text, JnTextBoxPostBatchServerName.Text, JnTextBoxPostBatchUid.Text, JnTextBoxPostBatchPwd.Text, JnCheckboxPostBatchWindowsAuth.Checked, mes)
+        If mes <> "" Then
+            Msgbox(mes)
+            Exit Sub
+        End If
         Master_SqlCommand = jasoncsharptools.jnSqlHelper.JnSQLCommand(Master_SqlConnection, JnTextBoxPostBatchQuery.Text)
-        dr = Master_SqlCommand.ExecuteReader
-        While dr.Read
-            Try
-                ' S is not cleared, so post-batch values are appended after the pre-batch ones.
-                S.AppendLine(dr.GetValue(0))
-            Catch
-            End Try
-        End While
-        dr.Close()
+        Try
+            dr = Master_SqlCommand.ExecuteReader
+            While dr.Read
+                Try
+                    ' S is not cleared, so post-batch values are appended after the pre-batch ones.
+                    S.AppendLine(dr.GetValue(0))
+                Catch
+                End Try
+            End While
+            dr.Close()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            Master_SqlCommand.Dispose()
+            Master_SqlConnection.Close()
+        End Try
 
     End Sub
 
