@@ -53,8 +53,8 @@ Partial Class frmGMReportsAssistant
     Friend WithEvents MaskedTextBoxDateFrom As DevComponents.DotNetBar.Controls.MaskedTextBoxAdv
     Friend WithEvents MaskedTextBoxDateTo As DevComponents.DotNetBar.Controls.MaskedTextBoxAdv
 
-    Private strStart As String = "Start"
-    Private strEnd As String = "End"
+    Private strStart As String = " 00:00:00"
+    Private strEnd As String = " 23:59:59"
     Public strLastButton As String = ""
     Public strSingleReportKey As String = ""
     Public strFilteredReportsKeys As String = ""
