@@ -155,7 +155,7 @@ Public Class frmGlobalParameters
         ' Syncs the binding position to the highlighted row before the confirmation message names
         ' it.
         DataGridViewParameters_Click(Me, Nothing)
-        If CInt(MessageBox.Show(StringResources.GetString(234174) & jnDataView(BindingSourceGlobalParameters.Position).Item(StringResources.GetString(399698)).ToString & StringResources.GetString(110980))) = IntConstants.GetFlag(100920) Then
+        If BindingSourceGlobalParameters.Position >= 0 AndAlso CInt(MessageBox.Show(StringResources.GetString(234174) & jnDataView(BindingSourceGlobalParameters.Position).Item(StringResources.GetString(399698)).ToString & StringResources.GetString(110980), Me.Text, MessageBoxButtons.YesNo)) = IntConstants.GetFlag(100920) Then
             BindingSourceGlobalParameters.RemoveCurrent()
             BindingSourceGlobalParameters.EndEdit()
             BindingSourceGlobalParameters.ResetBindings(IntConstants.GetFlag(100924) <> 0)
@@ -168,10 +168,10 @@ Public Class frmGlobalParameters
             Catch ex As Exception
                 BindingSourceGlobalParameters.MoveLast()
                 BindingSourceGlobalParameters.ResetBindings(IntConstants.GetFlag(100928) <> 0)
-                strError = jnDataView(BindingSourceGlobalParameters.Position).Item(StringResources.GetString(111163)).ToString.Trim
+                If BindingSourceGlobalParameters.Position >= 0 Then strError = jnDataView(BindingSourceGlobalParameters.Position).Item(StringResources.GetString(111163)).ToString.Trim
             End Try
             ' The chosen key is passed on so the grid selection follows the binding position.
-            jnResetGridToCurrentRecord(strError)
+            If BindingSourceGlobalParameters.Count > 0 Then jnResetGridToCurrentRecord(strError)
         End If
         DataGridViewParameters.Refresh()
         DataGridViewParameters.Focus()
@@ -210,7 +210,6 @@ NEXTGLOBALPARAMETER:
         Me.Enabled = IntConstants.GetFlag(100976) <> 0
         ' The view only filters. The table behind it still holds the parameters of every kind, so
         ' the file written below keeps all kinds, not just the ones shown here.
-        jnDataView.Dispose()
         Dim intAttempts As Integer = 0
 wrttextfl:
         intAttempts += 1
@@ -234,6 +233,7 @@ wrttextfl:
             GoTo wrttextfl
         End Try
         ' Reached only after a successful write.
+        jnDataView.Dispose()
         XMLGlobalParametersDataTable.Dispose()
         Me.Close()
     End Sub
