@@ -54,7 +54,7 @@ Public Class frmInstances
 
         ' Only an existing folder replaces the text, so an empty selection leaves the box
         ' unchanged.
-        If System.IO.Directory.Exists(myPath) Then
+        If dr = DialogResult.OK AndAlso System.IO.Directory.Exists(myPath) Then
             TextBoxDirectory.Text = myPath
         End If
 
