@@ -71,6 +71,8 @@ Partial Public Class frmJNRRDReportsAssistant
             Return
         End If
 
+        Try
+
         ' The three scope options are tested in order, and the first true one wins. If none is
         ' true, pCrystalRecordSelection keeps the value it had before this click.
         If InstanceHolder10412.Invoke(SelfHolder133.Invoke(Me)) Then
@@ -334,12 +336,14 @@ Partial Public Class frmJNRRDReportsAssistant
             StaticHolder1442.Run()
         End If
 
+        Finally
         ' After the last ticked report, the progress window is closed and then disposed. These
-        ' calls are not in a Finally block, so an exception from any report skips them. The early
-        ' return above also skips them.
+        ' calls are in a Finally block, so an exception from any report does not skip them. The
+        ' early return above skips them.
         Holder011.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
         ' The window is disposed after it is closed, so it is not used again by this handler.
         Marker030.DisposeList(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
+        End Try
 
     End Sub
 
