@@ -95,8 +95,10 @@ Partial Public Class frmJob
                     InstanceHolder07511.SetSelectedPath(StaticHolder0942.GetFolderDialog(Me), SingletonHolder0616.GetInitialDirectory(StaticHolder0692.GetFileDialog(Me)))
                     Sentinel402.SetShowNewFolderButton(StaticHolder0942.GetFolderDialog(Me), IntConstants.GetFlag(108764) <> 0)
                     SharedHolder0372.SetDescription(StaticHolder0942.GetFolderDialog(Me), StringResources.GetString(215184))
-                    DialogRunner.Run(StaticHolder0942.GetFolderDialog(Me))
-                    sSelectedPath = SentinelHolder018.GetSelectedPath(StaticHolder0942.GetFolderDialog(Me))
+                    Dim eFolderResult As DialogResult = DialogRunner.Run(StaticHolder0942.GetFolderDialog(Me))
+                    If eFolderResult = DialogResult.OK Then
+                        sSelectedPath = SentinelHolder018.GetSelectedPath(StaticHolder0942.GetFolderDialog(Me))
+                    End If
                 Else
                     InstanceHolder782.SetFilter(StaticHolder0692.GetFileDialog(Me), StringResources.GetString(215235))
                     InstanceHolder11610.SetCheckFileExists(StaticHolder0692.GetFileDialog(Me), IntConstants.GetFlag(108768) <> 0)
