@@ -172,10 +172,10 @@ Partial Public Class frmJob
                         ' always takes the no-rows branch below.
                         lngRecordCount = 0
                     End If
-                    ' An error count stops the test here without going through EarlyExit, so no
-                    ' summary is written to the message box.
+                    ' An error count stops the test here by going through EarlyExit, so the
+                    ' progress bar is hidden and a summary is written to the message box.
                     If lngRecordCount = myConstants.cError Then
-                        Exit Sub
+                        GoTo EarlyExit
 
                     ElseIf lngRecordCount = Nothing Then
 
@@ -234,7 +234,7 @@ Partial Public Class frmJob
         End If
         Exit Sub
 
-' Reached from the not-ready check and from a failed login. It hides the progress bar and shows
+' Reached from the not-ready check, an error record count and a failed login. It hides the progress bar and shows
 ' StrMessage only when it holds text.
 EarlyExit:
         popProgressBar.HideProgressBar()
@@ -324,6 +324,11 @@ EarlyExit:
                 'user has at least entered a field name
                 If ArrayParametersOfCurrentJobBeingEdited.Count > Constants.cMINZERO Then
                     bProcessed = SetParameterFields(pcryJobRpt, CType(ArrayParametersOfCurrentJobBeingEdited, ArrayList))
+                    If Not bProcessed Then
+                        strRunCrystalReportMessage = "Error: Parameter fields could not be set for the report."
+                        SetLoginInfoAndRun = Constants.cFAILURE
+                        Exit Function
+                    End If
                     'Note this is where the first batch of records is created for bursting/classifying by field
                     AddMessage("Note that Parameters selection set. Processed.", Constants.cSTATUS)
                 End If
