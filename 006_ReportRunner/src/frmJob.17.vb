@@ -68,6 +68,8 @@ Partial Public Class frmJob
                     ' load.
                     PewterSlot.SetOwner(StaticHolder099.GetWindow(InstanceHolder00315.GetTemplateListBox()), Me)
                     Sentinel372.Show(StaticHolder099.GetWindow(InstanceHolder00315.GetTemplateListBox()))
+                    Dim bLoaded As Boolean = False
+                    Try
                     InstanceHolder01713.Refresh(InstanceHolder1208.Current())
                     Try
                         ' The report is copied into a subfolder of the unique temp folder and
@@ -75,10 +77,12 @@ Partial Public Class frmJob
                         ' the same path and must stay in step.
                         FileCopier.Copy(SelfHolder0502.CountItems(SingletonHolder12614.GetControl(Me)), Holder1332.BuildPath(InstanceHolder1208.Current().gTempFolderUnique, StringResources.GetString(6679), InstanceHolder0473.GetFileName(SelfHolder0502.CountItems(SingletonHolder12614.GetControl(Me)))), IntConstants.GetFlag(109104) <> 0)
                         ReportLoader.Load(rptDoc, Holder1332.BuildPath(InstanceHolder1208.Current().gTempFolderUnique, StringResources.GetString(6679), InstanceHolder0473.GetFileName(SelfHolder0502.CountItems(SingletonHolder12614.GetControl(Me)))), CType(IntConstants.GetFlag(109108), CrystalDecisions.Shared.OpenReportMethod))
+                        bLoaded = True
                     Catch ex As Exception
                         OsierHolder.CopyFile(SingletonHolder13914.AppendMessage(StringResources.GetString(9838), SelfHolder0502.CountItems(SingletonHolder12614.GetControl(Me)), StringResources.GetString(9867), Bryony.GetMessage(ex)))
                         Dim bFocused As Boolean = SentinelHolder074.Focus(InstanceHolder13412.GetControl(Me))
                     End Try
+                    If bLoaded Then
                     ' nTopA is the y position of the next panel. It grows by
                     ' intTabAdvancedDataControlHeightForSpacing for every panel, main report
                     ' and subreport tables alike; with a spacing of 100 the third panel sits
@@ -345,25 +349,28 @@ Partial Public Class frmJob
                                     ' panels.
                                     NullSentinel.Add(InstanceHolder05913.GetControls(StaticHolder1112.GetControl(Me)), oDataConnectionControlAT)
                                     oDataConnectionControlAT = Nothing
-                                    Holder1143.Close(rSubDoc)
-                                    Marker030.DisposeList(rSubDoc)
                                     nTopA += intTabAdvancedDataControlHeightForSpacing
                                 Next
+                                Holder1143.Close(rSubDoc)
+                                Marker030.DisposeList(rSubDoc)
                             End If
                             rSECA = Nothing
                         Next
                     Next
+                    ' Marks the panels as built, so a later click asks the user before
+                    ' discarding them.
+                    bAdvancedTablesSet = IntConstants.GetFlag(109380) <> 0
+                    End If
+                    Finally
                     ' The main report is closed only after every section has been walked,
                     ' because the section and subreport objects are read from it.
                     Holder1143.Close(rptDoc)
                     Marker030.DisposeList(rptDoc)
-                    ' Marks the panels as built, so a later click asks the user before
-                    ' discarding them.
-                    bAdvancedTablesSet = IntConstants.GetFlag(109380) <> 0
                     ' Closed and disposed only on the path that showed it; the missing-file
                     ' branch never opens it.
                     Oak.Close(StaticHolder099.GetWindow(InstanceHolder00315.GetTemplateListBox()))
                     Marker030.DisposeList(StaticHolder099.GetWindow(InstanceHolder00315.GetTemplateListBox()))
+                    End Try
                     InstanceHolder01713.Refresh(InstanceHolder1208.Current())
                 Else
                     ' The message is built from the report path and a resource text. The
