@@ -47,11 +47,11 @@ Partial Public Class frmJob
 
         ElseIf InStr(strProposedArchiveName, "<DataStamp>") OrElse InStr(strProposedArchiveName, "<TimeStamp>") Then
 
-            LabelSampleArchiveName.Text = Path.GetFileNameWithoutExtension(TextBoxSchedulingArchiveNameFormat.Text)
+            LabelSampleArchiveName.Text = strProposedArchiveName
 
         Else
 
-            LabelSampleArchiveName.Text = Path.GetFileNameWithoutExtension(TextBoxSchedulingArchiveNameFormat.Text)
+            LabelSampleArchiveName.Text = strProposedArchiveName
 
         End If
 
@@ -68,16 +68,6 @@ Partial Public Class frmJob
 #Region " Suppress Report Instances "
 
     Private Sub JnButtonInstances_Click(sender As Object, e As EventArgs)
-
-        If bInstanceOutput Then
-
-            frmInstance.ShowForm(Me, (CType(Me.Owner, frmReport)).LabelReportID.Text)
-
-        Else
-
-            frmInstance.ShowForm(Me, (CType(Me.Owner, frmReport)).LabelReportID.Text)
-
-        End If
 
         ' The job's current instance values are pushed into the owner before the dialog result is
         ' checked, so the dialog opens with them.
@@ -150,8 +140,7 @@ Partial Public Class frmJob
 
     Private Sub TextBoxRecordSelection_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
 
-        ' Height 174 is restored only when the show button was hidden; otherwise only the button
-        ' is hidden.
+        ' Height 174 is always restored; the show button is hidden as well when it was visible.
         If Not JnButtonBurstingRecordSelectionListShow.Visible Then
 
             GroupBoxBurstingMain.Size = New Drawing.Size(GroupBoxBurstingMain.Size.Width, 174)
@@ -159,6 +148,8 @@ Partial Public Class frmJob
         Else
 
             JnButtonBurstingRecordSelectionListShow.Visible = False
+
+            GroupBoxBurstingMain.Size = New Drawing.Size(GroupBoxBurstingMain.Size.Width, 174)
 
         End If
 
