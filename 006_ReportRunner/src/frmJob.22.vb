@@ -98,7 +98,7 @@ Partial Public Class frmJob
 
         strNewScheduleName = Global_DiagOpenFile.FileName
 
-        If strNewScheduleName <> "" Then
+        If oRes = DialogResult.OK AndAlso strNewScheduleName <> "" Then
             ' Replace drops every case-sensitive match of the profile path, so the box holds the
             ' rest of the path.
             JnTextBoxJSONFileLocation.Text = Replace(strNewScheduleName, cUI.WindowsUserProfilePath, "")
@@ -110,12 +110,21 @@ Partial Public Class frmJob
 
         Dim CmdLine As String = ModGlobalFolderPath_AppData_Roaming & "\ocAzureConsole\OneCloudAzureConsoleV2012.exe"
         Dim oProc As Process = Process.GetCurrentProcess()
-        Dim oProd As Process = Process.Start(CmdLine, "Mirenia " & gMireNiaFolder & "" & ReportRunner.strProductLogFileName)
+        Dim oProd As New Process()
+        oProd.StartInfo = New ProcessStartInfo(CmdLine, "Mirenia " & gMireNiaFolder & "" & ReportRunner.strProductLogFileName)
+        oProd.StartInfo.UseShellExecute = False
+        oProd.StartInfo.RedirectStandardOutput = True
+        oProd.StartInfo.RedirectStandardError = True
+        oProd.EnableRaisingEvents = True
 
         AddHandler oProd.Exited, AddressOf ProcessClosed
         AddHandler oProd.Disposed, AddressOf ProcessClosed
         AddHandler oProd.ErrorDataReceived, AddressOf ProcessError
         AddHandler oProd.OutputDataReceived, AddressOf ProcessOutput
+
+        oProd.Start()
+        oProd.BeginOutputReadLine()
+        oProd.BeginErrorReadLine()
 
     End Sub
 
