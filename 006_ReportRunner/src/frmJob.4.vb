@@ -17,7 +17,7 @@ Partial Public Class frmJob
 
     Private Sub JnButtonOKandCloneWithCopies(intCloneCopies As Integer)
         strLastButton = "" ' clear button
-        If (My.Forms.frmJob.strLastButton = Constants.cButtonOKandClone) > intBlast_Max_Clones Then
+        If intCloneCopies > intBlast_Max_Clones Then
             Msg(gsAppPath, 3561)
             Exit Sub
         End If
