@@ -263,18 +263,19 @@ Partial Public Class frmJob
                     BurstDataTable = Singletons.SingletonHolder0366.ToTable(jnBurstDataView)
 
                     Try
-                        ' The file is written even when the dialog was cancelled; only the
-                        ' confirmation below depends on bCancelled.
-                        Singletons.Holder0834.WriteXml(BurstDataTable, Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me)))
+                        ' The file is written only when the dialog was not cancelled.
+                        If Not bCancelled Then
+                            Singletons.Holder0834.WriteXml(BurstDataTable, Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me)))
+                        End If
 
                     Catch ex As Exception
-                        ' On a failed save the error is logged and the folder is shown. Both the
-                        ' TheExitCode message and the success message are skipped, but cleanup
+                        ' On a failed save the error is logged and the folder is shown. The
+                        ' success message is skipped, but the progress form is closed and cleanup
                         ' still runs.
                         Dim bLogged As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.SingletonHolder13914.AppendMessage(Singletons.StringResources.GetString(427046), Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me)), Singletons.StringResources.GetString(427141), Singletons.Bryony.GetMessage(ex)))
                         Singletons.OsierHolder.CopyFile(Singletons.Holder1332.BuildPath(Singletons.StringResources.GetString(427046), Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me)), Singletons.StringResources.GetString(427164)))
                         Singletons.SingletonHolder1194.ShowFolder(Singletons.InstanceHolder1208.Current().gMireNiaFolder)
-                        GoTo TheCleanupCode
+                        GoTo TheExitCode
                     End Try
 
                     Dim bSuccess As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(428164))
@@ -286,12 +287,12 @@ Partial Public Class frmJob
             End If
         End If
 
-' Every path that does not fail to save falls through to here. The progress form is closed here
-' only when there is a message to show.
+' Every path reaches here. The progress form is closed here, and the message is shown only
+' when there is one.
 TheExitCode:
+        Singletons.Holder011.Close(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox()))
+        Singletons.Marker030.DisposeList(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox()))
         If Singletons.SelfHolder0193.Compare(Singletons.SelfHolder0773.FormatValues(sMessage), "", Singletons.IntConstants.GetFlag(106688) <> 0) <> 0 Then
-            Singletons.Holder011.Close(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox()))
-            Singletons.Marker030.DisposeList(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox()))
             Singletons.InstanceHolder01713.ProcessEvents(Singletons.InstanceHolder1208.Current())
             Singletons.SingletonHolder10611.MsgBoxNP(sMessage)
         End If
