@@ -65,7 +65,7 @@ Partial Public Class frmJob
                 Dim strMsgAccess As String = "Cannot access report  """ & ocmbJSReportPath.Text & """. Click BROWSE button to specify another report."
                 ' The check is skipped while the status bar already shows exactly this text.
                 If Not strMsgAccess = JnStatusBar.Text Then
-                    If blnAccessDenied(ocmbJSReportPath.Text) = False Then
+                    If blnAccessDenied(ocmbJSReportPath.Text) = True Then
                         bReportAnalyzed = gFALSE
                         Call UpdateStatusbar(strJNF_CANNOT_ACCESS_REPORT & """" & ocmbJSReportPath.Text & """. Click BROWSE to specify another report.")
                         Exit Sub
