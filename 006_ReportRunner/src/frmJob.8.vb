@@ -76,9 +76,9 @@ Partial Public Class frmJob
 
         End If
 
-        ' Both release calls run whenever a report is loaded, whether or not the close was
+        ' Both release calls run whenever a report is loaded and the close was not
         ' cancelled above.
-        If cryJobRpt IsNot Nothing Then
+        If Not e.Cancel AndAlso cryJobRpt IsNot Nothing Then
             EventHandler_to_Cleanup_Report_Objects(cryJobRpt)
             Cleanup_Drilldown_Reports(cryJobRpt)
         End If
