@@ -152,9 +152,9 @@ Public Class frmJobFTPOptions
         Me.OpenFileDialog1.Filter = "All Files|*.*"
         Me.OpenFileDialog1.RestoreDirectory = True
         Me.OpenFileDialog1.Title = "Select an Key file"
-        ' FileName was preset to the current path, so cancelling leaves that path here, and a
-        ' non-empty path still switches to SFTP.
-        Me.OpenFileDialog1.ShowDialog()
+        ' FileName was preset to the current path, so a cancelled dialog is ignored here; a
+        ' chosen path switches to SFTP.
+        If Me.OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         strAppFolder = Me.OpenFileDialog1.FileName
         If Not strAppFolder = "" Then
             Me.TextBoxX1KeyFile.Text = strAppFolder
