@@ -31,6 +31,7 @@ Partial Class frmLicensing2030History
                 strIDs = jnToString(t)
             ElseIf strType = "Selected" Then
                 For X = 0 To Me.JnMetroGridNEW1.RowCount - 1
+                    If Not Me.JnMetroGridNEW1.Rows(X).Selected Then Continue For
                     Dim Row() As String = {Trim(CStr(Me.JnMetroGridNEW1.Rows(X).Cells(1).Value)), ",",
                                            Trim(CStr(Me.JnMetroGridNEW1.Rows(X).Cells(2).Value)), ",",
                                            Trim(CStr(Me.JnMetroGridNEW1.Rows(X).Cells(3).Value))}
@@ -93,6 +94,7 @@ Partial Class frmLicensing2030History
                 Me.lblStatus.BackColor = Color.Red
                 Console.WriteLine("")
                 Me.Close()
+                Exit Sub
             End Try
 
             Me.JNGroup1.Enabled = True
