@@ -134,6 +134,7 @@ Partial Public Class frmMAINDocumentor
 
             If CLIENT_FOLDER = "" Then
                 'DO NOTHING... DOCUMENTATION HAS LIKELY ALREADY BEEN DONE... NOT SURE IF WE SHOULD CLEAR THE PANEL, IT COULD BE VIEWED IN A BROWSER...
+                Call SOUND_PLAY_STOP()
             Else
 
                 Call DATA_CLEAR_PARAMETERS()
@@ -146,9 +147,17 @@ Partial Public Class frmMAINDocumentor
 
                     If jnDatabase.DATABASE_CONNECT(GBL_DATABASE_TYPE, ApplicationConnectionString) = True Then
 
-                        ' Unlike the typed-folder handler, this passes DoService and has no Try,
-                        ' so a build error leaves this handler before the disconnect.
-                        Call .BuildDocumentation(CLIENT_FOLDER, DoService)
+                        ' Unlike the typed-folder handler, this passes DoService. A build error
+                        ' is shown and the disconnect below still runs.
+                        Try
+
+                            Call .BuildDocumentation(CLIENT_FOLDER, DoService)
+
+                        Catch ex As Exception
+
+                            Call MESSAGE_BOX_PUT(Me, ex)
+
+                        End Try
 
                         If ._LastReturnCode <> 0 Then
 
@@ -242,7 +251,15 @@ Partial Public Class frmMAINDocumentor
 
                     If jnDatabase.DATABASE_CONNECT(GBL_DATABASE_TYPE, ApplicationConnectionString) = True Then
 
-                        Call .BuildDocumentation(Client_Folder, DoService)
+                        Try
+
+                            Call .BuildDocumentation(Client_Folder, DoService)
+
+                        Catch ex As Exception
+
+                            Call MESSAGE_BOX_PUT(Me, ex)
+
+                        End Try
 
                         If ._LastReturnCode <> 0 Then
 
@@ -271,6 +288,8 @@ Partial Public Class frmMAINDocumentor
                 Call FORM_BUSY_HIDE(Me) 'Did not work to put this in the class event so often...
 
                 Call SOUND_PLAY_STOP()
+
+                Call COLOR_FORM_ALL_BUTTONS_ENABLE(Me, Me.DotNetBarManager, True)
 
                 If SOUND_COMPLETE_MESSAGE_SPEAK = jnMedia.Sound_Batch_Next_Yes Then
 
