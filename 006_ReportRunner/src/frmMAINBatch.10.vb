@@ -68,8 +68,8 @@ L0:
         c._MutexName = strFile
         c._WaitTimeInSeconds = 1
 
-        c.jnLockMutex()
 JustLockFile:
+        c.jnLockMutex()
         ' An empty error message means the lock attempt itself ran. bGotLock then tells whether
         ' this window holds the lock.
         If c.strErrorMessage = "" Then
