@@ -48,7 +48,7 @@ Partial Public Class frmMAINBatch
 
         ' When no tblBatches row has this name, bIsValid stays False. The flow then ends at the
         ' "incorrectly set up" message and nothing is deleted.
-        If dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & "'").Length = 0 Then
+        If dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text.Replace("'", "''") & "'").Length = 0 Then
 
             Select Case RDMsgBox("You are about to delete Batch " & _
                             """" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & """" & ". " & _
@@ -70,11 +70,11 @@ Partial Public Class frmMAINBatch
 
             ' Only the first matching row is used. A scheduling type other than these three cases
             ' skips the confirmation and goes straight on.
-            Select Case dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & "'")(0)("strSchedulingType")
+            Select Case dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text.Replace("'", "''") & "'")(0)("strSchedulingType")
                 Case "One Time Batch"
                     ' Any tblOneOrMoreScheds row with this batch's intID counts as an active
                     ' schedule and brings up the stronger warning.
-                    If dsSQL.Tables("tblOneOrMoreScheds").Select("intBatchID='" & dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & "'")(0)("intID") & "'").Length <> 0 Then
+                    If dsSQL.Tables("tblOneOrMoreScheds").Select("intBatchID='" & dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text.Replace("'", "''") & "'")(0)("intID") & "'").Length <> 0 Then
                         Select Case RDMsgBox("You are about to delete Batch " & _
                             """" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & """" & ", however, You currently have Schedule(s) actively set up to run this batch. " & _
                             vbCrLf & vbCrLf & _
@@ -110,7 +110,7 @@ Partial Public Class frmMAINBatch
                     End If
 
                 Case "Multi Time Batch"
-                    If dsSQL.Tables("tblOneOrMoreScheds").Select("intBatchID='" & dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & "'")(0)("intID") & "'").Length <> 0 Then
+                    If dsSQL.Tables("tblOneOrMoreScheds").Select("intBatchID='" & dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text.Replace("'", "''") & "'")(0)("intID") & "'").Length <> 0 Then
                         Select Case RDMsgBox("You are about to delete Batch " & _
                             """" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & """" & ", however, You currently have Schedule(s) actively set up to run this batch. " & _
                             vbCrLf & vbCrLf & _
@@ -148,7 +148,7 @@ Partial Public Class frmMAINBatch
                 Case "Repeat Batch"
                     ' Same check as the other types. Only the warning text differs, naming an
                     ' interval schedule.
-                    If dsSQL.Tables("tblOneOrMoreScheds").Select("intBatchID='" & dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & "'")(0)("intID") & "'").Length <> 0 Then
+                    If dsSQL.Tables("tblOneOrMoreScheds").Select("intBatchID='" & dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text.Replace("'", "''") & "'")(0)("intID") & "'").Length <> 0 Then
                         Select Case RDMsgBox("You are about to delete Batch " & _
                             """" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & """" & ", however, You have currently and Interval Schedule set up to run this batch. " & _
                             vbCrLf & vbCrLf & _
@@ -188,7 +188,7 @@ Partial Public Class frmMAINBatch
             ' deleted.
             bIsValid = True
             ' A disabled batch reaches the "incorrectly set up" message rather than being deleted.
-            bIsEnabled = dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text & "'")(0)("bolEnabled")
+            bIsEnabled = dsSQL.Tables("tblBatches").Select("strConnectionName='" & AdvTreeReportsBatches.Nodes(iRowLocation).ColumnItems("Name").WrappedText.Text.Replace("'", "''") & "'")(0)("bolEnabled")
 
         End If
 
