@@ -116,7 +116,7 @@ Partial Public Class frmMAINBatch
                 End Select
 
                 ' Edit state is updated only after a successful write.
-                bBatchEditActive = True
+                bBatchEditActive = False
 
                 bNewBatchThatNeedsToBeSaved = False
 
@@ -134,6 +134,7 @@ Partial Public Class frmMAINBatch
             End If
 
         Catch ex As Exception
+            jnWriteToLog("Error saving the Batch: " & ex.ToString())
             jnSaveCurrentBatch = False
         End Try
 
