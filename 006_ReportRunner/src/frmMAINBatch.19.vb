@@ -69,7 +69,7 @@ Partial Public Class frmMAINBatch
         SetColumnsNameMode(gfrmHandleOfMainBatchrWindow, strWhichHeader:=NameOf(clsBatch.INF))
 
         SetJobListColumnsBasedOnCurrentHeader(gfrmHandleOfMainBatchrWindow, strCurrentHeaderActive:=NameOf(clsBatch.INF))
-        ButtonItemINIHeader.Checked = True
+        ButtonItemINIFooter.Checked = True
 
         SetHeaderFileNameSuffix(gfrmHandleOfMainBatchrWindow, "INF")
         GetBatchFileFromXMLAndSaveToString(gfrmHandleOfMainBatchrWindow)
@@ -91,7 +91,7 @@ Partial Public Class frmMAINBatch
 
 
         MoveJobListToFolder(gfrmHandleOfMainBatchrWindow)
-        ButtonItemINIHeader.Checked = True
+        ButtonItemINIFooter.Checked = True
 
     End Sub
 
@@ -147,7 +147,7 @@ Partial Public Class frmMAINBatch
 
         If bFoundInList = True Then
             jnDataGridViewXBatchJobList.FirstDisplayedScrollingRowIndex = iRowLocation
-        Else
+        ElseIf LocationFirstRowToDisplayFromBottom <= iFirstSelectedRecord Then
             ' The fallback takes the GUID stored at the starting row, which is the first row
             ' the loop compares on the next call.
             strSearchGUID = GetDataGridViewValue(gfrmHandleOfMainBatchrWindow, LocationFirstRowToDisplayFromBottom, strColumnLetterID)
@@ -158,6 +158,8 @@ Partial Public Class frmMAINBatch
     End Sub
 
     Private Sub jnResetBindingSourceToCurrentRecord(strSearchGUID As String)
+
+        Static bResetRetryActive As Boolean
 
         Try
 
@@ -202,11 +204,17 @@ Partial Public Class frmMAINBatch
         Catch ex As Exception
             LogThis("Reset Exception")
             LogThis(ex.ToString)
-            ' After any exception the same restart on the first row's GUID is attempted.
+            If bResetRetryActive OrElse XMLCurrentDataTable.Rows.Count = 0 Then Exit Sub
+            ' After an exception the same restart on the first row's GUID is attempted once.
             strSearchGUID = GetValueFromColumnFromXMLDataTable(XMLCurrentDataTable.Rows(0), cgstrGUIDColHeadder)
             LogThis("Attempting again: " + strSearchGUID)
 
-            jnResetBindingSourceToCurrentRecord(strSearchGUID)
+            bResetRetryActive = True
+            Try
+                jnResetBindingSourceToCurrentRecord(strSearchGUID)
+            Finally
+                bResetRetryActive = False
+            End Try
 
 
         End Try
@@ -236,6 +244,7 @@ Partial Public Class frmMAINBatch
                     Exit Sub
                 End If
             End If
+            System.IO.File.Delete(currentFileLocationAndName)
         Else
             ' When the file is already gone, only an informational prompt is shown, and only
             ' if confirmations are enabled.
