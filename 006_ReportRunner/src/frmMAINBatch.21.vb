@@ -14,14 +14,16 @@ Partial Public Class frmMAINBatch
             End If
         End If
 
+        Dim taskMutex As jnClassMutex = Nothing
         Try
-            Dim taskMutex As jnClassMutex = InstanceHolder13817.CreateMutex()
+            taskMutex = InstanceHolder13817.CreateMutex()
             taskMutex._MutexName = ResourceStrings.GetString(477913)
             taskMutex._WaitTimeInSeconds = SettingsReader.GetFlag(114408)
 
             ' Everything up to Release runs only while the named lock is held. If the lock is
             ' not acquired, only the failure text is shown.
             If InstanceHolder1123.TryAcquire(taskMutex) Then
+                Try
 
                 ' And (not AndAlso) evaluates both sides. The compare result is masked to an
                 ' unsigned 32-bit value, so a negative result counts as large: -1 And
@@ -50,8 +52,10 @@ Partial Public Class frmMAINBatch
                 SingletonHolder0434.ShowDialog(Holder0452.GetApp(InstanceHolder00315.GetTemplateListBox()), Me)
                 Marker030.DisposeList(Holder0452.GetApp(InstanceHolder00315.GetTemplateListBox()))
 
+                Finally
                 ' The lock is released only on the acquired path, and before Close.
                 SingletonHolder64.Release(taskMutex, SettingsReader.GetFlag(114436) <> 0)
+                End Try
             Else
                 SingletonHolder10611.ShowMessage(SingletonHolder0828.GetFailureText(taskMutex))
             End If
@@ -65,6 +69,10 @@ Partial Public Class frmMAINBatch
             ' string and the exception message.
             SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(478017), Bryony.GetMessage(ex)))
             OsierHolder.CopyFile(InstanceHolder06410.Build(ResourceStrings.GetString(478017), Bryony.GetMessage(ex)))
+            If taskMutex IsNot Nothing Then
+                SingletonHolder00410.Close(taskMutex)
+                taskMutex = Nothing
+            End If
         End Try
 
     End Sub
