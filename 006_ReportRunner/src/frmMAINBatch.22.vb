@@ -250,7 +250,7 @@ Partial Public Class frmMAINBatch
     Private Sub ButtonItemGenerateCommandLine_Click_1(sender As Object, e As EventArgs) Handles ButtonItemGenerateCommandLine.Click
 
         Dim strPath1 As String = Application.StartupPath()
-        Dim strParam As String = " @" & strPath1 & Chr(34) & "\" & "Batches" & "\" & gDefaultSettings.gCurrentXMLFileName
+        Dim strParam As String = " @" & Chr(34) & strPath1 & "\" & "Batches" & "\" & gDefaultSettings.gCurrentXMLFileName & Chr(34)
 
         ' strParam always starts with " @", so it is never empty, which Clipboard.SetText
         ' requires. This replaces whatever text was already on the clipboard.
