@@ -150,7 +150,7 @@ Partial Public Class frmMAINBatch
             End If
 
         Catch ex As Exception
-
+            jnForceMessage(CStr(ex.Message))
         End Try
 
     End Sub
@@ -245,6 +245,10 @@ Partial Public Class frmMAINBatch
 
         Call jnEnableRibbonButton(ButtonValidateSelected)
         Call jnEnableRibbonButton(buttonValidateAllCharacters)
+
+        jnEnableOrDisableControl(ButtonCopyCharacterTableRows, True, Nothing)
+        jnEnableOrDisableControl(ButtonPasteCharacterTableRows, True, Nothing)
+        jnEnableOrDisableControl(buttonAssignReviewerAndAuthor, True, Nothing)
 
         Call jnEnableRibbonButton(ButtonExportCharacterTableRows)
         Call jnEnableRibbonButton(ButtonImportReports)
