@@ -24,7 +24,7 @@ Partial Public Class frmMAINBatch
             ' A batch file over 400000 bytes that fails this ratio of table rows to grid rows is
             ' treated as a burst batch: conversion stays off, and the flag holds until
             ' jnButtonsOffAfterBatchClose clears it.
-            If jnRound(XMLCurrentDataTable.Rows.Count.jnConvertToDecimal() / eiBatchGrid.Rows.Count.jnConvertToDecimal(), 0) >= 0.95 Then
+            If jnRound(XMLCurrentDataTable.Rows.Count.jnConvertToDecimal() / eiBatchGrid.Rows.Count.jnConvertToDecimal(), 2) >= 0.95 Then
                 EiConvertToTextButtons.Enabled = bEnableINIButtons
             Else
                 EiConvertToTextButtons.Enabled = False
