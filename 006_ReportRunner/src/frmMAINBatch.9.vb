@@ -73,6 +73,7 @@ Partial Public Class frmMAINBatch
             ''see if the ok button was pressed
             If Not bSaveDialogOKPressed Then
                 qo_FileDialog.DefaultExt = ""
+                qo_FileDialog.FileName = ""
             End If
 
             ''get the file name
@@ -84,7 +85,7 @@ Partial Public Class frmMAINBatch
 
                     AlertBox(cNEW_NAME_NOTALLOWED)
                     sNewName = ""
-                    Return gb_True
+                    Return gb_False
 
                 End If
 
