@@ -50,7 +50,8 @@ Partial Public Class frmMAINDocumentor
 
             JNKillOffice(Me)
         End If
-        ' This and the Try block below run on every close attempt, including one cancelled above.
+        ' This and the Try block below run on every close attempt that is not cancelled above.
+        If e.Cancel Then Exit Sub
         jnFunctions.jnScriptControl = Nothing
 
         Try
