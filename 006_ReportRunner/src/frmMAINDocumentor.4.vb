@@ -95,6 +95,7 @@ Partial Public Class frmMAINDocumentor
                 ' the flag stays "0" and the next command-line start tries again.
                 SaveSetting(SCRIPT_KEY_NAME, "Command_Line" & jnGetSystemVar(8), "Row_" & gCustomerName, "1")
                 Application.Exit()
+                Exit Sub
             End If
         ElseIf gLicenseExpiresWhenMessage <> "" Then
 
