@@ -149,6 +149,7 @@ Partial Public Class frmMAINDocumentor
 
         boolRecordExists = jnTransaction.RecordExists(Me.DataGridViewReportConfiguration)
         selectedRow = Me.DataGridViewReportConfiguration.CurrentRow
+        If Not boolRecordExists OrElse selectedRow Is Nothing Then Return
         ' Needs a current row; column 0 of the bound row is stored as the record GUID.
         strCurrentRecordGUID = CStr(CType(Me.DataGridViewReportConfiguration.Rows(selectedRow.Index).DataBoundItem, DataRowView).Row(0))
         jnDataGridView._setTag(Me, strCurrentRecordGUID)
@@ -163,6 +164,7 @@ Partial Public Class frmMAINDocumentor
 
         boolRecordExists = jnTransaction.RecordExists(Me.DataGridViewReportConfiguration)
         selectedRow = Me.DataGridViewReportConfiguration.CurrentRow
+        If Not boolRecordExists OrElse selectedRow Is Nothing Then Return
         strCurrentRecordGUID = CStr(CType(Me.DataGridViewReportConfiguration.Rows(selectedRow.Index).DataBoundItem, DataRowView).Row(0))
         jnDataGridView._setTag(Me, strCurrentRecordGUID)
         jnTransaction.SetStatusForBatchJobUserCanSelect(Me, strCurrentRecordGUID)
