@@ -55,14 +55,14 @@ Partial Public Class frmMAINDocumentor
 
             Dim si As Integer = Me.jnBindingSourceJobs.Count
             m_i = 0
-            For m_i = 0 To si
+            For m_i = 0 To si - 1
                 If oCurrentDataTable.Rows(m_i).Item("Task_Status_GUID") = strSearchGUID Then
                     bFound = True
                     Exit For
                 End If
             Next
-            ' When the GUID is not found, or any step throws, the method calls itself again with
-            ' column 14 of the first table row.
+            ' When the GUID is not found, or a step throws while the table has rows, the method
+            ' calls itself again with column 14 of the first table row.
             If Not bFound Then
                 strSearchGUID = oCurrentDataTable.Rows(0).Item(14)
                 jnResetBindingSourceToCurrentRecord(strSearchGUID)
@@ -70,8 +70,10 @@ Partial Public Class frmMAINDocumentor
             End If
             Me.jnBindingSourceJobs.Position = m_i
         Catch ex As Exception
-            strSearchGUID = oCurrentDataTable.Rows(0).Item(14)
-            jnResetBindingSourceToCurrentRecord(strSearchGUID)
+            If oCurrentDataTable.Rows.Count > 0 Then
+                strSearchGUID = oCurrentDataTable.Rows(0).Item(14)
+                jnResetBindingSourceToCurrentRecord(strSearchGUID)
+            End If
 
         End Try
 
