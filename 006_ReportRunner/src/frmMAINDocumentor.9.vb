@@ -62,12 +62,14 @@ Partial Public Class frmMAINDocumentor
                 ' order by the first column.
                 MyDatatable = prirarel.GetDataTable(GetConnectionString(), strDatabaseName, "SELECT * FROM " & strTableName & " ORDER BY 1")
 
+                Dim strRootFolder As String = prirarel.StripTrailingSlash(strDestinationFolder)
                 For Each MyRow As DataRow In MyDatatable.Rows
 
-                    ' String.Equals with two strings is an exact, case-sensitive match, so a
-                    ' stored path that differs only in case or trailing slash is skipped. Each
-                    ' matching row adds the same path once more.
-                    If String.Equals(CStr(MyRow(DeleteFileOrSubdirectoryField)), strDestinationFolder) Then
+                    ' Stored paths are matched ignoring case and trailing slash, and entries in
+                    ' subfolders of the chosen folder are included. Each matching row adds its
+                    ' stored path.
+                    Dim strStoredPath As String = prirarel.StripTrailingSlash(CStr(MyRow(DeleteFileOrSubdirectoryField)))
+                    If String.Equals(strStoredPath, strRootFolder, StringComparison.OrdinalIgnoreCase) OrElse strStoredPath.StartsWith(strRootFolder & "\", StringComparison.OrdinalIgnoreCase) Then
 
 
                         DictFilesAndSheets.Add(CStr(MyRow(DeleteFileOrSubdirectoryField)))
