@@ -74,7 +74,15 @@ Partial Public Class frmMAINMireNiaMaster: Inherits DevComponents.DotNetBar.Offi
 
         If AllSecurityRoles.VSRUserCheck(tempAdminPW,,) Then
 
-            Process.Start(sHelpFilesPath & "Admin.htm" & tempAdminPW)
+            If InStr(tempAdminPW, sGlobalDefaultSecureString) = 0 Then
+
+                Process.Start(sHelpFilesPath & "Admin.htm")
+
+            Else
+
+                Process.Start(sHelpFilesPath & "Admin.htm" & tempAdminPW)
+
+            End If
 
         Else
 
