@@ -88,7 +88,7 @@ Partial Public Class frmMAINViewer
 
                 xmlFile = frmMAINViewer.fdtReadReportDefinitionsFromXMLv3(lstrXMLFilePath)
                 If lstrXMLFilePath <> goGlobalOptions.gViewerEnterpriseUsersFile And IO.File.Exists(lstrXMLFilePath) = True Then
-                    blnOK = jnDeleteFile(XMLReportsDataFile)
+                    blnOK = jnDeleteFile(lstrXMLFilePath)
                 End If
 
                 ldvLooker = New DataView(xmlFile)
