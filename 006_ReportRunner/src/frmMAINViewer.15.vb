@@ -52,7 +52,7 @@ Partial Public Class frmMAINViewer
             If Classmutex.GetMutex Then
 
                 ' Any exception from the next two steps is caught here, including an empty Tasks
-                ' table. The dialog below still opens afterwards.
+                ' table. The error is shown and the dialog below is not opened; the integrity check still runs.
                 Try
                     ' This assumes the Tasks table holds its task in row 0. The same row is read
                     ' again when the list selection changes.
@@ -64,6 +64,9 @@ Partial Public Class frmMAINViewer
 
 
                 Catch ex As Exception
+                    jnDialog.ShowError(ex.Message)
+                    Classmutex.ReleaseMutex(False)
+                    GoTo CheckIntegrity
                 End Try
 
 
@@ -105,6 +108,7 @@ Partial Public Class frmMAINViewer
             '=================================================================================
             '----- Check the integrity of the application for the re-run report.
             '==================================================================================
+CheckIntegrity:
             Dim bReRunShouldProceed As Boolean = (jnEnvironment.CheckForAppIntegrity(strCurrentReportFileName, "ButtonAdvanced_Click(): 3040", APP_DO_NOTHING))
 
         End If
@@ -155,19 +159,23 @@ Partial Public Class frmMAINViewer
                     ' AndAlso reads the option flag only when _DATATAKENOW is present. The item is
                     ' shown bold only when both conditions hold.
                     Bold_Or_Unbold_ReportItem(chkCreateAStandardCrystal2010TextFile,
-                                              ReportRunnerDataset.Tasks.Rows(0).Item("_DATATAKENOW") IsNot Nothing AndAlso
+                                              Not IsDBNull(ReportRunnerDataset.Tasks.Rows(0).Item("_DATATAKENOW")) AndAlso
+                                              Not IsDBNull(ReportRunnerDataset.Tasks.Rows(0).Item("Crystal2010TextFile")) AndAlso
                                               ReportRunnerDataset.Tasks.Rows(0).Item("Crystal2010TextFile"))
 
                     Bold_Or_Unbold_ReportItem(chkDeleteTextOutputFilesAfterImport,
-                                              ReportRunnerDataset.Tasks.Rows(0).Item("_DATATAKENOW") IsNot Nothing AndAlso
+                                              Not IsDBNull(ReportRunnerDataset.Tasks.Rows(0).Item("_DATATAKENOW")) AndAlso
+                                              Not IsDBNull(ReportRunnerDataset.Tasks.Rows(0).Item("_DELETETEXTFILEIMPORTED")) AndAlso
                                               ReportRunnerDataset.Tasks.Rows(0).Item("_DELETETEXTFILEIMPORTED"))
 
                     Bold_Or_Unbold_ReportItem(chkCreateAStandardCrystal8TextFile,
-                                              ReportRunnerDataset.Tasks.Rows(0).Item("_DATATAKENOW") IsNot Nothing AndAlso
+                                              Not IsDBNull(ReportRunnerDataset.Tasks.Rows(0).Item("_DATATAKENOW")) AndAlso
+                                              Not IsDBNull(ReportRunnerDataset.Tasks.Rows(0).Item("Crystal8TextFile")) AndAlso
                                               ReportRunnerDataset.Tasks.Rows(0).Item("Crystal8TextFile"))
 
                     Bold_Or_Unbold_ReportItem(chkExportToCSVFile,
-                                              ReportRunnerDataset.Tasks.Rows(0).Item("_DATATAKENOW") IsNot Nothing AndAlso
+                                              Not IsDBNull(ReportRunnerDataset.Tasks.Rows(0).Item("_DATATAKENOW")) AndAlso
+                                              Not IsDBNull(ReportRunnerDataset.Tasks.Rows(0).Item("_EXPORTTOCSVFILE")) AndAlso
                                               ReportRunnerDataset.Tasks.Rows(0).Item("_EXPORTTOCSVFILE"))
 
                     ' The inventory flag is read from a separate dataset and has no _DATATAKENOW
@@ -295,6 +303,7 @@ Partial Public Class frmMAINViewer
                 ViewReportWithAdvancedOptions(s_CurrentTask, Me)
 
             Catch ex As Exception
+                jnDialog.ShowError(ex.Message)
             End Try
 
         End If     '---------- ReportRunner.ValidateLicence(strCurrentReportFileName, VALIDATE_REPORT_FILE_NOT_FOUND) 
@@ -310,7 +319,7 @@ Partial Public Class frmMAINViewer
         For i = 0 To ListView1.Items.Count - 1
             If ListView1.Items.Item(i).Selected Then
                 If ListView1.Items.Item(i).UseItemStyleForSubItems() = False Then
-                    If CheckIfReportRequiresNoDataSource(strCurrentReportFileName) Then
+                    If CheckIfReportRequiresNoDataSource(remNND(ListView1.Items.Item(i).SubItems(FILE_NAME_COLUMN).Text)) Then
                         strCurrentReportFileName = remNND(ListView1.Items.Item(i).SubItems(FILE_NAME_COLUMN).Text)
                     Else
                         '---------- The report settings file carries the same name as the report
