@@ -56,7 +56,7 @@ Partial Public Class frmMAINViewer
             Me.RibbonControl1.BackColor = Color.Empty
 
             ' Color.Empty has A, R, G and B all zero, so four "0" values are saved. On the
-            ' next load the Else branch runs and builds the tint from those zeros.
+            ' next load the Else branch reads those zeros back as Color.Empty.
             clsMarsUI.MainUI.SaveRegistry(StringResources.GetString(203772), StringResources.GetString(203806), CStr(Me.RibbonControl1.BackColor.A))
             clsMarsUI.MainUI.SaveRegistry(StringResources.GetString(203772), StringResources.GetString(203819), CStr(Me.RibbonControl1.BackColor.R))
             clsMarsUI.MainUI.SaveRegistry(StringResources.GetString(203772), StringResources.GetString(203832), CStr(Me.RibbonControl1.BackColor.G))
@@ -71,7 +71,11 @@ Partial Public Class frmMAINViewer
 
             ' CInt throws on non-numeric text, and FromArgb throws when any part is outside 0
             ' to 255.
-            Me.StyleManagerAmbient1.ManagerColorTint = Color.FromArgb(CInt(strAlpha), CInt(strRed), CInt(strGreen), CInt(strBlue))
+            Dim savedTint As Color = Color.FromArgb(CInt(strAlpha), CInt(strRed), CInt(strGreen), CInt(strBlue))
+            If savedTint.ToArgb() = 0 Then
+                savedTint = Color.Empty
+            End If
+            Me.StyleManagerAmbient1.ManagerColorTint = savedTint
         End If
 
         ' This assignment overrides the one made before the colour block.
@@ -204,9 +208,8 @@ Partial Public Class frmMAINViewer
         ' The menu appears only while the status timer runs, and only on a right click.
         If TimerStatus.Enabled = True Then
             If e.Button = Windows.Forms.MouseButtons.Right Then
-                ' Y sits 50 above the menu's top edge measured from the form height. With a
-                ' form of 600 and a menu of 100, Y is 450.
-                NotifyMenu.Show(New Point(e.X, Me.Height - NotifyMenu.Height - 50))
+                ' The menu opens at the mouse position in screen coordinates.
+                NotifyMenu.Show(System.Windows.Forms.Control.MousePosition)
             End If
         End If
     End Sub
