@@ -61,7 +61,7 @@ Partial Public Class frmMAINViewer
 
                 ' Folders with "\_TRAINING" in their path are left out only when the exclude
                 ' setting is on and all directories are not being shown.
-                If bl = False Or (bl = True And (InStr(UCase(subDirectoryInfo.ToString), "\_TRAINING") = 0)) Or Me.bShowAllDirectories = True Then
+                If bl = False Or (bl = True And (InStr(UCase(subDirectoryInfo.FullName), "\_TRAINING") = 0)) Or Me.bShowAllDirectories = True Then
 
                     Dim node As Node = New Node()
 
@@ -83,7 +83,7 @@ Partial Public Class frmMAINViewer
                     End If
 
 
-                    If InStr(UCase(node.Text), strStartingDirectory) = 0 And bLoadInitialFolderTree = True Then
+                    If strStartingDirectory = "" Or (InStr(UCase(node.Text), strStartingDirectory) = 0 And bLoadInitialFolderTree = True) Then
 
                     Else
 
