@@ -39,6 +39,7 @@ Private Sub LoadAllDrives()
     ' The drive list is cleared before refilling so repeated loads do not duplicate entries.
     cmbDirectoryList.Items.Clear()
     tvDirectoryTree.SelectedNodes.Clear()
+    tvDirectoryTree.Nodes.Clear()
     cmbDirectoryList.Items.AddRange(allDrives)
 
     For Each drive In allDrives
@@ -161,7 +162,7 @@ End Sub
 Private Sub ButtonItemCloseAndExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     ' Helper processes are stopped only when something is still processing and the user confirms.
     If Common.isSomethingBeingProcessed() Then
-        If MessageBox.Show("Be sure to stop any reports running first!" & vbCrLf & "Just click on the report and press the stop button." & vbCrLf & vbCrLf & "Are you ready to exit?") = Windows.Forms.DialogResult.OK Then
+        If MessageBox.Show("Be sure to stop any reports running first!" & vbCrLf & "Just click on the report and press the stop button." & vbCrLf & vbCrLf & "Are you ready to exit?", Me.Text, Windows.Forms.MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
             Common.killAllTempProcesses()
             ClosingProgram()
             Return
