@@ -119,7 +119,11 @@ Partial Public Class frmMAINViewer
                 ' Clearing first keeps repeated loads from listing a source twice. OpenSubKey
                 ' returns Nothing when the key is absent, and that is passed on as it is.
                 ComboBoxDSN.Items.Clear()
-                LoadComboBoxEx(ComboBoxDSN, regKeyApp)
+                Try
+                    LoadComboBoxEx(ComboBoxDSN, regKeyApp)
+                Finally
+                    If regKeyApp IsNot Nothing Then regKeyApp.Close()
+                End Try
 
             Else
                 Log_This("LoadDSNs: no data sources to load")
@@ -153,8 +157,7 @@ Partial Public Class frmMAINViewer
 
         Call _RibbonSortButtons_REFRESH()
 
-        ' Failures while showing the splash are ignored, including after AnimationStop has
-        ' disposed it, so the timer and button still start.
+        ' Failures while showing the splash are ignored, so the timer and button still start.
         Try
             UserControlScreenSplash1.UserControlScreenSplashLabel1.Text = "Working, please wait..."
             UserControlScreenSplash1.Show()
@@ -171,8 +174,7 @@ Partial Public Class frmMAINViewer
 
 	Public Sub AnimationStop(bGoodEOJ As Boolean, strMessage As String)
         UserControlScreenSplash1.Hide()
-        ' Once disposed, this splash cannot be shown again.
-        UserControlScreenSplash1.Dispose()
+        ' The splash is only hidden here; the form disposes it with its other controls.
         TimerAnimation.Enabled = False
         AnimatedButton1.Text = strMessage
         If bGoodEOJ Then
