@@ -140,7 +140,7 @@ Partial Public Class frmMAINBatch
             If bIsNew = True Then
                 XMLCurrentDataTable.DefaultView.Item(bsJobs.Position).Item("") = ""
             ElseIf Strings.Left(CStr(XMLCurrentDataTable.DefaultView.Item(bsJobs.Position).Item("")), 3) = "" Then
-                If MessageBox.Show("") <> DialogResult.Yes Then
+                If MessageBox.Show("", Me.Text, MessageBoxButtons.YesNo) <> DialogResult.Yes Then
                     XMLCurrentDataTable.DefaultView.Item(bsJobs.Position).Item("") = ""
                 End If
             Else
@@ -197,9 +197,9 @@ Partial Public Class frmMAINBatch
             XMLCurrentDataTable.DefaultView.Item(bsJobs.Position).Item("") = frmJobDetail.strInstanceNamingFormat
             XMLCurrentDataTable.DefaultView.Item(bsJobs.Position).Item("") = frmJobDetail.strInstanceRetainingCount
 
-            ' A blank timeout leaves the stored value as it was. Text that is not numeric makes
-            ' CInt throw, and CInt("2.5") gives 2 because it rounds halves to even.
-            If Trim(frmJobDetail.txtTimeout.Text) <> "" Then
+            ' A blank or non-numeric timeout leaves the stored value as it was. CInt("2.5") gives
+            ' 2 because it rounds halves to even.
+            If Trim(frmJobDetail.txtTimeout.Text) <> "" AndAlso IsNumeric(Trim(frmJobDetail.txtTimeout.Text)) Then
                 XMLCurrentDataTable.DefaultView.Item(bsJobs.Position).Item("") = CInt(Trim(frmJobDetail.txtTimeout.Text))
             End If
 
