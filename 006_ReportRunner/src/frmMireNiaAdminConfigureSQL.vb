@@ -134,14 +134,14 @@ Public Class frmMireNiaAdminConfigureSQL
 
     Private Sub JnButtonImportData_Click(sender As Object, e As EventArgs) Handles JnButtonImportData.Click
 
-        If FileExists(fnctDecrypt(EVClass1.GetEVClass.gViewerEnterpriseReportsFile), True, Me.ShowMessageBoxQuestion) = False Then
+        If FileExists(EVClass1.GetEVClass.gViewerEnterpriseReportsFile, True, Me.ShowMessageBoxQuestion) = False Then
             MsgBox("Not sure where enterprise reports file is setup")
 
             Exit Sub
 
         End If
 
-        If FileExists(fnctDecrypt(EVClass1.GetEVClass.gViewerEnterpriseUsersFile), True, Me.ShowMessageBoxQuestion) = False Then
+        If FileExists(EVClass1.GetEVClass.gViewerEnterpriseUsersFile, True, Me.ShowMessageBoxQuestion) = False Then
             MsgBox("Not sure where enterprise users file is setup")
 
             Exit Sub
@@ -220,7 +220,7 @@ Public Class frmMireNiaAdminConfigureSQL
             lClassSQL.oXMLFile.XMLData = lDoc
             lClassSQL.oXMLFile.XMLDateTimeUpdated = DateFormatDateTime(Now, EVClass1.GetEVClass.gGlobalMonitoringDateTimeFormat)
 
-            ' A True result with a nonzero return code sets lViewOnlyMode, which keeps the
+            ' A nonzero return code, whatever the result, sets lViewOnlyMode, which keeps the
             ' intermediate XML files on disk.
             If lClassSQL.SaveEnterpriseViewerXMLDocument("SRC_OBJ_XML_RAW") = True Then
                 If (lClassSQL._LastReturnCode = 0) Then
@@ -232,6 +232,11 @@ Public Class frmMireNiaAdminConfigureSQL
                     lViewOnlyMode = True
 
                 End If
+
+            ElseIf lClassSQL._LastReturnCode <> 0 Then
+                Call WriteLineToActivityLog("Failed to post Enterprise Viewer Document [" & lClassSQL._LastErrorMessage & "]")
+
+                lViewOnlyMode = True
 
             End If
 
@@ -251,6 +256,11 @@ Public Class frmMireNiaAdminConfigureSQL
                     lViewOnlyMode = True
 
                 End If
+
+            ElseIf lClassSQL._LastReturnCode <> 0 Then
+                Call WriteLineToActivityLog("Failed to post Enterprise Viewer Document [" & lClassSQL._LastErrorMessage & "]")
+
+                lViewOnlyMode = True
 
             End If
 
