@@ -87,9 +87,9 @@ Partial Public Class frmMireNiaAdminGMDashboard
                 Dim el As String = CStr(Me.BuilderGrids1.Rows.Item(e.RowIndex).Cells.Item("SessionID").Value)
 
                 ' The list is shared by both grids, so a session is flagged for an alert only
-                ' once, whichever grid paints it first. The check is a substring match, so an ID
-                ' that appears anywhere in the list, even inside a longer ID, is not added again.
-                If Not strSessionIDsAlerted.Contains(el) Then
+                ' once, whichever grid paints it first. The check matches whole IDs between
+                ' semicolons, so an ID already in the list is not added again.
+                If Not (";" & strSessionIDsAlerted & ";").Contains(";" & el & ";") Then
                     bSendAnAlert = Not 0
                     ' Each new ID goes in after a semicolon. For example, adding 7 to ";12" gives
                     ' ";12;7".
@@ -176,7 +176,7 @@ Partial Public Class frmMireNiaAdminGMDashboard
 
                 ' This is the same one-alert-per-session check as in the reports grid, using the
                 ' same shared list.
-                If Not strSessionIDsAlerted.Contains(el) Then
+                If Not (";" & strSessionIDsAlerted & ";").Contains(";" & el & ";") Then
                     bSendAnAlert = Not 0
                     strSessionIDsAlerted &= ";" & el
 
