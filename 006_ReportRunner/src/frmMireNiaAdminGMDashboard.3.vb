@@ -115,7 +115,7 @@ Partial Public Class frmMireNiaAdminGMDashboard
 
 
             Dim ShowStatusColumnName As String = "ShowStatus"
-            If Not jnDoesEquipColumnNameExistInDataGridView(xClickedButtonCellColumn, ShowStatusColumnName) Then
+            If Not jnDoesEquipColumnNameExistInDataGridView(xClickedButtonCellColumn, ShowStatusColumnName) AndAlso Not jnDoesEquipColumnNameExistInDataGridView(xClickedButtonCellColumn, "RemoveFromListColumn") Then
                 Dim oCurrentDataGridViewRow As DataGridViewRow = DataGridViewXBatchList.CurrentRow
 
                 Dim sBatchUUID = jnToString(oCurrentDataGridViewRow.Cells(jnColumnNameToColumnIndex(DataGridViewXBatchList, "BatchUUID")).Value)
@@ -127,7 +127,7 @@ Partial Public Class frmMireNiaAdminGMDashboard
                 Dim Result As Boolean = jnCreateBatchBuildAndCreateTasksForBatchRunning(sBatchUUID, False, False)
 
                 Call jnUserSecurityLog(sLogMessage)
-            ElseIf Not jnDoesEquipColumnNameExistInDataGridView(xClickedButtonCellColumn, "RemoveFromListColumn") Then
+            ElseIf jnDoesEquipColumnNameExistInDataGridView(xClickedButtonCellColumn, "RemoveFromListColumn") Then
                 Dim oCurrentDataGridViewRow As DataGridViewRow = DataGridViewXBatchList.CurrentRow
 
                 Dim sBatchUUID = jnToString(oCurrentDataGridViewRow.Cells(jnColumnNameToColumnIndex(DataGridViewXBatchList, "BatchUUID")).Value)
