@@ -198,8 +198,8 @@ Partial Public Class frmMireNiaAdminGMDashboard
 
         Try
 
-            ' Allow the CTRL-A to work in the row listview
-            If Not Microsoft.VisualBasic.UCase(e.KeyCode.ToString) = Microsoft.VisualBasic.UCase("KeyA") Then Return
+            ' Only the Enter key is handled here; other keys such as CTRL-A are left to the row listview
+            If Not e.KeyCode = Keys.Enter Then Return
 
             Dim dgv As DataGridView = DirectCast(sender, DataGridView)
             Dim r As DataGridViewRow = dgv.CurrentRow
@@ -225,7 +225,7 @@ Partial Public Class frmMireNiaAdminGMDashboard
 
         Try
 
-            If Not Microsoft.VisualBasic.UCase(e.KeyCode.ToString) = Microsoft.VisualBasic.UCase("KeyA") Then Return
+            If Not e.KeyCode = Keys.Enter Then Return
 
             Dim dgv As DataGridView = DirectCast(sender, DataGridView)
             Dim r As DataGridViewRow = dgv.CurrentRow
