@@ -20,7 +20,7 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersEditor
         ' Under Option Compare Text this match ignores case. While the flag is still Nothing it
         ' counts as an empty string, so the test is False and the form closes without a prompt.
         If strLastButton = "Energy2" Then
-            If MsgBox("Gas14") = MsgBoxResult.Cancel Then
+            If MsgBox("Gas14", MsgBoxStyle.OkCancel) = MsgBoxResult.Cancel Then
                 ' Cancelling the close keeps the window open, and the flag keeps its value.
                 e.Cancel = True
             End If
