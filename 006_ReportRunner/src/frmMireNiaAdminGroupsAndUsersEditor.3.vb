@@ -91,7 +91,7 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersEditor
 
         ' get how many tabs and tags are in the report tag list...
         Dim iTagsAndReportTagsTabsAndColumns As Integer = _
-            getCount(Me.cbUserDatabaseGroupSecurity.Text, g_Const_TAB)
+            getCount(Me.tbUserReportTagToAdd.Text, g_Const_TAB)
 
         ' Each blank check trims first, so text made only of spaces counts as empty. The first
         ' empty field stops validation.
