@@ -85,15 +85,14 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
             iMemberOf = iMemberOf + 5
             For iCounter As Integer = 0 To listMember.Count - 1
                 Dim strRowContents(5) As String
-                strRowContents(0) = strTitle
+                strRowContents(0) = ""
                 strRowContents(1) = ""
                 strRowContents(2) = Trim(CStr(listMember.Item(iCounter)))
                 strRowContents(3) = ""
                 strRowContents(4) = StrDup(Len(Trim(CStr(listMember.Item(iCounter)))), "")
                 strRowContents(5) = ""
-                ' The report built so far is the first cell, so each heading row extends the
-                ' accumulated text.
-                strTitle = clsMarkup.GetEmailTableRow(strRowContents)
+                ' Each heading row is appended to the accumulated text.
+                strTitle = strTitle & clsMarkup.GetEmailTableRow(strRowContents) & ""
 
                 For iCounter2 As Integer = 0 To jnDataView.Count - 1
 
