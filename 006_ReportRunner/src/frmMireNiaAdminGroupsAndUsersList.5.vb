@@ -86,8 +86,8 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
             WriteToLog("" & XMLGroupsAndUsersDataFile & "")
         End If
 
-        ' The only exit is a successful replace and copy. A write failure waits one second before
-        ' retrying, but a failed delete or copy retries at once.
+        ' The only exit is a successful replace and copy. A write, delete or copy failure waits one
+        ' second before retrying.
         Do While True
             WriteToLog("")
             jnDeleteFile(XMLGroupsAndUsersDataFile & "")
@@ -111,6 +111,7 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
                     Exit Do
                 End If
             End If
+            WaitSeconds(1)
         Loop
         jnDeleteFile(XMLGroupsAndUsersDataFile & "")
         WriteToLog("" & XMLGroupsAndUsersDataFile & "")
@@ -149,6 +150,9 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
                 WriteToLog("" & jrAz._LastErrorMessage)
                 ShowErrorMessageBox("" & jrAz._LastErrorMessage)
                 bHasErrorOrWarning = True
+                If jrAz._IsConnected Then
+                    jrAz.CloseConnection()
+                End If
             End If
             jrAz = Nothing
             jnDeleteFile(XMLGroupsAndUsersDataFile)
