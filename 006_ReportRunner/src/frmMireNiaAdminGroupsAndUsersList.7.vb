@@ -98,8 +98,9 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
             ' Suppressing the key press keeps the grid from moving down a row on Enter. This way
             ' the row the user pressed Enter on stays current.
             e.SuppressKeyPress = True
-            ' intCurrentRecord is not refreshed here. The dialog uses the value set by the last
-            ' click.
+            ' intCurrentRecord is refreshed here, so the dialog uses the row that is current
+            ' when Enter is pressed.
+            intCurrentRecord = jnGetCurrentRecord(DataGridViewGroupsAndUsers.CurrentRow)
             jnSpawnConfirmPassword(Me, Nothing)
         End If
 
