@@ -24,6 +24,7 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
         dlg1.ShowDialog()
         ' Closing or cancelling the first dialog leaves the grid untouched.
         If dlg1.DialogResult = Windows.Forms.DialogResult.None Or dlg1.DialogResult = Windows.Forms.DialogResult.Cancel Then
+            dlg1.Dispose()
             Return
         End If
 
@@ -54,6 +55,9 @@ Partial Public Class frmMireNiaAdminGroupsAndUsersList
         ' Answering No skips every database write.
         If result = Windows.Forms.DialogResult.No Then
 
+            dlg1.Dispose()
+            Call jnFunctions.ReportFading(Me)
+            Me.ButtonItemNewCopyCurrent.Enabled = True
             Return
 
         End If
