@@ -79,7 +79,7 @@ Partial Public Class frmMireNiaAdminReportsList
                 headerParts(IntConstants.GetFlag(67184)) = StringResources.GetString(207922)
                 reportText = SharedHolder107.Concat(headerParts)
                 For matchIndex As Integer = IntConstants.GetFlag(67192) To StaticHolder113.GetCount(jnDataView) - IntConstants.GetFlag(67188) Step IntConstants.GetFlag(67228)
-                    If Sentinel85.AreEqual(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309222)))), SelfHolder0773.FormatValues(Token132.ToText(SingletonHolder1388.GetItem(tagList, tagIndex)))) Then
+                    If HasTagPart(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309222)))), SelfHolder0773.FormatValues(Token132.ToText(SingletonHolder1388.GetItem(tagList, tagIndex)))) Then
                         Dim lineParts(IntConstants.GetFlag(67196) - 1) As String
                         lineParts(IntConstants.GetFlag(67200)) = SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309181))))
                         ' The padding is the column width minus this value's own length, so the
@@ -113,6 +113,18 @@ Partial Public Class frmMireNiaAdminReportsList
             InstanceHolder08711.Reset()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Returns True when any separator-split part of the tag field equals the given tag.
+    ''' </summary>
+    Private Function HasTagPart(tagField As String, tagText As String) As Boolean
+        For partIndex As Integer = IntConstants.GetFlag(67120) To InstanceHolder0656.CountParts(tagField, StringResources.GetString(15098)) Step IntConstants.GetFlag(67124)
+            If Sentinel85.AreEqual(SelfHolder0773.FormatValues(Token132.ToText(BitmapCodec.GetPart(tagField, partIndex, StringResources.GetString(15098)))), tagText) Then
+                Return True
+            End If
+        Next
+        Return False
+    End Function
 
 #End Region 'Methods
 
