@@ -43,19 +43,19 @@ Partial Public Class frmMireNiaAdminReportsList
             Dim blnOnReportUpdate As Boolean = _PreventLog("On ReportUpdate.")
 
 
-            Dim strRowID As String
-            ' The RowID is read from the row under the grid's current cell, so a current cell must
-            ' exist before this point.
-            strRowID = CStr(jnDataView(DataGridViewReports.CurrentCell.RowIndex).Item(_StringStripSpaces("RowID")))
+            ' A new row is added to the view for the report, so no current cell is needed and no
+            ' existing report is touched.
+            Dim drvNew As System.Data.DataRowView = jnDataView.AddNew()
 
-            jnDataView(strRowID)(_StringStripSpaces("strFileName")) = strFileName
-            jnDataView(strRowID)(_StringStripSpaces("strName")) = strName
-            jnDataView(strRowID)(_StringStripSpaces("strDescription")) = strDescription
-            jnDataView(strRowID)(_StringStripSpaces("strType")) = strType
-            jnDataView(strRowID)(_StringStripSpaces("strReportTags")) = strReportTags
-            jnDataView(strRowID)(_StringStripSpaces("dtDateAndTime")) = dtDateAndTime
-            jnDataView(strRowID)(_StringStripSpaces("dtDateAndTime")) = dtDateAndTime
-            jnDataView(strRowID)(_StringStripSpaces("Source")) = _StringStripSpaces("RemoteDiskDeployment")
+            drvNew(_StringStripSpaces("strFileName")) = strFileName
+            drvNew(_StringStripSpaces("strName")) = strName
+            drvNew(_StringStripSpaces("strDescription")) = strDescription
+            drvNew(_StringStripSpaces("strType")) = strType
+            drvNew(_StringStripSpaces("strReportTags")) = strReportTags
+            drvNew(_StringStripSpaces("dtDateAndTime")) = dtDateAndTime
+            drvNew(_StringStripSpaces("dtDateAndTime")) = dtDateAndTime
+            drvNew(_StringStripSpaces("Source")) = _StringStripSpaces("RemoteDiskDeployment")
+            drvNew.EndEdit()
 
             ' The grid is saved before the reload so that reading from disk picks up the values
             ' just written.
