@@ -72,8 +72,8 @@ Partial Public Class frmMireNiaAdminReportsList
 			Dim r = LogMessage(StringResources.GetString(309954) & XMLReportsDataFile & StringResources.GetString(10752))
 		End If
 		' Each pass rewrites the temporary copy, deletes the XML file and copies the temporary
-		' copy over it. The loop ends only when that delete and copy both succeed. A failed
-		' step starts the whole pass again.
+		' copy over it. The loop ends when that delete and copy both succeed, or when the user
+		' chooses not to retry after a failed step. A retried step starts the whole pass again.
 		Do
 			Dim r = LogMessage(StringResources.GetString(310057))
 			DeleteFile(XMLReportsDataFile & StringResources.GetString(17040))
@@ -89,6 +89,10 @@ Partial Public Class frmMireNiaAdminReportsList
 				' before the next attempt.
 				System.Threading.Thread.Sleep(1000)
 				GC.Collect()
+				If MsgBox("The List of Reports could not be saved to " & XMLReportsDataFile & ". " & ex.Message, MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation) = MsgBoxResult.Cancel Then
+					Cancelled = True
+					Exit Do
+				End If
 				Continue Do
 			End Try
 			Dim r1 = LogMessage(StringResources.GetString(310119))
@@ -98,11 +102,17 @@ Partial Public Class frmMireNiaAdminReportsList
 					Exit Do
 				End If
 			End If
+			If MsgBox("The List of Reports could not be saved to " & XMLReportsDataFile & ".", MsgBoxStyle.RetryCancel Or MsgBoxStyle.Exclamation) = MsgBoxResult.Cancel Then
+				Cancelled = True
+				Exit Do
+			End If
 		Loop
-		DeleteFile(XMLReportsDataFile & StringResources.GetString(17040))
+		If Cancelled = False Then
+			DeleteFile(XMLReportsDataFile & StringResources.GetString(17040))
+		End If
 		LogMessage(gProgressBarLoadText & " " & XMLReportsDataFile & StringResources.GetString(10752))
 		XMLReportsDataTable.Dispose()
-		If bIsSQLViewer = True Then
+		If bIsSQLViewer = True And Cancelled = False Then
 			Dim r = LogMessage(StringResources.GetString(145269))
 			frmMain.LabelStatus.Text = StringResources.GetString(145310)
 			My.Application.DoEvents()
