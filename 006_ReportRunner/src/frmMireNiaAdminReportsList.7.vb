@@ -91,7 +91,10 @@ Partial Public Class frmMireNiaAdminReportsList
         Else
             ' If there's no match, this retries with the first record's GUID. An empty view makes
             ' Item(0) throw.
-            jnResetGridToCurrentRecord(Me.jnDataView.Item(0).Item("report_id_guid"))
+            Dim strFirstGUID As String = Trim(Me.jnDataView.Item(0).Item("report_id_guid"))
+            If strFirstGUID <> strSearchGUID Then
+                jnResetGridToCurrentRecord(strFirstGUID)
+            End If
         End If
 
     End Sub
