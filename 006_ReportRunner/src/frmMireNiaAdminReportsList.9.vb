@@ -13,7 +13,7 @@ Partial Public Class frmMireNiaAdminReportsList
             Dim jnType As String = ""
             Dim jnTypeC As String = ""
             If Trim(jnLinkLabelType.Text()) <> "" Then
-                jnTypeC = "Report Type: " & Trim(jnLinkLabelType.Text())
+                jnTypeC = "Report Type: " & Trim(jnLinkLabelType.Text()) & vbCrLf
             Else
                 jnTypeC = "Report Type: All Report Types" & vbCrLf
             End If
