@@ -63,10 +63,12 @@ Partial Public Class frmOptionsAndSettings
 
         ' This blocks the UI thread until the sign-in process exits, so the form stays
         ' unresponsive while the user signs in.
-        p2.WaitForExit()
-        Dim i As Integer = p2.ExitCode
-        p2.Close()
-        p2.Dispose()
+        If p2 IsNot Nothing Then
+            p2.WaitForExit()
+            Dim i As Integer = p2.ExitCode
+            p2.Close()
+            p2.Dispose()
+        End If
         Dim a As Boolean = jnGetSettingBoolean(GetLocalizationString(4198))
     End Sub
 
