@@ -37,7 +37,7 @@ Partial Public Class frmOptionsAndSettings
                 ' in both branches so the note always sits beside the credential keys.
                 WriteValue(gstrINISection, "Leave ZentalinUserID and ZentalinPassword empty to require a UserID and Password to be entered manually each time Report Runner is started", "")
                 WriteValue(gstrINISection, "ZentalinUserID", TextBoxZentalinUserID.Text)
-                WriteValue(gstrINISection, "ZentalinPassword", TextBoxZentalinPassword.Text)
+                WriteValue(gstrINISection, "ZentalinPassword", mobjCryptography.Encrypt(TextBoxZentalinPassword.Text))
 
                 WriteValue(gstrINISection, "JurisWebAPIAddress", TextBoxJurisWebAPIAddress.Text)
 
@@ -150,6 +150,8 @@ Partial Public Class frmOptionsAndSettings
 
             WriteValue(gstrINISection, "S3Folder", TextBoxS3Folder.Text)
             WriteValue(gstrINISection, "S3Bucket", TextBoxS3Bucket.Text)
+
+            SaveViewerSettings = True
 
         Catch ex As Exception
 
