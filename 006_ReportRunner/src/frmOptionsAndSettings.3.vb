@@ -113,7 +113,7 @@ Partial Public Class frmOptionsAndSettings
         End If
 
         If strLastButton = "JnButtonSetAllToDefaults" Then
-            If MsgBox("Are you sure you want to revert to the " & My.Application.Info.AssemblyName & " defaults?  Selecting ""Yes"" will mean that all of your current global settings will revert to " & My.Application.Info.AssemblyName & " defaults, and " & My.Application.Info.AssemblyName & " will restart.", MsgBoxStyle.YesNo) = vbYes Then e.Cancel = False
+            If MsgBox("Are you sure you want to revert to the " & My.Application.Info.AssemblyName & " defaults?  Selecting ""Yes"" will mean that all of your current global settings will revert to " & My.Application.Info.AssemblyName & " defaults, and " & My.Application.Info.AssemblyName & " will restart.", MsgBoxStyle.YesNo) = vbYes Then e.Cancel = False Else e.Cancel = True
         End If
 
         ' The close is cancelled unless the administrator password check passes, so the dialog
