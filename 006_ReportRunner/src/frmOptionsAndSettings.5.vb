@@ -92,16 +92,16 @@ Partial Public Class frmOptionsAndSettings
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(497198), Glo.GetMessage(497223))
 
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(497232), _
-            chkUseRemoteUserFileLocation.Text)
+            CStr(chkUseRemoteUserFileLocation.Checked))
 
             ' Unlike the other calls, this one writes under section 6725 instead of 7014.
             Glo.WriteOptionsMessage(Glo.GetMessage(6725), Glo.GetMessage(236167), _
                     cboShareLevel.Text)
 
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(497245), _
-                        chkStartWithWindows.Text)
+                        CStr(chkStartWithWindows.Checked))
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(497268), _
-            chkUseSystemTray.Text)
+            CStr(chkUseSystemTray.Checked))
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(497285), _
                 nudTimingOfExportDestinationCheck.Text)
 
@@ -111,7 +111,7 @@ Partial Public Class frmOptionsAndSettings
 
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(118018), txtLocationOfRSSReader.Text)
 
-            Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(500370), chkShowReportPackingList.Text)
+            Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(500370), CStr(chkShowReportPackingList.Checked))
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(500433), Trim(nudDBCommandTimeout.Text))
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(500454), Trim(nudMinutesToRecheckSharingPermissions.Text))
 
@@ -122,7 +122,7 @@ Partial Public Class frmOptionsAndSettings
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(500511), nudNumberOfItemsInThreadNewsFeedAndForum.Text, True) '9-8-09
 
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(7330), cboUnitOfMeasure.Text)
-            Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(7426), Trim(chkOnlyAdministratorsCanUpdateReportComments.Text))
+            Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(7426), CStr(chkOnlyAdministratorsCanUpdateReportComments.Checked))
             Glo.WriteOptionsMessage(Glo.GetMessage(7014), Glo.GetMessage(7371), CStr(nudSecondsToWaitBeforeCursorIsChanged.Checked))
 
             Glo.Write_To_Log_File(Glo.GetMessage(500585))
