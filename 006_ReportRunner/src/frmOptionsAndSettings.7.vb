@@ -25,6 +25,8 @@ Partial Public Class frmOptionsAndSettings
 
         Dim bolOAuth2 As Boolean
         Dim bolSignEmail As Boolean
+        Dim oCertStore As Chilkat.CertStore = Nothing
+        Dim SigningCert As Chilkat.Cert = Nothing
 
         Select Case UCase(strTestType)
             Case UCase(My.Resources.send_test_email)
@@ -52,7 +54,7 @@ Partial Public Class frmOptionsAndSettings
         bolOAuth2 = False
         ' A user name holding the token file marker selects OAuth2. The From address then becomes
         ' the SMTP login and the file's access_token replaces the password.
-        If txtSMTPUsername.Text.Contains(UCase(".json")) Then
+        If UCase(txtSMTPUsername.Text).Contains(UCase(".json")) Then
 
             bolOAuth2 = True
 
@@ -82,8 +84,14 @@ Partial Public Class frmOptionsAndSettings
         ' if the send later fails.
         gSub_Save_SMTP_Settings(Me)
 
-        ' A blank or non-numeric port makes CInt throw, and nothing in this method catches it.
-        MailMan.SmtpPort = CInt(Trim(txtSMTPPort.Text))
+        ' A blank or non-numeric port is reported and the send is abandoned.
+        Dim intPort As Integer
+        If Integer.TryParse(Trim(txtSMTPPort.Text), intPort) = False Then
+            gSub_Add_Message_to_List_of_Recent_System_Messages("The SMTP port " & Trim(txtSMTPPort.Text) & " is not a valid number.")
+            gSub_Display_Error_Message("SMTP Email Test", "Unable to send the email. The SMTP port " & Trim(txtSMTPPort.Text) & " is not a valid number.", "Please check the SMTP settings and try again.")
+            GoTo Clean_Up
+        End If
+        MailMan.SmtpPort = intPort
         MailMan.StartTLS = gFunc_Get_SMTP_StartTLS()
         MailMan.SmtpSsl = gFunc_Get_SMTP_SSL()
         MailMan.SmtpAuthMethod = gFunc_Get_SMTP_Auth_Method()
@@ -160,7 +168,7 @@ Partial Public Class frmOptionsAndSettings
 
             gSub_Add_Message_to_List_of_Recent_System_Messages("Loading the signing certificate")
 
-            Dim oCertStore As New Chilkat.CertStore
+            oCertStore = New Chilkat.CertStore
 
             ' Appending "" turns a missing setting into an empty string before it reaches
             ' LoadPfxFile.
@@ -174,7 +182,7 @@ Partial Public Class frmOptionsAndSettings
 
             ' The certificate is matched on the sender's address, so it must be issued to the From
             ' address.
-            Dim SigningCert As Chilkat.Cert = oCertStore.FindCertByRfc822Name(Email.FromAddress)
+            SigningCert = oCertStore.FindCertByRfc822Name(Email.FromAddress)
 
             If SigningCert Is Nothing Then
                 gSub_Add_Message_to_List_of_Recent_System_Messages("No certificate was found for the sender: " & oCertStore.LastErrorText)
@@ -319,9 +327,12 @@ Partial Public Class frmOptionsAndSettings
 
         End If
 
-' Every GoTo in this method lands here, so both Chilkat objects are disposed and the completion
+' Every GoTo in this method lands here, so the Chilkat objects are disposed and the completion
 ' message is logged.
 Clean_Up:
+
+        If SigningCert IsNot Nothing Then SigningCert.Dispose()
+        If oCertStore IsNot Nothing Then oCertStore.Dispose()
 
         Email.Dispose()
         MailMan.Dispose()

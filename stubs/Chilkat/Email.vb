@@ -247,6 +247,11 @@ Namespace Chilkat
     Public Class Cert
         Friend Chain As Org.BouncyCastle.X509.X509Certificate()
         Friend PrivateKey As AsymmetricKeyParameter
+
+        Public Sub Dispose()
+            Chain = Nothing
+            PrivateKey = Nothing
+        End Sub
     End Class
 
     Public Class CertStore
@@ -313,6 +318,10 @@ Namespace Chilkat
         Private Shared Function SubjectEmails(ByVal cert As Cert) As IList(Of String)
             Return cert.Chain(0).SubjectDN.GetValueList(Org.BouncyCastle.Asn1.X509.X509Name.EmailAddress)
         End Function
+
+        Public Sub Dispose()
+            _certs.Clear()
+        End Sub
     End Class
 
 End Namespace
