@@ -97,7 +97,7 @@ Partial Class frmOptionsAndSettings
             Singletons.Sentinel70.Apply(Singletons.StatusLabelLookup.Invoke(Me), Singletons.IntConstants.GetFlag(125252) <> 0)
             ' Only this combination triggers the refresh and second login: the result matching the
             ' constant, the error detail matching the named type, and the JSON path being active.
-            ' Any other result of the first login falls through to the append step.
+            ' Any other failed first login is reported and jumps to Step1.
             If (If(loginResult, 1, 0) = Singletons.IntConstants.GetFlag(125256)) And Singletons.Sentinel85.AreEqual(Singletons.Marker0202.GetTypeName(Singletons.Holder0054.Invoke(imap)), Singletons.Marker0202.GetTypeByName(Singletons.StringResources.GetString(512421))) And useJson Then
                 Dim msgResult13 As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.InstanceHolder06410.Build(Singletons.StringResources.GetString(512436), Singletons.SelfHolder0502.CountItems(Singletons.Holder1013.Invoke(Me))))
                 Singletons.Marker1352.Invoke(Singletons.StatusLabelLookup.Invoke(Me), Singletons.StringResources.GetString(505340))
@@ -106,10 +106,10 @@ Partial Class frmOptionsAndSettings
                 Singletons.SingletonHolder0119.Execute(Singletons.SelfHolder0502.CountItems(Singletons.Holder1013.Invoke(Me)))
                 Singletons.Sentinel70.Apply(Singletons.StatusLabelLookup.Invoke(Me), Singletons.IntConstants.GetFlag(125264) <> 0)
                 Singletons.InstanceHolder0959.Invoke(json)
-                ' A failed reload is only logged. It does not jump to Step1, so execution
-                ' continues to the append step.
+                ' A failed reload is logged and jumps to Step1.
                 If Not Singletons.SingletonMarker056.Invoke(json, Singletons.SelfHolder0502.CountItems(Singletons.Holder1013.Invoke(Me))) Then
                     Dim msgResult14 As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.Holder1332.BuildPath(Singletons.StringResources.GetString(512668), Singletons.SelfHolder0502.CountItems(Singletons.Holder1013.Invoke(Me)), Singletons.StringResources.GetString(266448)))
+                    GoTo Step1
                 Else
                     Singletons.Marker1352.Invoke(Singletons.StatusLabelLookup.Invoke(Me), Singletons.StringResources.GetString(512737))
                     Singletons.Sentinel70.Apply(Singletons.StatusLabelLookup.Invoke(Me), Singletons.IntConstants.GetFlag(125268) <> 0)
@@ -123,6 +123,10 @@ Partial Class frmOptionsAndSettings
                         GoTo Step1
                     End If
                 End If
+            ElseIf Not loginResult Then
+                Singletons.OsierHolder.CopyFile(Singletons.InstanceHolder06410.Build(Singletons.StringResources.GetString(512879), Singletons.Holder0054.Invoke(imap)))
+                Singletons.SelfReferenceHolder70.Log(Singletons.InstanceHolder06410.Build(Singletons.StringResources.GetString(512879), Singletons.Holder0054.Invoke(imap)))
+                GoTo Step1
             End If
         Else
             ' On this path the user comes from the Holder1013 field and the secret from the
