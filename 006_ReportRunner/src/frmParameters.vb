@@ -20,10 +20,10 @@ Public Class frmParameters
     End Sub 'Here we are sizing the form
 
     Private Sub frmParameters_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' OK and the window close box both reach this prompt; only Cancel skips it. A Yes answer
+        ' OK and the window close box both reach this prompt; only Cancel skips it. Any other answer than Yes
         ' cancels the close and keeps the dialog open.
         If strLastButton <> "Cancel" Then
-            If DialogResult.Yes = jnMessageBoxYesNo(gstrConfirmExit) Then
+            If DialogResult.Yes <> jnMessageBoxYesNo(gstrConfirmExit) Then
                 e.Cancel = True
                 Exit Sub
             End If
