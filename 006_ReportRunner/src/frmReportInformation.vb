@@ -87,12 +87,16 @@ Public Class frmReportInformation
                 TextBoxSavedData.Text = "No"
             End If
 
-            cryRpt.Close()
-            cryRpt.Dispose()
             FormHelper.StandardCatch()
 
         Catch Ex As Exception
             strError = "Error: " & Ex.Message
+        Finally
+            If cryRpt IsNot Nothing Then
+                cryRpt.Close()
+                cryRpt.Dispose()
+                cryRpt = Nothing
+            End If
         End Try
 LoadFinished:
         FormHelper.StandardCatch()
