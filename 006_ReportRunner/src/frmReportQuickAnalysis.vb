@@ -31,6 +31,7 @@ Public Class frmReportQuickAnalysis
                 ' The report is copied into the unique temp folder under its own file name,
                 ' overwriting any existing file.
                 CopyFile(strParameterPassedReportName, jnDir.CreateDirectory(goSession.gTempFolderUnique) & FileNameFromPath(strParameterPassedReportName), True)
+                jnCrystal.ReportName = jnDir.CreateDirectory(goSession.gTempFolderUnique) & FileNameFromPath(strParameterPassedReportName)
             Else
                 jnCrystal.ReportName = strParameterPassedReportName
             End If
@@ -219,10 +220,8 @@ Public Class frmReportQuickAnalysis
                 enumerator = myCurrentValues.GetEnumerator()
                 While enumerator.MoveNext()
                     Dim myParameterValue As ParameterValue = DirectCast(enumerator.Current, ParameterValue)
-                    If Not myParameterValue Is Nothing Then
-                        ' Each current value must be discrete. A range value fails this
-                        ' conversion, which sits outside the inner Try, so it leaves this function
-                        ' and ends the whole analysis through the handler in RunAnalysis.
+                    If TypeOf myParameterValue Is ParameterDiscreteValue Then
+                        ' Only discrete current values are written. Range values are skipped.
                         Dim myParameterDiscreteValue As ParameterDiscreteValue = myParameterValue
                         Try
                             'CR 11.1 this is where splits build into multivalues, must be checked against 
@@ -258,6 +257,8 @@ Public Class frmReportQuickAnalysis
         Catch ex As Exception
             jnLog.WriteAppendAll("Unable to Run Analysis" & ex.Message)
             Exit Sub
+        Finally
+            bAnalyzeFinished = True
         End Try
     End Sub
 
@@ -313,7 +314,7 @@ Public Class frmReportQuickAnalysis
                 enumerator = myCurrentValues.GetEnumerator()
                 While enumerator.MoveNext()
                     Dim myParameterValue As ParameterValue = DirectCast(enumerator.Current, ParameterValue)
-                    If Not myParameterValue Is Nothing Then
+                    If TypeOf myParameterValue Is ParameterDiscreteValue Then
                         Dim myParameterDiscreteValue As ParameterDiscreteValue = myParameterValue
                         Try
                             ' Each value is written as value<sep>description<sep>, with a
