@@ -77,7 +77,7 @@ Partial Class frmScheduler
             jnMessageBox.Show("There are no scheduled tasks to delete.")
             Exit Sub
         End If
-        If jnDataView.Count = 1 And Trim(CStr(jnDataView(jnBindingSource.Position)("TaskType"))) = "DataImport" Then
+        If Trim(CStr(jnDataView(jnBindingSource.Position)("TaskType"))) = "DataImport" Then
             jnMessageBox.Show("This task is a DataImport task and cannot be deleted from this interface.")
             Exit Sub
         End If
@@ -122,6 +122,8 @@ Partial Class frmScheduler
                         If nAttempts >= 5 Then
                             Dim bLogFailed As Boolean = DebugInfo("Unable to save the schedule data file.")
                             MessageBox.Show("Unable to save the schedule data file.")
+                            GlobalScheduleData.RefreshTheScheduleData()
+                            jnDataView.RowFilter = sSavedRowFilter
                             Exit Sub
                         End If
                     End Try
