@@ -404,23 +404,26 @@ Partial Public Class frmScheduler
 
                     'Weeks of the month  -- WhichWeek-  Specifies that the trigger should fire only in the specified week.
 
+                    Dim wwWeeks As WhichWeek = CType(0, WhichWeek)
                     If Me.checkBox_MonthlyWeekOne.Checked Then
-                        ' Each ticked week assigns rather than ORs, so a later checkbox in
-                        ' this sequence overrides an earlier one. With none ticked, the value
-                        ' from the constructor stays.
-                        monthDOWTrigger.WeeksOfMonth = CType(IntConstants.GetFlag(89632), WhichWeek)
+                        ' Each ticked week is ORed in, so several weeks can be combined.
+                        ' With none ticked, the value from the constructor stays.
+                        wwWeeks = wwWeeks Or CType(IntConstants.GetFlag(89632), WhichWeek)
                     End If
                     If Me.checkBox_MonthlyWeekTwo.Checked Then
-                        monthDOWTrigger.WeeksOfMonth = CType(IntConstants.GetFlag(89636), WhichWeek)
+                        wwWeeks = wwWeeks Or CType(IntConstants.GetFlag(89636), WhichWeek)
                     End If
                     If Me.checkBox_MonthlyWeekThree.Checked Then
-                        monthDOWTrigger.WeeksOfMonth = CType(IntConstants.GetFlag(89640), WhichWeek)
+                        wwWeeks = wwWeeks Or CType(IntConstants.GetFlag(89640), WhichWeek)
                     End If
                     If Me.checkBox_MonthlyWeekFour.Checked Then
-                        monthDOWTrigger.WeeksOfMonth = CType(IntConstants.GetFlag(89644), WhichWeek)
+                        wwWeeks = wwWeeks Or CType(IntConstants.GetFlag(89644), WhichWeek)
                     End If
                     If Me.checkBox_MonthlyWeekFive.Checked Then
-                        monthDOWTrigger.WeeksOfMonth = CType(IntConstants.GetFlag(89648), WhichWeek)
+                        wwWeeks = wwWeeks Or CType(IntConstants.GetFlag(89648), WhichWeek)
+                    End If
+                    If wwWeeks <> CType(0, WhichWeek) Then
+                        monthDOWTrigger.WeeksOfMonth = wwWeeks
                     End If
 
                     ' Same placeholder-then-January-assigns pattern as the day-of-month
@@ -605,11 +608,12 @@ Partial Public Class frmScheduler
                     If Trim(oTaskX.Name) = sTKnm Then
 
                         ' Run times from now until a fixed number of days ahead, capped in
-                        ' count. An empty result makes the index below throw, which lands in
-                        ' the outer handler.
+                        ' count. If no run time falls in that window, nothing is shown.
                         Dim RTSchedule As DateTime() = oTaskX.GetRunTimes(Now, Now.Add(TimeSpan.FromDays(IntConstants.GetIntFactor(89848))), CUInt(IntConstants.GetFlag(89856)))
 
-                        ShowMessage(StringResources.GetString(366254) & RTSchedule(IntConstants.GetFlag(89872)).ToShortDateString() & StringResources.GetString(366375) & RTSchedule(IntConstants.GetFlag(89884)).ToShortTimeString() & StringResources.GetString(366384))
+                        If RTSchedule.Length > IntConstants.GetFlag(89872) AndAlso RTSchedule.Length > IntConstants.GetFlag(89884) Then
+                            ShowMessage(StringResources.GetString(366254) & RTSchedule(IntConstants.GetFlag(89872)).ToShortDateString() & StringResources.GetString(366375) & RTSchedule(IntConstants.GetFlag(89884)).ToShortTimeString() & StringResources.GetString(366384))
+                        End If
                         Exit For
 
                     End If
@@ -618,7 +622,6 @@ Partial Public Class frmScheduler
 
             End If
 
-            ts.Dispose()
             Return blnSuccess
 
         Catch ex As Exception
@@ -635,6 +638,8 @@ Partial Public Class frmScheduler
 
             Return IntConstants.GetFlag(89892) <> 0
 
+        Finally
+            ts.Dispose()
         End Try
 
     End Function
