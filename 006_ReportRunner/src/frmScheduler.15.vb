@@ -18,7 +18,7 @@ Partial Public Class frmScheduler
                 Me.jnr_ServiceAccount_User.Checked = True
                 Me.TextServiceFile.Enabled = False
 
-                If Trim(Me.TextServiceFile.Text) = "" Or UCase(Trim(Me.TextServiceFile.Text)) = "No User Required" Then
+                If Trim(Me.TextServiceFile.Text) = "" Or UCase(Trim(Me.TextServiceFile.Text)) = "NO USER REQUIRED" Then
                     ' A saved scheduler ID wins; the machine lookup only runs when none is saved.
                     If Trim(g.gSaveSchedulerID) <> "" Then
                         Me.TextServiceFile.Text = g.gSaveSchedulerID
