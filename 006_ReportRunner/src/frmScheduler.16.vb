@@ -37,7 +37,7 @@ Partial Public Class frmScheduler
                 ' covers the next two weeks.
                 Dim arrayDates() As Date = objTask.GetRunTimes(Today, Today + TimeSpan.FromDays(intDays))
                 If arrayDates.Count > 200 Then
-                    If MsgBox("The number of future schedules has been limited to 200 (multiple days simultaneously may have less)" & vbNewLine & vbNewLine & arrayDates.Count & " schedules were returned." & vbNewLine & vbNewLine & "Show: The current schedule" & vbNewLine & vbNewLine & "Cancel: " & "Show the old day/14 week view and do not update new version", vbOKCancel) = MsgBoxResult.OK Then
+                    If MsgBox("The number of future schedules has been limited to 200 (multiple days simultaneously may have less)" & vbNewLine & vbNewLine & arrayDates.Count & " schedules were returned." & vbNewLine & vbNewLine & "Show: The current schedule" & vbNewLine & vbNewLine & "Cancel: " & "Show the old day/14 week view and do not update new version", vbOKCancel) = MsgBoxResult.Cancel Then
                         bolEverythignOK = False
                         Exit For
                     End If
