@@ -33,11 +33,11 @@ Partial Public Class frmScheduler
                 LabelStart.Text = TimeStart.ToString
                 LabelStop.Text = LabelStart.Text
 
-            ElseIf TextBoxNext.Text.Contains("Weekly") Or
+            ElseIf TextBoxNext.Text.Contains("Weekly") And Not (LabelNextTime.Text = "Weekly (Sunday 7pm)" And TextBoxNext.Text.Contains("Weekly (Sunday 7pm)")) Or
                 LabelNextTime.Text = "Weekly (Sun-Thu 8am)" And TextBoxNext.Text.Contains("Weekly (Sun-Thu 8am)") Then
 
-                ' Any TextBoxNext text containing "Weekly" lands here, because And binds tighter
-                ' than Or in the condition above. Wednesday has no Case, so on Wednesdays
+                ' Any TextBoxNext text containing "Weekly" lands here, except the Sunday 7pm
+                ' option, which has its own branch below. Wednesday has no Case, so on Wednesdays
                 ' TimeStart keeps its default.
                 Select Case Now.DayOfWeek
 
@@ -163,9 +163,11 @@ Partial Public Class frmScheduler
             ElseIf TextBoxNext.Text.Contains("Monthly") Then
                 'If Option is Specified as First of Each Month
                 If LabelError.Text.Contains("First Of Each Month") Then
-                    ' The time is set only when LabelError contains "First Of Each Month". Any
-                    ' other Monthly group keeps the default Date.
+                    ' The time is set to 15 minutes when LabelError contains "First Of Each Month". Any
+                    ' other Monthly group uses the fallback interval.
                     TimeStart = DateAdd(DateInterval.Minute, 15, Now)
+                Else
+                    TimeStart = DateAdd(DateInterval.Minute, LabelInterval.Text + 1, Now)
                 End If
 
             Else
