@@ -14,10 +14,10 @@ Partial Public Class frmScheduler
             bRunWithHighestPrivileges = True
         End If
 
-        ' No default is passed, so a missing entry returns an empty string and the implicit
-        ' Integer conversion throws InvalidCastException. Decimal text is rounded, so "2.5" gives
+        ' The current value is passed as the default, so a missing entry leaves the field as it
+        ' already was. Decimal text is rounded, so "2.5" gives
         ' 2.
-        intMaxExecutionTimeHours = GetSetting(gstrAppName, "Settings", "MaxExecutionTimeHours")
+        intMaxExecutionTimeHours = GetSetting(gstrAppName, "Settings", "MaxExecutionTimeHours", CStr(intMaxExecutionTimeHours))
     End Sub
 
 End Class
