@@ -101,7 +101,7 @@ Partial Public Class frmScheduler
             ' Shown whichever branch runs below.
             Me.LabelStartDate.Visible = True
             If (Not Me.jnPanelOther.Visible) Then
-                Me.jnDateTimePickerStartDate.Visible = False
+                Me.jnDateTimePickerStartDate.Visible = True
                 Me.LabelEndDate.Visible = False
                 Me.jnDateTimePickerEndDate.Visible = False
             Else
