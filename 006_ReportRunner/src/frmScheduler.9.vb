@@ -99,9 +99,9 @@ Partial Public Class frmScheduler
     Private Sub jnSaveGridLayout()
 
         For x = 0 To Me.DataGridViewScheduler.Columns.Count - 1
-            ' Each column is stored as "width-index", for example width 120 at index 3 gives
+            ' Each column is stored as "width-index", for example width 120 at display index 3 gives
             ' "120-3". This is split on "-" when the layout is loaded.
-            jnRegistry_Write(HKEY_CURRENT_USER, Me.Name & "\DataGridViewScheduler", Me.DataGridViewScheduler.Columns(x).Name, Me.DataGridViewScheduler.Columns(x).Width & "-" & Me.DataGridViewScheduler.Columns(x).Index)
+            jnRegistry_Write(HKEY_CURRENT_USER, Me.Name & "\DataGridViewScheduler", Me.DataGridViewScheduler.Columns(x).Name, Me.DataGridViewScheduler.Columns(x).Width & "-" & Me.DataGridViewScheduler.Columns(x).DisplayIndex)
         Next
 
         If Me.OptionHiddenWindows_Custom_Column.Checked Then
