@@ -86,7 +86,7 @@ Partial Public Class frmScheduler
     End Function
     Private Sub JnButtonSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles JnButtonSave.Click
 
-        If Not DataGridViewAuditScheduler.Visible OrElse ValidateSettings() = True Then
+        If Not DataGridViewAuditScheduler.Visible OrElse ValidateSettings() = False Then
             LockEditing(True)
             Log("Saving schedule.")
 
