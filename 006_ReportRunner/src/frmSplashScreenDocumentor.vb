@@ -16,7 +16,10 @@ Public Class frmSplashScreenDocumentor
             Me.ProgressBarX1.Visible = False
             Me.ProgressBarX1.Height = 0
 
-            clsMarsData.DataItem.InitializeProcess()
+            If Me.bOneTime = True Then
+                clsMarsData.DataItem.InitializeProcess()
+                Me.bOneTime = False
+            End If
         Else
             ' Grow the form by the bottom-docked status label and bar, which show only for
             ' command-line runs.
@@ -31,7 +34,9 @@ Public Class frmSplashScreenDocumentor
             ' runs on this thread.
             Me.Refresh()
             Me.Update()
-            clsMarsData.DataItem.InitializeProcess()
+            If Me.bOneTime = True Then
+                clsMarsData.DataItem.InitializeProcess()
+            End If
         End If
 
         If (Me.bLoadComplete = True And Me.bOneTime = True) Then

@@ -126,7 +126,7 @@ End Class
 
 Namespace My
     Partial Friend Class MyApplication
-        ' The documentor's splash lets the start go on after each activation (the viewer's splash does DoEvents there).
+        ' The documentor's splash lets the start go on at its first activation (the viewer's splash does DoEvents there).
         Friend Sub InitializeProcess()
             Me.DoEvents()
         End Sub
