@@ -208,6 +208,8 @@ Public Class frmSplashScreenViewer
                             strEnterpriseViewerFileName = strTempFileName
                             dt = LoadEnterpriseUsersDataTable(strEnterpriseViewerFileName, False, False)
                         Else
+                            oMutex._ReleaseMutex(False)
+                            oMutex.Dispose()
                             jnEndSplashScreen(Me)
                             Return
                         End If
@@ -218,7 +220,7 @@ Public Class frmSplashScreenViewer
 
                     Try
                         oDataView = New DataView(dt)
-                        oDataView.RowFilter = GlobalConstants.BASE_STRING_335375 & My.Forms.frmEnterpriseChangePassword.TextBoxUserID.Text.Trim() & GlobalConstants.BASE_STRING_15095
+                        oDataView.RowFilter = GlobalConstants.BASE_STRING_335375 & My.Forms.frmEnterpriseChangePassword.TextBoxUserID.Text.Trim().Replace("'", "''") & GlobalConstants.BASE_STRING_15095
 
                         If oDataView.Count > 0 Then
                             If oDataView.Item(0).Item(GlobalConstants.BASE_STRING_9164).ToString().Trim().ToUpper() = My.Forms.frmEnterpriseChangePassword.TextBoxOldPassword.Text.Trim().ToUpper() Then
@@ -375,6 +377,10 @@ Public Class frmSplashScreenViewer
                             Dim bNotFoundLogged = jnWriteToLog(GlobalConstants.BASE_STRING_781035)
                         End If
                     Catch excp As Exception
+                        Dim bFailLogged = jnWriteToLog(GlobalConstants.BASE_STRING_779737 & excp.Message)
+                        My.Forms.frmProgress.Close()
+                        Me.Enabled = True
+                        jnShowErrorMessage(GlobalConstants.BASE_STRING_779737 & excp.Message)
                     End Try
 
                     oMutex._ReleaseMutex(False)
