@@ -43,9 +43,9 @@ Partial Public Class frmTextEditor
                     Exit Sub
                 End If
             Catch ex As Exception
-                ' Failures are only logged. Execution still reaches the open step with whatever
-                ' strCurrentlyOpenDocument holds, which starts empty.
+                ' Failures are logged, and the open step is skipped.
                 Dim bolLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(397751) & ex.Message)
+                Exit Sub
             End Try
 
             Try
