@@ -84,10 +84,9 @@ Partial Public Class frmTextEditor
 
 
         Dim strFileName As String = BrowseGlobalNames(FileExt.CSP)
-        ' Option Compare Text makes the ".csp" test case-insensitive. Len is combined with the
-        ' Boolean by bitwise And, so True becomes -1: a 12-character name that does not end in
-        ' ".csp" gives 12 And -1 = 12, which is nonzero, so the handler exits.
-        If (Len(strFileName) And Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Right(strFileName, 4), 4) <> ".csp") Then Exit Sub
+        ' Option Compare Text makes the ".csp" test case-insensitive. The handler exits when no
+        ' name was returned or when the name does not end in ".csp".
+        If (Len(strFileName) = 0 OrElse Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Right(strFileName, 4), 4) <> ".csp") Then Exit Sub
 
         General.InsertTextAtCursorPositionAndMoveToEndOfInsertedText(Me, "[" & strFileName & "]")
 
