@@ -26,8 +26,9 @@ Partial Public Class frmTextEditor
             '* contains array of strings, where each string is like "ClearPage to IIf(" and each of those individual strings are in order.
             '* But their index values will not work because CR/LF is actually 2 characters and doesn't show up in the index value, you have to add the extra offset for that.
 
-            Dim intSeekLocation As Integer = 1 'important because 1 start not zero start
+            Dim intSeekLocation As Integer = 0 'important because zero start not 1 start
             RemoveHandler TextBoxFileContents.TextChanged, AddressOf TextBoxFileContents_TextChanged
+            Try
             For Each strTextWord In asSplitCodeWordByWord
                 ' intIndexOf is where the word ends, and the next word is taken to start one
                 ' character after it. For example, a seek of 1 and "ClearPage" (9 characters) give
@@ -90,7 +91,9 @@ Partial Public Class frmTextEditor
             TextBoxFileContents.SelectionLength = 0
             TextBoxFileContents.SelectionStart = 0
             TextBoxFileContents.SelectionColor = Color.Black
+            Finally
             AddHandler TextBoxFileContents.TextChanged, AddressOf TextBoxFileContents_TextChanged
+            End Try
 
         End If
 
