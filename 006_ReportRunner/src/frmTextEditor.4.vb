@@ -15,14 +15,14 @@ Partial Public Class frmTextEditor
 
         If strLastButton = "Cancel" And bNeedToSaveTextEditorFileAfterChanges Then
 
-            ' Answering OK stops the close.
-            If MessageBoxEx.Show("The changes have not been saved.") = DialogResult.OK Then
+            ' Answering Yes stops the close.
+            If MessageBoxEx.Show("The changes have not been saved. Keep editing?", "", MessageBoxButtons.YesNo) = DialogResult.Yes Then
                 e.Cancel = True
             End If
 
         End If
 
-        If strLastButton = "Cancel" And bFileIsNewSoDeleteOnCancel Then
+        If strLastButton = "Cancel" And bFileIsNewSoDeleteOnCancel And Not e.Cancel Then
             DeleteFileAnyway(lblFileName.Text)
         End If
 
@@ -44,9 +44,9 @@ Partial Public Class frmTextEditor
         ' Exact, case-sensitive match on the suffix.
         If strFileNameSuffix = ".SQL" Then
             If txtEditorScreenLoad.Text.ToUpper().IndexOf(".SQLExpression".ToUpper()) < 0 And txtEditorScreenLoad.Text.ToUpper().IndexOf(".SQLDesigner".ToUpper()) < 0 Then
-                ' The marker goes in only when neither .SQLExpression nor .SQLDesigner appears. No
-                ' line break is added, so it shares the first line.
-                txtEditorScreenLoad.Text = "-- --EndOfFile" & txtEditorScreenLoad.Text
+                ' The marker goes in only when neither .SQLExpression nor .SQLDesigner appears. A
+                ' line break follows it, so it sits on its own first line.
+                txtEditorScreenLoad.Text = "-- --EndOfFile" & Environment.NewLine & txtEditorScreenLoad.Text
             End If
             ' These checks only warn; the save below still runs.
             If txtEditorScreenLoad.Text.ToUpper().IndexOf(".SQLPublished".ToUpper()) > -1 Then

@@ -34,6 +34,10 @@ Namespace DevComponents.DotNetBar
         Public Shared Function Show(text As String) As DialogResult
             Return MessageBox.Show(text)
         End Function
+
+        Public Shared Function Show(text As String, caption As String, buttons As MessageBoxButtons) As DialogResult
+            Return MessageBox.Show(text, caption, buttons)
+        End Function
     End Class
 
     Public Enum eToastGlowColor
