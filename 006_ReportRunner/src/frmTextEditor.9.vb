@@ -84,11 +84,11 @@ Partial Public Class frmTextEditor
 
         FolderBrowserDialog1.Description = "Select PDF File to Burst"
 
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
         Try
-            ' Inserted whichever button closed the dialog; an empty SelectedPath replaces any
-            ' selected text with nothing.
+            ' Inserted only when the dialog was closed with OK; a cancelled dialog leaves the
+            ' editor untouched.
             txtEditor.SelectedText = FolderBrowserDialog1.SelectedPath
 
         Catch ex As Exception
