@@ -24,6 +24,9 @@ Public Class frmTwitterPinAuthorization
         ' were saved.
         If Trim(TextBoxTwitterPIN.Text) = "" Then
             jnEventsAdd("Debe indicar la autorización para realizar comunicaciones a twitter")
+        Else
+            Twitter_Connected(Trim(TextBoxTwitterPIN.Text))
+            Return
         End If
         Me.Close()
     End Sub
@@ -41,8 +44,8 @@ Public Class frmTwitterPinAuthorization
         oTwitter.ConsumerSecret = jnNetwork.twitterSecretReportRunner
         oTwitter.CallbackURL = WebBrowserTwitterPinAuthorization
 
-        ' This handler is the only place the access tokens get saved; the OK and Cancel buttons
-        ' never save them.
+        ' This handler is the only place the access tokens get saved; the OK button saves them
+        ' through it and the Cancel button never does.
         AddHandler oTwitter.Connected, AddressOf Twitter_Connected
         token = oTwitter.Token
     End Sub
