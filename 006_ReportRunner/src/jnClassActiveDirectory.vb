@@ -73,7 +73,7 @@ Public Class jnClassActiveDirectory
         Dim result As ArrayList
         Try
             jnGlobalFramework.jnMsgBox("GetGroupsAssignedToAuthenticatedUser " & userName & " - " & hostIp)
-            Dim domainContext As PrincipalContext = New PrincipalContext(ContextType.Domain, hostIp, userName, password)
+            Using domainContext As PrincipalContext = New PrincipalContext(ContextType.Domain, hostIp, userName, password)
             jnGlobalFramework.jnMsgBox("domain context created for " & userName)
 
             ' If no user matches, domainUser is Nothing and the next line throws. The outer Catch
@@ -125,6 +125,7 @@ Public Class jnClassActiveDirectory
             jnGlobalFramework.jnMsgBox("adclassgrouplist b")
             Dim temp As ArrayList = jnGlobalFramework.jnSysConvert_ListToArrayList(list)
             result = CleanUpCNs(temp)
+            End Using
         Catch ex As Exception
             _error = "GetGroupsAssignedToAuthenticatedUser " & ex.Message
             result = Nothing
@@ -135,15 +136,17 @@ Public Class jnClassActiveDirectory
     Public Function GetAllDomainGroupsUsingIDAndPasswordMethod2(hostIp As String, userName As String, password As String) As ArrayList
         Dim result As ArrayList
         Try
-            Dim domainContext As PrincipalContext = New PrincipalContext(ContextType.Domain, hostIp, userName, password)
+            Using domainContext As PrincipalContext = New PrincipalContext(ContextType.Domain, hostIp, userName, password)
             Dim grpPrin As New GroupPrincipal(domainContext)
             Dim srch As New PrincipalSearcher(grpPrin)
             _error = ""
             Dim srchResult As PrincipalSearchResult(Of Principal) = srch.FindAll()
             Dim list As List(Of String) = srchResult.[Select](Function(f) f.Name).ToList()
 
+            ApplyFilter(list)
             Dim temp As ArrayList = jnGlobalFramework.jnSysConvert_ListToArrayList(list)
             result = CleanUpCNs(temp)
+            End Using
         Catch ex As Exception
             _error = "GetAllDomainGroupsUsingIDAndPasswordMethod2 " & ex.Message
             result = Nothing
@@ -154,7 +157,7 @@ Public Class jnClassActiveDirectory
     Public Function GetAllDomainGroupsWithoutIDAndPasswordMethod3(hostIp As String) As ArrayList
         Dim result As ArrayList
         Try
-            Dim domainContext As PrincipalContext = New PrincipalContext(ContextType.Domain, hostIp)
+            Using domainContext As PrincipalContext = New PrincipalContext(ContextType.Domain, hostIp)
             Dim grpPrin As New GroupPrincipal(domainContext)
             Dim srch As New PrincipalSearcher(grpPrin)
             _error = ""
@@ -164,6 +167,7 @@ Public Class jnClassActiveDirectory
             ApplyFilter(list)
             Dim temp As ArrayList = jnGlobalFramework.jnSysConvert_ListToArrayList(list)
             result = CleanUpCNs(temp)
+            End Using
         Catch ex As Exception
             _error = "GetAllDomainGroupsWithoutIDAndPasswordMethod3 " & ex.Message
             result = Nothing
@@ -184,7 +188,7 @@ Public Class jnClassActiveDirectory
                 ' InStr positions are 1-based. A marker that is not found is set to Length + 1 so
                 ' it can never be the smallest, and the text is cut before whichever marker comes
                 ' first.
-                Dim posEquals As Integer = InStr(aArrayListResult(i).ToString, "=", CompareMethod.Text)
+                Dim posEquals As Integer = InStr(aArrayListResult(i).ToString, ",CN=", CompareMethod.Text)
                 If (posEquals = 0) Then posEquals = aArrayListResult(i).ToString.Length + 1
                 Dim posOU As Integer = InStr(aArrayListResult(i).ToString, ",OU=", CompareMethod.Text)
                 If (posOU = 0) Then posOU = aArrayListResult(i).ToString.Length + 1
@@ -210,7 +214,7 @@ Public Class jnClassActiveDirectory
         Try
             ' A Machine context lists local groups on the host, not domain groups. Names here are
             ' returned without CleanUpCNs.
-            Dim domainContext As PrincipalContext = New PrincipalContext(ContextType.Machine, hostIp, userName, password)
+            Using domainContext As PrincipalContext = New PrincipalContext(ContextType.Machine, hostIp, userName, password)
             Dim grpPrin As New GroupPrincipal(domainContext)
             Dim srch As New PrincipalSearcher(grpPrin)
             _error = ""
@@ -219,6 +223,7 @@ Public Class jnClassActiveDirectory
 
             ApplyFilter(list)
             result = jnGlobalFramework.jnSysConvert_ListToArrayList(list)
+            End Using
         Catch ex As Exception
             _error = "GetAllDomainGroupsUsingIDAndPasswordDEBUGInformationMethod4 " & ex.Message
             result = Nothing
@@ -291,6 +296,10 @@ Public Class jnClassActiveDirectory
         Catch ex As Exception
             _error = "GetALLDomainGroupsForLDAPWithoutIDAndPasswordMethod5 " & ex.Message
             Return Nothing
+        Finally
+            objResults.Dispose()
+            objSearcher.Dispose()
+            objADEntry.Dispose()
         End Try
 
         Return results
@@ -327,11 +336,11 @@ Public Class jnClassActiveDirectory
     Public Function jnGetActiveDirectoryEmail() As String
         Dim currentUser As String = System.Security.Principal.WindowsIdentity.GetCurrent().Name
         Dim delimit As Char() = New Char(0) {}
-        delimit(0) = "."c
-        ' Only the text before the first "." of the Windows identity name is used. A name without
-        ' "." is used whole.
+        delimit(0) = "\"c
+        ' Only the text after the last "\" of the Windows identity name is used. A name without
+        ' "\" is used whole.
         Dim nameParts As String() = currentUser.Split(delimit)
-        Return UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, jnGetCurrentDomain()), nameParts(0)).EmailAddress
+        Return UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, jnGetCurrentDomain()), nameParts(nameParts.Length - 1)).EmailAddress
     End Function
 
 End Class
