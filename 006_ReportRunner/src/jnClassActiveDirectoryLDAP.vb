@@ -63,7 +63,7 @@ Public Class jnClassActiveDirectoryLDAP
         ' create a filter each domain groups/user list
         For Each Item As [String] In filters
           Dim itemTest As [String] = Item
-          Dim found As [Int32] = list.FindIndex(Function(s) s.IndexOf(itemTest.Trim(), System.StringComparison.OrdinalIgnoreCase) < 0)
+          Dim found As [Int32] = list.RemoveAll(Function(s) s.IndexOf(itemTest.Trim(), System.StringComparison.OrdinalIgnoreCase) < 0)
         Next
       End If
     End If
@@ -77,9 +77,9 @@ Public Class jnClassActiveDirectoryLDAP
     Dim alGroupsWhereTheUserResides As New List(Of String)()
     Try
       jnWriteLog("Looking up user " & userName & " on " & hostIp)
-      Dim pcActiveDirectory = New PrincipalContext(ContextType.Domain, hostIp, userName, password)
+      Using pcActiveDirectory = New PrincipalContext(ContextType.Domain, hostIp, userName, password)
       jnWriteLog("Finding identity: " & userName)
-      Dim adUser = UserPrincipal.FindByIdentity(pcActiveDirectory, userName)
+      Using adUser = UserPrincipal.FindByIdentity(pcActiveDirectory, userName)
       jnWriteLog("User found")
       Dim entry As DirectoryEntry = adUser.GetUnderlyingObject()
       jnWriteLog("Reading group membership")
@@ -119,6 +119,8 @@ Public Class jnClassActiveDirectoryLDAP
       End Try
       jnWriteLog("Cleaning up group names")
       Return CleanUpCNs(ToSortBy(alGroupsWhereTheUserResides))
+      End Using
+      End Using
     Catch ex As Exception
       _error = "Error encountered while collection groups: " & ex.Message
       Return Nothing
@@ -136,15 +138,18 @@ Public Class jnClassActiveDirectoryLDAP
       If hostPW = "" Then
         hostPW = Nothing
       End If
-      Dim pcActiveDirectory = New PrincipalContext(ContextType.Domain, hostIp, hostID, hostPW)
+      Using pcActiveDirectory = New PrincipalContext(ContextType.Domain, hostIp, hostID, hostPW)
       Dim grPrincipal = New GroupPrincipal(pcActiveDirectory)
-      Dim srch = New PrincipalSearcher(grPrincipal)
+      Using srch = New PrincipalSearcher(grPrincipal)
       _error = ""
-      Dim pcActiveDirectoryMembers As PrincipalSearchResult(Of Principal) = srch.FindAll()
+      Using pcActiveDirectoryMembers As PrincipalSearchResult(Of Principal) = srch.FindAll()
       Dim domainGroups As List(Of [String]) = pcActiveDirectoryMembers.[Select](Function(f) f.Name).ToList()
       ApplyFilter(domainGroups)
       Dim alDomainGroups As ArrayList = ToSortBy(domainGroups)
       Return CleanUpCNs(alDomainGroups)
+      End Using
+      End Using
+      End Using
 
     Catch ex As Exception
       _error = "Error encountered while collection groups: " & ex.Message
@@ -221,7 +226,11 @@ Public Class jnClassActiveDirectoryLDAP
     adEmailQF = UserPrincipal.Current.UserPrincipalName()
     ' The part of the user principal name before "@" is used as the identity to look up.
     Dim arrEmailQF() As String = adEmailQF.Split("@")
-    Return UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, Me.jnGetCurrentDomain()), arrEmailQF(0)).EmailAddress()
+    Using pcDomain = New PrincipalContext(ContextType.Domain, Me.jnGetCurrentDomain())
+      Using upUser = UserPrincipal.FindByIdentity(pcDomain, arrEmailQF(0))
+        Return upUser.EmailAddress()
+      End Using
+    End Using
 
   End Function
 
