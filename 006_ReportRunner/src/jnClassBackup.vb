@@ -31,6 +31,8 @@ Partial Public Class jnClassBackup
     End Sub
 
     Public Sub Dispose()
+        ckZip.CloseZip()
+        ckZip.Dispose()
     End Sub
 
     Friend Sub DoBackup()
@@ -87,12 +89,12 @@ Partial Public Class jnClassBackup
                     'before checking other stuff, first check for wildcard
                     If FileOrDirectoryHasWildCard(strFileToZip) Then
                         InsertJavaScriptLogEntry(23, strFileToZip & " " & lang("has wildcard value.  Attempting to save the file from its previous location with the name of"), _CustomerKey, strFileToZip)
-                        ' Exit For only leaves the loop. The zip is still written and SendToS3
-                        ' still runs with whatever files were added before the failure.
+                        ' A failure here leaves the routine, so no partial zip is written or sent
+                        ' to SendToS3.
                         If AddFileWithWildCardToCustomZip(strFileToZip, ckZip, _ZipPassword <> "", _ZipFileNameSaveAs, True, _ZipSaveDirectoryInZip, False, True, False) = False Then
                             _LastReturnCode = 0
                             _LastErrorMessage = "Problem with adding one of the files to zip with a wildcard.  Current file: " & strFileToZip
-                            Exit For
+                            Exit Sub
                         End If
                     ElseIf FileOrDirectoryExists(strFileToZip) Then
                         'insert log entry
@@ -113,11 +115,11 @@ Partial Public Class jnClassBackup
                 'last thing to do is to save it in the correct format
                 ckZip.FileName = _BackupFileNameOnLocal
                 ckZip.WriteZip()
-                ' A failed write records the error but does not stop SendToS3 from being called
-                ' below.
+                ' A failed write records the error and leaves before SendToS3 is called below.
                 If ckZip.LastMethodSuccess = False Then
                     _LastReturnCode = 0
                     _LastErrorMessage = "Problem while saving plan: " & ckZip.LastErrorText
+                    Exit Sub
                 End If
 
                 SendToS3() 'send to S3 if necessary
