@@ -163,7 +163,7 @@ Namespace ReportRunner_Sharepoint_Utility
             If String.IsNullOrEmpty(accessToken) OrElse Not ResolveSiteId() OrElse Not GetDefaultDriveId() OrElse Not GetListId() Then
                 Return False
             End If
-            Dim response As String = MakeGetRequest(String.Format("{0}/drives/{1}/root:/{2}?$expand=listItem", _GRAPH_API_BASE, _driveId, NormalizeFolderPath(strItemPath)), accessToken)
+            Dim response As String = MakeGetRequest(String.Format("{0}/drives/{1}/root:/{2}?$expand=listItem", _GRAPH_API_BASE, _driveId, EscapePath(NormalizeFolderPath(strItemPath))), accessToken)
             If response Is Nothing Then
                 Return False
             End If
