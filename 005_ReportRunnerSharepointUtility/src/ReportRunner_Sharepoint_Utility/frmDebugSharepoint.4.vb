@@ -148,7 +148,7 @@ Partial Public Class frmDebugSharepoint
 
     ''' <summary>
     ''' Text files go straight to the shell's default handler. Other links use Edge when it is found
-    ''' at either standard install path. Any exception is dropped without logging.
+    ''' at either standard install path. Any exception is shown in a message.
     ''' </summary>
     Private Sub jnOpenDebuggingURL(ByVal strURL As String, ByVal bIsTextFile As Boolean)
         Try
@@ -173,6 +173,7 @@ Partial Public Class frmDebugSharepoint
             End If
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
