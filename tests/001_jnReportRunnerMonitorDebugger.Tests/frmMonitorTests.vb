@@ -185,6 +185,15 @@ Public Class BatchTabTests
     End Sub
 
     <Fact>
+    Public Sub ADoubleClickOnTheEmptyGridIsIgnored()
+        Using m As New Monitor()
+            m.Handle("SuperTabItem3Batch_Click")
+            Assert.Empty(m.GridRows("DataGridViewBatch"))
+            m.Handle("DataGridViewX1_DoubleClick")
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PreviousMonthListsLastMonthsRunsAndTheNonZeroFilterOnlyRunsWithAResult()
         Using m As New Monitor(prepare:=AddressOf MakeRuns)
             m.Handle("SuperTabItem3Batch_Click")
