@@ -164,6 +164,13 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub ASpaceTypedInTheSiteFolderStays()
+        OpenWindow()
+        Box("TextBoxSiteFolder").Text = "Monthly "
+        Assert.Equal("Monthly ", Box("TextBoxSiteFolder").Text)
+    End Sub
+
+    <Fact>
     Public Sub TheSharePointToolsNeedALogOnFirst()
         OpenWindow()
         For Each tool As String In {"ButtonListDrives", "ButtonListFiles", "ButtonListFolders"}
