@@ -160,9 +160,9 @@ Public Class frmEventsListSQL
         fAddLogFileEntry(Me, gblnDebugMode, Nothing, Nothing)
 
 
-        ' The rule name is read from the view item at the grid's current index, so this relies on
-        ' a current row existing.
-        If MsgBox("Do you really want to DELETE Batches with Rule Name: " & Me.jnDataView.Item(Me.DataGridViewEvents.CurrentRow.Index).Item("RuleName") & " ?", MsgBoxStyle.YesNo, "Warning!") = jnFunctions.MsgboxResponse.YesConst Then
+        ' The rule name is read from the view item at the grid's current index; with no current
+        ' rule (an empty grid, or the new-row line) there is nothing to delete.
+        If Me.DataGridViewEvents.CurrentRow IsNot Nothing AndAlso Not Me.DataGridViewEvents.CurrentRow.IsNewRow AndAlso MsgBox("Do you really want to DELETE Batches with Rule Name: " & Me.jnDataView.Item(Me.DataGridViewEvents.CurrentRow.Index).Item("RuleName") & " ?", MsgBoxStyle.YesNo, "Warning!") = jnFunctions.MsgboxResponse.YesConst Then
             Me.DataGridViewEvents.CancelEdit()
             Me.DataGridViewEvents.CurrentRow.ReadOnly = False
             Me.DataGridViewEvents.BeginEdit(True)
