@@ -133,6 +133,71 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub GlobalOption_CheckBoxSaved_IsCheckedWhenTheWindowOpensAgain()
+        Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
+            options.Show()
+            Member(options, "chkShowReportPackingList").Checked = True
+            Invoke(options, "SaveGlobalOptions")
+            options.Close()
+        End Using
+        Try
+            Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
+                options.Show()
+                Assert.True(CBool(Member(options, "chkShowReportPackingList").Checked))
+                Assert.Equal("Show the report packing list", CStr(Member(options, "chkShowReportPackingList").Text))
+                options.Close()
+            End Using
+        Finally
+            Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
+                options.Show()
+                Member(options, "chkShowReportPackingList").Checked = False
+                Invoke(options, "SaveGlobalOptions")
+                options.Close()
+            End Using
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Dashboard_StuckSessionWhoseIDIsPartOfAnAlertedOne_GetsItsOwnAlert()
+        Dim folder As String = NewFolder("admin")
+        Dim port As Integer = FreePort()
+        Dim record As String = Path.Combine(folder, "sms.txt")
+        Using server As Process = Process.Start(New ProcessStartInfo("mono", """" & TwilioServerProgram & """ " & port & " """ & record & """") With {.UseShellExecute = False})
+            Try
+                WaitForPort(port)
+                TwilioSettings(folder, "http://127.0.0.1:" & port & "/")
+                Dim running As New DataTable
+                For Each column As String In {"wrmReportFileName", "wrmDateTimeStart", "wrmDateTimeLastUpdated", "wrmSessionID", "wrmUserID", "wrmLogFileData"}
+                    running.Columns.Add(column)
+                Next
+                running.Rows.Add("Stuck.rpt", Now.AddSeconds(-2000), Now.AddSeconds(-1000), "12", "alice", "")
+
+                Using dashboard As Windows.Forms.Form = NewWindow("frmMireNiaAdminGMDashboard")
+                    Member(dashboard, "Timer1").Enabled = False
+                    Dim grid As Windows.Forms.DataGridView = CType(Member(dashboard, "DataGridViewXReportList"), Windows.Forms.DataGridView)
+                    dashboard.Show()
+                    grid.DataSource = running
+                    Member(dashboard, "TextBoxXVerifyPhoneOrEmail").Text = "(555) 010-0199"
+                    ' Each check follows a paint of the grid, as the dashboard's refresh does.
+                    For Each session As String In {"", "1"}
+                        If session <> "" Then running.Rows.Add("AlsoStuck.rpt", Now.AddSeconds(-2000), Now.AddSeconds(-1000), session, "alice", "")
+                        Using picture As New Drawing.Bitmap(grid.Width, grid.Height)
+                            grid.DrawToBitmap(picture, New Drawing.Rectangle(0, 0, grid.Width, grid.Height))
+                        End Using
+                        Invoke(dashboard, "CheckForSMSRedAlert")
+                    Next
+                    dashboard.Close()
+                End Using
+
+                Assert.Equal(2, File.ReadAllLines(record).Length)
+            Finally
+                server.Kill()
+                Program.GetType("Report_Runner.ReportRunner").GetField("str_JNRR_Custom_INI_Path", AnyMember).SetValue(Nothing, "")
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Sms_ToAServerThatCannotBeReached_ReportsFailure()
         Dim folder As String = NewFolder("admin")
         TwilioSettings(folder, "http://127.0.0.1:" & FreePort() & "/")
