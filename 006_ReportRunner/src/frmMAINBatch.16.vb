@@ -163,7 +163,7 @@ Partial Public Class frmMAINBatch
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLastMailRuleNameRun = ""
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLastMailSubjectRun = ""
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmBatchFileName = SessionState.Current().gCurrentXMLFileName
-                If SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), ResourceStrings.GetString(573), CBool(SettingsReader.GetFlag(113264))) <> 0 Then
+                If SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), ResourceStrings.GetString(573), CBool(SettingsReader.GetFlag(113264))) <> 0 AndAlso SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), "", CBool(SettingsReader.GetFlag(113264))) <> 0 Then
                     ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmUserID = ReportRunner.strWebPortalUserName
                 Else
                     ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmUserID = ReportRunner.jnRRWhatRunningMonitorS.jnCurrentUserID
@@ -810,7 +810,7 @@ Partial Public Class frmMAINBatch
                     Next
                 End If
                 SentinelIndigo.Refresh(InstanceHolder01420.GetGrid(Me))
-                DataTableClearer.Clear(XMLCurrentDataTable)
+                XMLCurrentDataTable.AcceptChanges()
             End If
 
             If SessionState.Current().gbGlobalMonitorFlag = SettingsReader.GetFlag(113816) Or SessionState.Current().gbGlobalMonitorFlag = SettingsReader.GetFlag(113820) Then
@@ -873,7 +873,7 @@ Partial Public Class frmMAINBatch
                 End If
                 ' A non-empty portal user name replaces the user recorded for the batch and sets
                 ' its event-server field.
-                If SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), ResourceStrings.GetString(573), CBool(SettingsReader.GetFlag(113848))) <> 0 Then
+                If SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), ResourceStrings.GetString(573), CBool(SettingsReader.GetFlag(113848))) <> 0 AndAlso SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), "", CBool(SettingsReader.GetFlag(113848))) <> 0 Then
                     ReportRunner.jnRRBatchS.oBatchMaster.bmUserID = ReportRunner.strWebPortalUserName
                     ReportRunner.jnRRBatchS.oBatchMaster.bmManualScheduledEventServer = ResourceStrings.GetString(474213)
                 End If
