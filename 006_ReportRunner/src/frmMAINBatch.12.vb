@@ -68,9 +68,9 @@ Partial Public Class frmMAINBatch
             Else
                 InstanceHolder0365.Invoke(InstanceHolder01420.GetGrid(Me))
                 SentinelIndigo.Invoke(InstanceHolder01420.GetGrid(Me))
-                DataTableClearer.Clear(XMLCurrentDataTable)
+                XMLCurrentDataTable.AcceptChanges()
                 QuarrySlot.Invoke(InstanceHolder01420.GetGrid(Me))
-                ' After the grid is rebuilt and the table cleared, the id is read again from the
+                ' After the grid is rebuilt and the table's changes accepted, the id is read again from the
                 ' newly selected row so the final reload targets that row and not the discarded
                 ' new id.
                 strCurrentRecordGUID = Token132.ToText(SingletonHolder0742.GetField(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetRowIndex(InstanceHolder01420.GetGrid(Me))), StringResources.GetString(111163)))
