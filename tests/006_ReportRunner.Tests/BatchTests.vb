@@ -282,6 +282,59 @@ Public Class BatchTests
     End Sub
 
     <Fact>
+    Public Sub BurstWindow_OpenedWhileAnotherGroupIsCurrent_KeepsTheSavedModeOfRowZero()
+        Dim burst As New DataTable()
+        For Each c As String In {"BREAK", "NO BREAK", "GROUP_BREAK", "GROUP_FIELD"}
+            burst.Columns.Add(c)
+        Next
+        burst.Rows.Add("", "North", "SELECTED", "Region")
+        burst.Rows.Add("South", "", "NOT SELECTED", "Region")
+        Dim view As New DataView(burst)
+        Dim job As Form = DefaultForm("frmJob")
+        job.GetType().GetField("jnBurstDataView", AnyMember).SetValue(job, view)
+        Dim source As BindingSource = CType(Member(job, "jnBurstBindingSource"), BindingSource)
+        source.DataSource = view
+        source.Position = 1
+        Dim window As Form = DefaultForm("frmBurst")
+        Try
+            CType(window.GetType().GetProperty("DataGridViewBurst", AnyMember).GetValue(window), DataGridView).DataSource = view
+            window.Show()
+            Application.DoEvents()
+            CType(window.GetType().GetProperty("JnButtonOK", AnyMember).GetValue(window), Button).PerformClick()
+            Application.DoEvents()
+        Finally
+            window.Dispose()
+        End Try
+
+        Assert.Equal("SELECTED", CStr(view(0)("GROUP_BREAK")))
+    End Sub
+
+    <Fact>
+    Public Sub BurstWindow_DoubleClickOnAnAvailableGroup_MovesItToTheSelectedGroups()
+        Dim burst As New DataTable()
+        For Each c As String In {"BREAK", "NO BREAK", "GROUP_BREAK", "GROUP_FIELD"}
+            burst.Columns.Add(c)
+        Next
+        burst.Rows.Add("North", "", "", "Region")
+        Dim view As New DataView(burst)
+        Dim job As Form = DefaultForm("frmJob")
+        job.GetType().GetField("jnBurstDataView", AnyMember).SetValue(job, view)
+        CType(Member(job, "jnBurstBindingSource"), BindingSource).DataSource = view
+        Dim window As Form = DefaultForm("frmBurst")
+        Try
+            CType(window.GetType().GetProperty("DataGridViewBurst", AnyMember).GetValue(window), DataGridView).DataSource = view
+            window.Show()
+            Application.DoEvents()
+            window.GetType().GetMethod("DataGridViewBurst_CellDoubleClick", AnyMember).Invoke(window, New Object() {window, New DataGridViewCellEventArgs(0, 0)})
+        Finally
+            window.Dispose()
+        End Try
+
+        Assert.Equal("", CStr(view(0)("BREAK")))
+        Assert.Equal("North", CStr(view(0)("NO BREAK")))
+    End Sub
+
+    <Fact>
     Public Sub Exit_RunsTheBatchWindowsClosingStepsToTheEnd()
         Dim window As Form = NewWindow("frmMAINBatch")
         Try

@@ -509,4 +509,73 @@ Public Class EventsTests
         Assert.Single(sent)
     End Sub
 
+    <Fact>
+    Public Sub FileRuleEditor_OKWithWarningsOn_AddsTheRuleWithoutAskingToLoseIt()
+        NewSettings()
+        ' The editor reads its warnings switch under the program's product name, which the test runner lacks.
+        SaveSetting("ReportRunnerTests", "General", "UseWarnings", "True")
+        Try
+            Dim list As Form = DefaultForm("frmEventsListFiles")
+            list.Show()
+            Application.DoEvents()
+            Dim asking As Timer = AnswerNextMessageBox("Yes")
+            SetMember(DefaultForm("frmEventsEditorFiles"), "_RegSection", "ReportRunnerTests")
+            WhenShown(DefaultForm("frmEventsEditorFiles"), Sub(editor)
+                                                               Control(editor, "TextBoxRuleName").Text = "Orders arrived"
+                                                               CType(Control(editor, "SwitchButtonEnableDisable"), CheckBox).Checked = False
+                                                               Click(editor, "JnButtonOK")
+                                                           End Sub)
+            Click(list, "JnButtonNew")
+            ' No question was shown, so the answering timer is still waiting for one.
+            Assert.True(asking.Enabled)
+            asking.Stop()
+            Assert.Equal(1, CType(Control(list, "DataGridViewEvents"), DataGridView).Rows.Count)
+            list.Close()
+            DisposeDefaultForm("frmEventsListFiles")
+        Finally
+            DeleteSetting("ReportRunnerTests")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FileRuleEditor_CancelledMoveFolderBrowser_LeavesTheMoveFolderAsItWas()
+        NewSettings()
+        SetMember(MyApplication, "gOutputFolder", NewFolder("output"))
+        Dim list As Form = DefaultForm("frmEventsListFiles")
+        list.Show()
+        Application.DoEvents()
+        Dim moveTo As String = Nothing
+        WhenShown(DefaultForm("frmEventsEditorFiles"), Sub(editor)
+                                                           CType(Control(editor, "RadioButtonMoveFile"), CheckBox).Checked = True
+                                                           WhenModalShown("DialogForm", Sub(dialog) dialog.Close())
+                                                           Click(editor, "JnButtonBrowseMoveDirectory")
+                                                           moveTo = Control(editor, "TextBoxMoveToDirectory").Text
+                                                           Click(editor, "JnButtonCancel")
+                                                       End Sub)
+        Click(list, "JnButtonNew")
+
+        Assert.Equal("", moveTo)
+        list.Close()
+        DisposeDefaultForm("frmEventsListFiles")
+    End Sub
+
+    <Fact>
+    Public Sub RuleLists_DeleteWithNoRuleCurrent_DeletesNothingAndKeepsTheListOpen()
+        NewSettings()
+        For Each name As String In {"frmEventsListSQL", "frmEventsListMail"}
+            Dim list As Form = DefaultForm(name)
+            list.Show()
+            Application.DoEvents()
+            ' The current row is the grid's new-row line (or none): no rule is current.
+            Dim grid As DataGridView = CType(Control(list, "DataGridViewEvents"), DataGridView)
+            If grid.AllowUserToAddRows Then grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
+            Dim rules As Integer = grid.Rows.Count
+            Click(list, "JnButtonDelete")
+            Assert.True(list.Visible, name)
+            Assert.Equal(rules, grid.Rows.Count)
+            list.Close()
+            DisposeDefaultForm(name)
+        Next
+    End Sub
+
 End Class

@@ -139,6 +139,35 @@ Public Class SqlJobsTests
     End Sub
 
     <Fact>
+    Public Sub Documentor_RefreshFolder_OfAFolderRemovedSinceAddFolder_SaysSoAndLeavesTheWindowReady()
+        Dim folder As String = ReportsFolder()
+        Dim names As String() = {"jnREPORTRUNNERCONNECTIONSTRING", "jnREPORTRUNNERDATABASEOWNER"}
+        Dim earlier As Object() = names.Select(Function(n) Settings(n)).ToArray()
+        Dim messages As New List(Of String)
+        Using sql As New StandIn()
+            Settings(names(0)) = sql.ConnectionString
+            Settings(names(1)) = "dbo"
+            Try
+                Using documentor As Form = NewWindow("frmMAINDocumentor")
+                    Using answer As Timer = Answering(CType(Member(documentor, "FolderBrowserDialog1"), FolderBrowserDialog), folder, messages)
+                        Invoke(documentor, "ButtonItemAddDirectory_Click")
+                        Directory.Delete(folder, True)
+                        messages.Clear()
+                        Invoke(documentor, "ButtonItemRefreshDirectory_Click")
+                    End Using
+                    ' The failure is told, and the window is no longer busy.
+                    Assert.Contains(messages, Function(m) m.Contains(folder))
+                    Assert.Equal(Cursors.Default, documentor.Cursor)
+                End Using
+            Finally
+                Settings(names(0)) = earlier(0)
+                Settings(names(1)) = earlier(1)
+                Settings.Save()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ConfigureSQL_Test_ReportsAGoodConnection()
         Dim messages As New List(Of String)
         Using sql As New StandIn(), answer As Timer = Answering(Nothing, "", messages), window As Form = NewWindow("frmMireNiaAdminConfigureSQL")
