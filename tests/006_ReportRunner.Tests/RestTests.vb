@@ -104,6 +104,24 @@ Public Class RestTests
     End Sub
 
     <Fact>
+    Public Sub TextEditor_SavingASqlFile_PutsTheMarkerOnALineOfItsOwn()
+        Dim settings As String = Path.Combine(NewFolder("rest"), "Sales.sql")
+        File.WriteAllText(settings, "SELECT Region FROM Sales")
+        Dim editor As New frmTextEditor
+        Try
+            CType(Member(editor, "TextBoxFileName"), Control).Text = settings
+            editor.strFileNameSuffix = ".SQL"
+            editor.Show()
+            Windows.Forms.Application.DoEvents()
+            editor.GetType().GetMethod("JnButtonEditorSave_Click", AnyMember).Invoke(editor, New Object() {Nothing, EventArgs.Empty})
+
+            Assert.Equal({"-- --EndOfFile", "SELECT Region FROM Sales"}, File.ReadAllLines(settings))
+        Finally
+            editor.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CopyFile_ReportsAFailedCopy_InsteadOfThrowing()
         Dim folder As String = NewFolder("rest")
         Dim source As String = Path.Combine(folder, "a.txt")
