@@ -129,6 +129,7 @@ StartOver:
         ' responsive.
         Do Until sngEnd - sngStart >= intSecondsToWait
             sngEnd = DateAndTime.Timer
+            If sngEnd < sngStart Then sngEnd = sngEnd + 86400.0F
             My.Application.DoEvents()
             If intSecondsToWait >= 1 Then
                 Threading.Thread.Sleep(100)
