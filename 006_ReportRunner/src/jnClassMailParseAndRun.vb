@@ -90,7 +90,7 @@ Partial Public Class jnClassMailParseAndRun
         jnParseMail = False
 
         '-----------------------------------------------------
-        If IsNothing(drowEvent.Item(jfClassMain.jnClassEventsD1.jnMailRuleParse.strMAIL_RULE_SERVER_HOST)) = False Then
+        If IsNothing(drowEvent.Item(jfClassMain.jnClassEventsD1.jnMailRuleParse.strMAIL_RULE_SERVER_HOST)) = False AndAlso Not IsDBNull(drowEvent.Item(jfClassMain.jnClassEventsD1.jnMailRuleParse.strMAIL_RULE_SERVER_HOST)) Then
             jnParseMail = kkParseMailIDPassword(drowEvent, bTestConnectionOnly)
         Else
             jnParseMail = Not kkParseMailTokenGraphWay(drowEvent, bTestConnectionOnly)
