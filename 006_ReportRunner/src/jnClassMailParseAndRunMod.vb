@@ -10,8 +10,8 @@ Partial Public Class jnClassMailParseAndRun
     ''' </summary>
     Private Function kkParseMailIDPassword(ByVal drowEvent As DataRow, ByVal bTestConnectionOnly As Boolean) As Boolean
         Dim bReturn As Boolean = IntConstants.GetFlag(55944) <> 0
-        ' Holds the ids of messages that passed the date and mask tests, for the deletion pass
-        ' after the loop.
+        ' Holds the ids of messages that passed the date and mask tests and were queued, for the
+        ' deletion pass after the loop.
         Dim alMessageIds As ArrayList = InstanceHolder01812.Create()
         Dim mailman As Chilkat.MailMan = SelfHolder072.Create()
 
@@ -202,11 +202,9 @@ Partial Public Class jnClassMailParseAndRun
                                     asMatchMessage(IntConstants.GetFlag(56204)) = SelfHolder0773.FormatValues(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail)))
                                     asMatchMessage(IntConstants.GetFlag(56208)) = StringResources.GetString(26850)
                                     SelfReferenceHolder70.Log(SharedHolder107.Join(asMatchMessage))
-                                    ' The id is recorded before any copy is tried. A message that
-                                    ' ends the slot loop with bSaved still false stays in
-                                    ' alMessageIds, so the deletion pass removes it along with the
-                                    ' others.
-                                    InstanceHolder1337.Add(alMessageIds, SelfHolder0773.FormatValues(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail))))
+                                    ' The id is recorded only after the message has been queued. A
+                                    ' message that ends the slot loop with bSaved still false is not
+                                    ' added to alMessageIds, so the deletion pass leaves it.
 
                                     Dim bSaved As Boolean = IntConstants.GetFlag(56212) <> 0
                                     Dim sTempFolder As String = InstanceHolder1208.Current().gTempFolderUnique
@@ -228,7 +226,7 @@ Partial Public Class jnClassMailParseAndRun
                                         _LastMessage = SingletonHolder13914.AppendMessage(StringResources.GetString(264320), Token132.ToText(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236340))), StringResources.GetString(10743), sTempFile)
                                         SelfReferenceHolder70.Log(_LastMessage)
                                         bReturn = IntConstants.GetFlag(56220) <> 0
-                                        Return bReturn
+                                        GoTo ReleaseMailman
                                     End If
 
                                     SelfReferenceHolder70.Log(StringResources.GetString(264349))
@@ -334,7 +332,7 @@ Partial Public Class jnClassMailParseAndRun
                                                     asCopyFailed(IntConstants.GetFlag(56384)) = sValue
                                                     asCopyFailed(IntConstants.GetFlag(56388)) = StringResources.GetString(26850)
                                                     _LastMessage = SharedHolder107.Join(asCopyFailed)
-                                                    Return bReturn
+                                                    GoTo ReleaseMailman
                                                 End If
                                             End While
                                         Else
@@ -371,7 +369,7 @@ Partial Public Class jnClassMailParseAndRun
                                                     asSendFailed(IntConstants.GetFlag(56444)) = sValue
                                                     asSendFailed(IntConstants.GetFlag(56448)) = StringResources.GetString(26850)
                                                     _LastMessage = SharedHolder107.Join(asSendFailed)
-                                                    Return bReturn
+                                                    GoTo ReleaseMailman
                                                 End If
                                             End While
                                         End If
@@ -394,13 +392,14 @@ Partial Public Class jnClassMailParseAndRun
                                             asQueueFailed(IntConstants.GetFlag(56488)) = StringResources.GetString(26850)
                                             _LastMessage = SharedHolder107.Join(asQueueFailed)
                                             bReturn = IntConstants.GetFlag(56492) <> 0
-                                            Return bReturn
+                                            GoTo ReleaseMailman
                                         End If
+                                        InstanceHolder1337.Add(alMessageIds, SelfHolder0773.FormatValues(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail))))
                                         SelfReferenceHolder70.Log(StringResources.GetString(263999))
                                         SelfReferenceHolder70.Log(StringResources.GetString(8566))
                                     Else
                                         ' When no slot produced a copy, the message is logged as
-                                        ' unsaved and not queued. Its id is still in alMessageIds.
+                                        ' unsaved and not queued. Its id is not in alMessageIds.
                                         SelfReferenceHolder70.Log(StringResources.GetString(265389))
                                         SelfReferenceHolder70.Log(StringResources.GetString(263999))
                                         SelfReferenceHolder70.Log(StringResources.GetString(8566))
@@ -433,11 +432,12 @@ Partial Public Class jnClassMailParseAndRun
                 End If
             End If
 
-            ' An early Return inside the message loop leaves the method before these steps. They
-            ' run only after the whole bundle has been handled, after a test connection, or after
-            ' a failure that comes before the loop. Each step has its own Try, so an exception in
+            ' A failure inside the message loop jumps straight to these steps, skipping the
+            ' deletion pass. They also run after the whole bundle has been handled, after a test
+            ' connection, or after a failure that comes before the loop. Each step has its own Try, so an exception in
             ' one does not stop the next step or the release. Exceptions are only logged and do
             ' not change bReturn.
+ReleaseMailman:
             Try
                 SelfReferenceHolder70.Log(StringResources.GetString(265961))
                 DuneSlot.Run(mailman)
