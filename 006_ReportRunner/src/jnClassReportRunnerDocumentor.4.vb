@@ -61,6 +61,7 @@ Partial Public Class jnClassReportRunnerDocumentor
                 strSQLCommand = "INSERT INTO " & _DatabaseOwner & ".rrDocumentor VALUES (" & strEntity & ")"
 
                 If ExecuteSQLCommand(strSQLCommand, False) Then
+                    InsertAReportRunnerDocumentorRecord = True
                     ' The new key is found again by rmReportFileNameLong alone, so that name
                     ' must identify a single rrDocumentor row; the key is then read from
                     ' _LastReturnValue.
@@ -94,7 +95,8 @@ Partial Public Class jnClassReportRunnerDocumentor
 
                 ' The result of the insert does not change what happens next, so processing
                 ' carries on whether or not the row was written.
-                If Not ExecuteSQLCommand(strSQLCommand, False) Then
+                If ExecuteSQLCommand(strSQLCommand, False) Then
+                    InsertAReportRunnerDocumentorRecord = True
                 End If
             Case "rrFormulas"
 
@@ -106,7 +108,8 @@ Partial Public Class jnClassReportRunnerDocumentor
                             "'"
                 strSQLCommand = "INSERT INTO " & _DatabaseOwner & ".rrFormulas VALUES (" & strEntity & ")"
 
-                If Not ExecuteSQLCommand(strSQLCommand, False) Then
+                If ExecuteSQLCommand(strSQLCommand, False) Then
+                    InsertAReportRunnerDocumentorRecord = True
                 End If
             Case "rrParameters"
 
@@ -121,7 +124,8 @@ Partial Public Class jnClassReportRunnerDocumentor
                             "'"
                 strSQLCommand = "INSERT INTO " & _DatabaseOwner & ".rrParameters VALUES (" & strEntity & ")"
 
-                If Not ExecuteSQLCommand(strSQLCommand, False) Then
+                If ExecuteSQLCommand(strSQLCommand, False) Then
+                    InsertAReportRunnerDocumentorRecord = True
                 End If
             Case "rrSortFields"
 
@@ -134,7 +138,8 @@ Partial Public Class jnClassReportRunnerDocumentor
                             "'"
                 strSQLCommand = "INSERT INTO " & _DatabaseOwner & ".rrSortFields VALUES (" & strEntity & ")"
 
-                If Not ExecuteSQLCommand(strSQLCommand, False) Then
+                If ExecuteSQLCommand(strSQLCommand, False) Then
+                    InsertAReportRunnerDocumentorRecord = True
                 End If
             Case "rrLinks"
 
@@ -149,7 +154,8 @@ Partial Public Class jnClassReportRunnerDocumentor
                             "'"
                 strSQLCommand = "INSERT INTO " & _DatabaseOwner & ".rrLinks VALUES (" & strEntity & ")"
 
-                If Not ExecuteSQLCommand(strSQLCommand, False) Then
+                If ExecuteSQLCommand(strSQLCommand, False) Then
+                    InsertAReportRunnerDocumentorRecord = True
                 End If
             ' The label is singular, but the row goes to the rrObjects table.
             Case "rrObject"
@@ -164,6 +170,7 @@ Partial Public Class jnClassReportRunnerDocumentor
                 strSQLCommand = "INSERT INTO " & _DatabaseOwner & ".rrObjects VALUES (" & strEntity & ")"
 
                 Dim blnTemp As Boolean = ExecuteSQLCommand(strSQLCommand, False)
+                InsertAReportRunnerDocumentorRecord = blnTemp
 
         End Select
 
