@@ -84,12 +84,13 @@ Partial Public Class jnClassReportRunnerDocumentor
     End Function
     Private Function ExecuteCommand(ByVal strCommand As String, Optional ByVal bReturnIdentity As Boolean = False) As Boolean
         Dim jnSQLServerCommand As SqlCommand = Nothing
+        Dim jnSQLServerDataReader As SqlDataReader = Nothing
         Try
             jnSQLServerCommand = SetCommandString(strCommand, jnSQLServerConnection) '1085
             If bReturnIdentity Then
                 ' With bReturnIdentity, the first column of the first row is stored in
                 ' _LastReturnValue as text. When no row comes back, the old value is kept.
-                Dim jnSQLServerDataReader As SqlDataReader = SQLServerCommandExecuteReader(jnSQLServerCommand)
+                jnSQLServerDataReader = SQLServerCommandExecuteReader(jnSQLServerCommand)
                 If jnProcessRecordAvailable(jnSQLServerDataReader) Then '1455
                     Dim jnSQLServerDataReaderResult As Boolean = ReadRecord(jnSQLServerDataReader) '1619
                     _LastReturnValue = CStr(GetRecordItem(jnSQLServerDataReader, 0)) ' 1823
@@ -102,6 +103,8 @@ Partial Public Class jnClassReportRunnerDocumentor
             DestroyCommand(jnSQLServerCommand)
             _LastReturnCode = 0
         Catch ex As Exception
+            If jnSQLServerDataReader IsNot Nothing Then jnSQLServerDataReader.Close()
+            If jnSQLServerCommand IsNot Nothing Then jnSQLServerCommand.Dispose()
             _LastErrorMessage = "SQLServer_ExecuteCommand - " & ex.Message
             _LastReturnCode = -1
         End Try
@@ -111,6 +114,7 @@ Partial Public Class jnClassReportRunnerDocumentor
         Return (_LastReturnCode <> 0) = False ' True for no errors
     End Function
     Friend Function RemoveReportRunnerDocumentorRecordsByReportName(ByVal strReportFileNameLong As String) As Boolean
+        Dim iLastReportKey As Integer = 0
         Do
             ' Cleared on every pass because ExecuteCommand leaves this value unchanged when the
             ' lookup returns no row, so a key from the previous pass must not be reused.
@@ -126,6 +130,11 @@ Partial Public Class jnClassReportRunnerDocumentor
                 Exit Do
             End If
             Dim iReportKey As Integer = CInt(_LastReturnValue)
+            ' The same key coming back means the previous pass could not remove it.
+            If iReportKey = iLastReportKey Then
+                Exit Do
+            End If
+            iLastReportKey = iReportKey
             ' The key is an Integer, so ToString adds only digits to the SQL text. The results of
             ' these commands do not end the loop.
             ExecuteCommand("" & _DatabaseOwner & "" & iReportKey.ToString() & "")
