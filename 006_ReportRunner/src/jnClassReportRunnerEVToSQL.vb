@@ -89,17 +89,21 @@ Public Class jnClassReportRunnerEVToSQL
 
 
                 '*** Return the "last Inserted Primary Key Identity field as a ReturnValue
+                _LastReturnValue = ""
                 Dim jnReader As SqlClient.SqlDataReader = jnSqlCommand.ExecuteReader
 
-                If jnReader.HasRows Then
+                Try
+                    If jnReader.HasRows Then
 
-                    jnReader.Read()
-                    ' Only the first column of the first row is kept. With no rows,
-                    ' _LastReturnValue keeps whatever the previous call left there.
-                    _LastReturnValue = CStr(jnReader.GetValue(0))
-                End If
+                        jnReader.Read()
+                        ' Only the first column of the first row is kept. With no rows,
+                        ' _LastReturnValue is left empty.
+                        _LastReturnValue = CStr(jnReader.GetValue(0))
+                    End If
 
-                jnReader.Close()
+                Finally
+                    jnReader.Close()
+                End Try
                 jnReader = Nothing
 
             Else
@@ -119,6 +123,7 @@ Public Class jnClassReportRunnerEVToSQL
 
         End Try
 
+        If jnSqlCommand IsNot Nothing Then jnSqlCommand.Dispose()
         jnSqlCommand = Nothing
 
         ' Success is judged by _LastReturnCode, which is set back to 0 only after the command has
@@ -174,6 +179,8 @@ Public Class jnClassReportRunnerEVToSQL
         stringItems(2) = "."
         stringItems(3) = strType
         stringItems(4) = " ("
+        stringItems(5) = "XMLData, XMLUserID, XMLDateTimeUpdated) VALUES "
+        stringItems(6) = "(@Name, @ToName, @ToValue)"
         strCommand = String.Concat(stringItems)
 
         ' oXMLFile must be filled first. Its three fields are passed in order as the parameters
@@ -182,7 +189,7 @@ Public Class jnClassReportRunnerEVToSQL
             MsgBox(String.Format("InsertAMailRecord: {0}", strCommand))
         End If
 
-        Return False
+        Return _LastReturnCode = 0
 
     End Function
 
@@ -192,11 +199,9 @@ Public Class jnClassReportRunnerEVToSQL
 
         strCommand = String.Format("CREATE TABLE {0}.{1} " & vbCrLf &
                                     "(" & vbCrLf &
-                                    "REVUserName VARCHAR(50) NOT NULL," & vbCrLf &
-                                    "REVUserPassword VARCHAR(50) NULL," & vbCrLf &
-                                    "REVLastAuthenticationDateTime VARCHAR(50) NULL," & vbCrLf &
-                                    "REVLastWebLinkUsed VARCHAR(255) NULL," & vbCrLf &
-                                    "REVLastUsedDateTime VARCHAR(50) NULL" & vbCrLf &
+                                    "XMLData NVARCHAR(MAX) NULL," & vbCrLf &
+                                    "XMLUserID VARCHAR(50) NULL," & vbCrLf &
+                                    "XMLDateTimeUpdated VARCHAR(50) NULL" & vbCrLf &
                                     ")", _DatabaseOwner, "Designer_XmlFiles")
 
         ' The users table is only attempted when the first CREATE TABLE succeeds.
@@ -214,6 +219,15 @@ Public Class jnClassReportRunnerEVToSQL
                 '*** Don't Error if already there
             End If
 
+            strCommand = String.Format("CREATE TABLE {0}.{1} " & vbCrLf &
+                                        "(" & vbCrLf &
+                                        "XMLData NVARCHAR(MAX) NULL," & vbCrLf &
+                                        "XMLUserID VARCHAR(50) NULL," & vbCrLf &
+                                        "XMLDateTimeUpdated VARCHAR(50) NULL" & vbCrLf &
+                                        ")", _DatabaseOwner, "Action_XmlFiles")
+
+            Return ExecuteCommand(strCommand)
+
         End If
 
         Return False
@@ -224,7 +238,7 @@ Public Class jnClassReportRunnerEVToSQL
 
         ' IF EXISTS lets a missing table count as a successful drop. On failure, code -9 and this
         ' message replace the ones set by ExecuteCommand.
-        If ExecuteCommand(String.Format("IF EXISTS(SELECT * FROM information_schema.tables WHERE table_owner = '{0}' AND table_name = '{1}') DROP TABLE {0}.{1}", _DatabaseOwner, strTable)) Then
+        If ExecuteCommand(String.Format("IF EXISTS(SELECT * FROM information_schema.tables WHERE table_schema = '{0}' AND table_name = '{1}') DROP TABLE {0}.{1}", _DatabaseOwner, strTable)) Then
             Return True
         Else
             _LastErrorMessage = String.Format("DropTable() Failed: {0}.{1} - Most Usually Caused by Table in use by another User", _DatabaseOwner, strTable)
