@@ -73,8 +73,8 @@ Public Class jnClassSQL
 
 
     ''' <summary>
-    ''' Every query containing "{CODETEXT(" is rejected with ecDatabaseWriteNotSupportedForField,
-    ''' because the third check tests for that text alone. Checking stops at the first match.
+    ''' A query containing "{CODETEXT(" is rejected with ecDatabaseWriteNotSupportedForField when it
+    ''' contains INSERT, UPDATE or DELETE, or no SELECT. Checking stops at the first match.
     ''' </summary>
     Private Sub VerifySelectOnlyCommandQuery()
         If _CommandQuery.ToUpper.CountSubstring("INSERT") > 0 And _CommandQuery.Contains("{CODETEXT(") Then
@@ -89,7 +89,7 @@ Public Class jnClassSQL
             Exit Sub
         End If
 
-        If _CommandQuery.ToUpper.Contains("{CODETEXT(") Then
+        If _CommandQuery.ToUpper.CountSubstring("SELECT") = 0 And _CommandQuery.ToUpper.Contains("{CODETEXT(") Then
             _LastErrorMessage = "SELECT ONLY Queries are supported for CODETEXT replacement. Please modify the query to a SELECT ONLY query with the {CODETEXT() ...} field in the Text value within the quotation marks."
             _LastReturnCode = ReturnCodes.ecDatabaseWriteNotSupportedForField
             Exit Sub
@@ -322,8 +322,8 @@ Public Class jnClassSQL
     ''' </summary>
     Friend Function ConnectSQL_ReturnDataTable(ByVal strConnectionString As String, ByVal strSQLSelectStatement As String) As DataTable
         Dim dtable As New DataTable
+        Dim connection As New SqlConnection
         Try
-            Dim connection As New SqlConnection
             connection.ConnectionString = strConnectionString
             connection.Open()
 
@@ -341,6 +341,12 @@ Public Class jnClassSQL
             _LastErrorMessage = "ERROR in ConnectSQL_ReturnDataTable()_ " & ex.Message
             _LastReturnCode = ReturnCodes.ecDatabaseError
 
+        Finally
+            If connection IsNot Nothing Then
+                connection.Close()
+                connection.Dispose()
+            End If
+            connection = Nothing
         End Try
         Return dtable
     End Function
