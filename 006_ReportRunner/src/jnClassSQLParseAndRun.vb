@@ -68,9 +68,9 @@ Partial Public Class jnClassSQLParseAndRun
                 Dim jnSQLError As Boolean = SettingsReader.GetFlag(133552) <> 0
                 Try
                     jnSQLExecuted = Trim(NoNull(drowEvent(ResourceStrings.GetString(227822)))) <> ""
-                    jnSQLExecuted = Trim(NoNull(drowEvent(ResourceStrings.GetString(227807)))) <> ""
-                    jnSQLExecuted = Directory.Exists(Trim(NoNull(drowEvent(ResourceStrings.GetString(227822)))))
-                    jnSQLExecuted = Directory.Exists(Trim(NoNull(drowEvent(ResourceStrings.GetString(227807)))))
+                    jnSQLExecuted = jnSQLExecuted AndAlso Trim(NoNull(drowEvent(ResourceStrings.GetString(227807)))) <> ""
+                    jnSQLExecuted = jnSQLExecuted AndAlso Directory.Exists(Trim(NoNull(drowEvent(ResourceStrings.GetString(227822)))))
+                    jnSQLExecuted = jnSQLExecuted AndAlso Directory.Exists(Trim(NoNull(drowEvent(ResourceStrings.GetString(227807)))))
                 Catch ex As Exception
                     ' Any exception while reading the path columns sets both flags from settings
                     ' instead of from the checks above.
@@ -151,6 +151,7 @@ Partial Public Class jnClassSQLParseAndRun
                 MessageShowDialog(ResourceStrings.GetString(251463))
 
                 jnProcess = Process.Start(GetSQLCommandPath(), Trim(NoNull(drowEvent(ResourceStrings.GetString(234024)))))
+                Try
 
                 MessageShowDialog(ResourceStrings.GetString(251522))
 
@@ -171,7 +172,7 @@ Partial Public Class jnClassSQLParseAndRun
                     MessageShowDialog(ResourceStrings.GetString(539887))
                     ' The result file name must end with the same expected suffix that the script
                     ' name was checked against.
-                    If UCase(Right(New FileInfo(Trim(NoNull(drowEvent(ResourceStrings.GetString(234076))))).Name, SettingsReader.GetFlag(133636))) = UCase(ResourceStrings.GetString(539554)) Then
+                    If Trim(NoNull(drowEvent(ResourceStrings.GetString(234076)))) <> "" AndAlso UCase(Right(New FileInfo(Trim(NoNull(drowEvent(ResourceStrings.GetString(234076))))).Name, SettingsReader.GetFlag(133636))) = UCase(ResourceStrings.GetString(539554)) Then
                         MessageShowDialog(ResourceStrings.GetString(539942))
                     Else
                         MessageShowDialog(ResourceStrings.GetString(539711))
@@ -186,6 +187,7 @@ Partial Public Class jnClassSQLParseAndRun
                     jnActive = SettingsReader.GetFlag(133656) <> 0
                 End If
 
+                Finally
                 If jnProcess IsNot Nothing Then
                     MessageShowDialog(ResourceStrings.GetString(252554))
                     ' ExitCode has to be read before this point, because the process object is
@@ -194,6 +196,7 @@ Partial Public Class jnClassSQLParseAndRun
                     jnProcess = Nothing
                     MessageShowDialog(ResourceStrings.GetString(252609))
                 End If
+                End Try
             Else
                 MessageShowDialog(ResourceStrings.GetString(252682))
                 _LastStatus = SettingsReader.GetFlag(133660) <> 0
