@@ -183,16 +183,18 @@ Function Upload(listName As String, fileName As String,optional title As String=
         request.CookieContainer = _cookieContainer
     Else
         Dim credentials As CredentialCache = New CredentialCache()
-        credentials.Add(New Uri(_address & "_vti_bin/lists.asmx"), "NTLM", New System.Net.NetworkCredential(_username, _password))
+        credentials.Add(New Uri(_address), "NTLM", New System.Net.NetworkCredential(_username, _password))
         request.Credentials = credentials
     End If
     Dim data As Byte() = System.Text.Encoding.UTF8.GetBytes(formData & vbLf)
-    request.GetRequestStream().Write(data, 0, data.Length)
+    Using reqStream As IO.Stream = request.GetRequestStream()
+        reqStream.Write(data, 0, data.Length)
 
-    ' The form text must go into the request stream before the file bytes. FileMode.Open throws if
-    ' the file does not exist.
-    Using str As New IO.FileStream(fileName, IO.FileMode.Open)
-        str.CopyTo(request.GetRequestStream())
+        ' The form text must go into the request stream before the file bytes. FileMode.Open throws if
+        ' the file does not exist.
+        Using str As New IO.FileStream(fileName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+            str.CopyTo(reqStream)
+        End Using
     End Using
 
     ' check the response for the results
@@ -207,14 +209,14 @@ End Function
 
 Function Delete(listName As String, fileName As String)
     'create the request
-    Dim objRequest As HttpWebRequest = DirectCast(WebRequest.Create(String.Format("{0}_vti_bin/owssvr.dll?Cmd=delete&Page={1}/Forms/AllItems.aspx&List={1}&BaseName={2}", _address, Replace(listName, "LIST_PREFIX", ""), New IO.FileInfo(fileName).Name)), HttpWebRequest)
+    Dim objRequest As HttpWebRequest = DirectCast(WebRequest.Create(String.Format("{0}_vti_bin/owssvr.dll?Cmd=delete&Page={1}/Forms/AllItems.aspx&List={1}&BaseName={2}", _address, Uri.EscapeDataString(Replace(listName, "LIST_PREFIX", "")), Uri.EscapeDataString(New IO.FileInfo(fileName).Name))), HttpWebRequest)
 
     objRequest.Method = "POST"
     If _cookieContainer.Count > 0 Then
         objRequest.CookieContainer = _cookieContainer
     Else
         Dim credentials As CredentialCache = New CredentialCache()
-        credentials.Add(New Uri(_address & "_vti_bin/lists.asmx"), "NTLM", New System.Net.NetworkCredential(_username, _password))
+        credentials.Add(New Uri(_address), "NTLM", New System.Net.NetworkCredential(_username, _password))
         objRequest.Credentials = credentials
     End If
 
