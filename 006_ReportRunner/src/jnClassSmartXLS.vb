@@ -36,7 +36,11 @@ Public Class jnClassSmartXLS
 
                 If Len(Trim(strPassword)) > 0 Then
                     jnPrintLine("Password is defined. Password protection is being assigned to the merged workbook.")
-                    jnProtectWorkBook(strXLSorXLSX, strTempFileName, strPassword)
+                    If Not jnProtectWorkBook(strXLSorXLSX, strTempFileName, strPassword) Then
+                        jnPrintLine("ERROR - Password protection failed for " & strTempFileName)
+                        jnSmartXLS_MergeFileList = (2 = 1)
+                        Exit Function
+                    End If
                 Else
                     jnPrintLine("Password is not defined. No password protection to worksheet is being assigned.")
                 End If
@@ -183,9 +187,11 @@ Public Class jnClassSmartXLS
         jnPrintLine("TO WorkBook: " & strWorkBookFileName1 & " Sheet Number: " & intTOSheetNumber1.ToString())
         jnPrintLine("FROM WorkBook: " & strWorkBookFileName2 & " Sheet Number: " & intFROMSheetNumber2.ToString())
 
+        Dim pTOWorkBook As SmartXLS.WorkBook = Nothing
+        Dim pFROMWorkBook As SmartXLS.WorkBook = Nothing
         Try
-            Dim pTOWorkBook As SmartXLS.WorkBook = New SmartXLS.WorkBook
-            Dim pFROMWorkBook As SmartXLS.WorkBook = New SmartXLS.WorkBook
+            pTOWorkBook = New SmartXLS.WorkBook
+            pFROMWorkBook = New SmartXLS.WorkBook
 
             jnPrintLine("Start jnMergeWorksheets.")
 
@@ -216,7 +222,9 @@ Public Class jnClassSmartXLS
 
             My.Application.DoEvents()
             pTOWorkBook.release()
+            pTOWorkBook = Nothing
             pFROMWorkBook.release()
+            pFROMWorkBook = Nothing
 
             jnPrintLine("Check File saved : " & strWorkBookFileName1)
             If System.IO.File.Exists(strWorkBookFileName1) Then
@@ -229,6 +237,9 @@ Public Class jnClassSmartXLS
         Catch excep As System.Exception
             jnMergeWorksheets = (2 = 1)
             jnPrintLine("Error jnMergeWorksheets " & excep.ToString)
+        Finally
+            If pTOWorkBook IsNot Nothing Then pTOWorkBook.release()
+            If pFROMWorkBook IsNot Nothing Then pFROMWorkBook.release()
         End Try
 
     End Function
@@ -245,9 +256,9 @@ Public Class jnClassSmartXLS
                 Exit Try
             End If
 
-            ' This comparison is case-sensitive, so a file ending in ".INI" skips all
-            ' post-processing here, but the function still returns True.
-            If Not String.Equals(System.IO.Path.GetExtension(strINIFile), ".ini") Then
+            ' This comparison ignores case, so a file ending in ".INI" is processed. Any other
+            ' extension skips all post-processing here, but the function still returns True.
+            If Not String.Equals(System.IO.Path.GetExtension(strINIFile), ".ini", System.StringComparison.OrdinalIgnoreCase) Then
                 jnPrintLine(" *WARNING* INI File is not an .ini file. jnPostProcessingOnWorkBook Aborted. Report is still producing. OK.")
                 Exit Try
             End If
@@ -388,10 +399,11 @@ Public Class jnClassSmartXLS
 
         jnPrintLine("Finished jnPostProcessingOnWorkBook.")
 
-        ' The tab burst result becomes the return value and replaces whatever the earlier steps
-        ' set.
+        ' A failed tab burst makes the return value False. An earlier failure is kept.
         If UCase(jnJustGetEntryValueFromINIFile(strINIFile, "ReportConfig", "TabBurst", "N")) = UCase("Y") Then
-            jnPostProcessingOnWorkBook = jnSmartXLS_jnTabBurst(strXLSorXLSX, strFileName)
+            If Not jnSmartXLS_jnTabBurst(strXLSorXLSX, strFileName) Then
+                jnPostProcessingOnWorkBook = (2 = 1)
+            End If
         End If
 
     End Function
@@ -607,10 +619,10 @@ Public Class jnClassSmartXLS
                     Exit For
                 End If
 
-                ' Each destination column is filled from the same column of the source start row
-                ' only. The clear on the next step covers the whole source block.
+                ' Each destination column is filled from the next row of the source block, in the
+                ' source start column. The clear on the next step covers the whole source block.
                 For intColumn As Integer = l_destination_SCell.getCol To l_destination_ECell.getCol
-                    pOutputWorkBook1.copyRange(intDestinationRow, intColumn, intDestinationRow, intColumn, intSourceStartRow, intColumn, intSourceStartRow, intColumn)
+                    pOutputWorkBook1.copyRange(intDestinationRow, intColumn, intDestinationRow, intColumn, intSourceStartRow + intColumn - l_destination_SCell.getCol, l_source_SCell.getCol, intSourceStartRow + intColumn - l_destination_SCell.getCol, l_source_SCell.getCol)
                 Next
 
                 pOutputWorkBook1.clearRange(intSourceStartRow, l_source_SCell.getCol, intSourceEndRow, l_source_ECell.getCol)
@@ -685,7 +697,7 @@ Public Class jnClassSmartXLS
 
         columnNumeric = 0
         For intCounter As Integer = 0 To Len(pAlphaCellReference) - 1
-            columnNumeric *= 26
+            If intCounter > 0 Then columnNumeric = (columnNumeric + 1) * 26
             columnNumeric += Asc(CStr(pAlphaCellReference.Chars(intCounter))) - 65
         Next
 
