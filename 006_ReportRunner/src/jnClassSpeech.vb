@@ -38,7 +38,7 @@ Public Class jnClassSpeech
         ' Any failure while reading voices is caught and logged rather than rethrown.
         Try
             installedVoices = oSpeechSynthesizer.GetInstalledVoices(Globalization.CultureInfo.CurrentCulture)
-            oInstalledVoice = installedVoices.Item(5).VoiceInfo
+            If installedVoices.Count > 5 Then oInstalledVoice = installedVoices.Item(5).VoiceInfo
 
             For Each InstalledVoice As InstalledVoice In installedVoices
                 oInstalledVoice = InstalledVoice.VoiceInfo
@@ -60,7 +60,7 @@ Public Class jnClassSpeech
         ' Empty, blank or Nothing text is skipped, since Trim returns "" for Nothing.
         If Trim(Me._Text) <> "" Then
             ' Output is set on every call because SaveTextToWAVFile leaves the shared synthesizer
-            ' writing to a file; without this, speech would go to the last WAV file.
+            ' with null output; without this, speech would not be heard.
             oSpeechSynthesizer.SetOutputToDefaultAudioDevice()
             oSpeechSynthesizer.Speak(Me._Text)
         End If
@@ -72,10 +72,11 @@ Public Class jnClassSpeech
         jnCApplySettings_ReportRunner("SaveTextToWAVFile start")
 
         If Trim(Me._Text) <> "" Then
-            ' Output stays on this file until changed again, which is why SayText resets it. Speak
-            ' blocks until the whole text is written.
+            ' Output is moved to null after writing so the file is closed, which is why SayText
+            ' resets it. Speak blocks until the whole text is written.
             oSpeechSynthesizer.SetOutputToWaveFile(Me._SavePathAndFileName)
             oSpeechSynthesizer.Speak(Me._Text)
+            oSpeechSynthesizer.SetOutputToNull()
         End If
 
         jnCApplySettings_ReportRunner("SaveTextToWAVFile end")

@@ -26,12 +26,13 @@ Namespace System.Speech.Synthesis
         Public ReadOnly Property VoiceInfo As VoiceInfo
     End Class
 
-    ''' <summary>Speaks text with espeak-ng: to the default sound device, or to the WAV file last set.</summary>
+    ''' <summary>Speaks text with espeak-ng: to the default sound device, or to the WAV file last set, or nowhere after SetOutputToNull.</summary>
     Public Class SpeechSynthesizer
         Implements IDisposable
 
         Private Const EspeakProgram As String = "espeak-ng"
         Private waveFile As String = Nothing
+        Private nullOutput As Boolean
         Private disposed As Boolean
 
         ''' <summary>The voices listed by espeak-ng --voices whose language is that of the culture (all when Nothing).</summary>
@@ -67,17 +68,26 @@ Namespace System.Speech.Synthesis
 
         Public Sub SetOutputToDefaultAudioDevice()
             waveFile = Nothing
+            nullOutput = False
         End Sub
 
         Public Sub SetOutputToWaveFile(path As String)
             If String.IsNullOrEmpty(path) Then Throw New ArgumentNullException(NameOf(path))
             waveFile = path
+            nullOutput = False
+        End Sub
+
+        ''' <summary>Sends later speech nowhere (and lets go of the WAV file last set).</summary>
+        Public Sub SetOutputToNull()
+            waveFile = Nothing
+            nullOutput = True
         End Sub
 
         ''' <summary>Speaks the text and returns when espeak-ng has finished.</summary>
         Public Sub Speak(textToSpeak As String)
             If disposed Then Throw New ObjectDisposedException(NameOf(SpeechSynthesizer))
             If textToSpeak Is Nothing Then Throw New ArgumentNullException(NameOf(textToSpeak))
+            If nullOutput Then Return
             Dim arguments As String = "--stdin"
             If waveFile IsNot Nothing Then arguments &= " -w """ & Path.GetFullPath(waveFile) & """"
             RunEspeak(arguments, textToSpeak)
