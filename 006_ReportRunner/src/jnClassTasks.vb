@@ -34,7 +34,7 @@ Public Class jnClassTasks
         Try
 
             'get the service controller for the service name passed in
-            Dim oServiceController As ServiceController =
+            Using oServiceController As ServiceController =
                 modCustomFunctionsMiscellaneous.GetServiceController(strServiceName)
 
             'determine what we will do with it
@@ -54,6 +54,8 @@ Public Class jnClassTasks
                 (ServiceProcess.ServiceControllerStatus.StopPending) Then
 
                     'has stopped so we will start it
+                    oServiceController.WaitForStatus _
+                    (ServiceProcess.ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(121))
                     oServiceController.Start()
                     ' Polls once a second. The loop exits when nCount reaches 121, so each wait is
                     ' capped at about 121 seconds and never raises an error on timeout.
@@ -99,9 +101,19 @@ Public Class jnClassTasks
                 If oServiceController.Status.Equals _
                 (ServiceProcess.ServiceControllerStatus.Running) Or
                 oServiceController.Status.Equals _
+                (ServiceProcess.ServiceControllerStatus.StartPending) Or
+                oServiceController.Status.Equals _
                 (ServiceProcess.ServiceControllerStatus.StopPending) Then
                     'is running so we will stop it
-                    oServiceController.Stop()
+                    If oServiceController.Status.Equals _
+                    (ServiceProcess.ServiceControllerStatus.StartPending) Then
+                        oServiceController.WaitForStatus _
+                        (ServiceProcess.ServiceControllerStatus.Running, TimeSpan.FromSeconds(121))
+                    End If
+                    If Not oServiceController.Status.Equals _
+                    (ServiceProcess.ServiceControllerStatus.StopPending) Then
+                        oServiceController.Stop()
+                    End If
                     ' This wait has the same cap of about 121 seconds as the start wait.
                     Dim nCount As Integer = 0
                     While (oServiceController.Status _
@@ -113,11 +125,11 @@ Public Class jnClassTasks
                     End While
                 End If
 
-                'now it should be Stopped.  if it is still running, it did not stop
-                If oServiceController.Status.Equals _
-                (ServiceProcess.ServiceControllerStatus.Running) Then
-                    ' Only Running counts as "did not stop". StopPending after a timeout, Paused
-                    ' or any other state falls to the good branch.
+                'now it should be Stopped.  if it is not, it did not stop
+                If Not oServiceController.Status.Equals _
+                (ServiceProcess.ServiceControllerStatus.Stopped) Then
+                    ' Any state other than Stopped, including StopPending after a timeout or
+                    ' Paused, counts as "did not stop".
                     Me._LastReturnMessage = gModStringConstants.cLitDidNotStop
                     Me._LastReturnCode = modGeneralDeclarations.cintReturnCodeValueBad
                     Me._LastReturnValue = gModStringConstants.cLitEmpty
@@ -144,6 +156,11 @@ Public Class jnClassTasks
                 (ServiceProcess.ServiceControllerStatus.StartPending)) Then
 
                     'STOP
+                    If oServiceController.Status.Equals _
+                    (ServiceProcess.ServiceControllerStatus.StartPending) Then
+                        oServiceController.WaitForStatus _
+                        (ServiceProcess.ServiceControllerStatus.Running, TimeSpan.FromSeconds(121))
+                    End If
                     oServiceController.Stop()
                     ' In a restart, the stop runs only from Running or StartPending. A Paused
                     ' service skips the stop and the start, and then reports "did not start".
@@ -164,9 +181,11 @@ Public Class jnClassTasks
                 (ServiceProcess.ServiceControllerStatus.StopPending)) Then
 
                     'START
+                    oServiceController.WaitForStatus _
+                    (ServiceProcess.ServiceControllerStatus.Stopped, TimeSpan.FromSeconds(121))
                     oServiceController.Start()
-                    ' A stop that timed out while still StopPending also reaches this start. The
-                    ' two waits together can take about 242 seconds.
+                    ' A stop that timed out while still StopPending also reaches this start, after
+                    ' a further wait for Stopped. The waits together can take about 363 seconds.
                     Dim nCount As Integer = 0
                     While (oServiceController.Status _
                     <> ServiceProcess.ServiceControllerStatus.Running)
@@ -200,6 +219,8 @@ Public Class jnClassTasks
 
             End If
 
+            End Using
+
         Catch ex As Exception
             ' This catch returns cintTrue, the same as the good paths above, so only
             ' _LastReturnCode marks the failure.
@@ -229,13 +250,15 @@ Public Class jnClassTasks
         Try
 
             'get the the reply from the ping of it
-            Dim nPingReplay As PingReply =
-                modCustomFunctionsCommunications.GetPing(New Ping, strIPorURL)
+            Dim nPingReplay As PingReply = Nothing
+            Using nPing As New Ping
+                nPingReplay = modCustomFunctionsCommunications.GetPing(nPing, strIPorURL)
+            End Using
 
             'determine what we will do with it
             If (modString.Compare(modString.Compressed(nPingReplay.Status.ToString),
                                    modString.Compressed(gModStringConstants.cLitSuccess),
-                                  modJNTypes.cintTrue) <> modJNTypes.cintFalse) Then
+                                  modJNTypes.cintTrue) = modJNTypes.cintFalse) Then
 
 
                 ' ---------- GOOD STUFF HERE
@@ -393,8 +416,8 @@ Public Class jnClassTasks
         DoProcessesBATAndCMDStartingTasks = modJNTypes.cintFalse
 
         Try
-            ' Only the running process path goes through Compressed; strExecutableProcessName is
-            ' compared as passed in. On a match the method returns cintFalse and leaves the fields
+            ' Both the running process path and strExecutableProcessName go through Compressed
+            ' before they are compared. On a match the method returns cintFalse and leaves the fields
             ' unchanged.
             If bDontStartIfAlreadyRunning Then
                 'did not check for it running yet so check
@@ -409,7 +432,7 @@ Public Class jnClassTasks
                         (modString.Compressed _
                         (modCustomFunctionsMiscellaneous.GetFullProcessPath _
                         (nProcessesRunning(i).MainModule)),
-                        strExecutableProcessName,
+                        modString.Compressed(strExecutableProcessName),
                         modJNTypes.cintTrue) = modJNTypes.cintFalse Then
                             'an instance of this is already running so we will not start it again
                             Exit Function
@@ -452,10 +475,10 @@ Public Class jnClassTasks
             '2. THEY HAVE BEEN USING SECURITY, BUT MAY HAVE A SPECIAL DOMAIN WE NEED
             If (modString.Compare(strUserName,
                                  gModStringConstants.cLitEmpty,
-                                 modJNTypes.cintTrue) = modJNTypes.cintTrue And
+                                 modJNTypes.cintTrue) = modJNTypes.cintFalse And
                                  modString.Compare(strPassword,
                                  gModStringConstants.cLitEmpty,
-                                 modJNTypes.cintTrue) = modJNTypes.cintTrue) Then
+                                 modJNTypes.cintTrue) = modJNTypes.cintFalse) Then
                 ' When both user name and password compare as empty, the process starts through
                 ' the shell with the current account.
                 modCustomFunctionsMiscellaneous.SetProcessStartInfoUseShellExecute _
@@ -531,6 +554,7 @@ Public Class jnClassTasks
                 Me._LastReturnCode = modGeneralDeclarations.cintReturnCodeValueGood
                 Me._LastReturnValue = gModStringConstants.cLitEmpty
             End If
+            If nProcess IsNot Nothing Then nProcess.Dispose()
 
         Catch ex As Exception
             ' Any failure in setup or start ends here with cintTrue and a bad code. The message
