@@ -5,10 +5,10 @@ Imports System.Web
 
 Public Class jnClassTwitter
     ''' <summary>
-    ''' Characters in this set are copied as is; every other character, letters and digits included,
-    ''' becomes %XX of its ASCII byte, e.g. "a" becomes "%61".
+    ''' Characters in this set are copied as is; every other character becomes %XX of each of its
+    ''' UTF-8 bytes, e.g. " " becomes "%20".
     ''' </summary>
-    Protected reserved As String = "-_.~"
+    Protected reserved As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz0123456789-_.~"
     Private strSignatureMethod As String = "HMAC-SHA1"
     Private strOauthVersion As String = "1.0"
     Private strConsumerKey As String
@@ -84,11 +84,11 @@ Public Class jnClassTwitter
 
         Dim client As WebClient = New WebClient
         With client.Headers
-            .Add(HttpRequestHeader.Authorization, "OAuth " & Join(Params.Select(Function(x) String.Format("{0}=""{1}""", UrlEncode(x.Key), UrlEncode(x.Value))).ToArray, ",+"))
+            .Add(HttpRequestHeader.Authorization, "OAuth " & Join(Params.Select(Function(x) String.Format("{0}=""{1}""", UrlEncode(x.Key), UrlEncode(x.Value))).ToArray, ","))
         End With
 
         Dim Result As Specialized.NameValueCollection = HttpUtility.ParseQueryString(client.UploadString("https://api.twitter.com/oauth/request_token", ""))
-        objWebBrowser.Navigate("https://api.twitter.com/oauth/authorize?" & Result("oauth_token"))
+        objWebBrowser.Navigate("https://api.twitter.com/oauth/authorize?oauth_token=" & Result("oauth_token"))
         objWebBrowser.Dock = DockStyle.Fill
         objWebBrowser.Visible = True
         ' Each finished page is checked for the PIN element. Callback must be set before then,
@@ -114,7 +114,7 @@ Public Class jnClassTwitter
 
         Dim client As WebClient = New WebClient
         With client.Headers
-            .Add(HttpRequestHeader.Authorization, "OAuth " & Join(Params.Select(Function(x) String.Format("{0}=""{1}""", UrlEncode(x.Key), UrlEncode(x.Value))).ToArray, ",+"))
+            .Add(HttpRequestHeader.Authorization, "OAuth " & Join(Params.Select(Function(x) String.Format("{0}=""{1}""", UrlEncode(x.Key), UrlEncode(x.Value))).ToArray, ","))
         End With
 
         Return HttpUtility.ParseQueryString(client.UploadString("https://api.twitter.com/oauth/access_token", ""))
@@ -137,7 +137,7 @@ Public Class jnClassTwitter
 
         Dim client As WebClient = New WebClient
         With client.Headers
-            .Add(HttpRequestHeader.Authorization, "OAuth " & Join(Params.Where(Function(x) x.Key <> "status").Select(Function(x) String.Format("{0}=""{1}""", UrlEncode(x.Key), UrlEncode(x.Value))).ToArray, ",+"))
+            .Add(HttpRequestHeader.Authorization, "OAuth " & Join(Params.Where(Function(x) x.Key <> "status").Select(Function(x) String.Format("{0}=""{1}""", UrlEncode(x.Key), UrlEncode(x.Value))).ToArray, ","))
         End With
 
         client.Headers.Add(HttpRequestHeader.ContentType, "application/x-www-form-urlencoded")
@@ -165,44 +165,45 @@ Public Class jnClassTwitter
         request.ContentType = ""
 
         With request.Headers
-            .Add(HttpRequestHeader.Authorization, "OAuth " & Join(Params.Where(Function(x) x.Key <> "status").Select(Function(x) String.Format("{0}=""{1}""", UrlEncode(x.Key), UrlEncode(x.Value))).ToArray, ",+"))
+            .Add(HttpRequestHeader.Authorization, "OAuth " & Join(Params.Where(Function(x) x.Key <> "status").Select(Function(x) String.Format("{0}=""{1}""", UrlEncode(x.Key), UrlEncode(x.Value))).ToArray, ","))
         End With
 
-        Dim outStream As IO.Stream = request.GetRequestStream
-        Dim fileData As Byte()
-        Dim sb As StringBuilder
-        sb = New StringBuilder
+        Using outStream As IO.Stream = request.GetRequestStream
+            Dim fileData As Byte()
+            Dim sb As StringBuilder
+            sb = New StringBuilder
 
-        sb.Append("")
+            sb.Append("")
 
-        sb.Append("")
+            sb.Append("")
 
-        sb.Append("")
+            sb.Append("")
 
-        sb.Append(status)
+            sb.Append(status)
 
-        sb.Append("")
+            sb.Append("")
 
-        ' Only the file name, without its directory, is sent in the part header.
-        sb.Append(vbCrLf & "Content-Disposition: form-data; name=""media[]""; filename=" & Chr(34) & IO.Path.GetFileName(media) & Chr(34) & vbCrLf)
+            ' Only the file name, without its directory, is sent in the part header.
+            sb.Append(vbCrLf & "Content-Disposition: form-data; name=""media[]""; filename=" & Chr(34) & IO.Path.GetFileName(media) & Chr(34) & vbCrLf)
 
-        sb.Append("")
+            sb.Append("")
 
-        sb.Append("")
+            sb.Append("")
 
-        fileData = Encoding.UTF8.GetBytes(sb.ToString)
+            fileData = Encoding.UTF8.GetBytes(sb.ToString)
 
-        outStream.Write(fileData, 0, fileData.Length)
-        ' The raw file bytes follow the part header unchanged.
-        Using outFile As IO.FileStream = IO.File.Open(media, IO.FileMode.Open)
-            outFile.CopyTo(outStream)
+            outStream.Write(fileData, 0, fileData.Length)
+            ' The raw file bytes follow the part header unchanged.
+            Using outFile As IO.FileStream = IO.File.Open(media, IO.FileMode.Open)
+                outFile.CopyTo(outStream)
+            End Using
+
+            sb = New StringBuilder
+            sb.AppendLine()
+            sb.Append(vbCrLf & "--" & vbCrLf)
+            fileData = Encoding.UTF8.GetBytes(sb.ToString)
+            outStream.Write(fileData, 0, fileData.Length)
         End Using
-
-        sb = New StringBuilder
-        sb.AppendLine()
-        sb.Append(vbCrLf & "--" & vbCrLf)
-        fileData = Encoding.UTF8.GetBytes(sb.ToString)
-        outStream.Write(fileData, 0, fileData.Length)
 
         Dim response As WebResponse = request.GetResponse()
         Dim Result As String
@@ -243,7 +244,7 @@ Public Class jnClassTwitter
         Dim sb As StringBuilder = New StringBuilder
         For Each i As Char In v
             If reserved.IndexOf(i) = -1 Then
-                For Each x As Byte In Encoding.ASCII.GetBytes(i)
+                For Each x As Byte In Encoding.UTF8.GetBytes(i)
                     sb.AppendFormat("%{0}", x.ToString("X2"))
                 Next
             Else
