@@ -111,15 +111,16 @@ Partial Module jnCrystal
                 If Not cryTable Is Nothing Then
                     ' After the loop, cryTable holds the last table in the report, so only that
                     ' table's connection is checked.
-                    If gCrystal.IsDBConnected(cryTable) Then
+                    Dim bConnected As Boolean = gCrystal.IsDBConnected(cryTable)
+                    If bConnected Then
                         jnShowMsg("Connected To Database : " & cryTable.Location, False)
                     Else
                         strjnLoginMessages = jnAppendItem(strjnLoginMessages, "Not Connected To Database : ", cryTable.Location)
                         jnShowMsg("Not Connected To Database : " & cryTable.Location, True)
                     End If
-                    ' This returns True whenever a table was reached, whatever the connection
-                    ' check found.
-                    jnLoginSQL = True
+                    ' This returns True only when every table was processed without an exception
+                    ' and the connection check found a connection.
+                    jnLoginSQL = jnLoginSQL And bConnected
                 End If
             End If
         End Try
