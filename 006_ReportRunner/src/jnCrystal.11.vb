@@ -66,10 +66,10 @@ Partial Module jnCrystal
 			' Runs after both success and failure. Unless jnLoginError returns strAll for the
 			' table name, the message is appended and the result is forced back to the failure
 			' value, overriding the True set above.
-			If jnLoginError(cTable.Name) = strAll Then
+			If cTable IsNot Nothing AndAlso jnLoginError(cTable.Name) = strAll Then
 				strjnLoginMessages = ""
 			Else
-				strjnLoginMessages &= " NO  Table Name of:" & cTable.Name & " in " & vbCrLf
+				strjnLoginMessages &= " NO  Table Name of:" & If(cTable Is Nothing, strTableName, cTable.Name) & " in " & vbCrLf
 				jnLoginOLEDB = bLoginFailedTryAgian
 			End If
 		End Try
