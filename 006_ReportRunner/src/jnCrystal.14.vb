@@ -50,17 +50,19 @@ Partial Module jnCrystal
         If bCurrentParameterSelected = True Then objRangeCtrl.chkParameter.Checked = True
 
         ' The value must contain " to ", as in "1 to 10" giving start "1" and end "10". Without
-        ' it, the (1) lookup below throws.
+        ' it, the end value is left empty.
         If Left(Split(Trim(strCurrentParameterValue), " to ")(0), 1) = "=" Then
             objRangeCtrl.txtStartValue.Text = Split(Trim(strCurrentParameterValue), " to ")(0)
         Else
             objRangeCtrl.txtStartValue.AppendText(Split(Trim(strCurrentParameterValue), " to ")(0))
         End If
 
-        If Left(Split(Trim(strCurrentParameterValue), " to ")(1), 1) = "=" Then
-            objRangeCtrl.txtEndValue.Text = Split(Trim(strCurrentParameterValue), " to ")(1)
-        Else
-            objRangeCtrl.txtEndValue.AppendText(Split(Trim(strCurrentParameterValue), " to ")(1))
+        If UBound(Split(Trim(strCurrentParameterValue), " to ")) >= 1 Then
+            If Left(Split(Trim(strCurrentParameterValue), " to ")(1), 1) = "=" Then
+                objRangeCtrl.txtEndValue.Text = Split(Trim(strCurrentParameterValue), " to ")(1)
+            Else
+                objRangeCtrl.txtEndValue.AppendText(Split(Trim(strCurrentParameterValue), " to ")(1))
+            End If
         End If
 
         If strPanelName = "pnlCustomParams" Then
