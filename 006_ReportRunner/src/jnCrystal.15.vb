@@ -51,17 +51,17 @@ Partial Module jnCrystal
             strDate = fnLeft(fnRight(strCurrentParameterValue, gSeparator), gSeparator)
 
             Dim TmpMonth As String = fnLeft(strDate, "/")
-            If fnIsEQ(TmpMonth, "01", "1", "JAN", "January") = False OrElse
-               fnIsEQ(TmpMonth, "02", "2", "FEB", "February") = False OrElse
-               fnIsEQ(TmpMonth, "03", "3", "MAR", "March") = False OrElse
-               fnIsEQ(TmpMonth, "04", "4", "APR", "April") = False OrElse
-               fnIsEQ(TmpMonth, "05", "5", "MAY", "May") = False OrElse
-               fnIsEQ(TmpMonth, "06", "6", "JUN", "June") = False OrElse
-               fnIsEQ(TmpMonth, "07", "7", "JUL", "July") = False OrElse
-               fnIsEQ(TmpMonth, "08", "8", "AUG", "August") = False OrElse
-               fnIsEQ(TmpMonth, "09", "9", "SEP", "September") = False OrElse
-               fnIsEQ(TmpMonth, "10", "10", "OCT", "October") = False OrElse
-               fnIsEQ(TmpMonth, "11", "11", "NOV", "November") = False OrElse
+            If fnIsEQ(TmpMonth, "01", "1", "JAN", "January") = False AndAlso
+               fnIsEQ(TmpMonth, "02", "2", "FEB", "February") = False AndAlso
+               fnIsEQ(TmpMonth, "03", "3", "MAR", "March") = False AndAlso
+               fnIsEQ(TmpMonth, "04", "4", "APR", "April") = False AndAlso
+               fnIsEQ(TmpMonth, "05", "5", "MAY", "May") = False AndAlso
+               fnIsEQ(TmpMonth, "06", "6", "JUN", "June") = False AndAlso
+               fnIsEQ(TmpMonth, "07", "7", "JUL", "July") = False AndAlso
+               fnIsEQ(TmpMonth, "08", "8", "AUG", "August") = False AndAlso
+               fnIsEQ(TmpMonth, "09", "9", "SEP", "September") = False AndAlso
+               fnIsEQ(TmpMonth, "10", "10", "OCT", "October") = False AndAlso
+               fnIsEQ(TmpMonth, "11", "11", "NOV", "November") = False AndAlso
                fnIsEQ(TmpMonth, "12", "12", "DEC", "December") = False Then
                 strDate = fnRight(strDate, "/")
             Else
