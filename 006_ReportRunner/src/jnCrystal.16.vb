@@ -138,12 +138,10 @@ Partial Module jnCrystal
                 If ReportRunner.IsNullOrEmptyDate(dt) = True Then
                     ctlParmDateTimeRange.dtPickStartDate.Value = EMPTY_NULL_DATE
                 Else
-                    ' The start is cut to midnight, so its time of day is dropped.
-                    ctlParmDateTimeRange.dtPickStartDate.Value = New DateTime(dt.Year, dt.Month, dt.Day, 0, 0, 0)
+                    ' The start keeps its time of day.
+                    ctlParmDateTimeRange.dtPickStartDate.Value = dt
                 End If
             End If
-
-            Dim starthour As String
 
             'check to see if this value is an empty date
             If ReportRunner.IsNullOrEmptyDate(cbuildreportparameters.ExtractEndDate(strCurrentParameterValue, "", CURRENTDATE)) = True Then
@@ -154,11 +152,8 @@ Partial Module jnCrystal
                 If ReportRunner.IsNullOrEmptyDate(dt) = True Then
                     ctlParmDateTimeRange.dtpickEndDate.Value = EMPTY_NULL_DATE
                 Else
-                    ' The hour is the text before the first colon of the short time string, so it
-                    ' depends on the current culture's time format.
-                    starthour = Left(dt.ToShortTimeString, dt.ToShortTimeString.IndexOf(":"))
-                    ' Unlike the start, the end keeps a time of day.
-                    ctlParmDateTimeRange.dtpickEndDate.Value = CDate(dt.Date & " " & Right(dt.ToString, dt.ToString.Length - (dt.ToString.IndexOf(":")))).AddHours(CInt(starthour))
+                    ' Like the start, the end keeps its time of day.
+                    ctlParmDateTimeRange.dtpickEndDate.Value = dt
                 End If
             End If
 
