@@ -8,8 +8,8 @@ Partial Module jnCrystal
 #Region "Section to figure out the total number of sub reports in the main Crystal report"
     Public Function jnLoopReportAndCountSubReports(strReportFileName As String) As Int32
         Dim intSubRptCount As Int32 = 0
+        Dim pCryRpt As ReportDocument = Nothing
         Try
-            Dim pCryRpt As ReportDocument = Nothing
             Dim intLoopThroughReport As Int32
             Dim intLoopThroughSubReportObjects As Int32
 
@@ -31,15 +31,22 @@ Partial Module jnCrystal
                         End With
                     Next
                 Next
-                Report_Runner.jnCrystalViewer.jnCloseReportDocument(pCryRpt)
-                pCryRpt.Dispose()
-                GC.Collect()
             End With
         Catch ex As Exception
             jnLog("jnLoopReportAndCountSubReports could not count the sub reports in " & strReportFileName)
             ' Any failure, including a failed load, returns 0, so callers cannot tell "no
             ' subreports" from an error.
             intSubRptCount = 0
+        Finally
+            If pCryRpt IsNot Nothing Then
+                Try
+                    Report_Runner.jnCrystalViewer.jnCloseReportDocument(pCryRpt)
+                    pCryRpt.Dispose()
+                    GC.Collect()
+                Catch exClose As Exception
+                    jnLog("jnLoopReportAndCountSubReports could not close the report " & strReportFileName)
+                End Try
+            End If
         End Try
 
         Return intSubRptCount
