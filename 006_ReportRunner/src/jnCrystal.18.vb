@@ -181,11 +181,11 @@ Partial Module jnCrystal
             pRowsetCursor = pRowsetController.CreateCursor(Nothing, pRowsetMetaData, 1)
 
             ' This chooses which single row supplies the values: the last row when the flag is
-            ' set, otherwise the row reached by MoveNext.
+            ' set, otherwise the first row.
             If bReadLastRecordForVariables Then
                 pRowsetCursor.MoveLast()
             Else
-                pRowsetCursor.MoveNext()
+                pRowsetCursor.MoveFirst()
             End If
 
             Dim lNumberOfData As Long = CLng(pRowsetCursor.TotalRecordCount)
