@@ -68,42 +68,42 @@ Partial Module jnCrystal
 
             Dim oField As CrystalDecisions.ReportAppServer.DataDefModel.Field
 
-            ' Every position starts at 0 for each call, so nothing carries over from an earlier
-            ' report.
+            ' Every position starts at -1 (not found) for each call, so nothing carries over from
+            ' an earlier report.
             lngColumnIndex = 0
-            lngColumnUser1 = 0
-            lngColumnUser2 = 0
-            lngColumnUser3 = 0
-            lngColumnUser4 = 0
-            lngColumnUser5 = 0
-            lngColumnUser6 = 0
-            lngColumnUser7 = 0
-            lngColumnUser8 = 0
-            lngColumnUser9 = 0
-            lngColumnUser10 = 0
-            lngColumnUser11 = 0
-            lngColumnUser12 = 0
-            lngColumnUser13 = 0
-            lngColumnUser14 = 0
-            lngColumnUser15 = 0
-            lngColumnUser16 = 0
-            lngColumnUser17 = 0
-            lngColumnUser18 = 0
-            lngColumnUser19 = 0
-            lngColumnUser20 = 0
-            lngColumnUser21 = 0
-            lngColumnUser22 = 0
-            lngColumnUser23 = 0
-            lngColumnUser24 = 0
-            lngColumnUser25 = 0
-            lngColumnUser26 = 0
-            lngColumnUser27 = 0
-            lngColumnUser28 = 0
-            lngColumnUser29 = 0
-            lngColumnUser30 = 0
-            lngColumnOutputFile = 0
-            lngColumnBurstUserValue = 0
-            lngColumnBurstEmail = 0
+            lngColumnUser1 = -1
+            lngColumnUser2 = -1
+            lngColumnUser3 = -1
+            lngColumnUser4 = -1
+            lngColumnUser5 = -1
+            lngColumnUser6 = -1
+            lngColumnUser7 = -1
+            lngColumnUser8 = -1
+            lngColumnUser9 = -1
+            lngColumnUser10 = -1
+            lngColumnUser11 = -1
+            lngColumnUser12 = -1
+            lngColumnUser13 = -1
+            lngColumnUser14 = -1
+            lngColumnUser15 = -1
+            lngColumnUser16 = -1
+            lngColumnUser17 = -1
+            lngColumnUser18 = -1
+            lngColumnUser19 = -1
+            lngColumnUser20 = -1
+            lngColumnUser21 = -1
+            lngColumnUser22 = -1
+            lngColumnUser23 = -1
+            lngColumnUser24 = -1
+            lngColumnUser25 = -1
+            lngColumnUser26 = -1
+            lngColumnUser27 = -1
+            lngColumnUser28 = -1
+            lngColumnUser29 = -1
+            lngColumnUser30 = -1
+            lngColumnOutputFile = -1
+            lngColumnBurstUserValue = -1
+            lngColumnBurstEmail = -1
 
             jnLineInFile("Populate JNRR Crystal Variables - Begin")
 
