@@ -708,6 +708,15 @@ GoHere3:
         End If
         crClassRRSTS = Nothing
 
+        If oCrystalReport IsNot Nothing Then
+            Try
+                oCrystalReport.Close()
+                oCrystalReport.Dispose()
+            Catch ex As Exception
+            End Try
+            oCrystalReport = Nothing
+        End If
+
         Return boolReturnCODE
     End Function
 #End Region
