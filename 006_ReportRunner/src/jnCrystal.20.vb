@@ -68,6 +68,7 @@ Partial Module jnCrystal
     End Function
     Friend Function jnGetRecordSelection(ByVal strReportFileName As String) As String
         Dim vstrRecordSelection As String = ""
+        Dim vRptTemp As ReportDocument = Nothing
         Try
             Dim arrTempReportFile(4) As String
             arrTempReportFile(0) = jnGetGlobalVariables.gTempFolderUnique
@@ -84,7 +85,7 @@ Partial Module jnCrystal
             jnLogWrite("JNCRYSTAL.VB: Step 04: ReportDocument.Open")
             jnLogWrite("JNCRYSTAL.VB: Step 05: vLocalCryRpt.Load().")
 
-            Dim vRptTemp As ReportDocument = New ReportDocument()
+            vRptTemp = New ReportDocument()
             jnLogWrite("JNCRYSTAL.VB: Step 06: DataDefController.RecordSelectionFormula")
             ' The copy is loaded, not strReportFileName, so the source file is only read by
             ' CopyFile.
@@ -99,6 +100,13 @@ Partial Module jnCrystal
         Catch ex As Exception
             ' Any failure along the way returns an empty formula.
             vstrRecordSelection = ""
+            If vRptTemp IsNot Nothing Then
+                Try
+                    vRptTemp.Close()
+                    vRptTemp.Dispose()
+                Catch
+                End Try
+            End If
             jnLogWrite(DisplayError("jnGetRecordSelection", ex.Message))
         End Try
         Return vstrRecordSelection
