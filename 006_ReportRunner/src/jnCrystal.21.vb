@@ -38,6 +38,7 @@ Partial Module jnCrystal
         Dim intX As Integer = 20
         ' The wait form is shown before the report loads. Refresh paints it now, because the
         ' UI thread stays busy until the end of this method.
+        Try
         frmPleaseWait.Show()
         frmPleaseWait.Refresh()
         ClearCacheCR()
@@ -156,7 +157,6 @@ Partial Module jnCrystal
         Next
 
         objSubReport = Nothing
-        objSubReport = New CrystalDecisions.CrystalReports.Engine.ReportDocument
         ' Every object in every section is checked, because subreports can be placed in any
         ' section.
         Dim nSectionMax As Integer = objDataClass.ReportDefinition.Sections.Count - 1
@@ -264,16 +264,18 @@ Partial Module jnCrystal
             Next
         Next
 
-        ' The main report is closed only after all subreports opened from it are finished.
-        objDataClass.Close()
-        objDataClass.Dispose()
-
         ' This flag is set only after everything above completes. A missing report file
         ' returns earlier and leaves it False.
         bAdvancedDataConnectionInfoSet = True
 
+        Finally
+        ' The main report is closed only after all subreports opened from it are finished.
+        objDataClass.Close()
+        objDataClass.Dispose()
+
         frmPleaseWait.Close()
         frmPleaseWait.Dispose()
+        End Try
         ClearCacheCR()
     End Sub
 
