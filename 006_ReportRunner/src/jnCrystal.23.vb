@@ -29,19 +29,29 @@ Partial Module jnCrystal
             Try
                 ' If the key exists under either the Wow6432Node or the native Software path,
                 ' nothing is written. Opening with True requests write access.
-                If Not (Registry.LocalMachine.OpenSubKey("Software\Wow6432Node\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", True) Is Nothing And Registry.LocalMachine.OpenSubKey("Software\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", True) Is Nothing) Then
+                Dim pWowLovKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Wow6432Node\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", True)
+                Dim pNativeLovKey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", True)
+                Dim bLovKeyExists As Boolean = Not (pWowLovKey Is Nothing And pNativeLovKey Is Nothing)
+                If pWowLovKey IsNot Nothing Then pWowLovKey.Close()
+                If pNativeLovKey IsNot Nothing Then pNativeLovKey.Close()
+                Dim pWowBranchKey As RegistryKey = Nothing
+                If Not bLovKeyExists Then pWowBranchKey = Registry.LocalMachine.OpenSubKey("Software\Wow6432Node\" & regKey, True)
+                If pWowBranchKey IsNot Nothing Then pWowBranchKey.Close()
+                If bLovKeyExists Then
 
                     DisplayMessage("The Crystal LOV registry settings are already present.")
 
-                ElseIf Registry.LocalMachine.OpenSubKey("Software\Wow6432Node\" & regKey, True) Is Nothing Then
+                ElseIf pWowBranchKey Is Nothing Then
 
                     ' No Wow6432Node branch exists for this edition, so the key is created
                     ' under the native Software path.
-                    Registry.LocalMachine.CreateSubKey("Software\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", RegistryKeyPermissionCheck.ReadWriteSubTree)
+                    pRegistryKey = Registry.LocalMachine.CreateSubKey("Software\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", RegistryKeyPermissionCheck.ReadWriteSubTree)
+                    If pRegistryKey IsNot Nothing Then pRegistryKey.Close()
                     pRegistryKey = Registry.LocalMachine.OpenSubKey("Software\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", True)
 
                     ' A null value name sets the key's default value. Here it is DWORD 0.
                     Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", vbNullString, 0, RegistryValueKind.DWord)
+                    If pRegistryKey IsNot Nothing Then pRegistryKey.Close()
                     Registry.LocalMachine.Close()
 
                 Else
@@ -49,9 +59,11 @@ Partial Module jnCrystal
                     ' A Wow6432Node branch exists, so the key is created there instead of
                     ' under the native path.
                     pRegistryKey = Registry.LocalMachine.CreateSubKey("Software\Wow6432Node\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", RegistryKeyPermissionCheck.ReadWriteSubTree)
-                    Registry.LocalMachine.OpenSubKey("Software\Wow6432Node\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", True)
+                    If pRegistryKey IsNot Nothing Then pRegistryKey.Close()
+                    pRegistryKey = Registry.LocalMachine.OpenSubKey("Software\Wow6432Node\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", True)
 
                     Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Wow6432Node\" & regKey & "\Lov Settings\All Settings\Max Number of Values Displayed", vbNullString, 0, RegistryValueKind.DWord)
+                    If pRegistryKey IsNot Nothing Then pRegistryKey.Close()
                     Registry.LocalMachine.Close()
 
                 End If
@@ -229,6 +241,7 @@ Partial Module jnCrystal
         ' This runs on every path, including a missing file, where the document is still
         ' Nothing.
         Try
+            frmAuto.Dispose()
             If oAutoSavedReportDoc IsNot Nothing Then oAutoSavedReportDoc.Dispose()
             oAutoSavedReportDoc = Nothing
         Catch ex As Exception
