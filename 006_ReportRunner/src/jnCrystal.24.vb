@@ -95,7 +95,7 @@ Partial Module jnCrystal
         For Each celocaleX As Object In arryCeLocales
             ' Each entry is the locale text with the prefix removed, then the delimiter, then
             ' a 1-based number showing its position in enum order.
-            Dim intSysDefLanguage As Integer = arryListValuesFormatted.Add(CStr(celocaleX).Replace(c_strCeLocalePrefix, "") _
+            Dim intSysDefLanguage As Integer = arryListValuesFormatted.Add(celocaleX.ToString().Replace(c_strCeLocalePrefix, "") _
                                                                            & c_strListValuesDelimiter _
                                                                            & intStartItemNumber.ToString _
                                                                            & c_strListValuesEnd)
