@@ -107,16 +107,17 @@ Partial Module jnCrystal
 
                     ' A speech failure is logged here and does not stop the copy. The result is
                     ' then decided by the copy alone.
+                    Dim myVS As jnClassSpeech = Nothing
                     Try
-                        Dim myVS As jnClassSpeech
                         myVS = New jnClassSpeech
                         myVS.SpeakToFileWav(EleaseQuotes(GetFileNameMinusExt(myDiskFileDestinationOptions.DiskFileName)))
                         myVS.SpeakFromFile(myDiskFileDestinationOptions.DiskFileName)
                         myVS.Stop()
-                        myVS.Dispose()
                     Catch ex As Exception
                         LogThis(I(213310) & ex.Message)
                         DoTheExportOnly = False
+                    Finally
+                        If myVS IsNot Nothing Then myVS.Dispose()
                     End Try
 
                     LogThis(I(213395))
