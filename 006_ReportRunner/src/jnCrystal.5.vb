@@ -9,8 +9,8 @@ Partial Module jnCrystal
     Public Function RunReportAndOpenViewerWindow() As Boolean
         Dim frmViewer As frmCrystalViewer = Nothing
         ' This starting value is the result of every run that reaches AllDone without passing
-        ' JustClean, including the success path and the missing-file path. Only JustClean
-        ' reassigns it.
+        ' JustClean or the missing-file path, including the success path. Only JustClean and
+        ' the missing-file path reassign it.
         Dim blnReturn As Boolean = IntConstants.GetFlag(135356) <> 0
         Dim strReportMessage As String = ""
         jnDebugMessageAdd(StringResources.GetString(547587))
@@ -174,7 +174,7 @@ Partial Module jnCrystal
         End If
 
         jnDebugMessageAdd(StringResources.GetString(549630))
-        If Trim(pCrystalCustomViewerLogo) <> "" Then
+        If Trim(pCrystalCustomViewerLogo) <> "" AndAlso File.Exists(pCrystalCustomViewerLogo) Then
             jnDebugMessageAdd(StringResources.GetString(549693))
             ' Image.FromFile keeps the file open until the image is disposed.
             frmViewer.pictureboxCrystalLogo.Image = Image.FromFile(pCrystalCustomViewerLogo)
@@ -259,7 +259,7 @@ Partial Module jnCrystal
                     Dim strFiles() As String = Directory.GetFiles(Path.GetTempPath())
                     For Each strFileName As String In strFiles
                         If LCase(Path.GetExtension(strFileName)) = StringResources.GetString(9777) Then
-                            If String.Equals(LCase(strFileName), Path.GetFileName(LCase(Trim(pCrystalFileName)))) Then
+                            If String.Equals(LCase(Path.GetFileName(strFileName)), Path.GetFileName(LCase(Trim(pCrystalFileName)))) Then
                                 jnDebugMessageAdd(StringResources.GetString(542979) & strFileName & StringResources.GetString(203754) & File.GetLastWriteTime(strFileName).ToString)
                             End If
                         End If
@@ -556,7 +556,7 @@ SkipLogon:
                     jnDebugMessageAdd(StringResources.GetString(550375))
                     ' A report whose name matches this string has its refresh result replaced,
                     ' which changes which exit below is taken.
-                    If String.Equals(LCase(CrReportDocument.Name), UCase(StringResources.GetString(544483))) Then
+                    If String.Equals(LCase(CrReportDocument.Name), LCase(StringResources.GetString(544483))) Then
                         lngRefreshResult = IntConstants.GetFlag(135788)
                     End If
                     jnDebugMessageAdd(StringResources.GetString(550410))
@@ -644,22 +644,26 @@ SkipLogon:
                 Try
                     ' Window settings are stored per report under the file name without
                     ' extension. The value is either the maximised keyword or a delimited list
-                    ' of left, top, width, height and zoom. A malformed entry throws into the
-                    ' Catch below, which skips every Show call after it.
+                    ' of left, top, width, height and zoom. A malformed entry is logged and the
+                    ' Show calls after it still run.
                     Dim strWindowSettings As String = jnRegistryGetRegDefault(Path.GetFileNameWithoutExtension(pCrystalFileName), StringResources.GetString(550856), "")
-                    If strWindowSettings <> "" Then
-                        If strWindowSettings = StringResources.GetString(525236) Then
-                            frmViewer.WindowState = CType(IntConstants.GetFlag(135984), FormWindowState)
-                        Else
-                            frmViewer.Left = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(135988), StringResources.GetString(15098)))
-                            frmViewer.Top = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(135992), StringResources.GetString(15098)))
-                            frmViewer.Width = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(135996), StringResources.GetString(15098)))
-                            frmViewer.Height = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(136000), StringResources.GetString(15098)))
-                            frmViewer.intZoomValueSaved = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(136004), StringResources.GetString(15098)))
-                            frmViewer.StartPosition = CType(IntConstants.GetFlag(136008), FormStartPosition)
-                            frmViewer.WindowState = CType(IntConstants.GetFlag(136012), FormWindowState)
+                    Try
+                        If strWindowSettings <> "" Then
+                            If strWindowSettings = StringResources.GetString(525236) Then
+                                frmViewer.WindowState = CType(IntConstants.GetFlag(135984), FormWindowState)
+                            Else
+                                frmViewer.Left = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(135988), StringResources.GetString(15098)))
+                                frmViewer.Top = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(135992), StringResources.GetString(15098)))
+                                frmViewer.Width = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(135996), StringResources.GetString(15098)))
+                                frmViewer.Height = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(136000), StringResources.GetString(15098)))
+                                frmViewer.intZoomValueSaved = CInt(GetDelimitedItem(strWindowSettings, IntConstants.GetFlag(136004), StringResources.GetString(15098)))
+                                frmViewer.StartPosition = CType(IntConstants.GetFlag(136008), FormStartPosition)
+                                frmViewer.WindowState = CType(IntConstants.GetFlag(136012), FormWindowState)
+                            End If
                         End If
-                    End If
+                    Catch ex As Exception
+                        jnDebugMessageAdd(StringResources.GetString(551076) & ex.Message)
+                    End Try
                     ' Interactive runs show the viewer modelessly and return at once.
                     ' Command-line runs block in ShowDialog until the user closes the viewer,
                     ' except for the two listed product names.
@@ -744,14 +748,15 @@ SkipLogon:
 
         'Report file not found
         If Not jnGlobals.gbRunningCommandLine Then
-            ' This path goes straight to AllDone, so the return value keeps its starting
-            ' value. The missing file is still reported through WriteReturnMessage.
+            ' This path goes straight to AllDone with the failure return value. The missing
+            ' file is still reported through WriteReturnMessage.
             My.Forms.frmReportStatus.ShowReportStatus(IntConstants.GetFlag(136104) <> 0, pCrystalFileName & StringResources.GetString(3880))
         Else
             frmMain.Close()
             frmMain.Dispose()
         End If
         WriteReturnMessage(pCrystalFileName & StringResources.GetString(3880))
+        blnReturn = IntConstants.GetFlag(136108) <> 0
         GoTo AllDone
 
 ' Every early exit lands here. After the RDP refusal, frmViewer is still Nothing. The empty Catch
@@ -763,6 +768,13 @@ JustClean:
             frmViewer.Visible = IntConstants.GetFlag(136112) <> 0
             frmViewer.Close()
             frmViewer.Dispose()
+        Catch ex As Exception
+        End Try
+        Try
+            If CrReportDocument IsNot Nothing Then
+                CrReportDocument.Close()
+                CrReportDocument.Dispose()
+            End If
         Catch ex As Exception
         End Try
         Application.DoEvents()
@@ -820,7 +832,7 @@ AllDone:
                 oViewerMaster.oViewerMaster.vmDateTimeViaCommandLineClosed = strDateTimeEnd
             End If
             ' The exit code comes only from blnReturn. Any path that should record failure has
-            ' to go through JustClean.
+            ' to go through JustClean or the missing-file path.
             If blnReturn Then
                 oViewerMaster.oViewerMaster.vmReportExitReturnCode = IntConstants.GetFlag(136176)
             Else
