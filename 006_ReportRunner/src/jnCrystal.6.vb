@@ -37,12 +37,11 @@ Partial Module jnCrystal
 
         Dim subReportDocument As CrystalDecisions.CrystalReports.Engine.ReportDocument
         subReportDocument = Nothing
-        subReportDocument = New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
         Dim subReportObject As CrystalDecisions.CrystalReports.Engine.SubreportObject
         subReportObject = Nothing
 
-        For intSectionIndex As Integer = 1 To cryRpt.ReportDefinition.Sections.Count - 1
+        For intSectionIndex As Integer = 0 To cryRpt.ReportDefinition.Sections.Count - 1
 
             For intReportObjectIndex As Integer = 0 To cryRpt.ReportDefinition.Sections(intSectionIndex).ReportObjects.Count - 1
 
