@@ -133,6 +133,7 @@ Partial Module jnCrystal
           cryTableLogonInfo.ConnectionInfo = cryConnectionInfo
           ' The edited connection takes effect only once it is applied to the table.
           cryRPTTab.ApplyLogOnInfo(cryTableLogonInfo)
+          bReturnCode = True
 
           Exit For
         End If
@@ -155,8 +156,12 @@ Partial Module jnCrystal
           End If
         Loop
       End If
-      ' This is also reached when no table matched. The result is then True and the log shows the
-      ' name from the fresh TableLogOnInfo.
+      ' When no table matched, no login details were applied and the result is False.
+      If Not bReturnCode Then
+        LogEvent(AUDIT_WARNING, MSG_ONLY, strTableName & " - No matching table, Login details not applied to Access MDB.")
+        jnLoginAccessMDB = False
+        Exit Function
+      End If
       LogEvent(AUDIT_INFO, MSG_ONLY, cryTableLogonInfo.TableName & " - Successfully applied Login details to Access MDB.")
       jnLoginAccessMDB = True
 
