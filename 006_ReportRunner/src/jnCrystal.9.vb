@@ -61,11 +61,11 @@ Partial Module jnCrystal
                     'Added for Crystal RAS.
                     If cryRpt_ByRef.DataSourceConnections.Item(0).DatabaseName = "" Then
                         If cryRpt_ByRef.DataSourceConnections.Item(0).IntegratedSecurity <> True Then
-                            If jnTable.Location.IndexOf(".") Then
+                            If jnTable.Location.IndexOf(".") >= 0 Then
                                 jnApplyLocation(jnTable, jnTable.Location)
                             End If
                         End If
-                    ElseIf jnTable.Location.IndexOf(".") Then
+                    ElseIf jnTable.Location.IndexOf(".") >= 0 Then
                         jnApplyLocation(jnTable, jnTable.Location)
                     End If
                 End If
