@@ -25,7 +25,7 @@ Module jnDates
         tspTimeSpan = Date.Now.Subtract(dtDateIn)
         iDaysLeft = CType(Int(tspTimeSpan.TotalDays), Integer)
 
-        iDaysLeft = (CType((iDaysLeft), Integer)) - ONE_DAY
+        iDaysLeft = (CType((iDaysLeft), Integer))
         jnDaysSince = iDaysLeft
 
     End Function
@@ -49,8 +49,8 @@ Module jnDates
     ''' FREE TEXT SEARCH RECORDSETS (CRYSTAL TABLES) INTO THE RAW DATE TABLES.
     ''' </summary>
     Friend Function GetCurrentDateFormattedAs_YYYYMMDD() As String
-        ' Uses the local clock and the current culture's calendar.
-        Return Date.Now.ToString("yyyyMMdd")
+        ' Uses the local clock and the invariant culture's Gregorian calendar.
+        Return Date.Now.ToString("yyyyMMdd", System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
 End Module
