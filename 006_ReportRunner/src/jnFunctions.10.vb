@@ -131,10 +131,9 @@ Partial Module jnFunctions
             '* REMOVE 1 FROM THE INDEX SINCE VB ARRAYS START WITH ZERO
             lngIndex = lngIndex - 1
 
-            ' The delimiter is read as a regular expression, so characters such as | . * keep
-            ' their pattern meaning unless the caller escapes them. IgnoreCase lets a letter
-            ' delimiter match either case.
-            strTempWorkArea = Regex.Split(strStringIn, chrDelimit, RegexOptions.IgnoreCase)
+            ' The delimiter is escaped before use, so characters such as | . * are matched
+            ' literally. IgnoreCase lets a letter delimiter match either case.
+            strTempWorkArea = Regex.Split(strStringIn, Regex.Escape(chrDelimit), RegexOptions.IgnoreCase)
 
             If strTempWorkArea.Count <= lngIndex Then
                 Return ""
@@ -189,9 +188,9 @@ Partial Module jnFunctions
         ' name is inserted as given.
         pDataView.RowFilter = pDataField + " like '%" & Replace(strStringToSearchFor, "'", "''") & "%'"
         If pDataView.Count = 0 Then
-            bReturnBoolean = True
-        Else
             bReturnBoolean = False
+        Else
+            bReturnBoolean = True
         End If
 
         ' Any filter the view had before is cleared, not restored, so the caller's view shows
