@@ -159,7 +159,7 @@ Partial Module jnFunctions
 		If strDirectory <> gNB Then
 			Try
 				If jnIO_Exists(strDirectory) Then
-					Dim arrFiles = New DirectoryInfo(strDirectory).GetFiles()
+					Dim arrFiles = New DirectoryInfo(strDirectory).GetFiles("*", SearchOption.AllDirectories)
 					'reset the file attribute
 					For i = 0 To arrFiles.Length - 1
 						arrFiles(i).Attributes = FileAttributes.Normal
