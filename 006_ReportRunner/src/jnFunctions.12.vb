@@ -124,7 +124,7 @@ Partial Module jnFunctions
             strWork = ""
         Else
             Dim chrArray() As Char = jnGT("6679")
-            strWork = jnLeft(strDirectory, jnInstrRev(strDirectory, chrArray))
+            strWork = jnMid(strDirectory, jnInstrRev(strDirectory, chrArray) + 1)
         End If
         Return strWork
     End Function
@@ -143,8 +143,10 @@ Partial Module jnFunctions
         If strFileName = "" Then
             strWork = ""
         Else
-            ' The split is at the first dot, not the last, so "sales.q1.pdf" gives "q1.pdf".
-            strWork = jnMid(strFileName, jnInstr(strFileName, ".") + 1)
+            ' The split is at the last dot of the name part, so "sales.q1.pdf" gives "pdf".
+            Dim strNamePart As String = jnGetFileNamePart(strFileName)
+            Dim intDot As Integer = jnInstrRev(strNamePart, ".")
+            strWork = If(intDot = 0, "", jnMid(strNamePart, intDot + 1))
         End If
         Return strWork
     End Function
