@@ -1,12 +1,11 @@
 ' The parts of Form1 that jnFunctions and NewsXmlLoader read: the crash report's (jnFunctions.jnMsgCatastrophic) mail
-' being composed (cwEmailFile), the file the report is also kept in (cwEmailError) and the catalog of its texts
+' being composed (cwEmailFile) and the catalog of its texts
 ' (cwTextCatalog); and the batch window (Batch1). Form1 is Partial: other
 ' parts of the program read further members of it.
 Imports System.IO
 
 Partial Friend NotInheritable Class Form1
     Friend Shared ReadOnly cwEmailFile As New cwEmailMessage
-    Friend Shared ReadOnly cwEmailError As New cwEmailMessage
     Friend Shared ReadOnly cwTextCatalog As New cwTextCatalogReader
 
     ''' <summary>The batch window (NewsXmlLoader marks its batch as one to be saved).</summary>

@@ -27,11 +27,16 @@ Partial Module jnFunctions
             Form1.cwEmailFile.strText &= vbCrLf & "Customer:" & jnGetCurrentCusterNameAndInstance().strIndexNameAndInstance
             Dim strRecentOut2 As String
             strRecentOut2 = dirEXE() & "RecentErrorOut2.txt"
-            Dim SM2 As New StreamReader(strRecentOut2)
-            Form1.cwEmailFile.strHTMLBody = SM2.ReadToEnd()
+            If IO.File.Exists(strRecentOut2) Then
+                Using SM2 As New StreamReader(strRecentOut2)
+                    Form1.cwEmailFile.strHTMLBody = SM2.ReadToEnd()
+                End Using
+            Else
+                Form1.cwEmailFile.strHTMLBody = ""
+            End If
             Form1.cwEmailFile.strSendFrom = ""
             Form1.cwEmailFile.strSubject = "SOLLAZO Error C"
-            Form1.cwEmailError.strFileName = ".\POP\PleaseSendThisErrorReportToJK.txt"
+            Form1.cwEmailFile.strFileName = ".\POP\PleaseSendThisErrorReportToJK.txt"
             Form1.cwEmailFile.RefreshForm()
         Catch ex As Exception
             cwDebug("Double-error?")
@@ -60,10 +65,11 @@ Partial Module jnFunctions
 
                 Form1.cwEmailFile.strText &= String.Concat("vv:", strVersion)
                 Dim strRecentOut As String = dirEXE() & "RecentErrorOut.txt"
-                Dim SM As New StreamReader(strRecentOut)
-                ' This appends to the body already loaded from RecentErrorOut2.txt, so the email
-                ' holds both files.
-                Form1.cwEmailFile.strHTMLBody &= SM.ReadToEnd()
+                Using SM As New StreamReader(strRecentOut)
+                    ' This appends to the body already loaded from RecentErrorOut2.txt, so the email
+                    ' holds both files.
+                    Form1.cwEmailFile.strHTMLBody &= SM.ReadToEnd()
+                End Using
                 Form1.cwEmailFile.strHTMLBody &= String.Concat("<p>", eMsg, "</p>")
                 Form1.cwEmailFile.strHTMLBody &= String.Concat("<p>Customer: ", jnGetCurrentCusterNameAndInstance().strIndexNameAndInstance, "</p>")
                 Form1.cwEmailFile.strSubject = "Crash 1-c at:" & jnGetCurrentCusterNameAndInstance().strIndexNameAndInstance
@@ -169,6 +175,10 @@ Partial Module jnFunctions
 
         Catch ex As Exception
             Call jnDebug(ex.ToString())
+            FilesMatch = False
+        Finally
+            If fs1 IsNot Nothing Then fs1.Close()
+            If fs2 IsNot Nothing Then fs2.Close()
         End Try
         Return FilesMatch
     End Function
@@ -201,6 +211,8 @@ Partial Module jnFunctions
             End If
         Catch ex As System.Exception
             bExists = True
+        Finally
+            Service.Dispose()
         End Try
 
         jnDoesTaskExist = bExists
@@ -211,13 +223,16 @@ Partial Module jnFunctions
         Dim Service As New TaskService
         Dim taskDef As TaskDefinition = Service.NewTask
         If cwIsNullOrEmpty(strTaskName) Then
+            Service.Dispose()
             Return False
         End If
-        ' The result stays True whether or not DeleteTask throws; only an empty name gives False.
+        ' The result is False when the name is empty or DeleteTask throws.
         Try
             TaskService.Instance.RootFolder.DeleteTask(strTaskName, True)
         Catch exTaskDel As Exception
-            bDeleted = True
+            bDeleted = False
+        Finally
+            Service.Dispose()
         End Try
 
         jnDeleteScheduledTask = bDeleted
