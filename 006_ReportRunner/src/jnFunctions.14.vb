@@ -187,10 +187,11 @@ Partial Module jnFunctions
                 SelfReferenceHolder70.Log(StringResources.GetString(604084))
             End If
         Else
-            ' A failed second read sets the result, but execution still goes on to the build
-            ' and write steps, which then work on whatever arrUnEditedFieldInfo holds.
+            ' A failed second read sets the result and returns before the build and write
+            ' steps, so the file is left as it was.
             SelfReferenceHolder70.Log(StringResources.GetString(604167))
             functionReturnValue = IntConstants.GetFlag(145284) <> 0
+            Return functionReturnValue
         End If
 
         ' The counter is reset right before the build, so numbering counts only spanning data
