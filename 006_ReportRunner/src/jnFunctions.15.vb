@@ -51,28 +51,27 @@ Partial Module jnFunctions
                                 Select Case intCounter
 
                                     Case 0
-                                        ' Path.GetFileName keeps only the text after the last
-                                        ' slash of the search text. Characters that are invalid in
-                                        ' a path make it throw.
-                                        jnCopyFile(strFileName, dir & jnA("9AD1186C1D99CCA3FAB59BDAFF039F6E") & Path.GetFileName(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
+                                        ' Characters of the search text that are invalid in a
+                                        ' file name are replaced before it is used in the name.
+                                        jnCopyFile(strFileName, dir & jnA("9AD1186C1D99CCA3FAB59BDAFF039F6E") & jnReportFileNamePart(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
                                         intCounter += 1
 
                                     Case 1
-                                        Dim strSuccess As Boolean = jnCopyFile(strFileName, dir & jnA("9D49994EBB3E995FC093C7C8E229C454") & Path.GetFileName(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
+                                        Dim strSuccess As Boolean = jnCopyFile(strFileName, dir & jnA("9D49994EBB3E995FC093C7C8E229C454") & jnReportFileNamePart(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
                                         intCounter += 1
 
                                     Case 2
-                                        jnCopyFile(strFileName, dir & jnA("A4729697EDAC8CBA1BDC6CEE949E81EC") & Path.GetFileName(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
+                                        jnCopyFile(strFileName, dir & jnA("A4729697EDAC8CBA1BDC6CEE949E81EC") & jnReportFileNamePart(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
                                         intCounter += 1
 
                                     Case 3
-                                        jnCopyFile(strFileName, dir & jnA("4937EFD75B0AD9BC93A1DA244D1E5A5D") & Path.GetFileName(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
+                                        jnCopyFile(strFileName, dir & jnA("4937EFD75B0AD9BC93A1DA244D1E5A5D") & jnReportFileNamePart(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
                                         intCounter += 1
 
                                     Case 4
-                                        Dim strSuccess As Boolean = jnCopyFile(strFileName, dir & jnA("82E8A6847D124F5A0A538020418E06CE") & Path.GetFileName(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
+                                        Dim strSuccess As Boolean = jnCopyFile(strFileName, dir & jnA("82E8A6847D124F5A0A538020418E06CE") & jnReportFileNamePart(strStringToFind) & jnA("78331BD4B8A7CED7654AB45F80034DDC") & Path.GetFileName(strFileName), True)
                                         ' The counter goes from 4 to 9 here, which still passes
-                                        ' the ">= 5" test below.
+                                        ' the test below.
                                         intCounter += 5
                                         Exit For ' Exit After 5 results to keep the error report shorter
 
@@ -173,9 +172,9 @@ Partial Module jnFunctions
 
         End Select
 
-        ' The folder is opened only after five copies. With fewer copies it stays on disk,
-        ' possibly empty, and a message is shown instead.
-        If intCounter >= 5 Then
+        ' The folder is opened once at least one file was copied. With no copies it stays on
+        ' disk, empty, and a message is shown instead.
+        If intCounter > 0 Then
 
             dir.jnOpenFolder()
 
@@ -189,6 +188,15 @@ Partial Module jnFunctions
 
         End If
 
+        Return intCounter > 0
+
+    End Function
+
+    Private Function jnReportFileNamePart(strText As String) As String
+        For Each c As Char In Path.GetInvalidFileNameChars()
+            strText = strText.Replace(c, "_"c)
+        Next
+        Return strText
     End Function
 
 End Module
