@@ -131,7 +131,7 @@ Partial Module jnFunctions
                 ' kept.
                 If ts.Days > intDays Then
                     jnLog("jnFunctions.jnDeleteFilesInFolderBasedOnAge:  " & s)
-                    File.Delete(s)
+                    jnDeleteFileName(s)
                 End If
             Next
             '06/25/2013 assume this is a recursive option, in which there may be folders that also need to be deleted
@@ -139,10 +139,10 @@ Partial Module jnFunctions
                 Dim strDirectoryArray() As String
                 strDirectoryArray = Directory.GetDirectories(strDirectoryIn)
                 For Each sDirectory As String In strDirectoryArray
+                    ts = Now.Subtract(File.GetLastWriteTime(sDirectory))
                     ' The recursive call catches its own errors, so a failure inside one subfolder
                     ' does not stop this loop.
                     jnDeleteFilesInFolderBasedOnAge(sDirectory, intDays, bIncludeDirectories)
-                    ts = Now.Subtract(File.GetLastWriteTime(sDirectory))
                     If ts.Days > intDays Then
                         'see if directory is empty and then can delete
                         If ((Directory.GetFiles(sDirectory).Count + Directory.GetDirectories(sDirectory).Count) = 0) Then
