@@ -121,12 +121,14 @@ Partial Module jnFunctions
 			Try
 				' intEncoding is a code page number. An unknown code page throws here and goes
 				' through the same retry path as a failed read.
-				Dim stFile As System.IO.StreamReader = New System.IO.StreamReader(strFileName, Encoding.GetEncoding(intEncoding))
+				Dim strFileContents As String
+				Using stFile As System.IO.StreamReader = New System.IO.StreamReader(strFileName, Encoding.GetEncoding(intEncoding))
 
 				' Unlike the UTF-8 reader, ReadToEnd keeps the file's own line endings.
-				Dim strFileContents As String = stFile.ReadToEnd
+				strFileContents = stFile.ReadToEnd
 				stFile.Close()
 				stFile.Dispose()
+				End Using
 
 				If bUseMutex Then
 					oMutex._WaitTimeInSeconds = intTryAgain
@@ -173,7 +175,7 @@ Partial Module jnFunctions
 		End If
 
 		Try
-			Dim f As System.IO.StreamReader = System.IO.File.OpenText(strFileName)
+			Using f As System.IO.StreamReader = System.IO.File.OpenText(strFileName)
 			Dim strNextLine As String = f.ReadLine()
 
 			While Not strNextLine Is Nothing
@@ -187,6 +189,7 @@ Partial Module jnFunctions
 
 			f.Close()
 			f.Dispose()
+			End Using
 
 			jnLoadArrayPassedFromTextFile = True
 		Catch ex As Exception
@@ -204,7 +207,7 @@ Partial Module jnFunctions
 		End If
 
 		Try
-			Dim f As System.IO.StreamReader = System.IO.File.OpenText(strFileName)
+			Using f As System.IO.StreamReader = System.IO.File.OpenText(strFileName)
 			Dim strNextLine As String = f.ReadLine()
 
 			While Not strNextLine Is Nothing
@@ -215,6 +218,7 @@ Partial Module jnFunctions
 
 			f.Close()
 			f.Dispose()
+			End Using
 
 			jnLoadArrayPassedFromTextFileNoTrim = True
 		Catch ex As Exception
@@ -235,7 +239,7 @@ Partial Module jnFunctions
 		End If
 
 		Try
-			Dim f As System.IO.StreamReader = System.IO.File.OpenText(strFileName)
+			Using f As System.IO.StreamReader = System.IO.File.OpenText(strFileName)
 			Dim strNextLine As String = f.ReadLine()
 			Dim bAddedLine As Boolean = False
 
@@ -272,6 +276,7 @@ Partial Module jnFunctions
 
 			f.Close()
 			f.Dispose()
+			End Using
 
 			jnLoadArrayPassedFromTextFileForSmartHTML = True
 		Catch ex As Exception
