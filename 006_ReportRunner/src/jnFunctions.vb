@@ -133,6 +133,7 @@ Partial Module jnFunctions
 
             jnSaveStringToFileName(strFileName, strString, FileAccessMode:=FileMode.Create)
             jnOpenReadOnlyFileNameInNotepad(strFileName)
+            blnAnswer = True
 
 
         Catch ex As Exception
@@ -153,7 +154,7 @@ Partial Module jnFunctions
     Public Sub jnOpenExplorerFileName(strFileName As String)
         'If file does not exist, do nothing
         If jnFileExists(strFileName) Then
-            Dim returnExplorer As Process = Process.Start("explorer.exe /root, " & jnGetDirectoryNameFromFullyQualifiedName(strFileName))
+            Dim returnExplorer As Process = Process.Start("explorer.exe", "/root, " & jnGetDirectoryNameFromFullyQualifiedName(strFileName))
         End If
     End Sub
     Public Sub jnOpenFileNameByAssociation(strFileName As String)
@@ -226,16 +227,16 @@ Partial Module jnFunctions
         Dim strWorkstring As String
 
         ' Trim turns Nothing into "", so null input returns False.
-        strWorkstring = Trim(strIn)
+        strWorkstring = Trim(strIn).ToUpperInvariant
 
         Select Case strWorkstring
             Case ""
                 jnConvertToBoolean = False
-            Case "True"
+            Case "TRUE"
                 jnConvertToBoolean = True
             Case "T"
                 jnConvertToBoolean = True
-            Case "Yes"
+            Case "YES"
                 jnConvertToBoolean = True
             Case "Y"
                 jnConvertToBoolean = True
@@ -243,11 +244,11 @@ Partial Module jnFunctions
                 jnConvertToBoolean = True
             Case "-1"
                 jnConvertToBoolean = True
-            Case "False"
+            Case "FALSE"
                 jnConvertToBoolean = False
             Case "F"
                 jnConvertToBoolean = False
-            Case "No"
+            Case "NO"
                 jnConvertToBoolean = False
             Case "N"
                 jnConvertToBoolean = False
