@@ -45,6 +45,10 @@ Partial Module jnINIBatch
                             , C_MSG_BOX_INSTRUCTION_DEFAULT _
                             , "The maximum execution time for a Report Batch is set to " & C_vbTab & strNumberOfMinutes & " minutes." _
                             )
+        If blnReply Then
+          strNumberOfMinutes = "30"
+          Call jxWrite_INI_Value(C_INI_FILE_NAME, C_OPTIONS_SECTION, "MAX_EXECUTION_MINUTES", strNumberOfMinutes)
+        End If
       End If
     End If
     Return strNumberOfMinutes
@@ -82,12 +86,12 @@ Partial Module jnINIBatch
 
     jnINICheckForPreBatchRunSQLPreBatch = ""
 
-    Dim strPreBatchSQL As String = jxUCaseTrim(jnGet_INI_Value(csINIFileName, C_OPTIONS_SECTION, "RUN_SQL_PRE_BATCH", ""))
+    Dim strPreBatchSQL As String = Trim(jnGet_INI_Value(csINIFileName, C_OPTIONS_SECTION, "RUN_SQL_PRE_BATCH", ""))
     jnINICheckForPreBatchRunSQLPreBatch = ""
     If strPreBatchSQL = "" Then
       '' Ok - Not present or not set
     Else
-      ' The query passed on is the trimmed, upper-cased text, not the raw ini text. An empty
+      ' The query passed on is the trimmed ini text. An empty
       ' result and a query that returns nothing cannot be told apart.
       jnINICheckForPreBatchRunSQLPreBatch = jnFetchSingleData(csDBName, strPreBatchSQL, 1, 1, "")
       If jnINICheckForPreBatchRunSQLPreBatch = "" Then
@@ -105,12 +109,12 @@ Partial Module jnINIBatch
 
     jnINICheckForPostBatchIfGOODRunSQLPostBatch = ""
 
-    Dim strPostBatchSQL As String = jxUCaseTrim(jnGet_INI_Value(csINIFileName, C_OPTIONS_SECTION, "RUN_SQL_POST_BATCH_IF_GOOD", ""))
+    Dim strPostBatchSQL As String = Trim(jnGet_INI_Value(csINIFileName, C_OPTIONS_SECTION, "RUN_SQL_POST_BATCH_IF_GOOD", ""))
     jnINICheckForPostBatchIfGOODRunSQLPostBatch = ""
     If strPostBatchSQL = "" Then
       '' Ok - Not present or not set
     Else
-      ' As with the pre-batch query, the upper-cased text is run and an empty result is returned
+      ' As with the pre-batch query, the trimmed text is run and an empty result is returned
       ' as empty without a log entry.
       jnINICheckForPostBatchIfGOODRunSQLPostBatch = jnFetchSingleData(csDBName, strPostBatchSQL, 1, 1, "")
       If jnINICheckForPostBatchIfGOODRunSQLPostBatch = "" Then
@@ -128,7 +132,7 @@ Partial Module jnINIBatch
 
     jnINICheckForPostBatchIfBADRunSQLPostBatch = ""
 
-    Dim strPostBatchSQL As String = jxUCaseTrim(jnGet_INI_Value(csINIFileName, C_OPTIONS_SECTION, "RUN_SQL_POST_BATCH_IF_BAD", ""))
+    Dim strPostBatchSQL As String = Trim(jnGet_INI_Value(csINIFileName, C_OPTIONS_SECTION, "RUN_SQL_POST_BATCH_IF_BAD", ""))
     jnINICheckForPostBatchIfBADRunSQLPostBatch = ""
     If strPostBatchSQL = "" Then
       '' Ok - Not present or not set
