@@ -101,7 +101,7 @@ Partial Module jnINIBatch
         If jnINICheckForPDFEmailSubject = "" Then
             Exit Function
         End If
-        jnINICheckForPDFEmailSubject = jnPurgeWhiteSpace(jnINICheckForPDFEmailSubject)
+        jnINICheckForPDFEmailSubject = Trim(jnINICheckForPDFEmailSubject)
 
     End Function
     Public Function jnINICheckForPDFLinearizeForFastWebView() As String
