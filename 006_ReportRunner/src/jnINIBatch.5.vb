@@ -15,6 +15,7 @@ Partial Module jnINIBatch
     Friend Sub jnSet_MailListArrays(ByRef strEmailFile As String)
         Dim strCC As String = ""
         Dim strNewEmailFile As String = ""
+        Dim strMailTo As String = ""
 
         ' The temp copy is used only when a temp path with a directory was produced and the copy
         ' succeeded; otherwise the original path stays. strEmailFile is ByRef, so the caller sees
@@ -45,12 +46,12 @@ Partial Module jnINIBatch
             ' The global value is added as one entry and is not split on jn.strDelimiterArray as
             ' batch values are.
             If jnMail.strMailArrayListTo.Count = 0 Then  ' if no "to" address defined in the batch specific INI then use what is in the global INI
-                jnINIGetKeyString(strSection:=strINISettingsSection, strKey:="Mail To", strToSearch:=strEmailFile)
-                jnMail.strMailArrayListTo.Add(strEmailFile)
+                jnINIGetKeyString(strSection:=strINISettingsSection, strKey:="Mail To", strToSearch:=strMailTo)
+                jnMail.strMailArrayListTo.Add(strMailTo)
             End If
         End If
 
-        strCC = jnGetDirectoryFromFileSpec(jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail CC", strAlternateBatchXMLFileName:=strEmailFile))
+        strCC = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail CC", strAlternateBatchXMLFileName:=strEmailFile)
 
         If jnStringHasLength(strInputToTest:=strCC) = True Then  ' 7.4.062 04-Jul-2014
             jnStringToArrayList(strStringIn:=strCC, strDelimiters:=jn.strDelimiterArray, arrToAddTo:=jnMail.strMailArrayListCC, strDelimiterUsed:="")
@@ -64,19 +65,20 @@ Partial Module jnINIBatch
         End If
 
         ' 7.2.51 17-JUL-2012
-        strCC = jnGetDirectoryFromFileSpec(jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail CC Append", strAlternateBatchXMLFileName:=strEmailFile))
-        ' Both Append and Replace add to the CC list, and neither clears it; whitespace-only
+        strCC = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail CC Append", strAlternateBatchXMLFileName:=strEmailFile)
+        ' Append adds to the CC list and Replace clears it first; whitespace-only
         ' values are skipped.
         If Trim(strCC) <> "" Then
             jnMail.strMailArrayListCC.Add(strCC)
         End If
 
-        strCC = jnGetDirectoryFromFileSpec(jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail CC Replace", strAlternateBatchXMLFileName:=strEmailFile))
+        strCC = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail CC Replace", strAlternateBatchXMLFileName:=strEmailFile)
         If Trim(strCC) <> "" Then
+            jnMail.strMailArrayListCC.Clear()
             jnMail.strMailArrayListCC.Add(strCC)
         End If
 
-        strCC = jnGetDirectoryFromFileSpec(jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="BCC", strAlternateBatchXMLFileName:=strEmailFile))
+        strCC = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="BCC", strAlternateBatchXMLFileName:=strEmailFile)
         If jnStringHasLength(strInputToTest:=strCC) = True Then  ' 7.4.974 08-SEP-2016
             jnStringToArrayList(strStringIn:=strCC, strDelimiters:=jn.strDelimiterArray, arrToAddTo:=jnMail.strMailArrayListBCC, strDelimiterUsed:="")
         Else
@@ -87,14 +89,15 @@ Partial Module jnINIBatch
             End If
         End If
 
-        strCC = jnGetDirectoryFromFileSpec(jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="BCC Append", strAlternateBatchXMLFileName:=strEmailFile))
-        ' Both BCC Append and BCC Replace add to the BCC list, and neither clears it.
+        strCC = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="BCC Append", strAlternateBatchXMLFileName:=strEmailFile)
+        ' BCC Append adds to the BCC list and BCC Replace clears it first.
         If Trim(strCC) <> "" Then
             jnMail.strMailArrayListBCC.Add(strCC)
         End If
 
-        strCC = jnGetDirectoryFromFileSpec(jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="BCC Replace", strAlternateBatchXMLFileName:=strEmailFile))
+        strCC = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="BCC Replace", strAlternateBatchXMLFileName:=strEmailFile)
         If Trim(strCC) <> "" Then
+            jnMail.strMailArrayListBCC.Clear()
             jnMail.strMailArrayListBCC.Add(strCC)
         End If
     End Sub
@@ -166,7 +169,7 @@ Partial Module jnINIBatch
                 ' 8.0.714 27-SEP-2021
                 Return jnPathCombine(strDirectoryIn:=jnRR_GetTempDirectoryFullPathMandatory(), strFileNameIn:=ReportRunner.jnRRBatchOutputFilesArrayList(ReportRunner.strPDFMegeFileListNameAndExtension))
             End If
-            Return jnPathCombine(strDirectoryIn:=jnRR_GetTempDirectoryFullPathMandatory(), strFileNameIn:=ReportRunner.jnRRBatchOutputFilesArrayList("Export 1"))
+            Return jnPathCombine(strDirectoryIn:=jnRR_GetTempDirectoryFullPathMandatory(), strFileNameIn:=strFilename)
         Catch ex As Exception
             Return ""
         End Try
@@ -193,12 +196,13 @@ Partial Module jnINIBatch
             strMailSubject = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail Subject")
             strSubjectAppend = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail Subject Append")
 
-            jnStringToArrayList(strStringIn:=strMailSubject, strDelimiters:=jn.strDelimiterArray, arrToAddTo:=jnMail.strMailArrayListTo, strDelimiterUsed:="")
-
             strMailSubject = jnINICheckForBatchSpecificINISetting(strSection:=strINISettingsSection, strSetting:="Mail Subject")
 
             If (jnStringHasLength(strInputToTest:=strMailSubject)) Then
                 jnMail.strMailSubject = strMailSubject
+            End If
+            If (jnStringHasLength(strInputToTest:=strSubjectAppend)) Then
+                jnMail.strMailSubject = jnMail.strMailSubject + strSubjectAppend
             End If
 
             ' An empty file name sends mail only when bIgnoreFileNameIn is True; otherwise only a
