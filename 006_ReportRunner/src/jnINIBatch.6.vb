@@ -183,9 +183,9 @@ Partial Module jnINIBatch
   Friend Function jnINICheckForFTPSettingPassive(ByVal strServer As String) As Boolean
     Dim blnResult As Boolean = cJN_TRUE
     ' Any value other than the true or default marker is written back to the settings as the
-    ' default and treated as enabled, so an unrecognised entry is repaired on first read.
+    ' true marker and treated as enabled, so an unrecognised entry is repaired on first read.
     If Trim(cui.CleanStringUI(jnINIGetStringSetting(cJN_FTP_SETTINGS, strServer & cJN_PASSIVE))) <> cJN_PASSIVE_TRUE And Trim(cui.CleanStringUI(jnINIGetStringSetting(cJN_FTP_SETTINGS, strServer & cJN_PASSIVE))) <> cJN_PASSIVE_DEFAULT Then
-      Call jnINIUpdateSetting(cJN_FTP_SETTINGS, strServer & cJN_PASSIVE, cJN_PASSIVE_DEFAULT)
+      Call jnINIUpdateSetting(cJN_FTP_SETTINGS, strServer & cJN_PASSIVE, cJN_PASSIVE_TRUE)
       blnResult = cJN_TRUE
       Call cmnddatalogging.jnDataLoggingAdd("INI: Passive Enabled")
     ElseIf Trim(cui.CleanStringUI(jnINIGetStringSetting(cJN_FTP_SETTINGS, strServer & cJN_PASSIVE))) = cJN_PASSIVE_TRUE Then
