@@ -124,11 +124,11 @@ Partial Module jnINIBatch
     ' entry group is tested.
     For i = jnConstBatchOutputFilesSectionIndex + jnConstBatchOutputFilesSectionBaseIndex To _
         jnRRBatchOutputFilesArrayList.Count - jnConstBatchOutputFilesSectionBaseIndex Step jnConstBatchOutputFilesSectionMult
-      ' Every one of the four InStr tests must exceed jnConstNotFound before the file is deleted.
+      ' Any one of the four InStr tests exceeding jnConstNotFound causes the file to be deleted.
       ' Names are trimmed and uppercased before each test.
-      If (InStr(1, Trim(UCase(If(bSearchDupInput, jnRRBatchOutputFilesDupsremovedArrayList.Item(i), jnRRBatchOutputFilesArrayList.Item(i)))), jnConstExtInputCsv) > jnToLong(jnConstNotFound) And
-         InStr(1, Trim(UCase(If(bSearchDupInput, jnRRBatchOutputFilesDupsremovedArrayList.Item(i), jnRRBatchOutputFilesArrayList.Item(i)))), Trim(UCase(jnConstExtExcel))) > jnToLong(jnConstNotFound) And
-         InStr(1, Trim(UCase(If(bSearchDupInput, jnRRBatchOutputFilesDupsremovedArrayList.Item(i), jnRRBatchOutputFilesArrayList.Item(i)))), Trim(UCase(jnConstExtExcelC))) > jnToLong(jnConstNotFound) And
+      If (InStr(1, Trim(UCase(If(bSearchDupInput, jnRRBatchOutputFilesDupsremovedArrayList.Item(i), jnRRBatchOutputFilesArrayList.Item(i)))), jnConstExtInputCsv) > jnToLong(jnConstNotFound) Or
+         InStr(1, Trim(UCase(If(bSearchDupInput, jnRRBatchOutputFilesDupsremovedArrayList.Item(i), jnRRBatchOutputFilesArrayList.Item(i)))), Trim(UCase(jnConstExtExcel))) > jnToLong(jnConstNotFound) Or
+         InStr(1, Trim(UCase(If(bSearchDupInput, jnRRBatchOutputFilesDupsremovedArrayList.Item(i), jnRRBatchOutputFilesArrayList.Item(i)))), Trim(UCase(jnConstExtExcelC))) > jnToLong(jnConstNotFound) Or
          InStr(1, Trim(UCase(If(bSearchDupInput, jnRRBatchOutputFilesDupsremovedArrayList.Item(i), jnRRBatchOutputFilesArrayList.Item(i)))), Trim(UCase(jnConstExtLiteralPdf))) > jnToLong(jnConstNotFound)) Then
         bDidOutput = jnDeleteFileSingle(If(bSearchDupInput, jnRRBatchOutputFilesDupsremovedArrayList.Item(i), jnRRBatchOutputFilesArrayList.Item(i)))
       End If
