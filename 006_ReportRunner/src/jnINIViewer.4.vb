@@ -20,7 +20,7 @@ Partial Module jnINIViewer
                 'example: "ntracking.dbf" + CHR(0) + "ntracking.ini" + CHR(0) + "NTK_Schema"
                 'The example file means: ntracking.dbf must have a table called ntracking.ini and be found under the folder called NTK_Schema
                 'compare the last part of the file:
-                If Not gAppFolder & Mid(strIniFile, InStrRev(strIniFile, COMMON_SEPARATOR) + 1) = gAppFolder Then
+                If Not Directory.Exists(gAppFolder & Mid(strIniFile, InStrRev(strIniFile, COMMON_SEPARATOR) + 1)) Then
                     strIniFile = ""
                 Else
                     Return strIniFile
