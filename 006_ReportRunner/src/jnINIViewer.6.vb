@@ -46,7 +46,7 @@ Partial Module jnINIViewer
                 bShowViewerButtonsDuringAutoRefresh = True
             ElseIf strShowViewerButtonsDuringAutoRefresh = "0" Then
                 bShowViewerButtonsDuringAutoRefresh = False
-                modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Post_Auto_Refresh_To_Accessible_Web, "1")
+                modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Post_Auto_Refresh_To_Accessible_Web, "0")
             End If
             Return bShowViewerButtonsDuringAutoRefresh
         End If
@@ -69,7 +69,7 @@ Partial Module jnINIViewer
             bEnableAutoRefreshCountDown = True
         ElseIf strEnableAutoRefreshCountDown = "0" Then
             bEnableAutoRefreshCountDown = False
-            modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Enable_Auto_Refresh_Countdown_Timer, "1")
+            modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Enable_Auto_Refresh_Countdown_Timer, "0")
         End If
         Return bEnableAutoRefreshCountDown
     End Function 'jnINI_CheckForEnableAutoRefreshCountDown 
@@ -88,10 +88,11 @@ Partial Module jnINIViewer
             ' comparison, not a numeric one.
             Select Case strShowAlerts
                 Case Is = jnINI_INISetting_Show_Alerts_When_Opening_Viewer_FALSE
-                    Dim iResult As Integer = modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Show_Alerts_When_Opening_Viewer, jnINI_INISetting_Show_Alerts_When_Opening_Viewer_TRUE)
-                Case Is = jnINI_INISetting_Show_Alerts_When_Opening_Viewer_TRUE
                     Dim iResult As Integer = modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Show_Alerts_When_Opening_Viewer, jnINI_INISetting_Show_Alerts_When_Opening_Viewer_FALSE)
+                Case Is = jnINI_INISetting_Show_Alerts_When_Opening_Viewer_TRUE
+                    Dim iResult As Integer = modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Show_Alerts_When_Opening_Viewer, jnINI_INISetting_Show_Alerts_When_Opening_Viewer_TRUE)
                 Case Is > jnINI_INISetting_Show_Alerts_When_Opening_Viewer_TRUE
+                    strShowAlerts = jnINI_INISetting_Show_Alerts_When_Opening_Viewer_TRUE
                     Dim iResult As Integer = modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Show_Alerts_When_Opening_Viewer, jnINI_INISetting_Show_Alerts_When_Opening_Viewer_TRUE)
                 ' An empty or unmatched value is returned as TRUE and written back, so the key
                 ' exists after the first read.
@@ -110,7 +111,7 @@ Partial Module jnINIViewer
         Dim bShowZeroRecordsReports As Boolean = False
         gstrINIFile = jnINI_VerifyINIDirectory(Application.StartupPath & jnINI_INI_Reports)
         Dim strShowZeroRecordsReports As String = modFileIO.INIGet(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Show_ZeroRecords_Reports_By_Default)
-        If strShowZeroRecordsReports = jnINI_INISetting_Show_ZeroRecords_Reports_By_Default_FALSE Then
+        If strShowZeroRecordsReports = jnINI_INISetting_Show_ZeroRecords_Reports_By_Default_TRUE Then
             bShowZeroRecordsReports = True
         Else
             Dim iResult As Integer = modFileIO.INIWrite(gstrINIFile, jnINI_INISection_Viewer, jnINI_INISetting_Show_ZeroRecords_Reports_By_Default, jnINI_INISetting_Show_ZeroRecords_Reports_By_Default_FALSE)
