@@ -21,10 +21,9 @@ Partial Module jnINIViewer
 
         'If not in legacy mode then check the multi user config file
         Try
-            ' This method uses "Set Show All Directories" from the portable file to choose between
-            ' the multi-user and portable sources. The Hide methods use "Multi User Mode" for that
-            ' choice instead.
-            boolMultiUserCheck = cBoolCheck(INIGetString(gblnPortableModeCrippled, "Settings", "Set Show All Directories"))
+            ' This method uses "Multi User Mode" from the portable file to choose between
+            ' the multi-user and portable sources, as the Hide methods do.
+            boolMultiUserCheck = cBoolCheck(INIGetString(gblnPortableModeCrippled, "Settings", "Multi User Mode"))
 
             'Check if the user is in multi user mode
             If boolMultiUserCheck = True Then
