@@ -1275,13 +1275,24 @@ Partial Module jnMail
 
                     jnLog.Log(jnNetwork.objMailMan.LastErrorText)
 
-                    frmMain.grpSMTP.lblSMTPStatus.Text = "E-mail failed"
-                    frmMain.grpSMTP.lblSMTPStatus.Refresh()
+                    strTempChilkatForm = strChilkatForm.ToLower()
+
+                    If strTempChilkatForm = LCase("Advanced") Then
+
+                        frmMain.grpAdvanced.lblAdvancedStatus.Text = "E-mail failed"
+                        frmMain.grpAdvanced.lblAdvancedStatus.Refresh()
+
+                    Else
+
+                        frmMain.grpSMTP.lblSMTPStatus.Text = "E-mail failed"
+                        frmMain.grpSMTP.lblSMTPStatus.Refresh()
+
+                    End If
 
                 End If
 
                 'save a copy to the IMAP folder
-                If strIMAPServer <> "" And strIMAPBox <> "" Then
+                If bRet And strIMAPServer <> "" And strIMAPBox <> "" Then
 
                     jnLog.Log("Saving a copy to the IMAP folder")
 
@@ -1405,6 +1416,8 @@ Partial Module jnMail
 
                                 jnLog.Log("The copy was not saved to the IMAP folder")
 
+                                objImap.Disconnect()
+
                                 Exit Try
 
                             End If
@@ -1418,6 +1431,8 @@ Partial Module jnMail
                                 jnLog.Log("IMAP login failed: " & objImap.LastErrorText)
 
                                 jnLog.Log("The copy was not saved to the IMAP folder")
+
+                                objImap.Disconnect()
 
                                 Exit Try
 
@@ -1435,6 +1450,8 @@ Partial Module jnMail
 
                             jnLog.Log("The copy was not saved to the IMAP folder")
 
+                            objImap.Disconnect()
+
                             Exit Try
 
                         End If
@@ -1450,6 +1467,8 @@ Partial Module jnMail
                         jnLog.Log("IMAP append failed: " & objImap.LastErrorText)
 
                         jnLog.Log("The copy was not saved to the IMAP folder")
+
+                        objImap.Disconnect()
 
                         Exit Try
 
