@@ -71,6 +71,12 @@ Partial Module jnMail
 
             success = mailman.SendEmail(email)
 
+            mailman.CloseSmtpConnection()
+
+            If Not success Then
+                jnDialog.jnErrorMessageBox(glbErrorOccurredWhileTrying & " 'jnOpenTicketWithAttachments'")
+            End If
+
             strChilkatForm = ""
 
         Catch ex As Exception
