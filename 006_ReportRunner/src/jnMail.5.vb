@@ -202,9 +202,9 @@ Partial Module jnMail
                     ' INI entries are read as "path->display name". Up to 99 slots are
                     ' checked, and only for non-burst notification reports.
                     For bo = 1 To 99
-                        strAttachmentEntry = GetINIValue("EmailAttachments", "Attachment" & bo.ToString, "")
-                        ' A missing key returns "", which is not "0". So an unset slot is
-                        ' handled as a missing file. An entry of "0" in slots 1 to 9 is
+                        strAttachmentEntry = GetINIValue("EmailAttachments", "Attachment" & bo.ToString, "0")
+                        ' A missing key returns "0", so an unset slot is handled like an
+                        ' entry of "0". An entry of "0" in slots 1 to 9 is
                         ' skipped and the scan goes on. Only a "0" at slot 10 or later ends
                         ' it.
                         If strAttachmentEntry <> "0" Then
