@@ -34,8 +34,8 @@ Module jnNetwork
             If jnTwitterDoPinSetupForUser() Then
                 Call UtilityM.ShowDebugInfo("Twitter token setup complete.  Redo tweet, rc=" & bRetVal)
                 ' The repeat call passes False, so setup is attempted at most once. Its result is
-                ' not passed back; this branch returns True after a successful setup.
-                Call jnDoTwitterPost(pstrTweetMessage, False)
+                ' returned as this branch's result.
+                bRetVal = jnDoTwitterPost(pstrTweetMessage, False)
             Else
                 Call UtilityM.ShowDebugInfo("Twitter token setup failed.  rc=" & bRetVal)
                 bRetVal = False
@@ -305,7 +305,7 @@ Module jnNetwork
                         Else
                             Call UtilityM.ShowDebugInfo("Keyfile does not exist - cannot transfer data.  Skipping ToEndClick Routine: " & strKeyFile)
                             bRetVal = bBoolFail
-                            Return bRetVal
+                            Exit Do
                         End If
                         Dim privKey As Chilkat.SshKey
                         Dim strKeyText As String
@@ -314,7 +314,7 @@ Module jnNetwork
                         If Not privKey.LastMethodSuccess Then
                             Call UtilityM.ShowDebugInfo(privKey.LastErrorText)
                             bRetVal = bBoolFail
-                            Return bRetVal
+                            Exit Do
                         End If
 
                         If Not jnIsBlank(strServerPassword) Then
@@ -338,7 +338,7 @@ Module jnNetwork
                             Call UtilityM.ShowDebugInfo("Keyfile not correct format (must be Putty or OpenSSH private key - cannot transfer data.  Skipping transfer: " & strKeyFile)
                             Call UtilityM.ShowDebugInfo(privKey.LastErrorText)
                             bRetVal = bBoolFail
-                            Return bRetVal
+                            Exit Do
                         End If
 
                         bRetVal = ckSFTP.AuthenticatePk(strServerID, privKey)
@@ -613,10 +613,10 @@ Module jnNetwork
 
     Friend Function jnGetUserDocumentsFolder() As String
         Try
-            jnGetUserDocumentsFolder = New System.IO.FileInfo(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)).DirectoryName
+            jnGetUserDocumentsFolder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         Catch ex As Exception
             Call UtilityM.ShowDebugInfo("Error getting user documents folder: " & ex.Message)
-            jnGetUserDocumentsFolder = New System.IO.FileInfo(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)).DirectoryName
+            jnGetUserDocumentsFolder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         End Try
     End Function
 
@@ -691,8 +691,8 @@ Module jnNetwork
 
         Try
             Dim myResultPropColl As System.DirectoryServices.SearchResult
-            ' If no user matches, FindOne gives Nothing. The next line then throws and the empty
-            ' catch returns the list as built so far.
+            ' If no user matches, FindOne gives Nothing. The next line then throws and the catch
+            ' logs the error and returns Nothing.
             myResultPropColl = search.FindOne
 
             Dim resultCount As Integer = myResultPropColl.Properties("memberOf").Count
@@ -729,6 +729,8 @@ Module jnNetwork
             End If
 
         Catch ex As Exception
+            Call UtilityM.ShowDebugInfo("Error getting groups for " & username & ": " & ex.Message)
+            Return Nothing
         End Try
 
         Return listRetValNames
