@@ -8,8 +8,8 @@ Partial Module jnQuickPDF
     ''' <summary>
     ''' Places one item on the selected page and writes the result back over strInputFileName.
     ''' Edits are saved to a temporary file first, and the original is replaced only afterwards
-    ''' through jnCopyFile. The return value starts from a setting and is changed only when that
-    ''' copy fails.
+    ''' through jnCopyFile. The return value starts from a setting and is changed only when the
+    ''' document cannot be unlocked or loaded, or that copy fails.
     ''' </summary>
     Private Function jnCreatePDFFormField(ByVal strInputFileName As String, ByVal strPasswordForOpening As String, ByVal strPageNumberOrFirstOrLastOrRelativeToLast As String, ByVal strType As String, ByVal strStyle As String, ByVal strFieldName As String, ByVal intTop As Integer, ByVal intLeft As Integer, ByVal intWidth As Integer, ByVal intHeight As Integer, ByVal strValueOrPipedValues As String, ByVal strFontName As String, ByVal intFontSize As Integer, ByVal strColorForegroundPipedRGB As String, ByVal strColorBackgroundPipedRGB As String, ByVal strBorderStylePiped As String, ByVal strBorderColorPipedRGB As String, ByVal strURL As String) As Boolean
 
@@ -24,6 +24,7 @@ Partial Module jnQuickPDF
         ' Path.GetTempFileName creates an empty file on disk as well as returning its name. It
         ' is deleted at the end on every path, including when the unlock check fails.
         Dim strTempFileName As String = Path.GetTempFileName()
+        Try
 
         ' The same resource string is removed from every text argument before any of them is
         ' parsed or split. That includes the piped lists, so the removal happens before the
@@ -39,9 +40,7 @@ Partial Module jnQuickPDF
 
         'begin processing
 
-        If report.UnlockKey(strQuickPDFUnlockKey) = SettingsReader.GetFlag(152216) Then
-
-            report.LoadFromFile(strInputFileName, strPasswordForOpening)
+        If report.UnlockKey(strQuickPDFUnlockKey) = SettingsReader.GetFlag(152216) AndAlso report.LoadFromFile(strInputFileName, strPasswordForOpening) <> 0 Then
 
             ' The page count is read once, before NewPage can run. The relative and last-page
             ' choices below use this value, not the count after a page is added.
@@ -529,6 +528,8 @@ Partial Module jnQuickPDF
             ' original file untouched.
             report.SaveToFile(strTempFileName)
 
+        Else
+            jnCreatePDFFormField = False
         End If
 
         report = Nothing
@@ -540,8 +541,10 @@ Partial Module jnQuickPDF
             jnCreatePDFFormField = SettingsReader.GetFlag(153136) <> 0
         End If
 
+        Finally
         ' The temporary file is removed whether or not the copy happened.
         jnDeleteFile(strTempFileName)
+        End Try
 
     End Function
 
