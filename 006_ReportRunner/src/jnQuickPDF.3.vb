@@ -22,6 +22,8 @@ Partial Module jnQuickPDF
         Dim strTempFile_fileholder As String = modUtilities.GetTempFileName()
         Dim strTempFileVerify As String = modUtilities.GetTempFileName()
 
+        Try
+
         ' All PDF work depends on the unlock returning 1; otherwise nothing is written and the
         ' call fails.
         If pQuickPDF.UnlockKey(strQuickPDFUnlockKey) = 1 Then
@@ -119,6 +121,10 @@ Partial Module jnQuickPDF
             blnAns = VERIFIED_AND_FAILED
             AppendTextToLog("Failed to Unlock QuickPDF.")
         End If
+        Finally
+            Delete_File(strTempFile_fileholder)
+            Delete_File(strTempFileVerify)
+        End Try
 
         ' From here on, only the output file is worked on, not the merge temp files.
         pQuickPDF = Nothing
