@@ -41,6 +41,10 @@ Partial Module jnQuickPDF
 
         Dim alCommandLines As New ArrayList
         Dim booGotScriptFile As Boolean = jnQuickPDF_Get_Commandlines_From_Script_File(strPDFFormFieldsScriptFileName, alCommandLines)
+        If booGotScriptFile = False Then
+            booReturnResult = False
+            Return booReturnResult
+        End If
 
         Dim alCommands As New ArrayList
 
@@ -52,6 +56,10 @@ Partial Module jnQuickPDF
             jnList_Clear(alCommands)
 
             Dim booExtractedCommandsOK As Boolean = jnQuickPDF_Extract_Commands_From_Commandline(jnArray_ToString(jnArrayList_GetValue(alCommandLines, x)), alCommands)
+            If booExtractedCommandsOK = False Then
+                booReturnResult = False
+                Return booReturnResult
+            End If
 
             ' The first pass runs only the Get and Check Exists lines, so a script that would fail
             ' at one of those steps stops here, before any Modify or Save has written to the file.
@@ -73,6 +81,10 @@ Partial Module jnQuickPDF
             jnList_Clear(alCommands)
 
             Dim booExtractedCommandsOK As Boolean = jnQuickPDF_Extract_Commands_From_Commandline(jnArray_ToString(jnArrayList_GetValue(alCommandLines, x)), alCommands)
+            If booExtractedCommandsOK = False Then
+                booReturnResult = False
+                Return booReturnResult
+            End If
 
             If jnArray_ToString(jnArrayList_GetValue(alCommands, 0)) = jnQP_PDF_Form_Fields_Get_Entry Then
                 '100,511,20,3,50D, name
@@ -84,10 +96,11 @@ Partial Module jnQuickPDF
                 End If
 
                 ' Reaching three or more stored items here means the previous Get was never
-                ' followed by a Save. This only logs and shows a message; processing continues.
+                ' followed by a Save. This logs, shows a message and drops the unsaved values; processing continues.
                 If jnArrayList_GetCount(alPDFFormFields) >= 3 Then
                     jnQuickPDF_Log(jnQuickPDF_PDF_Form_Fields_Get_Entry_Error & strPDFFileName, strErrors_Folder & jnQuickPDF_PDF_FormField_Error_Log_File_Name, 1981)
                     jnMsgBox(jnQuickPDF_PDF_Form_Fields_Get_Entry_Error & strPDFFileName, 2020)
+                    jnList_Clear(alPDFFormFields)
                 End If
 
                 'get the value that's in the PDF form into the list
@@ -239,7 +252,7 @@ Partial Module jnQuickPDF
                     intNoPrintHighRes = jnNumberZero
                 End If
 
-                Dim intEncryptionLevel As Integer = jnNumberZero
+                Dim intEncryptionLevel As Integer = 3
 
                 Dim intProtectResult As Integer = objDebenuPDFLibrary.SetPassword(strPDFFileName, strReturnFile, strPassword, intEncryptionLevel,
                                             intNoModify, intNoCopy, intNoExtract, intNoAdd, intNoFill, intNoAssemble, intNoPrint, intNoDigital, intNoPrintHighRes)
