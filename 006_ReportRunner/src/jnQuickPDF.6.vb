@@ -8,7 +8,7 @@ Imports Report_Runner.DebenuPDFLibraryDLL1811
 Partial Module jnQuickPDF
 
     ''' <summary>
-    ''' Returns False only when the unlock key is rejected or an exception is thrown.
+    ''' Returns False when the unlock key is rejected, an exception is thrown, or the image is not produced.
     ''' </summary>
     Friend Function jnConvertPDFToImage(strPDFFileIn As String, strType As String) As Boolean
         jnCommon_Initialize_Variables()
@@ -116,6 +116,7 @@ Partial Module jnQuickPDF
             Select Case intRetVal
                 Case 0
                     jnLogMsg("WARNING: The document could not be rendered to an image file.")
+                    blnRetVal = False
                     DebenuPDFLibraryDLL = Nothing
                 Case 1
                     Dim strDirectory As String = Path.GetDirectoryName(strPDFFileIn)
@@ -158,6 +159,7 @@ Partial Module jnQuickPDF
                         jnLogMsg("WARNING: The image file could not be moved yet.")
                         intAttempts += 1
                         If intAttempts > intMAX_RETRIES Then
+                            blnRetVal = False
                             Exit Do
                         End If
                         jnSleep(dblRETRY_WAIT_SECONDS)
@@ -165,6 +167,7 @@ Partial Module jnQuickPDF
                     jnLogMsg("STARTING: jnQuickPDF_jnConvertPDFToImage, strType: " & strType & " finished.")
                 Case 2
                     jnLogMsg("WARNING: The rendering of the document was cancelled.")
+                    blnRetVal = False
                     DebenuPDFLibraryDLL = Nothing
             End Select
 
