@@ -52,6 +52,7 @@ Partial Module jnQuickPDF
                             runCommand = System.Diagnostics.Process.Start(runCmd)
                             ' No timeout: a program that never exits blocks this call.
                             runCommand.WaitForExit()
+                            runCommand.Dispose()
 
                         Else
 
@@ -60,8 +61,6 @@ Partial Module jnQuickPDF
                         End If
 
                     End If
-                Else
-                    jnMsgBox(jnStr("Cannot locate PDF Post Process Program file listing below: " & vbCrLf & ReportRunner.strPDFCallExternalProcess))
                 End If
             Catch ex As Exception
                 jnMsgBox(jnStr("Failed to start new process with reason: " & ex.Message))
