@@ -55,7 +55,7 @@ Module jnZip
             bZipError = ckZip.UnlockComponent(gsClass.gChilkatUnlockCode)
 
             If Not bZipError Then
-                bZipError = True
+                bZipError = False
                 GoTo ZipFinished
             End If
 
@@ -121,7 +121,7 @@ Module jnZip
             End If
         Catch ex As Exception
             jnDebugLine("Zip Archive Creation Failed for: " & ex.ToString)
-            bZipError = True
+            bZipError = False
             GoTo ZipFailed
         End Try
         GoTo ZipFinished
