@@ -9,7 +9,7 @@ Public Class kkClassActiveDirectoryLDAPS
 
     Private pLDAPS_Server As String = ""
     Private pLDAPS_BaseDN As String = ""
-    Private pLDAPS_Port As Int32 = 636       'Secure port is 636, but default is 389 for both secure and non-secure.  Choose based on server config
+    Private pLDAPS_Port As Int32 = 636       'Secure port is 636.  Choose based on server config
     Private pLDAPS_UserName As String = ""
     Private pLDAPS_Password As String = ""
     Private pLDAPS_UPN_Domain As String = ""
@@ -33,7 +33,7 @@ Public Class kkClassActiveDirectoryLDAPS
     Public Sub New(Optional ByVal filter As String = "")
         _filter = filter
 
-        pLDAPS_Port = 389
+        pLDAPS_Port = 636
 
 
     End Sub
@@ -144,9 +144,12 @@ Public Class kkClassActiveDirectoryLDAPS
                     Dim sResult As SearchResultEntry = response.Entries(0)
 
                     LogProcessEvents("  Getting user name attributes")
+                    _givenname = ""
+                    _surname = ""
+                    _emailaddress = ""
                     Try
-                        ' A field is only overwritten when its attribute is present. Otherwise
-                        ' FirstName, LastName and EmailAddress keep the values from an earlier
+                        ' A field is only set when its attribute is present. Otherwise
+                        ' FirstName, LastName and EmailAddress stay empty for this
                         ' call.
                         If sResult.Attributes.Contains(att2) Then
                             _givenname = sResult.Attributes(att2)(0)
