@@ -261,6 +261,32 @@ Public Class ViewerTests
     End Sub
 
     <Fact>
+    Public Sub SendAMail_AFailedSend_PutsNoCopyInTheImapSentFolder()
+        Dim window As Form = StartViewer("West", "2024-01-01")
+        Try
+            Dim subject As String = "Unsent report " & Guid.NewGuid().ToString("N")
+            Dim mail As Type = Program.GetType("Report_Runner.jnMail")
+            CallMember(mail, "jnClearMailSettings")
+            SetMember(mail, "strMailServer", "127.0.0.1")
+            SetMember(mail, "intPort", FreePort())
+            SetMember(mail, "strMailID", "testuser")
+            SetMember(mail, "strMailPassword", "secret")
+            SetMember(mail, "strMailFromAddress", "reports@example.test")
+            SetMember(mail, "strMailSubject", subject)
+            SetMember(mail, "strIMAPServer", "127.0.0.1")
+            SetMember(mail, "intIMAPPort", 1143)
+            SetMember(mail, "strIMAPBox", "Sent")
+            CType(Member(mail, "strMailArrayListTo"), ArrayList).Add("boss@example.test")
+
+            Assert.False(CBool(CallMember(mail, "Chilkat_SMTP", "", "The report", "", "", False, False, "", "", False)))
+            Dim sentFolder As String = Path.Combine(If(Environment.GetEnvironmentVariable("EVENTS_MAILDIR"), "/tmp/events-mail/mail/testuser/Maildir"), ".Sent")
+            Assert.Empty(Directory.GetFiles(sentFolder, "*", SearchOption.AllDirectories).Where(Function(f) File.ReadAllText(f).Contains(subject)))
+        Finally
+            CloseWindows()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ReportInformation_ShowsTheReportsSummary()
         StartViewer("North", "2024-01-01")
         Try
