@@ -149,6 +149,7 @@ Partial Public Class jnClassMailParseAndRun
                 dtRules.Columns.Add(strColumn, GetType(String)).DefaultValue = ""
             Next
             dtRules.Columns(strEventType).DefaultValue = "Mail"
+            dtRules.Columns(jnMailRuleParse.strMAIL_RULE_SERVER_HOST).DefaultValue = DBNull.Value
             dtRules.Columns(jnMailRuleParse.strMAIL_RULE_LAST_RUN_DATE_TIME).DefaultValue = cgEVENT_MAIL_LAST_RUN_DEFAULT_VALUE
             Return dsEvents
         End Function
