@@ -180,7 +180,7 @@ Public Class jnClassReportRunnerStatisticsToSQL
     End Function
     ''' <summary>
     ''' Repeats select-then-delete until the select finds no row for the session. If no row is
-    ''' found, the result is True. If the select fails, the result is False.
+    ''' found, the result is True. If the select or the delete fails, the result is False.
     ''' </summary>
     Friend Function RemoveWhatsRunningMonitorRecordBySessionID(ByVal strSessionID As String) As Boolean
 
@@ -197,8 +197,10 @@ Public Class jnClassReportRunnerStatisticsToSQL
                 Exit Do
             End If
             strMessageString = "DELETE FROM [" & _DatabaseOwner & "].[jncclstWhatsRunningMonitor] WHERE wrmSessionID='" & SqlQuote(strSessionID) & "'"
-            ExecuteCommand(strMessageString, False)
-            _LastReturnCode = 0
+            ' A failed delete leaves the row, so the select would find it again on every pass.
+            If Not ExecuteCommand(strMessageString, False) Then
+                Exit Do
+            End If
         Loop
 
         Return (_LastReturnCode = 0)
