@@ -276,4 +276,20 @@ Public Class SqlJobsTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ConfigureSQL_CreateTables_MakesBothXmlTablesTheViewerReadsWithTheirXMLDataColumn()
+        Using sql As New StandIn()
+            Using answer As Timer = Answering(Nothing, "", New List(Of String)), window As Form = NewWindow("frmMireNiaAdminConfigureSQL")
+                window.Show()
+                CType(Member(window, "TextBoxConnectionString"), Control).Text = sql.ConnectionString
+                CType(Member(window, "TextBoxDBOSchema"), Control).Text = "dbo"
+                Invoke(window, "JnButtonCreateTables_Click")
+            End Using
+            ' The viewer reads its XML back with SELECT XMLData FROM each of them.
+            For Each table As String In {"Designer_XmlFiles", "Action_XmlFiles"}
+                Assert.Contains(sql.Statements(), Function(s) s.StartsWith("CREATE TABLE dbo." & table & " ") AndAlso s.Contains("XMLData NVARCHAR(MAX) NULL"))
+            Next
+        End Using
+    End Sub
+
 End Class
