@@ -194,7 +194,7 @@ Public Class jnClassTwitter
 
             outStream.Write(fileData, 0, fileData.Length)
             ' The raw file bytes follow the part header unchanged.
-            Using outFile As IO.FileStream = IO.File.Open(media, IO.FileMode.Open)
+            Using outFile As IO.FileStream = IO.File.Open(media, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                 outFile.CopyTo(outStream)
             End Using
 
