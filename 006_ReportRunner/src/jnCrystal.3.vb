@@ -538,6 +538,16 @@ ReturnAfterDone:
         End If   ' If gbGlobalMonitorFlag = CRYSTAL_TO_LOCAL_SQL_NORMAL Or gbGlobalMonitorFlag = CRYSTAL_TO_LOCAL_SQL_ADVANCED Then
         ' =======================================================
         dtViewer = Nothing
+
+        If thisReportDocument IsNot Nothing Then
+            Try
+                thisReportDocument.Close()
+                thisReportDocument.Dispose()
+            Catch ex As Exception
+            End Try
+            thisReportDocument = Nothing
+        End If
+
         Return bRetVal
 
     End Function
