@@ -83,9 +83,9 @@ Module jnFunctionsMonitorDebugger
         ' Converts the caller's one-based index to the zero-based array position.
         lngIndex = lngIndex - 1 'array index is zero based
 
-        ' The delimiter is read as a regular expression pattern, so characters such as "|", "." or
-        ' "*" act as regex syntax, not as literal separators.
-        ArrayStrings = Regex.Split(strStringIn, chrDelimit, RegexOptions.IgnoreCase)
+        ' The delimiter is escaped before use, so characters such as "|", "." or "*" are matched
+        ' literally.
+        ArrayStrings = Regex.Split(strStringIn, Regex.Escape(chrDelimit), RegexOptions.IgnoreCase)
         ' A blank or whitespace-only input always gives "".
         If (ArrayStrings.Count <= lngIndex) = msgFalse And Trim(strStringIn) <> "" Then jnGetDelimitedWordCaseIgnoreCase = LCase(ArrayStrings(lngIndex)) Else jnGetDelimitedWordCaseIgnoreCase = ""
 
