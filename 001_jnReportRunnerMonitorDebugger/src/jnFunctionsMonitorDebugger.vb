@@ -51,6 +51,8 @@ Module jnFunctionsMonitorDebugger
             jnLoadStringFromTextFile = tmp
         Catch ex As Exception
             jnLoadStringFromTextFile = ""
+        Finally
+            If FF IsNot Nothing Then FF.Dispose()
         End Try
 
     End Function
@@ -252,6 +254,8 @@ Module jnFunctionsMonitorDebugger
         Catch ex As Exception
             ' Lines added before a read error stay in the list even though False is returned.
             jnLoadArrayPassedFromTextFile = msgFalse
+        Finally
+            If FF IsNot Nothing Then FF.Dispose()
         End Try
 
 
