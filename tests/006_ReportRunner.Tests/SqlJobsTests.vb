@@ -292,4 +292,26 @@ Public Class SqlJobsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PostBatchSQL_RunsTheQueryOfTheSettingsAsWritten()
+        Dim settingsFile As String = Path.Combine(NewFolder("postbatch"), "ReportRunner.ini")
+        Dim settingsPath As FieldInfo = Program.GetType("Report_Runner.ReportRunner").GetField("str_JNRR_INI_Path", AnyMember)
+        Dim earlier As Object = settingsPath.GetValue(Nothing)
+        Dim application As Object = Program.GetType("Report_Runner.My.MyProject").GetProperty("Application", AnyMember).GetValue(Nothing)
+        Dim earlierConnection As Object = Member(application, "gGlobalMonitoringConnectionString")
+        Using sql As New StandIn()
+            ' The query a good batch run ends with, on the monitoring connection.
+            File.WriteAllLines(settingsFile, {"[Options]", "RUN_SQL_POST_BATCH_IF_GOOD=select Folder from Runs where Region = 'North'"})
+            settingsPath.SetValue(Nothing, settingsFile)
+            SetGlobal("gGlobalMonitoringConnectionString", sql.ConnectionString)
+            Try
+                Program.GetType("Report_Runner.jnINIBatch").GetMethod("jnINICheckForPostBatchIfGOODRunSQLPostBatch", AnyMember).Invoke(Nothing, Nothing)
+            Finally
+                settingsPath.SetValue(Nothing, earlier)
+                SetGlobal("gGlobalMonitoringConnectionString", earlierConnection)
+            End Try
+            Assert.Contains("select Folder from Runs where Region = 'North'", sql.Statements())
+        End Using
+    End Sub
+
 End Class
