@@ -37,6 +37,11 @@ Partial Module jnQuickPDF
                 Return (blnRetVal)
             End If
             intRetVal = DebenuPDFLibraryDLL.LoadFromFile(strPDFFileIn, "")
+            If intRetVal <> 1 Then
+                blnRetVal = False
+                jnLogMsg("WARNING: The document could not be loaded: " & strPDFFileIn & ".")
+                Return (blnRetVal)
+            End If
             intPagesInDocumentCount = DebenuPDFLibraryDLL.CountPages()
             ' An unlisted type leaves format 0 and the default 150 DPI.
             Select Case jnStr.ConvertToUpperUS(strType)
