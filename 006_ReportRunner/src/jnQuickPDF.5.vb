@@ -68,6 +68,13 @@ Partial Module jnQuickPDF
 
             jnTextLog.writeLineToLogFile("jnQuickPDF_MergeAllContentStreams() Loading PDF report file.")
             Dim nPageLoad As Integer = QuickPDF.LoadFromFile(strPDFFileName, strPasswordForOpening)
+            If nPageLoad <> QUICKPDF_SUCCESS Then
+                jnTextLog.writeLineToLogFile("jnQuickPDF_MergeAllContentStreams() Failed to load the PDF report file: " & strPDFFileName)
+                bErrReturnValue = True
+                Delete_File(strMergedPDFFileName)
+                QuickPDF = Nothing
+                Return bErrReturnValue
+            End If
             jnTextLog.writeLineToLogFile("jnQuickPDF_MergeAllContentStreams() Counting pages of PDF report file.")
             nPageCount = QuickPDF.PageCount()
             jnTextLog.writeLineToLogFile("jnQuickPDF_MergeAllContentStreams() Merging content streams page by page.")
@@ -157,6 +164,10 @@ Partial Module jnQuickPDF
                 End If
 
                 Dim nLoadResult As Integer = QuickPDF.LoadFromFile(strPDFFile, "")
+                If nLoadResult <> QUICKPDF_SUCCESS Then
+                    jnTextLog.writeLineToLogFile("jnUpdateBookmarksReportHeadingFromCrystal::Failed to load the PDF report file.")
+                    bReturnValue = False
+                End If
                 ' DocumentCount() is used as the index, so this takes the ID of the last document
                 ' in the library's list. It is selected again before each outline edit.
                 Dim hDocument As Integer = QuickPDF.GetDocumentID(QuickPDF.DocumentCount())
@@ -189,7 +200,7 @@ Partial Module jnQuickPDF
                     End While
                 End If
 
-                ' The file is written only when the unlock and the heading update both succeeded.
+                ' The file is written only when the unlock, the load and the heading update all succeeded.
                 ' The save goes back to strPDFFile itself, overwriting the input.
                 If bReturnValue Then
                     If QuickPDF.SaveToFile(strPDFFile) <> QUICKPDF_SUCCESS Then
