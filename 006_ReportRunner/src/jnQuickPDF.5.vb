@@ -42,6 +42,7 @@ Partial Module jnQuickPDF
             jnTextLog.writeLineToLogFile("jnQuickPDF_LinearizeForFastWebView() Linearizing PDF Report for Fast Web view:: Failed to unlock DLL using registration string")
         End If
 
+        Delete_File(strLinearizedPDFFileName)
         QuickPDF = Nothing
         Return bErrReturnValue
     End Function
@@ -106,6 +107,7 @@ Partial Module jnQuickPDF
             jnTextLog.writeLineToLogFile("jnQuickPDF_MergeAllContentStreams() Merging all content streams in PDF Report:: Failed to unlock DLL using registration string")
         End If
 
+        Delete_File(strMergedPDFFileName)
         QuickPDF = Nothing
         jnTextLog.writeLineToLogFile("(exit) jnQuickPDF_MergeAllContentStreams()")
         jnQuickPDF_MergeAllContentStreams = bErrReturnValue
