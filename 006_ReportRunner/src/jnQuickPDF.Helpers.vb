@@ -143,8 +143,8 @@ Partial Module jnQuickPDF
             Dim objLibrary As PDFLibrary = jnQuickPDF_Init(strQuickPDF_DLL_Location)
             If objLibrary.UnlockKey(strQuickPDFUnlockKey) <> QUICKPDF_SUCCESS Then Return False
             Dim strTempFile As String = System.IO.Path.GetTempFileName()
-            If objLibrary.EncryptFile(strPDFFileName, strTempFile, Guid.NewGuid().ToString(), strPassword, 1, objLibrary.EncodePermissions(1, 1, 1, 1, 1, 1, 1, 1)) <> QUICKPDF_SUCCESS Then Return False
-            Return Copy_File(strTempFile, strPDFFileName, True) AndAlso Delete_File(strTempFile)
+            Dim bEncrypted As Boolean = objLibrary.EncryptFile(strPDFFileName, strTempFile, Guid.NewGuid().ToString(), strPassword, 1, objLibrary.EncodePermissions(1, 1, 1, 1, 1, 1, 1, 1)) = QUICKPDF_SUCCESS AndAlso Copy_File(strTempFile, strPDFFileName, True)
+            Return Delete_File(strTempFile) AndAlso bEncrypted
         End Function
     End Class
 
