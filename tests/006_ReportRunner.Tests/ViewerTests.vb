@@ -390,6 +390,22 @@ Public Class ViewerTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub QuickPdf_MergeContentStreams_WithAWrongPassword_FailsAndLeavesThePdfAsItWas()
+        StartViewer("North", "2024-01-01")
+        Try
+            Dim folder As String = NewFolder("viewer")
+            Dim pdf As String = Path.Combine(folder, "Protected.pdf")
+            Assert.True(CBool(CallMember(QuickPdf, "jnQuickPDF_MergeFileList", New ArrayList From {ExportPdf(folder, "East")}, pdf, "secret", "11111111", "")))
+            Dim before As Byte() = File.ReadAllBytes(pdf)
+            ' This job returns True when a step failed.
+            Assert.True(CBool(CallMember(QuickPdf, "jnQuickPDF_MergeAllContentStreams", pdf, "wrong")))
+            Assert.Equal(before, File.ReadAllBytes(pdf))
+        Finally
+            CloseWindows()
+        End Try
+    End Sub
+
     ''' <summary>A one-page PDF whose outline holds one bookmark with the title.</summary>
     Private Shared Function PdfWithOneBookmark(ByVal title As String) As Byte()
         Dim objects As String() = {
