@@ -141,8 +141,8 @@ Partial Module jnFunctions
         Dim fs2 As FileStream = Nothing
 
         Try
-            fs1 = New FileStream(strFileName1, FileMode.Open)
-            fs2 = New FileStream(strFileName2, FileMode.Open)
+            fs1 = New FileStream(strFileName1, FileMode.Open, IO.FileAccess.Read)
+            fs2 = New FileStream(strFileName2, FileMode.Open, IO.FileAccess.Read)
 
             ' Check the file sizes. If they are not the same, the files  
             ' are not the same.  
