@@ -11,7 +11,7 @@ Partial Module ReportRunner
         Dim strOutputFileName As String
         strOutputFileName = ""
         strOutputFileName = xFS.BuildPath(jnGlobals.gTempFolderUnique, "M_")
-        If Singletons.Marker0202.GetTypeName(strFormatType) = Singletons.StringResources.GetString(431479) Then
+        If LCase(strFormatType) = Singletons.StringResources.GetString(431479) Then
             If jnGlobals.gCrystalSP5OrLater Then
                 ' The image folder shares the report's base name plus "_files". Both branches set
                 ' the same folder and differ only in the file suffix.
@@ -41,7 +41,7 @@ Partial Module ReportRunner
         ' kept, placed in the unique temp folder with "M_", so its own extension is used instead
         ' of strFileExtension.
         If Trim(vOutputFile) <> Singletons.StringResources.GetString(713764) Then
-            Dim bFoundPath As Boolean = Singletons.SelfReferenceHolder70.Log("/report_path=" & vOutputFile)
+            Dim bFoundPath As Boolean = ReportRunner.jnJNRRLogFileUpdate("/report_path=" & vOutputFile)
             strOutputFileName = jnGlobals.gTempFolderUnique & "M_" & xFS.GetFileName(Trim(vOutputFile))
             strOutputFileName = cleanFileName(strOutputFileName)
         End If
@@ -76,7 +76,7 @@ Partial Module ReportRunner
         If Val(Trim(vBurstValue)) > 1 Then strOutputFileName = strOutputFileName & "_" & vBurstValue
         If Trim(jnstrFTPDateTimeStamp) <> "" Then strOutputFileName = strOutputFileName & "_" & jnstrFTPDateTimeStamp
         If Trim(vOutputFile) <> Singletons.StringResources.GetString(713764) Then
-            Dim bFoundPath As Boolean = Singletons.SelfReferenceHolder70.Log("/report_path=" & vOutputFile)
+            Dim bFoundPath As Boolean = ReportRunner.jnJNRRLogFileUpdate("/report_path=" & vOutputFile)
             strOutputFileName = jnGlobals.gTempFolderUnique & "M_" & xFS.GetFileName(Trim(vOutputFile))
             strOutputFileName = cleanFileName(strOutputFileName)
             ' The override and built-name paths pass different flags to Apply, so each setting
@@ -106,7 +106,7 @@ Partial Module ReportRunner
         strOutputFileName = xFS.BuildPath(strOutputFileName, xFS.GetBaseName(strReportFileName))
         If Val(Trim(vBurstValue)) > 1 Then strOutputFileName = strOutputFileName & "_" & vBurstValue
         If Trim(vOutputFile) <> Singletons.StringResources.GetString(713764) Then
-            Singletons.SelfReferenceHolder70.Log("/report_path=" & vOutputFile)
+            ReportRunner.jnJNRRLogFileUpdate("/report_path=" & vOutputFile)
             strOutputFileName = jnGlobals.gTempFolderUnique & "M_" & xFS.GetFileName(Trim(vOutputFile))
             strOutputFileName = cleanFileName(strOutputFileName)
             strOutputFileName = Singletons.SingletonHolder10311.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165476) <> 0)
@@ -142,21 +142,21 @@ Partial Module ReportRunner
         ' Unless the path ends with this resource string, every occurrence of it anywhere in the
         ' path becomes "M_".
         If Right(strFullFilePath, Singletons.IntConstants.GetFlag(165552)) <> Singletons.StringResources.GetString(11536) Then
-            Dim bLogged As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(745653))
+            Dim bLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(745653))
             strFullFilePath = Replace(strFullFilePath, Singletons.StringResources.GetString(11536), "M_")
         Else
-            Dim bLogged As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(745750))
+            Dim bLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(745750))
         End If
 
         ' The override is honoured only for this user name, and here the full override path is
         ' kept, folder included.
         If Trim(strWebPortalUserName) = Singletons.StringResources.GetString(573) Then
             If Trim(vOutputFile) <> Singletons.StringResources.GetString(713764) Then
-                Singletons.SelfReferenceHolder70.Log("/report_path=" & vOutputFile)
+                ReportRunner.jnJNRRLogFileUpdate("/report_path=" & vOutputFile)
                 strFullFilePath = Trim(vOutputFile)
             End If
         Else
-            Dim bLogged As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(745867))
+            Dim bLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(745867))
         End If
 
         ' Cleaning runs last, so an override path is cleaned too.

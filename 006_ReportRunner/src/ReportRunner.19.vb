@@ -10,15 +10,7 @@ Partial Module ReportRunner
     ''' </summary>
     Friend Function jnGetHTMLHeaderForHTMLExport() As String
 
-        Return InstanceHolder06410.Build(
-                    Holder1332.BuildPath(
-                        SingletonHolder13914.AppendMessage(StringResources.GetString(755089),
-                                                           StringResources.GetString(755110),
-                                                           SelfHolder1123.GetValue(),
-                                                           StringResources.GetString(755125)),
-                        SingletonMarker141.GetValue(),
-                        StringResources.GetString(207922)),
-                    StringResources.GetString(755146))
+        Return StringResources.GetString(755089) & StringResources.GetString(755110) & jnINICheckForHTMLExportSetTitle() & StringResources.GetString(755125) & jnINICheckForHTMLExportAddMetaRefreshTag() & StringResources.GetString(207922) & StringResources.GetString(755146)
 
     End Function
 
@@ -30,19 +22,19 @@ Partial Module ReportRunner
     ''' </summary>
     Friend Function jnLoadMireNiaTasksFromTaskSchedulerToCSVFile(bWithReportPrompt As Boolean) As Boolean
 
-        SelfReferenceHolder70.Log(StringResources.GetString(755165))
+        ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755165))
 
-        Dim sfileNameAndPath As String = InstanceHolder06410.Build(InstanceHolder1208.Current().gAppDataFolder, StringResources.GetString(755222))
+        Dim sfileNameAndPath As String = My.Application.gAppDataFolder & StringResources.GetString(755222)
         Dim bResult As Boolean = IntConstants.GetFlag(167060) <> 0
 
-        Dim service As Microsoft.Win32.TaskScheduler.TaskService = SingletonHolder0285.CreateService()
+        Dim service As Microsoft.Win32.TaskScheduler.TaskService = New Microsoft.Win32.TaskScheduler.TaskService()
         '---------------------------------------------------------------------------
         'Definition for new tasks, created from the Task Scheduler service.
         '---------------------------------------------------------------------------
-        Dim taskDefinitionForNewTasks As Microsoft.Win32.TaskScheduler.TaskDefinition = InstanceHolder11315.NewTask(service)
-        Dim arlData As System.Collections.ArrayList = InstanceHolder01812.Create()
+        Dim taskDefinitionForNewTasks As Microsoft.Win32.TaskScheduler.TaskDefinition = service.NewTask()
+        Dim arlData As System.Collections.ArrayList = New ArrayList()
 
-        SelfReferenceHolder70.Log(StringResources.GetString(755315))
+        ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755315))
 
         Dim task As Microsoft.Win32.TaskScheduler.Task
         Dim sHeaderLine As String
@@ -51,44 +43,31 @@ Partial Module ReportRunner
             ' Added before the loop so it is always the first line of the file. Its columns
             ' must match the order of sLineParts below.
             sHeaderLine = StringResources.GetString(755362)
-            InstanceHolder1337.Add(arlData, sHeaderLine)
+            arlData.Add(sHeaderLine)
 
-            SelfReferenceHolder70.Log(StringResources.GetString(755682))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755682))
 
             ' Tasks that fail the prefix test below get no row at all.
-            For Each task In TaskCollectionReader.GetTasks(InstanceHolder05811.GetRootFolder(service))
+            For Each task In service.RootFolder.Tasks
 
-                SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(755727),
-                                                                    DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task))))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755727) & DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task)))
 
                 ' Compares the leftmost characters of the task name, up to the length given by
                 ' the constant, with the prefix. Non-matching tasks are skipped without
                 ' logging.
-                If SelfHolder0193.Compare(InstanceHolder01320.TakeLeft(DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task)), IntConstants.GetFlag(167064)),
-                                          StringResources.GetString(354000),
-                                          IntConstants.GetFlag(167068) <> 0) = 0 Then
+                If CompilerServices.Operators.CompareString(Strings.Left(DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task)), IntConstants.GetFlag(167064)), StringResources.GetString(354000), IntConstants.GetFlag(167068) <> 0) = 0 Then
 
                     ' sNameText and sReadableText come from the same task value. They differ
                     ' only in the constants passed to the rounding and padding calls.
-                    Dim sNameText As String = InstanceHolder06410.Build(
-                        BitmapCodec.Pad(OutputManager.GetFileName(StaticHolder078.ToText(SingletonHolder1027.Round(Marker0172.GetValue(InstanceHolder09818.GetValue(task)), IntConstants.GetFlag(167072)))),
-                                        IntConstants.GetFlag(167076),
-                                        OutputManager.Concat(StringResources.GetString(755756))),
-                        OutputManager.Concat(StringResources.GetString(755756)))
+                    Dim sNameText As String = jnFunctions.jnParseField(UCase(StaticHolder078.ToText(SingletonHolder1027.Round(Marker0172.GetValue(InstanceHolder09818.GetValue(task)), IntConstants.GetFlag(167072)))), IntConstants.GetFlag(167076), UCase(StringResources.GetString(755756))) & UCase(StringResources.GetString(755756))
 
-                    Dim sReadableText As String = SelfHolder0773.FormatValues(
-                        BitmapCodec.Pad(OutputManager.GetFileName(StaticHolder078.ToText(SingletonHolder1027.Round(Marker0172.GetValue(InstanceHolder09818.GetValue(task)), IntConstants.GetFlag(167080)))),
-                                        IntConstants.GetFlag(167084),
-                                        OutputManager.Concat(StringResources.GetString(755756))))
+                    Dim sReadableText As String = Trim(jnFunctions.jnParseField(UCase(StaticHolder078.ToText(SingletonHolder1027.Round(Marker0172.GetValue(InstanceHolder09818.GetValue(task)), IntConstants.GetFlag(167080)))), IntConstants.GetFlag(167084), UCase(StringResources.GetString(755756))))
 
-                    SelfReferenceHolder70.Log(StringResources.GetString(755807))
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755807))
 
                     ' Asks for run times from now until now plus a fixed interval, capped at a
                     ' fixed count. An empty array is possible and is handled below.
-                    Dim runTimes As Date() = LogSink.GetRunTimes(task,
-                                                                 SelfReferenceHolder83.GetCurrent(),
-                                                                 StaticHolder0032.Add(SelfReferenceHolder83.GetCurrent(), Token088.FromValue(IntConstants.GetIntFactor(167088))),
-                                                                 CUInt(IntConstants.GetFlag(167096)))
+                    Dim runTimes As Date() = task.GetRunTimes(DateTime.Now, DateTime.Now.Add(TimeSpan.FromDays(IntConstants.GetIntFactor(167088))), CUInt(IntConstants.GetFlag(167096)))
 
                     '----------------------------------------------------------------
                     'Get the next run date and time and format them to a string.
@@ -104,8 +83,8 @@ Partial Module ReportRunner
                     ' keeps all its columns.
                     Try
                         If runTimes.LongCount() > IntConstants.GetFlag(167100) Then
-                            sNextRunDate = JasmineSlot.FormatDate(runTimes(IntConstants.GetFlag(167104)))
-                            sNextRunTime = SingletonHolder1224.FormatTime(runTimes(IntConstants.GetFlag(167108)))
+                            sNextRunDate = runTimes(IntConstants.GetFlag(167104)).ToShortDateString()
+                            sNextRunTime = runTimes(IntConstants.GetFlag(167108)).ToShortTimeString()
                         Else
                             sNextRunDate = StringResources.GetString(755842)
                             sNextRunTime = StringResources.GetString(563223)
@@ -122,12 +101,12 @@ Partial Module ReportRunner
                     Try
                         ' Any failure among these reads sets all three last-run fields to
                         ' placeholders, including ones already set.
-                        Dim dt1 As Date = SentinelHolder106.GetDate(task)
-                        sLastRunDate = JasmineSlot.FormatDate(dt1)
-                        dt1 = SentinelHolder106.GetDate(task)
-                        sLastRunTime = SingletonHolder1224.FormatTime(dt1)
-                        Dim iLastRunTaskResult As Integer = Rimu.GetResult(task)
-                        sLastRunTaskResult = SingletonHolder0122.FormatResult(iLastRunTaskResult)
+                        Dim dt1 As Date = task.LastRunTime
+                        sLastRunDate = dt1.ToShortDateString()
+                        dt1 = task.LastRunTime
+                        sLastRunTime = dt1.ToShortTimeString()
+                        Dim iLastRunTaskResult As Integer = task.LastTaskResult
+                        sLastRunTaskResult = CStr(iLastRunTaskResult)
                     Catch ex As Exception
                         sLastRunDate = StringResources.GetString(755842)
                         sLastRunTime = StringResources.GetString(563223)
@@ -136,7 +115,7 @@ Partial Module ReportRunner
 
                     sReadableDescriptions = ""
 
-                    SelfReferenceHolder70.Log(StringResources.GetString(755859))
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755859))
 
                     ' Builds the list of upcoming runs. Every entry except the one that ends
                     ' the loop gets a trailing separator. Any failure leaves the list empty
@@ -148,19 +127,16 @@ Partial Module ReportRunner
                             ' appended without the trailing separator and ends the loop.
                             If i = runTimes.LongCount() - IntConstants.GetFlag(167120) Or
                                i = IntConstants.GetFlag(167124) Then
-                                sReadableDescriptions = SingletonHolder13914.AppendMessage(sReadableDescriptions,
-                                                                                           JasmineSlot.FormatDate(runTimes(CInt(i))),
-                                                                                           StringResources.GetString(420761),
-                                                                                           SelfHolder1352.Format(SingletonHolder1224.FormatTime(runTimes(CInt(i))), StringResources.GetString(8566), ""))
+                                sReadableDescriptions = sReadableDescriptions & runTimes(CInt(i)).ToShortDateString() & StringResources.GetString(420761) & Replace(runTimes(CInt(i)).ToShortTimeString(), StringResources.GetString(8566), "")
                                 Exit For
                             End If
                             ' A fresh array on each pass. Combine joins it in index order, so
                             ' each slot index sets where its piece lands.
                             Dim StringToBuildFromArray(IntConstants.GetFlag(167128) - 1) As String
                             StringToBuildFromArray(IntConstants.GetFlag(167132)) = sReadableDescriptions
-                            StringToBuildFromArray(IntConstants.GetFlag(167136)) = JasmineSlot.FormatDate(runTimes(CInt(i)))
+                            StringToBuildFromArray(IntConstants.GetFlag(167136)) = runTimes(CInt(i)).ToShortDateString()
                             StringToBuildFromArray(IntConstants.GetFlag(167140)) = StringResources.GetString(420761)
-                            StringToBuildFromArray(IntConstants.GetFlag(167144)) = SelfHolder1352.Format(SingletonHolder1224.FormatTime(runTimes(CInt(i))), StringResources.GetString(8566), "")
+                            StringToBuildFromArray(IntConstants.GetFlag(167144)) = Replace(runTimes(CInt(i)).ToShortTimeString(), StringResources.GetString(8566), "")
                             StringToBuildFromArray(IntConstants.GetFlag(167148)) = StringResources.GetString(10311)
 
                             sReadableDescriptions = SharedHolder107.Combine(StringToBuildFromArray)
@@ -169,8 +145,7 @@ Partial Module ReportRunner
                         sReadableDescriptions = ""
                     End Try
 
-                    SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(755898),
-                                                                        DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task))))
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755898) & DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task)))
 
                     ' Value and separator alternate, and the same string wraps both ends of
                     ' the row. Changing a slot index or count shifts every later column
@@ -185,7 +160,7 @@ Partial Module ReportRunner
                     sLineParts(IntConstants.GetFlag(167184)) = StringResources.GetString(755941)
                     ' The description column is derived from sReadableText, not read from the
                     ' task again.
-                    sLineParts(IntConstants.GetFlag(167188)) = InstanceHolder0473.Describe(sReadableText)
+                    sLineParts(IntConstants.GetFlag(167188)) = IO.Path.GetFileName(sReadableText)
                     sLineParts(IntConstants.GetFlag(167192)) = StringResources.GetString(755941)
                     sLineParts(IntConstants.GetFlag(167196)) = sNextRunDate
                     sLineParts(IntConstants.GetFlag(167200)) = StringResources.GetString(755941)
@@ -199,42 +174,42 @@ Partial Module ReportRunner
                     sLineParts(IntConstants.GetFlag(167232)) = StringResources.GetString(755941)
                     sLineParts(IntConstants.GetFlag(167236)) = sLastRunTaskResult
                     sLineParts(IntConstants.GetFlag(167240)) = StringResources.GetString(113158)
-                    InstanceHolder1337.Add(arlData, SharedHolder107.Combine(sLineParts))
+                    arlData.Add(SharedHolder107.Combine(sLineParts))
                 End If
 
             Next task
 
-            SelfReferenceHolder70.Log(StringResources.GetString(755950))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755950))
 
             ' The whole file is written in one call after all rows are collected. A failure in
             ' the loop means no file is written.
-            If InstanceHolder0893.WriteFile(sfileNameAndPath, Token075.ToLines(arlData), IntConstants.GetFlag(167244) <> 0) Then
+            If InstanceHolder0893.WriteFile(sfileNameAndPath, CType(arlData.ToArray(GetType(String)), String()), IntConstants.GetFlag(167244) <> 0) Then
                 If bWithReportPrompt Then
-                    If InstanceHolder1328.Ask(InstanceHolder06410.Build(sfileNameAndPath, StringResources.GetString(756003))) = IntConstants.GetFlag(167248) Then
+                    If jnFunctions.jnMsgBoxYesorNoQuestion(sfileNameAndPath & StringResources.GetString(756003)) = IntConstants.GetFlag(167248) Then
                     End If
                 End If
             Else
                 ' The write failure is always logged. The message box and the changed result
                 ' happen only when bWithReportPrompt is set.
-                SelfReferenceHolder70.Log(Holder1332.BuildPath(StringResources.GetString(756153), sfileNameAndPath, StringResources.GetString(8708)))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(756153) & sfileNameAndPath & StringResources.GetString(8708))
                 If bWithReportPrompt Then
-                    SingletonHolder10611.ShowMessage(Holder1332.BuildPath(StringResources.GetString(756153), sfileNameAndPath, StringResources.GetString(8708)))
+                    jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(756153) & sfileNameAndPath & StringResources.GetString(8708))
                     bResult = IntConstants.GetFlag(167252) <> 0
                 End If
             End If
 
             ' Reached only when nothing earlier in the Try throws.
-            Marker030.DisposeList(service)
+            service.Dispose()
 
         Catch ex As Exception
             ' Catches failures from the header, the loop and the write alike, and logs the
             ' file path with the exception message.
-            SelfReferenceHolder70.Log(SingletonHolder13914.AppendMessage(StringResources.GetString(756153), sfileNameAndPath, StringResources.GetString(9867), Bryony.GetMessage(ex)))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(756153) & sfileNameAndPath & StringResources.GetString(9867) & ex.Message)
             bResult = IntConstants.GetFlag(167256) <> 0
-            Marker030.DisposeList(service)
+            service.Dispose()
         End Try
 
-        SelfReferenceHolder70.Log(StringResources.GetString(756250))
+        ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(756250))
 
         Return bResult
     End Function

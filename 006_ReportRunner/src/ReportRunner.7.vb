@@ -46,62 +46,62 @@ Partial Module ReportRunner
     Private Sub jnCleanupEventServerBatchHeaderFooterAndINIFilesAndMoveXMLFileFromInputQueue(strEventServerBatchFileName As String, strQueue As String)
         ' The header, footer and settings files share this base: the batch file's folder and base
         ' name, with a suffix appended below.
-        Dim strBaseFileName As String = Holder1332.BuildPath(InstanceHolder08420.GetFolder(strEventServerBatchFileName), StringResources.GetString(6679), InstanceHolder11722.GetBaseName(strEventServerBatchFileName))
-        Dim strMoveToFolder As String = IniReader.ReadValue(InstanceHolder06410.Build(SingletonHolder0373.GetFolder(Marker093.GetPath()), StringResources.GetString(664)), StringResources.GetString(5960), InstanceHolder06410.Build(strQueue, StringResources.GetString(720153)), "")
-        SelfReferenceHolder70.Log(StringResources.GetString(720164))
+        Dim strBaseFileName As String = IO.Path.GetDirectoryName(strEventServerBatchFileName) & StringResources.GetString(6679) & IO.Path.GetFileNameWithoutExtension(strEventServerBatchFileName)
+        Dim strMoveToFolder As String = IniFileAccess.ReadValue(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & StringResources.GetString(664), StringResources.GetString(5960), strQueue & StringResources.GetString(720153), "")
+        ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720164))
         ' The loop has no attempt limit. It ends only when the batch file is no longer in the
         ' queue or the move reports success.
         Do
-            SelfReferenceHolder70.Log(Holder1332.BuildPath(StringResources.GetString(720296), strQueue, StringResources.GetString(720355)))
-            If Not FileExistenceChecker2.Exists(strEventServerBatchFileName) Then
-                SelfReferenceHolder70.Log(Holder1332.BuildPath(StringResources.GetString(720574), strEventServerBatchFileName, StringResources.GetString(720603)))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720296) & strQueue & StringResources.GetString(720355))
+            If Not IO.File.Exists(strEventServerBatchFileName) Then
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720574) & strEventServerBatchFileName & StringResources.GetString(720603))
                 Exit Do
             End If
             ' The file keeps its own name inside the move folder. A failed move is logged and the
             ' call below runs before the next attempt.
-            If InstanceHolder04912.MoveFile(strEventServerBatchFileName, Holder1332.BuildPath(strMoveToFolder, StringResources.GetString(6679), InstanceHolder0473.GetFileName(strEventServerBatchFileName)), IntConstants.GetFlag(160208) <> 0) Then
+            If jnFunctions.jnMoveFile(strEventServerBatchFileName, strMoveToFolder & StringResources.GetString(6679) & IO.Path.GetFileName(strEventServerBatchFileName), IntConstants.GetFlag(160208) <> 0) Then
                 Exit Do
             End If
-            SelfReferenceHolder70.Log(StringResources.GetString(720368))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720368))
             AudioContext.Increment(IntConstants.GetFloat(160212))
         Loop
 
         ' These deletes run only after the loop above has ended. At that point the batch file has
         ' been moved or was already absent.
-        Dim strHeaderFile As String = InstanceHolder06410.Build(strBaseFileName, StringResources.GetString(388538))
-        Dim strFooterFile As String = InstanceHolder06410.Build(strBaseFileName, StringResources.GetString(476546))
-        Dim strIniFile As String = InstanceHolder06410.Build(strBaseFileName, StringResources.GetString(476555))
+        Dim strHeaderFile As String = strBaseFileName & StringResources.GetString(388538)
+        Dim strFooterFile As String = strBaseFileName & StringResources.GetString(476546)
+        Dim strIniFile As String = strBaseFileName & StringResources.GetString(476555)
 
         ' Each delete has its own Try, so a failure on the header file does not stop the footer
         ' and settings deletes. Errors are logged and never rethrown.
         Try
-            If FileExistenceChecker2.Exists(strHeaderFile) Then
-                SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(720733), strHeaderFile))
-                SingletonHolder0428.DeleteFile(strHeaderFile)
+            If IO.File.Exists(strHeaderFile) Then
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720733) & strHeaderFile)
+                jnFunctions.jnDeleteFileName(strHeaderFile)
             End If
         Catch ex As Exception
-            SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(6198), Bryony.GetMessage(ex)))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(6198) & ex.Message)
         End Try
 
         Try
-            If FileExistenceChecker2.Exists(strFooterFile) Then
-                SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(720733), strFooterFile))
-                SingletonHolder0428.DeleteFile(strFooterFile)
+            If IO.File.Exists(strFooterFile) Then
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720733) & strFooterFile)
+                jnFunctions.jnDeleteFileName(strFooterFile)
             End If
         Catch ex As Exception
-            SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(6198), Bryony.GetMessage(ex)))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(6198) & ex.Message)
         End Try
 
         Try
-            If FileExistenceChecker2.Exists(strIniFile) Then
-                SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(720733), strIniFile))
-                SingletonHolder0428.DeleteFile(strIniFile)
+            If IO.File.Exists(strIniFile) Then
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720733) & strIniFile)
+                jnFunctions.jnDeleteFileName(strIniFile)
             End If
         Catch ex As Exception
-            SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(6198), Bryony.GetMessage(ex)))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(6198) & ex.Message)
         End Try
 
-        SelfReferenceHolder70.Log(StringResources.GetString(720754))
+        ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720754))
     End Sub
 
     ''' <summary>
@@ -114,11 +114,11 @@ Partial Module ReportRunner
         If Not bThereIsMailToSend Then
             bSendMail = IntConstants.GetFlag(160220) <> 0
         Else
-            SelfReferenceHolder70.Log(StringResources.GetString(475331))
-            If SelfHolder0193.Compare(InstanceHolder0095.GetValue(), StringResources.GetString(475416), IntConstants.GetFlag(160224) <> 0) = 0 Then
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(475331))
+            If CompilerServices.Operators.CompareString(jnINICheckForMailFormat(), StringResources.GetString(475416), IntConstants.GetFlag(160224) <> 0) = 0 Then
                 bSendMail = IntConstants.GetFlag(160228) <> 0
             Else
-                If iRecordNumber < RowCounter.GetCount(Ipe.GetRows(pXMLCurrentDataTable)) - IntConstants.GetFlag(160232) Or bEndOfBatch Then
+                If iRecordNumber < pXMLCurrentDataTable.Rows.Count - IntConstants.GetFlag(160232) Or bEndOfBatch Then
                     bSendMail = IntConstants.GetFlag(160236) <> 0
                 End If
                 If bThereIsMailToSend And bEndOfBatch Then
@@ -128,7 +128,7 @@ Partial Module ReportRunner
                         ' Compares a field of the current row with the same field of a later row.
                         ' It also checks the type of the file named in that later row. Both rows
                         ' are read by index, so this can fail near the end of the table.
-                        If SelfHolder0193.Compare(Token132.ToText(SingletonHolder0742.GetField(StaticHolder0182.GetRow(Ipe.GetRows(pXMLCurrentDataTable), iRecordNumber), StringResources.GetString(212367))), Token132.ToText(SingletonHolder0742.GetField(StaticHolder0182.GetRow(Ipe.GetRows(pXMLCurrentDataTable), iRecordNumber + IntConstants.GetFlag(160244)), StringResources.GetString(212367))), IntConstants.GetFlag(160248) <> 0) <> IntConstants.GetFlag(160252) Or SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder0473.GetFileName(Token132.ToText(SingletonHolder0742.GetField(StaticHolder0182.GetRow(Ipe.GetRows(pXMLCurrentDataTable), iRecordNumber + IntConstants.GetFlag(160256)), StringResources.GetString(247565))))), Marker0202.GetTypeByName(StringResources.GetString(475457)), IntConstants.GetFlag(160260) <> 0) = IntConstants.GetFlag(160264) Then
+                        If CompilerServices.Operators.CompareString(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber), StringResources.GetString(212367))), Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber + IntConstants.GetFlag(160244)), StringResources.GetString(212367))), IntConstants.GetFlag(160248) <> 0) <> IntConstants.GetFlag(160252) Or CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber + IntConstants.GetFlag(160256)), StringResources.GetString(247565))))), LCase(StringResources.GetString(475457)), IntConstants.GetFlag(160260) <> 0) = IntConstants.GetFlag(160264) Then
                             bSendMail = IntConstants.GetFlag(160268) <> 0
                         Else
                             bSendMail = IntConstants.GetFlag(160272) <> 0
@@ -140,9 +140,9 @@ Partial Module ReportRunner
             End If
         End If
         If bSendMail Then
-            SelfReferenceHolder70.Log(StringResources.GetString(475530))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(475530))
         End If
-        SelfReferenceHolder70.Log(StringResources.GetString(475575))
+        ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(475575))
         Return bSendMail
     End Function
 
@@ -153,35 +153,35 @@ Partial Module ReportRunner
     ''' </summary>
     Public Function jnGetReportRunnerBatchSignature() As String
         Dim strSignature As String
-        Dim strSignatureFile As String = InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(720900))
-        If SelfHolder0193.Compare(Marker0202.GetTypeName(strSignatureFile), Marker0202.GetTypeByName(StringResources.GetString(573)), IntConstants.GetFlag(160280) <> 0) = 0 Then
+        Dim strSignatureFile As String = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(720900))
+        If CompilerServices.Operators.CompareString(LCase(strSignatureFile), LCase(StringResources.GetString(573)), IntConstants.GetFlag(160280) <> 0) = 0 Then
             strSignatureFile = StringResources.GetString(720937)
         End If
         ' This setting check comes before the file check, so a matching setting yields an empty
         ' signature even when the file exists.
-        If SelfHolder0193.Compare(InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(721004)), StringResources.GetString(40149), IntConstants.GetFlag(160284) <> 0) = 0 Then
-            SelfReferenceHolder70.Log(StringResources.GetString(721037))
+        If CompilerServices.Operators.CompareString(ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(721004)), StringResources.GetString(40149), IntConstants.GetFlag(160284) <> 0) = 0 Then
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(721037))
             strSignature = ""
-        ElseIf FileExistenceChecker2.Exists(strSignatureFile) Then
-            strSignature = Birch.ReadText(strSignatureFile)
-            strSignature = Marker1092.Clean(strSignature)
+        ElseIf IO.File.Exists(strSignatureFile) Then
+            strSignature = IO.File.ReadAllText(strSignatureFile)
+            strSignature = Environment.ExpandEnvironmentVariables(strSignature)
         Else
             strSignature = StringResources.GetString(721078)
-            strSignature = InstanceHolder06410.Build(strSignature, StringResources.GetString(721093))
-            strSignature = SingletonHolder13914.AppendMessage(strSignature, StringResources.GetString(721104), strSignatureFile, StringResources.GetString(667913))
+            strSignature = strSignature & StringResources.GetString(721093)
+            strSignature = strSignature & StringResources.GetString(721104) & strSignatureFile & StringResources.GetString(667913)
             ' VB array bounds are inclusive, so this allocates exactly GetFlag(160288) elements.
             ' Every index assigned below must stay under that count, or the assignment throws.
             Dim arrParts As String() = New String(IntConstants.GetFlag(160288) - 1) {}
             arrParts(IntConstants.GetFlag(160292)) = strSignature
             arrParts(IntConstants.GetFlag(160296)) = StringResources.GetString(721104)
-            arrParts(IntConstants.GetFlag(160300)) = SelfHolder1462.FormatDate(Clock.GetNow())
+            arrParts(IntConstants.GetFlag(160300)) = DateTime.Now.ToShortDateString()
             arrParts(IntConstants.GetFlag(160304)) = StringResources.GetString(366375)
-            arrParts(IntConstants.GetFlag(160308)) = SingletonHolder1224.FormatTime(Clock.GetNow())
+            arrParts(IntConstants.GetFlag(160308)) = DateTime.Now.ToShortTimeString()
             arrParts(IntConstants.GetFlag(160312)) = StringResources.GetString(667913)
             ' The text built above is one of the joined parts, so it is kept when strSignature is
             ' reassigned.
             strSignature = SharedHolder107.ConcatAll(arrParts)
-            strSignature = InstanceHolder06410.Build(strSignature, StringResources.GetString(721093))
+            strSignature = strSignature & StringResources.GetString(721093)
         End If
         Return strSignature
     End Function
@@ -191,8 +191,8 @@ Partial Module ReportRunner
     ''' records are reset so nothing carries over from the previous run.
     ''' </summary>
     Public Sub jn_Do_New_Batch_RUN__Initialize()
-        InstanceHolder10911.Run(IntConstants.GetFlag(160316))
-        StretchMarker.Prepare(InstanceHolder1208.Current().gTempFolderUnique)
+        Environment.Exit(IntConstants.GetFlag(160316))
+        IO.Directory.CreateDirectory(My.Application.gTempFolderUnique)
         bIsANotificationReport = IntConstants.GetFlag(160320) <> 0
         strNotificationReportXMLFileSaveAs = ""
         strNotificationReportXMLFileDisplayAs = ""
@@ -200,53 +200,53 @@ Partial Module ReportRunner
         bSchedulerDataGenerated = IntConstants.GetFlag(160328) <> 0
         strWebPortalUserName = StringResources.GetString(573)
         bCancelButtonPressed = IntConstants.GetFlag(160332) <> 0
-        DefaultSlotA.SetValue(IntConstants.GetFlag(160336) <> 0)
+        ReportRunner.bIsANotificationReport = IntConstants.GetFlag(160336) <> 0
         vPDFReportCounter = IntConstants.GetFlag(160340)
         vBurstExceptions = StringResources.GetString(721109)
         vBurstListForNotificationReport = StringResources.GetString(721178)
-        BatchStateReset.Run()
-        SingletonHolder0418.Run()
-        InstanceHolder09410.Run()
-        jnstrFileDateTimeStamp = SingletonHolder14213.GetValue()
-        jnstrMailDateTimeStamp = SingletonHolder0202.GetValue()
-        jnstrFTPDateTimeStamp = SingletonHolder1322.GetValue()
+        ReportRunner.jnClear_jnRRBatchOutputFilesArrayList()
+        jnSet_Mail_FileNumbering()
+        jnSet_FTP_FileNumbering()
+        jnstrFileDateTimeStamp = jnSet_FileDTStamp()
+        jnstrMailDateTimeStamp = jnSet_MailDTStamp()
+        jnstrFTPDateTimeStamp = jnSet_FTPDTStamp()
         bReadLastRecordForVariables = IntConstants.GetFlag(160344) <> 0
-        bReadLastRecordForVariables = DefaultSentinel.GetValue()
+        bReadLastRecordForVariables = jnINI_ReadLastRecordForVariables()
         bNoFailOnMissingFileAttachments = IntConstants.GetFlag(160348) <> 0
-        bNoFailOnMissingFileAttachments = SingletonHolder1058.GetValue()
+        bNoFailOnMissingFileAttachments = jnINI_NoFailOnMissingFileAttachments()
         bMakeJNUserXVarsGlobalInThisBatch = IntConstants.GetFlag(160352) <> 0
-        bMakeJNUserXVarsGlobalInThisBatch = SingletonHolder0105.GetValue()
+        bMakeJNUserXVarsGlobalInThisBatch = jnINI_MakeJNUserXVarsGlobalInThisBatch()
         ' Cleared so the mail decision for this batch starts with nothing queued.
         bThereIsMailToSend = IntConstants.GetFlag(160356) <> 0
         strLastMailDestination = ""
-        LucidAnchor.Run()
-        SaltMarker.Run()
-        InstanceHolder0879.Run()
-        strPDFCallExternalProcess = InstanceHolder03219.GetValue()
-        strPDFCallExternalProcessParameters = PdfProcessParameters.GetValue()
+        Application.DoEvents()
+        jnSet_PDF_Merge_And_Header()
+        jnSet_XLS_Merge_And_Header()
+        strPDFCallExternalProcess = jnINICheckForPDFCallExternalProcess()
+        strPDFCallExternalProcessParameters = jnINICheckForPDFCallExternalProcessParameters()
         ' Cleared so the batch INI settings message is written once per batch, not once per
         ' record.
         bBatchINISettingsFileFoundShownInLogFile = IntConstants.GetFlag(160360) <> 0
-        If SelfHolder0193.Compare(InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(721223)), StringResources.GetString(4016), IntConstants.GetFlag(160364) <> 0) = 0 Then
+        If CompilerServices.Operators.CompareString(ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(721223)), StringResources.GetString(4016), IntConstants.GetFlag(160364) <> 0) = 0 Then
             bUseBatchSpecificINISettingsOnNotificationReports = IntConstants.GetFlag(160368) <> 0
         Else
             bUseBatchSpecificINISettingsOnNotificationReports = IntConstants.GetFlag(160372) <> 0
         End If
         ' Both monitoring records are recreated for each run. The what-running monitor gets its
         ' own session id, separate from the batch session id set below.
-        jnRRWhatRunningMonitorS = NovaSlot.Create()
-        strWRMSessionID = InstanceHolder02719.NewId().ToString()
-        jnRRBatchS = NovaSlot.Create()
+        jnRRWhatRunningMonitorS = New jnClassReportRunnerStatisticsToSQL()
+        strWRMSessionID = Guid.NewGuid().ToString()
+        jnRRBatchS = New jnClassReportRunnerStatisticsToSQL()
         ' Batch master fields are filled only when the global monitor flag equals one of two
         ' configured values. Otherwise jnRRBatchS keeps the state NovaSlot.Create gave it.
-        If InstanceHolder1208.Current().gbGlobalMonitorFlag = IntConstants.GetFlag(160376) Or InstanceHolder1208.Current().gbGlobalMonitorFlag = IntConstants.GetFlag(160380) Then
-            jnRRBatchS.oBatchMaster.bmBatchSessionID = InstanceHolder02719.NewId().ToString()
-            jnRRBatchS.oBatchMaster.bmDateTimeStart = InstanceHolder0467.FormatDate(SelfReferenceHolder83.GetNow(), InstanceHolder1208.Current().gGlobalMonitoringDateTimeFormat)
+        If My.Application.gbGlobalMonitorFlag = IntConstants.GetFlag(160376) Or My.Application.gbGlobalMonitorFlag = IntConstants.GetFlag(160380) Then
+            jnRRBatchS.oBatchMaster.bmBatchSessionID = Guid.NewGuid().ToString()
+            jnRRBatchS.oBatchMaster.bmDateTimeStart = DateTime.Now.ToString(My.Application.gGlobalMonitoringDateTimeFormat)
             jnRRBatchS.oBatchMaster.bmUserID = jnRRBatchS.jnCurrentUserID
             ' Selects one of three run modes: command line as event server, command line
             ' otherwise, or a run not started from the command line.
-            If InstanceHolder1208.Current().gbRunningCommandLine Then
-                If InstanceHolder1208.Current().gbIsEventServer Then
+            If My.Application.gbRunningCommandLine Then
+                If My.Application.gbIsEventServer Then
                     jnRRBatchS.oBatchMaster.bmManualScheduledEventServer = StringResources.GetString(258212)
                 Else
                     jnRRBatchS.oBatchMaster.bmManualScheduledEventServer = StringResources.GetString(407162)

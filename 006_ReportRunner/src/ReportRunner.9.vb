@@ -75,7 +75,7 @@ Partial Module ReportRunner
             nTries += gc_CrReport_One
             ' The retry happens only when running from the command line; otherwise one failed
             ' move times out at once. Either way, at most gc_CrReport_Ten attempts are made.
-            If Not (nTries < gc_CrReport_Ten And ComponentRegistry.SessionState.Current().gbRunningCommandLine) Then
+            If Not (nTries < gc_CrReport_Ten And My.Application.gbRunningCommandLine) Then
                 Dim blTimeOutLogged As Boolean = jnSchedulerLogger("!!! Time out waiting for file to 'free up'.")
                 rtnValue = gcTrue
                 Exit Do
@@ -110,7 +110,7 @@ Partial Module ReportRunner
         Else
             ' When the folder is not found, the path is built from the session archive folder
             ' and the given value, which may be empty.
-            strArchiveFolder = gcWithDots(ComponentRegistry.SessionState.Current().gArchiveFolder, gc_str_BackSlash0, strArchiveFolder)
+            strArchiveFolder = gcWithDots(My.Application.gArchiveFolder, gc_str_BackSlash0, strArchiveFolder)
         End If
 
         Dim nMoveTries As Integer = gc_CrReport_Zero
@@ -124,7 +124,7 @@ Partial Module ReportRunner
             nMoveTries += gc_CrReport_One
             ' This uses the same retry rule as the output move: retries happen only on the
             ' command line, and gcTrue means the move timed out.
-            If Not (nMoveTries < gc_CrReport_Ten And ComponentRegistry.SessionState.Current().gbRunningCommandLine) Then
+            If Not (nMoveTries < gc_CrReport_Ten And My.Application.gbRunningCommandLine) Then
                 Dim blTimeOutLogged As Boolean = jnSchedulerLogger("!!! Time out waiting for file to 'free up'.")
                 rtnValue = gcTrue
                 Exit Do

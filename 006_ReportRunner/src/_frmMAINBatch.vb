@@ -76,7 +76,7 @@ Partial Public Class frmMAINBatch
         ' Command-line runs skip the closing error message and the steps that follow in this
         ' block.
         If gbRunningCommandLine = False Then
-            InstanceHolder13619.Apply(ThemeCache.Resolve(Me), StringResources.GetString(455800))
+            Me.ButtonLogon.Text = StringResources.GetString(455800)
 
             Dim strErrorDescription As String = gstrGlobalError
             Dim TitleOfError As String = ""
@@ -84,7 +84,7 @@ Partial Public Class frmMAINBatch
             ' The built title is used only for a developer-authorized user with a non-blank global
             ' error. Every other case gets the fixed message.
             If gDeveloperAuthorized And Trim(strErrorDescription) <> "" Then
-                TitleOfError = InstanceHolder06410.Build(InstanceHolder242.Combine(StringResources.GetString(48858), StringResources.GetString(48909)), StringResources.GetString(202143))
+                TitleOfError = ReportRunner.jnGetJNRRSetting(StringResources.GetString(48858), StringResources.GetString(48909)) & StringResources.GetString(202143)
                 ' A built title at or above the length limit is replaced by the fixed message.
                 If Len(Trim(TitleOfError)) >= IntConstants.GetFlag(109820) Then
                     TitleOfError = "There was a closing error - There was an error closing the Report Runnner application (General Error Handler). Please notify SPIRSCOMM IT Services immediately"
@@ -93,8 +93,8 @@ Partial Public Class frmMAINBatch
                 TitleOfError = "There was a closing error - There was an error closing the Report Runnner application (General Error Handler). Please notify SPIRSCOMM IT Services immediately"
             End If
 
-            SingletonHolder0027.Apply(ThemeCache.Resolve(Me), TitleOfError)
-            SharedHolder115.Apply(ThemeCache.Resolve(Me), IntConstants.GetFlag(109824))
+            Me.ButtonLogon.Tooltip = TitleOfError
+            Me.ButtonLogon.ColorTable = IntConstants.GetFlag(109824)
             UnInitMasterFile()
             AudioContext.Increment(IntConstants.GetFloat(109828))
         End If
@@ -123,18 +123,18 @@ Partial Public Class frmMAINBatch
         ' The processing files are deleted only after the record sets are released.
         Call fnDeleteProcessingFile(gTempFolderUnique)
 
-        InstanceHolder1092.Apply(ThemeCache.Resolve(Me), IntConstants.GetFlag(109832) <> 0)
+        Me.ButtonLogon.Enabled = IntConstants.GetFlag(109832) <> 0
 
-        Marker030.DisposeList(ThemeCache.Resolve(Me))
+        Me.ButtonLogon.Dispose()
 
     End Sub
 
 #End Region
     'VARIABLES THAT ARE SAVED AND RESTORED ON EDIT
-    Public strFlagCharacters As String = InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(113729))
+    Public strFlagCharacters As String = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(113729))
 
-    Private bUseLegacyDelete As Boolean = SelfHolder0193.Compare(InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(488144)), StringResources.GetString(4016), IntConstants.GetFlag(119680) <> 0) = IntConstants.GetFlag(119684)
-    Public bHideStyleAndColorCustomization As Boolean = Holder1482.Evaluate(InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(210855)))
+    Private bUseLegacyDelete As Boolean = CompilerServices.Operators.CompareString(ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(488144)), StringResources.GetString(4016), IntConstants.GetFlag(119680) <> 0) = IntConstants.GetFlag(119684)
+    Public bHideStyleAndColorCustomization As Boolean = UCase(Trim(ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(210855)))) = "YES"
     ''' <summary>
     ''' These SAVE fields hold the progress bar and status bar state so it can be restored after an
     ''' edit.
@@ -151,9 +151,9 @@ Partial Public Class frmMAINBatch
 
     'JUST DEFINING!!!!
 
-    Public bEnableReportTestConfirmation As Boolean = SentinelUpland.GetValue()
-    Public bShowInstanceButton As Boolean = ShowInstanceSetting.GetValue()
-    Public bConfirmRunButton As Boolean = SelfHolder0193.Compare(InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(488175)), StringResources.GetString(4016), IntConstants.GetFlag(119704) <> 0) = IntConstants.GetFlag(119708)
+    Public bEnableReportTestConfirmation As Boolean = jnINICheckForEnableReportTestConfirmation()
+    Public bShowInstanceButton As Boolean = jnINICheckForShowInstanceButton()
+    Public bConfirmRunButton As Boolean = CompilerServices.Operators.CompareString(ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(488175)), StringResources.GetString(4016), IntConstants.GetFlag(119704) <> 0) = IntConstants.GetFlag(119708)
 
     Public WithEvents BindingSource1 As System.Windows.Forms.BindingSource
 

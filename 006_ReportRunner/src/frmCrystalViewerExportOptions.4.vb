@@ -15,139 +15,139 @@ Partial Public Class frmCrystalViewerExportOptions
 
         Dim i As Integer
         ' One list item is built for each entry in the format table, in table order.
-        For i = IntConstants.GetFlag(38252) To NetworkCatalog.GetUpperBound(ReportRunner.jnCrystalFormatTypes, IntConstants.GetFlag(38248)) Step IntConstants.GetFlag(38400)
-            Dim oComboItem As DevComponents.Editors.ComboItem = EmptySentinel.CreateItem()
+        For i = IntConstants.GetFlag(38252) To ReportRunner.jnCrystalFormatTypes.GetUpperBound(IntConstants.GetFlag(38248)) Step IntConstants.GetFlag(38400)
+            Dim oComboItem As DevComponents.Editors.ComboItem = New DevComponents.Editors.ComboItem()
 
-            SelfHolder0622.SetText(oComboItem, ReportRunner.jnCrystalFormatTypes(i).Name)
+            oComboItem.Text = ReportRunner.jnCrystalFormatTypes(i).Name
 
-            Dim strCode As String = SelfHolder0773.FormatValues(Marker0202.GetTypeName(InstanceHolder01320.Extract(InstanceHolder06410.Build(ReportRunner.jnCrystalFormatTypes(i).Code, StringResources.GetString(214256)), IntConstants.GetFlag(38256))))
+            Dim strCode As String = Trim(LCase(Strings.Left(ReportRunner.jnCrystalFormatTypes(i).Code & StringResources.GetString(214256), IntConstants.GetFlag(38256))))
 
             ' Each branch gives the item an icon from its format code, and several codes share an
             ' icon. A new format needs its own branch here, or it falls to the check at the end of
             ' the chain.
-            If SelfHolder0193.Compare(strCode, StringResources.GetString(212287), IntConstants.GetFlag(38260) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(214267), IntConstants.GetFlag(38264) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, ThemeContext.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214276), IntConstants.GetFlag(38268) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, JasperHolder.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214283), IntConstants.GetFlag(38272) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, InstanceHolder03215.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214292), IntConstants.GetFlag(38276) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, DocExportFormatKey.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214301), IntConstants.GetFlag(38280) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, DocExportFormatKey.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214310), IntConstants.GetFlag(38284) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, SharedHolder022.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214319), IntConstants.GetFlag(38288) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, DocExportFormatKey.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214326), IntConstants.GetFlag(38292) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, TimerWheel.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214333), IntConstants.GetFlag(38296) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, InstanceHolder1304.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214340), IntConstants.GetFlag(38300) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, InstanceHolder05915.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214349), IntConstants.GetFlag(38304) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(214358), IntConstants.GetFlag(38308) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, InstanceHolder05915.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214369), IntConstants.GetFlag(38312) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(214378), IntConstants.GetFlag(38316) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, InstanceHolder08218.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214389), IntConstants.GetFlag(38320) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, DocExportFormatKey.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214398), IntConstants.GetFlag(38324) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, DocExportFormatKey.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214407), IntConstants.GetFlag(38328) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, VineSlot.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214416), IntConstants.GetFlag(38332) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, VineSlot.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214425), IntConstants.GetFlag(38336) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, VineSlot.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214434), IntConstants.GetFlag(38340) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, VineSlot.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214443), IntConstants.GetFlag(38344) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, VineSlot.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214452), IntConstants.GetFlag(38348) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, VineSlot.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214461), IntConstants.GetFlag(38352) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, VineSlot.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214470), IntConstants.GetFlag(38356) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, InstanceHolder1304.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214479), IntConstants.GetFlag(38360) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, InstanceHolder1304.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(214488), IntConstants.GetFlag(38364) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, Holder0734.GetValue())
-            ElseIf SelfHolder0193.Compare(strCode, StringResources.GetString(213200), IntConstants.GetFlag(38368) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(214497), IntConstants.GetFlag(38372) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(213220), IntConstants.GetFlag(38376) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(213229), IntConstants.GetFlag(38380) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(213238), IntConstants.GetFlag(38384) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(213247), IntConstants.GetFlag(38388) <> 0) = 0 OrElse SelfHolder0193.Compare(strCode, StringResources.GetString(214506), IntConstants.GetFlag(38392) <> 0) = 0 Then
-                StaticHolder059.Assign(oComboItem, InstanceHolder0269.GetValue())
+            If CompilerServices.Operators.CompareString(strCode, StringResources.GetString(212287), IntConstants.GetFlag(38260) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214267), IntConstants.GetFlag(38264) <> 0) = 0 Then
+                oComboItem.Image = ThemeContext.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214276), IntConstants.GetFlag(38268) <> 0) = 0 Then
+                oComboItem.Image = JasperHolder.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214283), IntConstants.GetFlag(38272) <> 0) = 0 Then
+                oComboItem.Image = InstanceHolder03215.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214292), IntConstants.GetFlag(38276) <> 0) = 0 Then
+                oComboItem.Image = DocExportFormatKey.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214301), IntConstants.GetFlag(38280) <> 0) = 0 Then
+                oComboItem.Image = DocExportFormatKey.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214310), IntConstants.GetFlag(38284) <> 0) = 0 Then
+                oComboItem.Image = SharedHolder022.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214319), IntConstants.GetFlag(38288) <> 0) = 0 Then
+                oComboItem.Image = DocExportFormatKey.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214326), IntConstants.GetFlag(38292) <> 0) = 0 Then
+                oComboItem.Image = TimerWheel.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214333), IntConstants.GetFlag(38296) <> 0) = 0 Then
+                oComboItem.Image = InstanceHolder1304.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214340), IntConstants.GetFlag(38300) <> 0) = 0 Then
+                oComboItem.Image = InstanceHolder05915.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214349), IntConstants.GetFlag(38304) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214358), IntConstants.GetFlag(38308) <> 0) = 0 Then
+                oComboItem.Image = InstanceHolder05915.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214369), IntConstants.GetFlag(38312) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214378), IntConstants.GetFlag(38316) <> 0) = 0 Then
+                oComboItem.Image = InstanceHolder08218.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214389), IntConstants.GetFlag(38320) <> 0) = 0 Then
+                oComboItem.Image = DocExportFormatKey.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214398), IntConstants.GetFlag(38324) <> 0) = 0 Then
+                oComboItem.Image = DocExportFormatKey.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214407), IntConstants.GetFlag(38328) <> 0) = 0 Then
+                oComboItem.Image = VineSlot.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214416), IntConstants.GetFlag(38332) <> 0) = 0 Then
+                oComboItem.Image = VineSlot.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214425), IntConstants.GetFlag(38336) <> 0) = 0 Then
+                oComboItem.Image = VineSlot.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214434), IntConstants.GetFlag(38340) <> 0) = 0 Then
+                oComboItem.Image = VineSlot.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214443), IntConstants.GetFlag(38344) <> 0) = 0 Then
+                oComboItem.Image = VineSlot.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214452), IntConstants.GetFlag(38348) <> 0) = 0 Then
+                oComboItem.Image = VineSlot.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214461), IntConstants.GetFlag(38352) <> 0) = 0 Then
+                oComboItem.Image = VineSlot.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214470), IntConstants.GetFlag(38356) <> 0) = 0 Then
+                oComboItem.Image = InstanceHolder1304.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214479), IntConstants.GetFlag(38360) <> 0) = 0 Then
+                oComboItem.Image = InstanceHolder1304.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214488), IntConstants.GetFlag(38364) <> 0) = 0 Then
+                oComboItem.Image = Holder0734.GetValue()
+            ElseIf CompilerServices.Operators.CompareString(strCode, StringResources.GetString(213200), IntConstants.GetFlag(38368) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214497), IntConstants.GetFlag(38372) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(213220), IntConstants.GetFlag(38376) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(213229), IntConstants.GetFlag(38380) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(213238), IntConstants.GetFlag(38384) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(213247), IntConstants.GetFlag(38388) <> 0) = 0 OrElse CompilerServices.Operators.CompareString(strCode, StringResources.GetString(214506), IntConstants.GetFlag(38392) <> 0) = 0 Then
+                oComboItem.Image = InstanceHolder0269.GetValue()
             Else
                 ' Any code not matched above, other than this one, ends the loop before the item
                 ' is added, so this format and every later one are left out of the list.
-                If SelfHolder0193.Compare(strCode, StringResources.GetString(213278), IntConstants.GetFlag(38396) <> 0) <> 0 Then
+                If CompilerServices.Operators.CompareString(strCode, StringResources.GetString(213278), IntConstants.GetFlag(38396) <> 0) <> 0 Then
                     Exit For
                 End If
-                StaticHolder059.Assign(oComboItem, StaticHolder0592.GetValue())
+                oComboItem.Image = StaticHolder0592.GetValue()
             End If
 
-            ComboItemAdder.Add(WrenSlot.GetItems(SingletonHolder0548.Resolve(Me)), oComboItem)
-            Marker030.DisposeList(oComboItem)
+            ComboItemAdder.Add(Me.ComboBoxOutputFormat.Items, oComboItem)
+            oComboItem.Dispose()
         Next i
 
         If bTempExportsOnly Then
-            Sentinel70.Apply(QuartzHolder.Resolve(Me), IntConstants.GetFlag(38404) <> 0)
+            Me.JnButtonExport.Visible = IntConstants.GetFlag(38404) <> 0
             ' This reads from the control changed on the line above, so it only picks up the new
             ' state while it stays after that line.
-            SentinelHolder043.Assign(FileTemplate.Resolve(Me), SingletonMarker127.GetValue(QuartzHolder.Resolve(Me)))
-            Sentinel70.Apply(InstanceHolder14712.Resolve(Me), IntConstants.GetFlag(38408) <> 0)
-            Sentinel70.Apply(InstanceHolder1058.Resolve(Me), IntConstants.GetFlag(38412) <> 0)
-            ControlEnabler2.Apply(InstanceHolder03512.Resolve(Me), IntConstants.GetFlag(38416) <> 0)
+            Me.JnButtonQuickView.Location = Me.JnButtonExport.Location
+            Me.ComboBoxPreviousOutputFolders.Visible = IntConstants.GetFlag(38408) <> 0
+            Me.JnButtonBrowseDest.Visible = IntConstants.GetFlag(38412) <> 0
+            Me.TextBoxDestinationWhere.Enabled = IntConstants.GetFlag(38416) <> 0
         Else
             ' The caller's file name is offered only when exports are not forced to temp files.
-            SingletonHolder05112.AddItem(InstanceHolder03512.Resolve(Me), pstrExportFileName)
+            Me.TextBoxDestinationWhere.Text = pstrExportFileName
         End If
 
         ' These checks run after the temp-only block and act on the same controls, so they have
         ' the last say over what that block set.
         If bHideExportBrowseButton Then
-            Sentinel70.Apply(InstanceHolder1058.Resolve(Me), IntConstants.GetFlag(38420) <> 0)
+            Me.JnButtonBrowseDest.Visible = IntConstants.GetFlag(38420) <> 0
         End If
 
         If bHideExportButtonInExport Then
-            Sentinel70.Apply(QuartzHolder.Resolve(Me), IntConstants.GetFlag(38424) <> 0)
+            Me.JnButtonExport.Visible = IntConstants.GetFlag(38424) <> 0
         End If
 
         If bHideExportAndOpenButton Then
-            Sentinel70.Apply(FileTemplate.Resolve(Me), IntConstants.GetFlag(38428) <> 0)
+            Me.JnButtonQuickView.Visible = IntConstants.GetFlag(38428) <> 0
         End If
 
-        strExportFormat = InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(214515))
+        strExportFormat = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(214515))
         ' This default stands when the check below fails.
         ilngMatch = IntConstants.GetFlag(38432)
 
-        If Holder0583.Check(strExportFormat) Then
+        If IsNumeric(strExportFormat) Then
             ' A zero length and an out-of-range length each get a fixed index. A length inside the
             ' range is shifted by a fixed offset to give the list index.
-            Select Case InstanceHolder0587.Measure(strExportFormat)
+            Select Case CInt(strExportFormat)
                 Case 0
                     ilngMatch = IntConstants.GetFlag(38436)
                 Case IntConstants.GetFlag(38440) To IntConstants.GetFlag(38444)
-                    ilngMatch = InstanceHolder0587.Measure(strExportFormat) - IntConstants.GetFlag(38448)
+                    ilngMatch = CInt(strExportFormat) - IntConstants.GetFlag(38448)
                 Case Else
                     ilngMatch = IntConstants.GetFlag(38452)
             End Select
         End If
 
         ' The selection is set before the call below.
-        InstanceHolder12221.Assign(SingletonHolder0548.Resolve(Me), ilngMatch)
-        Holder0972.Run(Me)
+        Me.ComboBoxOutputFormat.SelectedIndex = ilngMatch
+        Me.LoadDefaultExportSettings()
 
         Try
             If Marker120.Check(InstanceHolder14712.Resolve(Me)) Then
                 ' The default choice in the second list depends on how many entries it holds. Any
                 ' failure here is only logged, so the form still finishes loading.
-                If Myrtle.GetValue(WrenSlot.GetItems(InstanceHolder14712.Resolve(Me))) > IntConstants.GetFlag(38456) Then
-                    InstanceHolder12221.Assign(InstanceHolder14712.Resolve(Me), IntConstants.GetFlag(38460))
+                If Me.ComboBoxPreviousOutputFolders.Items.Count > IntConstants.GetFlag(38456) Then
+                    Me.ComboBoxPreviousOutputFolders.SelectedIndex = IntConstants.GetFlag(38460)
                 Else
-                    InstanceHolder12221.Assign(InstanceHolder14712.Resolve(Me), IntConstants.GetFlag(38464))
+                    Me.ComboBoxPreviousOutputFolders.SelectedIndex = IntConstants.GetFlag(38464)
                 End If
             End If
         Catch ex As Exception
-            Dim bLogged As Boolean = SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(214560), Bryony.GetMessage(ex)))
+            Dim bLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(214560) & ex.Message)
         End Try
     End Sub
 #End Region

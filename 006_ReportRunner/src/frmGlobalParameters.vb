@@ -222,11 +222,11 @@ wrttextfl:
                 XMLGlobalParametersDataTable.WriteXml(writer)
             End Using
         Catch ex As Exception
-            Dim blnLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(144760) & XMLGlobalParametersDataFile & StringResources.GetString(9867) & ex.Message)
+            Dim blnLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(144760) & XMLGlobalParametersDataFile & StringResources.GetString(9867) & ex.Message)
             AudioContext.Increment(IntConstants.GetFloat(100996))
             If intAttempts >= IntConstants.GetFlag(101000) Then
-                SelfReferenceHolder70.Log(StringResources.GetString(234239))
-                OsierHolder.CopyFile(StringResources.GetString(234239))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(234239))
+                jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(234239))
                 Me.Enabled = IntConstants.GetFlag(101004) <> 0
                 Exit Sub
             End If
@@ -335,11 +335,11 @@ wrttextfl:
         For C As Integer = 0 To DataGridViewParameters.Columns.Count - 1
             Select Case DataGridViewParameters.Columns.Item(CInt(C)).Name
                 Case StringResources.GetString(309181)
-                    DataGridViewParameters.Columns.Item(CInt(C)).Width = CInt(InstanceHolder242.Combine(StringResources.GetString(407127), DataGridViewParameters.Columns.Item(CInt(C)).Name))
+                    DataGridViewParameters.Columns.Item(CInt(C)).Width = CInt(ReportRunner.jnGetJNRRSetting(StringResources.GetString(407127), DataGridViewParameters.Columns.Item(CInt(C)).Name))
                 Case StringResources.GetString(409542)
-                    DataGridViewParameters.Columns.Item(CInt(C)).Width = CInt(InstanceHolder242.Combine(StringResources.GetString(407127), DataGridViewParameters.Columns.Item(CInt(C)).Name))
+                    DataGridViewParameters.Columns.Item(CInt(C)).Width = CInt(ReportRunner.jnGetJNRRSetting(StringResources.GetString(407127), DataGridViewParameters.Columns.Item(CInt(C)).Name))
                 Case StringResources.GetString(407485)
-                    DataGridViewParameters.Columns.Item(CInt(C)).Width = CInt(InstanceHolder242.Combine(StringResources.GetString(407127), DataGridViewParameters.Columns.Item(CInt(C)).Name))
+                    DataGridViewParameters.Columns.Item(CInt(C)).Width = CInt(ReportRunner.jnGetJNRRSetting(StringResources.GetString(407127), DataGridViewParameters.Columns.Item(CInt(C)).Name))
             End Select
         Next
     End Sub

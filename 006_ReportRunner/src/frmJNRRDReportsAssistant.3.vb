@@ -36,38 +36,38 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' Each tick adds to f. The same four checkboxes are tested again below to decide which
         ' reports run, so f matches the number of report blocks that will run.
-        If CInt(SingletonMarker049.Invoke(InstanceHolder73.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22416) Then
+        If CInt((If(CBool(Me.CheckBoxMaster.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22416) Then
             f += ComponentRegistry.SettingsReader.GetFlag(22420)
         End If
 
-        If CInt(SingletonMarker049.Invoke(InstanceHolder8.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22424) Then
+        If CInt((If(CBool(Me.CheckBoxDatabaseXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22424) Then
             f += ComponentRegistry.SettingsReader.GetFlag(22428)
         End If
 
-        If CInt(SingletonMarker049.Invoke(SingletonHolder1364.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22432) Then
+        If CInt((If(CBool(Me.CheckBoxFieldsXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22432) Then
             f += ComponentRegistry.SettingsReader.GetFlag(22436)
         End If
 
-        If CInt(SingletonMarker049.Invoke(SharedHolder025.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22440) Then
+        If CInt((If(CBool(Me.CheckBoxFormulasXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22440) Then
             f += ComponentRegistry.SettingsReader.GetFlag(22444)
         End If
 
         ' Below the threshold, a message is shown and the handler returns. No record selection,
         ' parameter or progress window is set up in that case.
         If f >= ComponentRegistry.SettingsReader.GetFlag(22448) Then
-            Sentinel70.Apply(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), ComponentRegistry.SettingsReader.GetFlag(22452) <> 0)
-            InstanceHolder1056.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), ComponentRegistry.ResourceStrings.GetString(141204))
-            Marker1252.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), ComponentRegistry.SettingsReader.GetFlag(22456))
-            SingletonHolder0762.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), ComponentRegistry.SettingsReader.GetFlag(22460))
+            My.Forms.frmProgress.ProgressBarItem1.Visible = ComponentRegistry.SettingsReader.GetFlag(22452) <> 0
+            My.Forms.frmProgress.ProgressBarItem1.Text = ComponentRegistry.ResourceStrings.GetString(141204)
+            My.Forms.frmProgress.ProgressBarItem1.Minimum = ComponentRegistry.SettingsReader.GetFlag(22456)
+            My.Forms.frmProgress.ProgressBarItem1.Value = ComponentRegistry.SettingsReader.GetFlag(22460)
             ' f goes to the progress bar here, so the bar is sized to the number of ticked reports
             ' and not to the full four.
-            InstanceHolder00611.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), f)
-            Sentinel146.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()), ComponentRegistry.SettingsReader.GetFlag(22464) <> 0)
+            My.Forms.frmProgress.ProgressBarItem1.Maximum = f
+            My.Forms.frmProgress.Enabled = ComponentRegistry.SettingsReader.GetFlag(22464) <> 0
             ' The progress window is set up fully before it is shown, and before the first report
             ' starts.
-            SingletonHolder0297.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
+            My.Forms.frmProgress.Show()
         Else
-            SingletonHolder10611.Run(ComponentRegistry.ResourceStrings.GetString(141211))
+            jnFunctions.jnMsgBoxOKInformation(ComponentRegistry.ResourceStrings.GetString(141211))
             Return
         End If
 
@@ -75,13 +75,13 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' The three scope options are tested in order, and the first true one wins. If none is
         ' true, pCrystalRecordSelection keeps the value it had before this click.
-        If InstanceHolder10412.Invoke(SelfHolder133.Invoke(Me)) Then
+        If CBool(Me.RadioButtonSelectedReport.Checked) Then
             ' This scope builds the filter from strSingleReportKey alone.
-            jnCrystal.pCrystalRecordSelection = InstanceHolder06410.Build(ComponentRegistry.ResourceStrings.GetString(161958), strSingleReportKey)
-        ElseIf InstanceHolder10412.Invoke(Holder0883.Invoke(Me)) Then
+            jnCrystal.pCrystalRecordSelection = ComponentRegistry.ResourceStrings.GetString(161958) & strSingleReportKey
+        ElseIf CBool(Me.RadioButtonFilteredReports.Checked) Then
             ' This scope builds a path from strFilteredReportsKeys between two resource strings.
-            jnCrystal.pCrystalRecordSelection = Holder1332.BuildPath(ComponentRegistry.ResourceStrings.GetString(162021), strFilteredReportsKeys, ComponentRegistry.ResourceStrings.GetString(162088))
-        ElseIf InstanceHolder10412.Invoke(Holder053.Invoke(Me)) Then
+            jnCrystal.pCrystalRecordSelection = ComponentRegistry.ResourceStrings.GetString(162021) & strFilteredReportsKeys & ComponentRegistry.ResourceStrings.GetString(162088)
+        ElseIf CBool(Me.RadioButtonAllReports.Checked) Then
             ' An empty selection applies no record filter to the report.
             jnCrystal.pCrystalRecordSelection = ""
         End If
@@ -91,69 +91,69 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' This is the first report. It fills parameters 1 to 8 from eight checkboxes before it
         ' runs.
-        If CInt(SingletonMarker049.Invoke(InstanceHolder73.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22468) Then
+        If CInt((If(CBool(Me.CheckBoxMaster.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22468) Then
             c += ComponentRegistry.SettingsReader.GetFlag(22472)
-            Marker1352.Invoke(YewSlot.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), ComponentRegistry.ResourceStrings.GetString(162091))
-            Dim progressBar As ProgressBarX = InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
+            My.Forms.frmProgress.LabelXProgress.Text = ComponentRegistry.ResourceStrings.GetString(162091)
+            Dim progressBar As ProgressBarX = My.Forms.frmProgress.ProgressBarItem1
             Dim prefix As String = ComponentRegistry.ResourceStrings.GetString(141353)
-            Dim current As String = SingletonHolder0122.Run(c)
+            Dim current As String = CStr(c)
             Dim separator As String = ComponentRegistry.ResourceStrings.GetString(112649)
             ' i is read from the bar before c is written to it at the next SingletonHolder0762
             ' call. The text therefore pairs the new count with the bar's existing value.
-            i = Marker089.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())))
+            i = My.Forms.frmProgress.ProgressBarItem1.Maximum
             ' The progress text is prefix, then c, then separator, then i.
-            InstanceHolder1056.Invoke(progressBar, SingletonHolder13914.AppendMessage(prefix, current, separator, SingletonHolder0122.Run(i)))
-            SingletonHolder0762.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), c)
-            Sentinel372.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
-            InstanceHolder01713.Invoke(ComponentRegistry.SessionState.Current())
-            InstanceHolder793.Run(Me)
+            progressBar.Text = prefix & current & separator & CStr(i)
+            My.Forms.frmProgress.ProgressBarItem1.Value = c
+            My.Forms.frmProgress.Refresh()
+            My.Application.DoEvents()
+            Me.ResetViewerSettingsForNextReport()
 
             ' Each of the eight checkboxes maps to one of two fixed strings, 162126 when it
             ' matches the flag and 162135 otherwise. The report receives them as yes/no parameter
             ' values.
-            If CInt(SingletonMarker049.Invoke(InstanceHolder0515.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22476) Then
+            If CInt((If(CBool(Me.CheckBoxShowSummary.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22476) Then
                 jnCrystal.pCrystalParm1 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm1 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt(SingletonMarker049.Invoke(Token133.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22480) Then
+            If CInt((If(CBool(Me.CheckBoxShowStatistics.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22480) Then
                 jnCrystal.pCrystalParm2 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm2 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt(SingletonMarker049.Invoke(Sentinel1293.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22484) Then
+            If CInt((If(CBool(Me.CheckBoxShowRecordSelection.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22484) Then
                 jnCrystal.pCrystalParm3 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm3 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt(SingletonMarker049.Invoke(PaletteSwatch.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22488) Then
+            If CInt((If(CBool(Me.CheckBoxShowGroupRecordSelection.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22488) Then
                 jnCrystal.pCrystalParm4 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm4 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt(SingletonMarker049.Invoke(InstanceHolder076.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22492) Then
+            If CInt((If(CBool(Me.CheckBoxShowTables.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22492) Then
                 jnCrystal.pCrystalParm5 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm5 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt(SingletonMarker049.Invoke(InstanceHolder0869.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22496) Then
+            If CInt((If(CBool(Me.CheckBoxShowFormulas.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22496) Then
                 jnCrystal.pCrystalParm6 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm6 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt(SingletonMarker049.Invoke(InstanceHolder0738.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22500) Then
+            If CInt((If(CBool(Me.CheckBoxShowParameters.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22500) Then
                 jnCrystal.pCrystalParm7 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm7 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt(SingletonMarker049.Invoke(Sentinel107.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22504) Then
+            If CInt((If(CBool(Me.CheckBoxShowObjects.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22504) Then
                 jnCrystal.pCrystalParm8 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm8 = ComponentRegistry.ResourceStrings.GetString(162135)
@@ -162,133 +162,133 @@ Partial Public Class frmJNRRDReportsAssistant
             ' All thirty parameters are appended in order from Parm1 to Parm30, so a value's
             ' position in the list matches its number. This method never assigns Parm9 to Parm30,
             ' so those carry whatever values they already held.
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm1)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm2)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm3)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm4)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm5)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm6)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm7)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm8)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm9)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm10)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm11)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm12)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm13)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm14)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm15)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm16)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm17)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm18)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm19)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm20)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm21)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm22)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm23)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm24)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm25)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm26)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm27)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm28)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm29)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm30)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm1)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm2)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm3)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm4)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm5)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm6)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm7)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm8)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm9)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm10)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm11)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm12)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm13)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm14)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm15)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm16)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm17)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm18)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm19)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm20)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm21)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm22)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm23)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm24)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm25)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm26)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm27)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm28)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm29)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm30)
 
             ' The report file is looked up under the session's application data folder. The
             ' filename and window title must be set before the Run call below, which reads them
             ' from jnCrystal.
-            jnCrystal.pCrystalFileName = InstanceHolder06410.Build(ComponentRegistry.SessionState.Current().gAppDataFolder, ComponentRegistry.ResourceStrings.GetString(162146))
+            jnCrystal.pCrystalFileName = My.Application.gAppDataFolder & ComponentRegistry.ResourceStrings.GetString(162146)
             jnCrystal.pCrystalWindowTitle = ComponentRegistry.ResourceStrings.GetString(162211)
 
             'Call crystal report
-            StaticHolder1442.Run()
+            jnCrystal.RunReportAndOpenViewerWindow()
         End If
 
         ' This is the second report. It sets no parameters of its own and runs with the record
         ' selection and the file name set here.
-        If CInt(SingletonMarker049.Invoke(InstanceHolder8.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22508) Then
+        If CInt((If(CBool(Me.CheckBoxDatabaseXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22508) Then
             c += ComponentRegistry.SettingsReader.GetFlag(22512)
-            Marker1352.Invoke(YewSlot.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), ComponentRegistry.ResourceStrings.GetString(162274))
-            Dim progressBar As ProgressBarX = InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
+            My.Forms.frmProgress.LabelXProgress.Text = ComponentRegistry.ResourceStrings.GetString(162274)
+            Dim progressBar As ProgressBarX = My.Forms.frmProgress.ProgressBarItem1
             Dim prefix As String = ComponentRegistry.ResourceStrings.GetString(141353)
-            Dim current As String = SingletonHolder0122.Run(c)
+            Dim current As String = CStr(c)
             Dim separator As String = ComponentRegistry.ResourceStrings.GetString(112649)
-            i = Marker089.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())))
-            InstanceHolder1056.Invoke(progressBar, SingletonHolder13914.AppendMessage(prefix, current, separator, SingletonHolder0122.Run(i)))
-            SingletonHolder0762.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), c)
+            i = My.Forms.frmProgress.ProgressBarItem1.Maximum
+            progressBar.Text = prefix & current & separator & CStr(i)
+            My.Forms.frmProgress.ProgressBarItem1.Value = c
             ' The first report block makes no Sentinel146 call. This one and the later ones do,
             ' before the window is refreshed.
-            Sentinel146.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()), ComponentRegistry.SettingsReader.GetFlag(22516) <> 0)
-            Sentinel372.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
-            InstanceHolder01713.Invoke(ComponentRegistry.SessionState.Current())
-            InstanceHolder793.Run(Me)
+            My.Forms.frmProgress.Enabled = ComponentRegistry.SettingsReader.GetFlag(22516) <> 0
+            My.Forms.frmProgress.Refresh()
+            My.Application.DoEvents()
+            Me.ResetViewerSettingsForNextReport()
 
             ' Only the file name and title change for this report. The record selection built
             ' above is reused unchanged.
-            jnCrystal.pCrystalFileName = InstanceHolder06410.Build(ComponentRegistry.SessionState.Current().gAppDataFolder, ComponentRegistry.ResourceStrings.GetString(162323))
+            jnCrystal.pCrystalFileName = My.Application.gAppDataFolder & ComponentRegistry.ResourceStrings.GetString(162323)
             jnCrystal.pCrystalWindowTitle = ComponentRegistry.ResourceStrings.GetString(162404)
 
             'Call crystal report
-            StaticHolder1442.Run()
+            jnCrystal.RunReportAndOpenViewerWindow()
         End If
 
         ' This is the third report. It follows the same steps as the second and also sets no
         ' parameters.
-        If CInt(SingletonMarker049.Invoke(SingletonHolder1364.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22520) Then
+        If CInt((If(CBool(Me.CheckBoxFieldsXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22520) Then
             c += ComponentRegistry.SettingsReader.GetFlag(22524)
-            Marker1352.Invoke(YewSlot.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), ComponentRegistry.ResourceStrings.GetString(162481))
-            Dim progressBar As ProgressBarX = InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
+            My.Forms.frmProgress.LabelXProgress.Text = ComponentRegistry.ResourceStrings.GetString(162481)
+            Dim progressBar As ProgressBarX = My.Forms.frmProgress.ProgressBarItem1
             Dim prefix As String = ComponentRegistry.ResourceStrings.GetString(141353)
-            Dim current As String = SingletonHolder0122.Run(c)
+            Dim current As String = CStr(c)
             Dim separator As String = ComponentRegistry.ResourceStrings.GetString(112649)
-            i = Marker089.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())))
-            InstanceHolder1056.Invoke(progressBar, SingletonHolder13914.AppendMessage(prefix, current, separator, SingletonHolder0122.Run(i)))
-            SingletonHolder0762.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), c)
-            Sentinel146.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()), ComponentRegistry.SettingsReader.GetFlag(22528) <> 0)
-            Sentinel372.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
-            InstanceHolder01713.Invoke(ComponentRegistry.SessionState.Current())
-            InstanceHolder793.Run(Me)
+            i = My.Forms.frmProgress.ProgressBarItem1.Maximum
+            progressBar.Text = prefix & current & separator & CStr(i)
+            My.Forms.frmProgress.ProgressBarItem1.Value = c
+            My.Forms.frmProgress.Enabled = ComponentRegistry.SettingsReader.GetFlag(22528) <> 0
+            My.Forms.frmProgress.Refresh()
+            My.Application.DoEvents()
+            Me.ResetViewerSettingsForNextReport()
 
-            jnCrystal.pCrystalFileName = InstanceHolder06410.Build(ComponentRegistry.SessionState.Current().gAppDataFolder, ComponentRegistry.ResourceStrings.GetString(162526))
+            jnCrystal.pCrystalFileName = My.Application.gAppDataFolder & ComponentRegistry.ResourceStrings.GetString(162526)
             jnCrystal.pCrystalWindowTitle = ComponentRegistry.ResourceStrings.GetString(162601)
 
             'Call crystal report
-            StaticHolder1442.Run()
+            jnCrystal.RunReportAndOpenViewerWindow()
         End If
 
         ' This is the fourth report. It fills parameters 1 to 3 only, and Parm4 to Parm30 keep the
         ' values they already had.
-        If CInt(SingletonMarker049.Invoke(SharedHolder025.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22532) Then
+        If CInt((If(CBool(Me.CheckBoxFormulasXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22532) Then
             c += ComponentRegistry.SettingsReader.GetFlag(22536)
-            Marker1352.Invoke(YewSlot.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), ComponentRegistry.ResourceStrings.GetString(162674))
-            Dim progressBar As ProgressBarX = InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
+            My.Forms.frmProgress.LabelXProgress.Text = ComponentRegistry.ResourceStrings.GetString(162674)
+            Dim progressBar As ProgressBarX = My.Forms.frmProgress.ProgressBarItem1
             Dim prefix As String = ComponentRegistry.ResourceStrings.GetString(141353)
-            Dim current As String = SingletonHolder0122.Run(c)
+            Dim current As String = CStr(c)
             Dim separator As String = ComponentRegistry.ResourceStrings.GetString(112649)
-            i = Marker089.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())))
-            InstanceHolder1056.Invoke(progressBar, SingletonHolder13914.AppendMessage(prefix, current, separator, SingletonHolder0122.Run(i)))
-            SingletonHolder0762.Invoke(InstanceHolder1493.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox())), c)
-            Sentinel146.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()), ComponentRegistry.SettingsReader.GetFlag(22540) <> 0)
-            Sentinel372.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
-            InstanceHolder01713.Invoke(ComponentRegistry.SessionState.Current())
-            InstanceHolder793.Run(Me)
+            i = My.Forms.frmProgress.ProgressBarItem1.Maximum
+            progressBar.Text = prefix & current & separator & CStr(i)
+            My.Forms.frmProgress.ProgressBarItem1.Value = c
+            My.Forms.frmProgress.Enabled = ComponentRegistry.SettingsReader.GetFlag(22540) <> 0
+            My.Forms.frmProgress.Refresh()
+            My.Application.DoEvents()
+            Me.ResetViewerSettingsForNextReport()
 
             ' Parm1 is set only when one of these two options is true. If neither is true, it
             ' keeps its earlier value, which is the first report's value if that report ran in
             ' this click.
-            If InstanceHolder10412.Invoke(SingletonHolder01513.Invoke(Me)) Then
+            If CBool(Me.RadioButtonGroupByFormulaName.Checked) Then
                 jnCrystal.pCrystalParm1 = ComponentRegistry.ResourceStrings.GetString(162723)
-            ElseIf InstanceHolder10412.Invoke(SingletonHolder07012.Invoke(Me)) Then
+            ElseIf CBool(Me.RadioButtonGroupByFormulaText.Checked) Then
                 jnCrystal.pCrystalParm1 = ComponentRegistry.ResourceStrings.GetString(162748)
             End If
 
             ' Parameters 2 and 3 use the same pair of yes/no strings as the first report.
-            If CInt(SingletonMarker049.Invoke(Marker0382.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22544) Then
+            If CInt((If(CBool(Me.CheckBoxShowFormulaText.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22544) Then
                 jnCrystal.pCrystalParm2 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm2 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt(SingletonMarker049.Invoke(InstanceHolder06717.Invoke(Me))) = ComponentRegistry.SettingsReader.GetFlag(22548) Then
+            If CInt((If(CBool(Me.CheckBoxShowOnlyMultiples.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22548) Then
                 jnCrystal.pCrystalParm3 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm3 = ComponentRegistry.ResourceStrings.GetString(162135)
@@ -296,53 +296,53 @@ Partial Public Class frmJNRRDReportsAssistant
 
             ' The order is the same as in the first report, so each position keeps its parameter
             ' number.
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm1)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm2)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm3)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm4)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm5)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm6)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm7)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm8)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm9)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm10)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm11)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm12)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm13)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm14)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm15)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm16)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm17)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm18)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm19)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm20)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm21)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm22)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm23)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm24)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm25)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm26)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm27)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm28)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm29)
-            InstanceHolder1337.Invoke(jnCrystal.myParameterArrayList, jnCrystal.pCrystalParm30)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm1)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm2)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm3)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm4)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm5)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm6)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm7)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm8)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm9)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm10)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm11)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm12)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm13)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm14)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm15)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm16)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm17)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm18)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm19)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm20)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm21)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm22)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm23)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm24)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm25)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm26)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm27)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm28)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm29)
+            jnCrystal.myParameterArrayList.Add(jnCrystal.pCrystalParm30)
 
             ' The file name and title are set after the parameters and before Run, as in the first
             ' report.
-            jnCrystal.pCrystalFileName = InstanceHolder06410.Build(ComponentRegistry.SessionState.Current().gAppDataFolder, ComponentRegistry.ResourceStrings.GetString(162773))
+            jnCrystal.pCrystalFileName = My.Application.gAppDataFolder & ComponentRegistry.ResourceStrings.GetString(162773)
             jnCrystal.pCrystalWindowTitle = ComponentRegistry.ResourceStrings.GetString(162852)
 
             'Call crystal report
-            StaticHolder1442.Run()
+            jnCrystal.RunReportAndOpenViewerWindow()
         End If
 
         Finally
         ' After the last ticked report, the progress window is closed and then disposed. These
         ' calls are in a Finally block, so an exception from any report does not skip them. The
         ' early return above skips them.
-        Holder011.Invoke(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
+        My.Forms.frmProgress.Close()
         ' The window is disposed after it is closed, so it is not used again by this handler.
-        Marker030.DisposeList(StaticHolder099.Invoke(InstanceHolder00315.GetTemplateListBox()))
+        My.Forms.frmProgress.Dispose()
         End Try
 
     End Sub

@@ -14,15 +14,15 @@ Partial Public Class frmJob
 
         Dim bValid As Boolean = IntConstants.GetFlag(108564) <> 0
 
-        If SingletonHolder079.Invoke(SharedHolder0163.Invoke(Me)) >= IntConstants.GetFlag(108568) Then
+        If Me.ComboBoxOutputFormat.SelectedIndex >= IntConstants.GetFlag(108568) Then
 
-            Dim iFormat As Integer = SingletonHolder079.Invoke(SharedHolder0163.Invoke(Me))
-            Dim sFormatCode As String = SelfHolder0773.FormatValues(Marker0202.GetTypeName(InstanceHolder01320.Run(InstanceHolder06410.Build(ReportRunner.jnCrystalFormatTypes(iFormat).Code, StringResources.GetString(214256)), IntConstants.GetFlag(108572))))
+            Dim iFormat As Integer = Me.ComboBoxOutputFormat.SelectedIndex
+            Dim sFormatCode As String = Trim(LCase(Strings.Left(ReportRunner.jnCrystalFormatTypes(iFormat).Code & StringResources.GetString(214256), IntConstants.GetFlag(108572))))
 
             ' The nested tests mean the format is rejected only when its code matches neither
             ' accepted code. A rejected format also has its index reset.
-            If SelfHolder0193.Compare(sFormatCode, StringResources.GetString(437048), IntConstants.GetFlag(108576) <> 0) <> 0 Then
-                If SelfHolder0193.Compare(sFormatCode, StringResources.GetString(437055), IntConstants.GetFlag(108580) <> 0) <> 0 Then
+            If CompilerServices.Operators.CompareString(sFormatCode, StringResources.GetString(437048), IntConstants.GetFlag(108576) <> 0) <> 0 Then
+                If CompilerServices.Operators.CompareString(sFormatCode, StringResources.GetString(437055), IntConstants.GetFlag(108580) <> 0) <> 0 Then
                     bValid = IntConstants.GetFlag(108584) <> 0
                     iFormat = IntConstants.GetFlag(108588)
                 End If
@@ -36,7 +36,7 @@ Partial Public Class frmJob
                 ' The scan stops at the first entry whose code matches the target. Every entry
                 ' passed over before it updates bValid.
                 Do While iFormat <= iLast
-                    If SelfHolder0193.Compare(SelfHolder0773.FormatValues(Marker0202.GetTypeName(InstanceHolder01320.Run(InstanceHolder06410.Build(ReportRunner.jnCrystalFormatTypes(iFormat).Code, StringResources.GetString(214256)), IntConstants.GetFlag(108600)))), StringResources.GetString(431490), IntConstants.GetFlag(108604) <> 0) = 0 Then
+                    If CompilerServices.Operators.CompareString(Trim(LCase(Strings.Left(ReportRunner.jnCrystalFormatTypes(iFormat).Code & StringResources.GetString(214256), IntConstants.GetFlag(108600)))), StringResources.GetString(431490), IntConstants.GetFlag(108604) <> 0) = 0 Then
                         Exit Do
                     End If
                     bValid = IntConstants.GetFlag(108608) <> 0
@@ -44,12 +44,12 @@ Partial Public Class frmJob
                 Loop
 
                 ' The index the scan stopped at becomes the form's selected format.
-                InstanceHolder12221.Invoke(SharedHolder0163.Invoke(Me), iFormat)
+                Me.ComboBoxOutputFormat.SelectedIndex = iFormat
 
                 ' The warning appears only in one form mode and only when the format was judged
                 ' invalid.
                 If ModeProvider.Run(Me) = IntConstants.GetIntFactor(108616) AndAlso Not bValid Then
-                    SingletonHolder10611.Run(StringResources.GetString(437062))
+                    jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(437062))
                 End If
             End If
         End If
@@ -63,55 +63,55 @@ Partial Public Class frmJob
         Dim sReportFile As String = ""
 
         'Browse for the report file.
-        If SelfHolder115.Exists(InstanceHolder08420.Run(SelfHolder0502.CountItems(SingletonHolder12614.Invoke(Me)))) Then
+        If IO.Directory.Exists(IO.Path.GetDirectoryName(Me.TextBoxReportFileName.Text)) Then
             ' Opens the dialog in the current report's folder when that path exists. Otherwise it
             ' falls back to a folder under the app data folder.
-            SingletonHolder13813.Invoke(InstanceHolder11520.Invoke(Me), InstanceHolder08420.Run(SelfHolder0502.CountItems(SingletonHolder12614.Invoke(Me))))
+            Me.SaveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(Me.TextBoxReportFileName.Text)
         Else
-            SingletonHolder13813.Invoke(InstanceHolder11520.Invoke(Me), InstanceHolder06410.Build(InstanceHolder1208.Current().gAppDataFolder, StringResources.GetString(15127)))
+            Me.SaveFileDialog1.InitialDirectory = My.Application.gAppDataFolder & StringResources.GetString(15127)
         End If
 
-        InstanceHolder01010.Invoke(InstanceHolder11520.Invoke(Me), SelfHolder0502.CountItems(SingletonHolder12614.Invoke(Me)))
+        Me.SaveFileDialog1.FileName = Me.TextBoxReportFileName.Text
 
         ' This must come after the defaults above, because notification-only mode replaces both
         ' the start folder and the file name.
         If bMustSelectNotificationReportOnly Then
-            SingletonHolder13813.Invoke(InstanceHolder11520.Invoke(Me), InstanceHolder06410.Build(InstanceHolder1208.Current().gAppDataFolder, StringResources.GetString(15150)))
-            InstanceHolder01010.Invoke(InstanceHolder11520.Invoke(Me), StringResources.GetString(438586))
+            Me.SaveFileDialog1.InitialDirectory = My.Application.gAppDataFolder & StringResources.GetString(15150)
+            Me.SaveFileDialog1.FileName = StringResources.GetString(438586)
         End If
 
-        InstanceHolder782.Invoke(InstanceHolder11520.Invoke(Me), StringResources.GetString(438659))
-        KeenMantle.Invoke(InstanceHolder11520.Invoke(Me), IntConstants.GetFlag(108624) <> 0)
-        Marker147.Invoke(InstanceHolder11520.Invoke(Me), StringResources.GetString(308427))
+        Me.SaveFileDialog1.Filter = StringResources.GetString(438659)
+        Me.SaveFileDialog1.OverwritePrompt = IntConstants.GetFlag(108624) <> 0
+        Me.SaveFileDialog1.Title = StringResources.GetString(308427)
 
-        Dim result As DialogResult = DialogRunner.Invoke(InstanceHolder11520.Invoke(Me))
-        sReportFile = InstanceHolder0558.Invoke(InstanceHolder11520.Invoke(Me))
+        Dim result As DialogResult = Me.SaveFileDialog1.ShowDialog()
+        sReportFile = Me.SaveFileDialog1.FileName
 
         ' An empty name means nothing was chosen, so the form is left unchanged.
-        If SelfHolder0193.Compare(sReportFile, "", IntConstants.GetFlag(108628) <> 0) <> 0 Then
+        If CompilerServices.Operators.CompareString(sReportFile, "", IntConstants.GetFlag(108628) <> 0) <> 0 Then
 
             ' This one file name is refused with a message before any form state changes.
-            If Sentinel85.AreEqual(sReportFile, StringResources.GetString(15095)) Then
-                SingletonHolder10611.Run(StringResources.GetString(438843))
+            If InStr(sReportFile, StringResources.GetString(15095), CompareMethod.Text) > 0 Then
+                jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(438843))
                 sReportFile = ""
                 Exit Sub
             End If
 
-            Dim bIsNotification As Boolean = FileBuilder.Run(Me, sReportFile)
+            Dim bIsNotification As Boolean = Me.jnCheckForNotificationReport(sReportFile)
 
             ' Both paths pass through the same conversion before comparing. Picking the report
             ' already set keeps its parameters and skips the refresh steps.
-            If SelfHolder0193.Compare(SelfHolder0773.FormatValues(sReportFile), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(SingletonHolder12614.Invoke(Me))), IntConstants.GetFlag(108632) <> 0) <> 0 Then
-                SingletonHolder05112.AddItem(SingletonHolder12614.Invoke(Me), sReportFile)
+            If CompilerServices.Operators.CompareString(Trim(sReportFile), Trim(Me.TextBoxReportFileName.Text), IntConstants.GetFlag(108632) <> 0) <> 0 Then
+                Me.TextBoxReportFileName.Text = sReportFile
                 bDiffParameters = IntConstants.GetFlag(108636) <> 0
-                SentinelHolder091.Invoke(SingletonHolder88.Invoke(Me), StringResources.GetString(428288))
+                Me.JnLabelParameters.Text = StringResources.GetString(428288)
                 SingletonHolder09611.Run(Me)
                 HandlerInvoker.Run(Me, Me, Nothing)
             End If
 
             ' Reset on every non-empty pick, even when the report is unchanged.
             bRecordSelectionChecked = IntConstants.GetFlag(108640) <> 0
-            SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(428613), SelfHolder0502.CountItems(SingletonHolder12614.Invoke(Me))))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(428613) & Me.TextBoxReportFileName.Text)
 
         End If
 
@@ -124,20 +124,20 @@ Partial Public Class frmJob
 
         ' Only the file name part of the path is compared, so any folder holding that name counts
         ' as a notification report.
-        If SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder0473.Run(pstrReportFileName)), Marker0202.GetTypeByName(StringResources.GetString(438586)), IntConstants.GetFlag(108648) <> 0) = 0 Then
+        If CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(pstrReportFileName)), LCase(StringResources.GetString(438586)), IntConstants.GetFlag(108648) <> 0) = 0 Then
             bIsNotification = IntConstants.GetFlag(108652) <> 0
-            Holder1404.Invoke(InstanceHolder00313.Invoke(Me), IntConstants.GetFlag(108656) <> 0)
-            ProgressTracker.Apply(InstanceHolder0357.Invoke(Me), IntConstants.GetFlag(108660) <> 0)
-            ControlEnabler2.Invoke(Sentinel1002.Invoke(Me), IntConstants.GetFlag(108664) <> 0)
-            SingletonHolder0154.Invoke(StaticHolder1332.Invoke(Me), IntConstants.GetFlag(108668) <> 0)
+            Me.CheckBoxNotification.Checked = IntConstants.GetFlag(108656) <> 0
+            Me.CheckBoxKeepSavedData.Checked = IntConstants.GetFlag(108660) <> 0
+            Me.ComboBoxDestination.Enabled = IntConstants.GetFlag(108664) <> 0
+            Me.TextBoxDestinationWhere.Enabled = IntConstants.GetFlag(108668) <> 0
             ' This entry is added only in the notification branch. The other branch leaves it as
             ' it was.
-            SingletonHolder05112.AddItem(InstanceHolder121.Invoke(Me), StringResources.GetString(439191))
+            Me.TextBoxReportDescription.Text = StringResources.GetString(439191)
         Else
             bIsNotification = IntConstants.GetFlag(108672) <> 0
-            Holder1404.Invoke(InstanceHolder00313.Invoke(Me), IntConstants.GetFlag(108676) <> 0)
-            ControlEnabler2.Invoke(Sentinel1002.Invoke(Me), IntConstants.GetFlag(108680) <> 0)
-            SingletonHolder0154.Invoke(StaticHolder1332.Invoke(Me), IntConstants.GetFlag(108684) <> 0)
+            Me.CheckBoxNotification.Checked = IntConstants.GetFlag(108676) <> 0
+            Me.ComboBoxDestination.Enabled = IntConstants.GetFlag(108680) <> 0
+            Me.TextBoxDestinationWhere.Enabled = IntConstants.GetFlag(108684) <> 0
         End If
 
         Return bIsNotification
@@ -154,26 +154,26 @@ Partial Public Class frmJob
 
         ' Opens the dialog in the current attachment's folder when that path exists. Otherwise it
         ' opens in the app settings folder.
-        If SelfHolder115.Exists(InstanceHolder08420.Run(SelfHolder0502.CountItems(InstanceHolder0805.Invoke(Me)))) Then
-            SingletonHolder13813.Invoke(InstanceHolder11520.Invoke(Me), InstanceHolder08420.Run(SelfHolder0502.CountItems(InstanceHolder0805.Invoke(Me))))
+        If IO.Directory.Exists(IO.Path.GetDirectoryName(Me.TextBoxDestinationWhere.Text)) Then
+            Me.SaveFileDialog1.InitialDirectory = IO.Path.GetDirectoryName(Me.TextBoxDestinationWhere.Text)
         Else
-            SingletonHolder13813.Invoke(InstanceHolder11520.Invoke(Me), InstanceHolder1208.Current().gAppSettingsFolder)
+            Me.SaveFileDialog1.InitialDirectory = My.Application.gAppSettingsFolder
         End If
 
         ' Clears the file name so no earlier choice is preselected.
-        InstanceHolder01010.Invoke(InstanceHolder11520.Invoke(Me), "")
-        InstanceHolder782.Invoke(InstanceHolder11520.Invoke(Me), StringResources.GetString(235647))
-        KeenMantle.Invoke(InstanceHolder11520.Invoke(Me), IntConstants.GetFlag(108688) <> 0)
-        Marker147.Invoke(InstanceHolder11520.Invoke(Me), StringResources.GetString(439198))
+        Me.SaveFileDialog1.FileName = ""
+        Me.SaveFileDialog1.Filter = StringResources.GetString(235647)
+        Me.SaveFileDialog1.OverwritePrompt = IntConstants.GetFlag(108688) <> 0
+        Me.SaveFileDialog1.Title = StringResources.GetString(439198)
 
-        Dim result As DialogResult = DialogRunner.Invoke(InstanceHolder11520.Invoke(Me))
-        sAttachmentFile = InstanceHolder0558.Invoke(InstanceHolder11520.Invoke(Me))
+        Dim result As DialogResult = Me.SaveFileDialog1.ShowDialog()
+        sAttachmentFile = Me.SaveFileDialog1.FileName
 
-        If SelfHolder0193.Compare(sAttachmentFile, "", IntConstants.GetFlag(108692) <> 0) <> 0 Then
+        If CompilerServices.Operators.CompareString(sAttachmentFile, "", IntConstants.GetFlag(108692) <> 0) <> 0 Then
             ' The file is kept unless its name equals the default mail file name and the lookup
             ' built from that name gives the expected value.
-            If SelfHolder0193.Compare(Marker0202.GetTypeName(SelfHolder0773.FormatValues(sAttachmentFile)), Marker0202.GetTypeName(SelfHolder0773.FormatValues(InstanceHolder1208.Current().gAppSettingsDefaultMailFileName)), IntConstants.GetFlag(108696) <> 0) <> 0 OrElse CInt(InstanceHolder1328.Run(Holder1332.BuildPath(StringResources.GetString(439255), InstanceHolder1208.Current().gAppSettingsDefaultMailFileName, StringResources.GetString(439302)))) <> IntConstants.GetFlag(108700) Then
-                SingletonHolder05112.AddItem(InstanceHolder0805.Invoke(Me), sAttachmentFile)
+            If CompilerServices.Operators.CompareString(LCase(Trim(sAttachmentFile)), LCase(Trim(My.Application.gAppSettingsDefaultMailFileName)), IntConstants.GetFlag(108696) <> 0) <> 0 OrElse CInt(jnFunctions.jnMsgBoxYesorNoQuestion(StringResources.GetString(439255) & My.Application.gAppSettingsDefaultMailFileName & StringResources.GetString(439302))) <> IntConstants.GetFlag(108700) Then
+                Me.TextBoxDestinationWhere.Text = sAttachmentFile
             End If
         End If
 

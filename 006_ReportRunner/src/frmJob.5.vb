@@ -45,12 +45,12 @@ Partial Public Class frmJob
         ' These guards return before the progress form is attached and the report document is
         ' created, so there is nothing to close or dispose yet.
         If Not bReportAnalyzed Then
-            Singletons.SingletonHolder10611.MsgBoxNP("Crystal Report not setup for analysis.  Go to Main tab and select the Crystal Report")
+            jnFunctions.jnMsgBoxOKInformation("Crystal Report not setup for analysis.  Go to Main tab and select the Crystal Report")
             Return
         End If
 
         If Not bParametersHaveBeenSetForViewing Then
-            Singletons.SingletonHolder10611.MsgBoxNP("Please run report until you see the Parameters area to enter query startup times")
+            jnFunctions.jnMsgBoxOKInformation("Please run report until you see the Parameters area to enter query startup times")
             Return
 
         End If
@@ -58,21 +58,21 @@ Partial Public Class frmJob
         ' This check runs before any work is started, so the user can change the folder option
         ' without a half-built table being left behind.
         If Singletons.InstanceHolder10412.StringFromBoolean(Singletons.Sentinel075.GetBurstByNTUserNetFolder(Me)) And If(bAdvancedTablesSet, 1, 0) = Singletons.IntConstants.GetFlag(106588) Then
-            Singletons.SingletonHolder10611.MsgBoxNP("If you want to enumerate paths from network folder by user NETFolder, then you will be unable to select Table Entries from an external server table, so do not select button with the database symbol?")
+            jnFunctions.jnMsgBoxOKInformation("If you want to enumerate paths from network folder by user NETFolder, then you will be unable to select Table Entries from an external server table, so do not select button with the database symbol?")
             Return
 
         End If
 
         ' The progress form is attached to this form before the slow report work begins.
         ' ProcessEvents lets it paint before the UI thread is busy.
-        Singletons.PewterSlot.SetOwner(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox()), Me)
-        Singletons.InstanceHolder01713.ProcessEvents(Singletons.InstanceHolder1208.Current())
+        My.Forms.frmProgress.Show(Me)
+        My.Application.DoEvents()
 
         Dim sMessage As String = ""
         ' From here on, every path reaches TheCleanupCode, which closes and disposes this
         ' document.
         Dim RptPrepareBurst As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
-        RptPrepareBurst = Singletons.InstanceHolder07011.NewReportDocument()
+        RptPrepareBurst = New CrystalDecisions.CrystalReports.Engine.ReportDocument()
         Dim BurstDataTable As System.Data.DataTable
 
         ' When this returns False, nothing more is built. Whatever sMessage holds at that point is
@@ -84,14 +84,14 @@ Partial Public Class frmJob
 
             ' A report without parameters gets no table. The message is shown at TheExitCode
             ' instead.
-            If Singletons.SelfHolder0403.GetCount(Singletons.InstanceHolder0625.GetParameterFields(Singletons.InstanceHolder09010.GetDataDefinition(RptPrepareBurst))) = 0 Then
+            If RptPrepareBurst.DataDefinition.ParameterFields.Count = 0 Then
                 sMessage = Singletons.StringResources.GetString(424696)
             Else
-                Singletons.Marker1352.SetText(Singletons.YewSlot.GetLabel(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox())), Singletons.StringResources.GetString(424918))
+                My.Forms.frmProgress.LabelXProgress.Text = Singletons.StringResources.GetString(424918)
 
-                Singletons.Sentinel372.Refresh(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox()))
-                Singletons.InstanceHolder01713.ProcessEvents(Singletons.InstanceHolder1208.Current())
-                Dim ParameterFieldsInReport As System.Collections.ArrayList = Singletons.InstanceHolder01812.Create()
+                My.Forms.frmProgress.Refresh()
+                My.Application.DoEvents()
+                Dim ParameterFieldsInReport As System.Collections.ArrayList = New ArrayList()
 
                 If Singletons.InstanceHolder0035.GetParameters(RptPrepareBurst, Singletons.IntConstants.GetFlag(106592), ParameterFieldsInReport) Then
 
@@ -102,106 +102,106 @@ Partial Public Class frmJob
 
                     ' This table is replaced on the next assignment. The rows loaded from the
                     ' burst file path are the ones that get bound.
-                    XMLBurstDataTable = Singletons.InstanceHolder09311.NewDataTable()
+                    XMLBurstDataTable = New DataTable()
 
-                    Dim bOK As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.InstanceHolder06410.Build(Singletons.StringResources.GetString(425001), Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me))))
+                    Dim bOK As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425001) & Me.jnLabelBurstFileName.Text)
 
                     ' Rows already saved in the burst file are loaded first, so parameters that
                     ' already have a row are kept rather than rebuilt.
-                    XMLBurstDataTable = Singletons.InstanceHolder202.GetUniqueDataTable(Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me)))
+                    XMLBurstDataTable = Singletons.InstanceHolder202.GetUniqueDataTable(Me.jnLabelBurstFileName.Text)
 
-                    bOK = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425066))
-                    Singletons.InstanceHolder1234.SetCursor(Me, Singletons.ErrorReporter.WaitCursor())
-                    jnBurstDataView = Singletons.SelfHolder1383.NewDataView(XMLBurstDataTable)
+                    bOK = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425066))
+                    Me.Cursor = Cursors.WaitCursor
+                    jnBurstDataView = New DataView(XMLBurstDataTable)
 
                     ' The grid has to be bound to jnBurstDataView here, because the row writes in
                     ' the loop address the view through the grid's current row index.
-                    Singletons.SingletonHolder06611.SetDataSource(Singletons.InstanceHolder13015.GetBurstGrid(Me), jnBurstDataView)
+                    Me.jnBurstBindingSource.DataSource = jnBurstDataView
 
-                    bOK = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425145))
+                    bOK = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425145))
 
                     ' This is the default folder type. A row read from the view replaces it when
                     ' the view has rows, and a matching selection in the burst by folder box
                     ' replaces it again.
-                    Dim sBurstByFolder As String = Singletons.Marker0202.GetTypeByName(Singletons.StringResources.GetString(217220))
-                    If Singletons.StaticHolder113.GetCount(jnBurstDataView) > Singletons.IntConstants.GetFlag(106604) Then
+                    Dim sBurstByFolder As String = LCase(Singletons.StringResources.GetString(217220))
+                    If jnBurstDataView.Count > Singletons.IntConstants.GetFlag(106604) Then
 
-                        sBurstByFolder = Singletons.Marker0202.GetTypeName(Singletons.SelfHolder0773.FormatValues(Singletons.Token132.ToText(Singletons.InstanceHolder0739.GetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106608)), Singletons.StringResources.GetString(406117)))))
+                        sBurstByFolder = LCase(Trim(Singletons.Token132.ToText(Singletons.InstanceHolder0739.GetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106608)), Singletons.StringResources.GetString(406117)))))
                     End If
 
-                    If Singletons.SelfHolder0193.Compare(Singletons.Marker0202.GetTypeName(Singletons.Token132.ToText(Singletons.StaticHolder083.GetSelectedItem(Singletons.Sentinel027.GetBurstByFolderBox(Me)))), Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106612) <> 0) = 0 Then
+                    If CompilerServices.Operators.CompareString(LCase(Singletons.Token132.ToText(Singletons.StaticHolder083.GetSelectedItem(Singletons.Sentinel027.GetBurstByFolderBox(Me)))), Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106612) <> 0) = 0 Then
                         sBurstByFolder = Singletons.StringResources.GetString(215028)
                     End If
                     ' For these two folder types an existing row is deleted before parameters are
                     ' added. The count check keeps an empty view from being indexed.
-                    If Singletons.SelfHolder0193.Compare(sBurstByFolder, Singletons.StringResources.GetString(226583), Singletons.IntConstants.GetFlag(106616) <> 0) = Singletons.IntConstants.GetFlag(106620) Or Singletons.SelfHolder0193.Compare(sBurstByFolder, Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106624) <> 0) = Singletons.IntConstants.GetFlag(106628) Then
-                        If Singletons.StaticHolder113.GetCount(jnBurstDataView) > Singletons.IntConstants.GetFlag(106632) Then
-                            Singletons.JaggedConduit.Delete(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106636)))
+                    If CompilerServices.Operators.CompareString(sBurstByFolder, Singletons.StringResources.GetString(226583), Singletons.IntConstants.GetFlag(106616) <> 0) = Singletons.IntConstants.GetFlag(106620) Or CompilerServices.Operators.CompareString(sBurstByFolder, Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106624) <> 0) = Singletons.IntConstants.GetFlag(106628) Then
+                        If jnBurstDataView.Count > Singletons.IntConstants.GetFlag(106632) Then
+                            Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106636)).Delete()
                         End If
                     End If
 
-                    Dim bBurstByFolderUnknownParameter As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.InstanceHolder06410.Build(Singletons.StringResources.GetString(425198), sBurstByFolder))
-                    Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425273))
+                    Dim bBurstByFolderUnknownParameter As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425198) & sBurstByFolder)
+                    ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425273))
 
                     ' This walks the report's parameter list; each entry may add one row.
-                    For i As Integer = Singletons.IntConstants.GetFlag(106644) To Singletons.SelfHolder136.Count2(ParameterFieldsInReport) - Singletons.IntConstants.GetFlag(106640) Step Singletons.IntConstants.GetFlag(106656)
+                    For i As Integer = Singletons.IntConstants.GetFlag(106644) To ParameterFieldsInReport.Count - Singletons.IntConstants.GetFlag(106640) Step Singletons.IntConstants.GetFlag(106656)
 
-                        Singletons.InstanceHolder01713.ProcessEvents(Singletons.InstanceHolder1208.Current())
-                        bOK = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425320))
+                        My.Application.DoEvents()
+                        bOK = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425320))
                         ' The key is cut out of the parameter text. A key already present in the
                         ' view is skipped, so running this again does not duplicate rows.
-                        Dim sBurstKeyValue As String = Singletons.SelfHolder0773.FormatValues(Singletons.BitmapCodec.Extract(Singletons.Token132.ToText(Singletons.SingletonHolder1388.GetItem(ParameterFieldsInReport, i)), Singletons.IntConstants.GetFlag(106648), Singletons.StringResources.GetString(292861)))
-                        Dim bFoundColumn As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.InstanceHolder06410.Build(Singletons.StringResources.GetString(425359), sBurstKeyValue))
+                        Dim sBurstKeyValue As String = Trim(jnFunctions.jnParseField(Singletons.Token132.ToText(Singletons.SingletonHolder1388.GetItem(ParameterFieldsInReport, i)), Singletons.IntConstants.GetFlag(106648), Singletons.StringResources.GetString(292861)))
+                        Dim bFoundColumn As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425359) & sBurstKeyValue)
 
                         If Not Singletons.InstanceHolder03212.ContainsValue(jnBurstDataView, Singletons.StringResources.GetString(425420), sBurstKeyValue) Then
 
-                            Dim bNewRow As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425441))
+                            Dim bNewRow As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425441))
                             ' Every write below targets the row at the grid's current row index,
                             ' not a row found by key.
-                            Dim oRow As Object = Singletons.SelfHolder0753.GetCurrentRow(Singletons.InstanceHolder13015.GetBurstGrid(Me))
+                            Dim oRow As Object = Me.jnBurstBindingSource.AddNew()
                             ' Each new row gets a fresh identifier. After the dialog, this column
                             ' is read back as sFileName to build the row filter.
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(111163), Singletons.InstanceHolder02719.NewIdentifier())
+                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(111163), Guid.NewGuid())
 
                             ' The loop index is stored so the row keeps the parameter's position
                             ' in the report.
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(233949), i)
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(406117), sBurstByFolder)
+                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(233949), i)
+                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406117), sBurstByFolder)
 
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(425480), Singletons.StringResources.GetString(4016))
+                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425480), Singletons.StringResources.GetString(4016))
 
-                            Dim bIsUserParameter As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425509))
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(406190), Singletons.SelfHolder0773.FormatValues(Singletons.BitmapCodec.Extract(Singletons.Token132.ToText(Singletons.SingletonHolder1388.GetItem(ParameterFieldsInReport, i)), Singletons.IntConstants.GetFlag(106652), Singletons.StringResources.GetString(292861))))
+                            Dim bIsUserParameter As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425509))
+                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406190), Trim(jnFunctions.jnParseField(Singletons.Token132.ToText(Singletons.SingletonHolder1388.GetItem(ParameterFieldsInReport, i)), Singletons.IntConstants.GetFlag(106652), Singletons.StringResources.GetString(292861))))
 
-                            Dim bKeyValue As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425558))
+                            Dim bKeyValue As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425558))
                             ' This is the column searched by ContainsValue and used as the sort
                             ' key, so it must hold the same text as sBurstKeyValue.
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(425420), sBurstKeyValue)
+                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425420), sBurstKeyValue)
 
                             'Adding the value of the specific parameter
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(406347), sBurstKeyValue)
+                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406347), sBurstKeyValue)
 
                             'Does not require a value for this type of parameter
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(406431), "")
+                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406431), "")
 
                             ' The email column is filled only when a burst email was found;
                             ' otherwise it keeps whatever the row already holds.
                             If ReportRunner.vBurstEmailFound Then
 
-                                Dim EmailParameterValue As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425625))
+                                Dim EmailParameterValue As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425625))
 
-                                Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.SingletonHolder03911.GetRowIndex(Singletons.InstanceHolder13015.GetBurstGrid(Me))), Singletons.StringResources.GetString(425708), Singletons.StringResources.GetString(425729))
+                                Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425708), Singletons.StringResources.GetString(425729))
                             End If
 
                             ' Ending the edit commits the row before the next parameter is checked
                             ' against the view.
-                            Singletons.SentinelIndigo.EndEdit(Singletons.InstanceHolder13015.GetBurstGrid(Me))
-                            Dim bEndAllParameters As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425760))
+                            Me.jnBurstBindingSource.EndEdit()
+                            Dim bEndAllParameters As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425760))
 
                         End If
                     Next
 
-                    Dim bTHIS As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(425817))
+                    Dim bTHIS As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425817))
                 Else
                     ' The jump skips both the empty-table check and the dialog, so only the
                     ' message is shown.
@@ -210,78 +210,78 @@ Partial Public Class frmJob
                 End If
 
                 ' With no rows there is nothing to edit, so the message replaces the dialog.
-                If Singletons.StaticHolder113.GetCount(jnBurstDataView) = 0 Then
+                If jnBurstDataView.Count = 0 Then
                     sMessage = Singletons.StringResources.GetString(426144)
                 Else
 
                     ' The form is dimmed only while the dialog is open. Opacity is restored after
                     ' the dialog is disposed.
-                    Singletons.InstanceHolder0632.SetOpacity(Me, jnFunctions.intOpacity)
-                    Dim bStop As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(426478))
+                    Me.Opacity = jnFunctions.intOpacity
+                    Dim bStop As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(426478))
                     ' Sorting by key happens before the view is handed to the dialog grid. Both
                     ' the dialog and the fixed-index reads after it see rows in key order.
-                    Singletons.BrushFactory.SetSort(jnBurstDataView, Singletons.StringResources.GetString(425420))
-                    Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(426533))
+                    jnBurstDataView.Sort = Singletons.StringResources.GetString(425420)
+                    ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(426533))
 
-                    Singletons.InstanceHolder12611.SetDataSource(Singletons.SingletonHolder12613.GetGrid(Singletons.SingletonHolder0049.GetBurstForm(Singletons.InstanceHolder00315.GetTemplateListBox())), jnBurstDataView)
-                    Dim bFalse As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(426606))
+                    My.Forms.frmBurst.DataGridViewBurst.DataSource = jnBurstDataView
+                    Dim bFalse As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(426606))
 
-                    Dim myResult As System.Windows.Forms.DialogResult = Singletons.SingletonHolder0434.ShowDialog(Singletons.SingletonHolder0049.GetBurstForm(Singletons.InstanceHolder00315.GetTemplateListBox()), Me)
+                    Dim myResult As System.Windows.Forms.DialogResult = My.Forms.frmBurst.ShowDialog(Me)
                     ' bCancelled has to be read before the burst form is disposed below.
-                    Dim bCancelled As Boolean = Singletons.SingletonHolder0049.GetBurstForm(Singletons.InstanceHolder00315.GetTemplateListBox()).bCancelled
+                    Dim bCancelled As Boolean = My.Forms.frmBurst.bCancelled
 
                     If Not bCancelled Then
-                        Dim bFalse1 As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(426649))
+                        Dim bFalse1 As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(426649))
                     Else
-                        Dim bFalse1 As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(426756))
+                        Dim bFalse1 As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(426756))
                     End If
 
-                    Singletons.Marker030.DisposeList(Singletons.SingletonHolder0049.GetBurstForm(Singletons.InstanceHolder00315.GetTemplateListBox()))
+                    My.Forms.frmBurst.Dispose()
 
-                    Singletons.InstanceHolder0632.SetOpacity(Me, Singletons.IntConstants.GetIntFactor(106660))
+                    Me.Opacity = Singletons.IntConstants.GetIntFactor(106660)
 
                     ' This row is read after the dialog closes, so it reflects the user's edits.
                     Dim sFileName As String = Singletons.Token132.ToText(Singletons.InstanceHolder0739.GetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106668)), Singletons.StringResources.GetString(111163)))
 
-                    Dim sBurstByFolder As String = Singletons.Marker0202.GetTypeName(Singletons.Token132.ToText(Singletons.InstanceHolder0739.GetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106672)), Singletons.StringResources.GetString(406117))))
+                    Dim sBurstByFolder As String = LCase(Singletons.Token132.ToText(Singletons.InstanceHolder0739.GetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106672)), Singletons.StringResources.GetString(406117))))
 
                     ' Two folder types share a filter built from the row identifier; the third
                     ' uses a fixed filter. Any other type leaves the view unfiltered.
-                    If Singletons.SelfHolder0193.Compare(sBurstByFolder, Singletons.StringResources.GetString(226583), Singletons.IntConstants.GetFlag(106676) <> 0) = 0 Then
-                        Singletons.SingletonMarker110.SetRowFilter(jnBurstDataView, Singletons.Holder1332.BuildPath(Singletons.StringResources.GetString(426873), sFileName, Singletons.StringResources.GetString(15095)))
-                    ElseIf Singletons.SelfHolder0193.Compare(sBurstByFolder, Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106680) <> 0) = 0 Then
-                        Singletons.SingletonMarker110.SetRowFilter(jnBurstDataView, Singletons.Holder1332.BuildPath(Singletons.StringResources.GetString(426873), sFileName, Singletons.StringResources.GetString(15095)))
-                    ElseIf Singletons.SelfHolder0193.Compare(sBurstByFolder, Singletons.StringResources.GetString(406609), Singletons.IntConstants.GetFlag(106684) <> 0) = 0 Then
-                        Singletons.SingletonMarker110.SetRowFilter(jnBurstDataView, Singletons.StringResources.GetString(426892))
+                    If CompilerServices.Operators.CompareString(sBurstByFolder, Singletons.StringResources.GetString(226583), Singletons.IntConstants.GetFlag(106676) <> 0) = 0 Then
+                        jnBurstDataView.RowFilter = Singletons.StringResources.GetString(426873) & sFileName & Singletons.StringResources.GetString(15095)
+                    ElseIf CompilerServices.Operators.CompareString(sBurstByFolder, Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106680) <> 0) = 0 Then
+                        jnBurstDataView.RowFilter = Singletons.StringResources.GetString(426873) & sFileName & Singletons.StringResources.GetString(15095)
+                    ElseIf CompilerServices.Operators.CompareString(sBurstByFolder, Singletons.StringResources.GetString(406609), Singletons.IntConstants.GetFlag(106684) <> 0) = 0 Then
+                        jnBurstDataView.RowFilter = Singletons.StringResources.GetString(426892)
                     End If
 
-                    Dim bIgnore As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(427005))
+                    Dim bIgnore As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(427005))
 
-                    BurstDataTable = Singletons.InstanceHolder09311.NewDataTable()
+                    BurstDataTable = New DataTable()
                     ' The saved table is built from the filtered, sorted view, so rows hidden by
                     ' the filter are not written.
-                    BurstDataTable = Singletons.SingletonHolder0366.ToTable(jnBurstDataView)
+                    BurstDataTable = jnBurstDataView.ToTable()
 
                     Try
                         ' The file is written only when the dialog was not cancelled.
                         If Not bCancelled Then
-                            Singletons.Holder0834.WriteXml(BurstDataTable, Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me)))
+                            Singletons.Holder0834.WriteXml(BurstDataTable, Me.jnLabelBurstFileName.Text)
                         End If
 
                     Catch ex As Exception
                         ' On a failed save the error is logged and the folder is shown. The
                         ' success message is skipped, but the progress form is closed and cleanup
                         ' still runs.
-                        Dim bLogged As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.SingletonHolder13914.AppendMessage(Singletons.StringResources.GetString(427046), Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me)), Singletons.StringResources.GetString(427141), Singletons.Bryony.GetMessage(ex)))
-                        Singletons.OsierHolder.CopyFile(Singletons.Holder1332.BuildPath(Singletons.StringResources.GetString(427046), Singletons.SingletonHolder00613.GetText(Singletons.NetworkOptions.GetBurstFileBox(Me)), Singletons.StringResources.GetString(427164)))
-                        Singletons.SingletonHolder1194.ShowFolder(Singletons.InstanceHolder1208.Current().gMireNiaFolder)
+                        Dim bLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(427046) & Me.jnLabelBurstFileName.Text & Singletons.StringResources.GetString(427141) & ex.Message)
+                        jnFunctions.jnMsgBoxOKWarningExclamation(Singletons.StringResources.GetString(427046) & Me.jnLabelBurstFileName.Text & Singletons.StringResources.GetString(427164))
+                        Process.Start(New ProcessStartInfo(IO.Path.GetDirectoryName(My.Application.gMireNiaFolder)) With {.UseShellExecute = True})
                         GoTo TheExitCode
                     End Try
 
-                    Dim bSuccess As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.StringResources.GetString(428164))
+                    Dim bSuccess As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(428164))
 
                     If Not bCancelled Then
-                        Singletons.SingletonHolder10611.MsgBoxNP(Singletons.StringResources.GetString(428223))
+                        jnFunctions.jnMsgBoxOKInformation(Singletons.StringResources.GetString(428223))
                     End If
                 End If
             End If
@@ -290,21 +290,21 @@ Partial Public Class frmJob
 ' Every path reaches here. The progress form is closed here, and the message is shown only
 ' when there is one.
 TheExitCode:
-        Singletons.Holder011.Close(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox()))
-        Singletons.Marker030.DisposeList(Singletons.StaticHolder099.GetProgressForm(Singletons.InstanceHolder00315.GetTemplateListBox()))
-        If Singletons.SelfHolder0193.Compare(Singletons.SelfHolder0773.FormatValues(sMessage), "", Singletons.IntConstants.GetFlag(106688) <> 0) <> 0 Then
-            Singletons.InstanceHolder01713.ProcessEvents(Singletons.InstanceHolder1208.Current())
-            Singletons.SingletonHolder10611.MsgBoxNP(sMessage)
+        My.Forms.frmProgress.Close()
+        My.Forms.frmProgress.Dispose()
+        If CompilerServices.Operators.CompareString(Trim(sMessage), "", Singletons.IntConstants.GetFlag(106688) <> 0) <> 0 Then
+            My.Application.DoEvents()
+            jnFunctions.jnMsgBoxOKInformation(sMessage)
         End If
 
 ' This runs on every path after the report document was created, including a failed save.
 TheCleanupCode:
-        Singletons.Holder1143.Close(RptPrepareBurst)
-        Singletons.Marker030.DisposeList(RptPrepareBurst)
+        RptPrepareBurst.Close()
+        RptPrepareBurst.Dispose()
         ' The references are cleared before Collect so the table and the view can be reclaimed.
         BurstDataTable = Nothing
         jnBurstDataView = Nothing
-        Singletons.SentinelHolder001.Collect()
+        GC.Collect()
     End Sub
 
 End Class

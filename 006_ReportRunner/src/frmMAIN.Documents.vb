@@ -23,39 +23,39 @@ Partial Public Class frmMAINDocumentor
 
         ' VB's Or does not short-circuit, so the license check runs even when the row-count test
         ' already matches.
-        If RowCounter.GetCount(Ipe.GetValue(oCurrentDataTable)) = IntConstants.GetFlag(36400) Or If(InstanceHolder1208.Current().gLicenseCanRunBatchesOrViewReports, 1, 0) = IntConstants.GetFlag(36404) Then
+        If oCurrentDataTable.Rows.Count = IntConstants.GetFlag(36400) Or If(My.Application.gLicenseCanRunBatchesOrViewReports, 1, 0) = IntConstants.GetFlag(36404) Then
 
             ' Clears the grid's bound source with the same setter that later takes the table, then
             ' skips the rest of the setup.
-            InstanceHolder12611.SetValue(StaticHolder1222.GetValue(Me), Nothing)
-            Sentinel70.Apply(StaticHolder1222.GetValue(Me), IntConstants.GetFlag(36408) <> 0)
+            Me.jnDataGridView.DataSource = Nothing
+            Me.jnDataGridView.Visible = IntConstants.GetFlag(36408) <> 0
             Exit Sub
         End If
-        InstanceHolder0379.Invoke(Me)
-        SelfHolder1263.Invoke(Me)
+        Me.Refresh()
+        Me.PerformLayout()
 
-        InstanceHolder11717.SetValue(StaticHolder1222.GetValue(Me), CType(IntConstants.GetFlag(36412), DataGridViewSelectionMode))
+        Me.jnDataGridView.SelectionMode = CType(IntConstants.GetFlag(36412), DataGridViewSelectionMode)
 
-        Marker0832.SetValue(StaticHolder1222.GetValue(Me), IntConstants.GetFlag(36416) <> 0)
+        Me.jnDataGridView.MultiSelect = IntConstants.GetFlag(36416) <> 0
 
-        GridAutoSizeSetter.Apply(StaticHolder1222.GetValue(Me), IntConstants.GetFlag(36420) <> 0)
+        Me.jnDataGridView.AutoSizeColumnsMode = If((IntConstants.GetFlag(36420) <> 0), DataGridViewAutoSizeColumnsMode.AllCells, DataGridViewAutoSizeColumnsMode.None)
 
-        InstanceHolder13112.SetValue(StaticHolder1222.GetValue(Me), IntConstants.GetFlag(36424) <> 0)
+        Me.jnDataGridView.ReadOnly = IntConstants.GetFlag(36424) <> 0
 
-        Sentinel70.Apply(StaticHolder1222.GetValue(Me), IntConstants.GetFlag(36428) <> 0)
+        Me.jnDataGridView.Visible = IntConstants.GetFlag(36428) <> 0
 
         bGridRecordsLoaded = IntConstants.GetFlag(36432) <> 0
 
-        SingletonMarker036.SetValue(InstanceHolder114.GetValue(InstanceHolder65.GetValue(StaticHolder1222.GetValue(Me)), IntConstants.GetFlag(36436)), IntConstants.GetFlag(36440) <> 0)
+        InstanceHolder114.GetValue(Me.jnDataGridView.Rows, IntConstants.GetFlag(36436)).Selected = IntConstants.GetFlag(36440) <> 0
 
-        InstanceHolder0096.SetValue(Moor.GetValue(Me), IntConstants.GetFlag(36444))
+        InstanceHolder0096.SetValue(Me.jnProgressBarX1, IntConstants.GetFlag(36444))
 
-        InstanceHolder1188.Invoke(StaticHolder1222.GetValue(Me))
+        Me.jnDataGridView.Focus()
     End Sub
 
     Private Sub jnPanelSettingsOffAfterBatchClose()
 
-        Sentinel70.Apply(StaticHolder1222.GetValue(Me), IntConstants.GetFlag(36448) <> 0)
+        Me.jnDataGridView.Visible = IntConstants.GetFlag(36448) <> 0
 
     End Sub
 
@@ -70,40 +70,40 @@ Partial Public Class frmMAINDocumentor
         ' first column set.
         If Not bGridColumnsDefined Then
 
-            InstanceHolder0093.SetValue(StaticHolder1222.GetValue(Me), IntConstants.GetFlag(36456) <> 0)
+            Me.jnDataGridView.AutoGenerateColumns = IntConstants.GetFlag(36456) <> 0
 
-            InstanceHolder12611.SetValue(StaticHolder1222.GetValue(Me), oCurrentDataTable)
+            Me.jnDataGridView.DataSource = oCurrentDataTable
 
             ' The loop bounds come from the column collection of the table being loaded.
-            For intCounter As Integer = IntConstants.GetFlag(36464) To InstanceHolder02118.GetValue(ThemeStore.GetValue(oCurrentDataTable)) - IntConstants.GetFlag(36460) Step IntConstants.GetFlag(36476)
+            For intCounter As Integer = IntConstants.GetFlag(36464) To oCurrentDataTable.Columns.Count - IntConstants.GetFlag(36460) Step IntConstants.GetFlag(36476)
 
                 Dim tmpColumn As New DataGridViewTextBoxColumn
 
-                Dim strColumnName As String = SelfHolder1352.Format(InstanceHolder06410.Build(StringResources.GetString(203519), SingletonHolder07213.GetValue(SharedHolder0972.GetValue(ThemeStore.GetValue(oCurrentDataTable), intCounter))), StringResources.GetString(203526), "")
+                Dim strColumnName As String = Replace(StringResources.GetString(203519) & SharedHolder0972.GetValue(oCurrentDataTable.Columns, intCounter).ColumnName, StringResources.GetString(203526), "")
 
                 ' A column whose formatted name matches this value is left out of the combo list,
                 ' but its grid column is still created below.
-                If Not Sentinel85.AreEqual(strColumnName, StringResources.GetString(110822)) Then
+                If Not (InStr(strColumnName, StringResources.GetString(110822), CompareMethod.Text) > 0) Then
 
-                    ComboItemAdder.Add(WrenSlot.GetValue(SentinelNectarine.GetValue(Me)), strColumnName)
+                    ComboItemAdder.Add(Me.ComboBoxExFieldNames.Items, strColumnName)
 
                     ' Only a name that passes this comparison is also passed to KelpProvider.
-                    If SelfHolder0193.Compare(strColumnName, StringResources.GetString(203537), IntConstants.GetFlag(36468) <> 0) = 0 Then
+                    If CompilerServices.Operators.CompareString(strColumnName, StringResources.GetString(203537), IntConstants.GetFlag(36468) <> 0) = 0 Then
 
-                        KelpProvider.Apply(SentinelNectarine.GetValue(Me), strColumnName)
+                        Me.ComboBoxExFieldNames.Text = strColumnName
 
                     End If
 
                 End If
 
-                SingletonHolder059.SetValue(tmpColumn, strColumnName)
+                tmpColumn.Name = strColumnName
                 ' This setter gets the unformatted table column name. The setters on either side
                 ' get the formatted strColumnName.
-                Holder104.SetValue(tmpColumn, SingletonHolder07213.GetValue(SharedHolder0972.GetValue(ThemeStore.GetValue(oCurrentDataTable), intCounter)))
-                InstanceHolder02519.SetValue(tmpColumn, strColumnName)
+                tmpColumn.DataPropertyName = SharedHolder0972.GetValue(oCurrentDataTable.Columns, intCounter).ColumnName
+                tmpColumn.HeaderText = strColumnName
                 ColumnValueSetter.SetValue(tmpColumn, IntConstants.GetFloat(36472))
 
-                SingletonHolder0354.Add(SingletonHolder0148.GetValue(StaticHolder1222.GetValue(Me)), tmpColumn)
+                Me.jnDataGridView.Columns.Add(tmpColumn)
 
             Next
 
@@ -114,15 +114,15 @@ Partial Public Class frmMAINDocumentor
         Else
 
             ' Rebinding alone keeps the columns, headers and combo entries from the first load.
-            InstanceHolder12611.SetValue(StaticHolder1222.GetValue(Me), oCurrentDataTable)
+            Me.jnDataGridView.DataSource = oCurrentDataTable
 
         End If
 
-        InstanceHolder0096.SetValue(Moor.GetValue(Me), IntConstants.GetFlag(36484))
+        InstanceHolder0096.SetValue(Me.jnProgressBarX1, IntConstants.GetFlag(36484))
 
-        SingletonHolder1042.Invoke(Me)
+        Me.PerformLayout()
 
-        Sentinel70.Apply(StaticHolder1222.GetValue(Me), IntConstants.GetFlag(36488) <> 0)
+        Me.jnDataGridView.Visible = IntConstants.GetFlag(36488) <> 0
 
     End Sub
     ''' <summary>
@@ -143,99 +143,99 @@ Partial Public Class frmMAINDocumentor
         ' runs either way.
         Try
 
-            Dim bGradientBackground As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(203574))
+            Dim bGradientBackground As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(203574))
 
             ' Both targets receive the same value read from InstanceHolder423.
-            SingletonHolder0179.SetValue(SingletonHolder1204.GetValue(Me), InstanceHolder0256.GetValue(InstanceHolder423.GetValue(Me)))
+            Me.PanelBackground.BackColor = Me.ColorPickerDropDownDocumentor.SelectedColor
 
-            InstanceHolder14022.SetValue(StaticHolder1222.GetValue(Me), InstanceHolder0256.GetValue(InstanceHolder423.GetValue(Me)))
+            Me.jnDataGridView.BackgroundColor = Me.ColorPickerDropDownDocumentor.SelectedColor
 
-            SettingsWatcher.Apply(Me)
+            Me.Refresh()
 
         Catch myError As System.Exception
 
-            Dim bLogged As Boolean = SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(203611), Bryony.GetMessage(myError)))
+            Dim bLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(203611) & myError.Message)
 
         End Try
 
-        Dim bLoggedAfter As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(203694))
+        Dim bLoggedAfter As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(203694))
 
     End Sub
 
     Private Sub jnLoadStyleSettings()
-        InstanceHolder02311.SetValue(Me, SingletonHolder13914.AppendMessage(SelfHolder0773.FormatValues(InstanceHolder1208.Current().gProductName), StringResources.GetString(203749), SingletonHolder1082.FormatText(StringResources.GetString(188841), InstanceHolder13722.GetValue(InstanceHolder1202.GetValue(AudioBuilder.GetValue(InstanceHolder1208.Current()))), SingletonHolder135.GetValue(InstanceHolder1202.GetValue(AudioBuilder.GetValue(InstanceHolder1208.Current())))), StringResources.GetString(162088)))
+        Me.Text = Trim(My.Application.gProductName) & StringResources.GetString(203749) & SingletonHolder1082.FormatText(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor) & StringResources.GetString(162088)
 
         ' Built from the same parts as the window title above, but joined with BuildPath.
-        Dim strLicenseDescriptor As String = Holder1332.BuildPath(InstanceHolder1208.Current().gProductName, StringResources.GetString(203754), SingletonHolder1082.FormatText(StringResources.GetString(188841), InstanceHolder13722.GetValue(InstanceHolder1202.GetValue(AudioBuilder.GetValue(InstanceHolder1208.Current()))), SingletonHolder135.GetValue(InstanceHolder1202.GetValue(AudioBuilder.GetValue(InstanceHolder1208.Current())))))
+        Dim strLicenseDescriptor As String = My.Application.gProductName & StringResources.GetString(203754) & SingletonHolder1082.FormatText(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor)
 
         Dim strStyle, strColor1, strColor2, strColor3, strColor4 As String
 
-        If InstanceHolder1208.Current().gDeveloperAuthorized Then
+        If My.Application.gDeveloperAuthorized Then
 
             ' The developer name is added only when developer access is authorized and the
             ' descriptor reaches this length.
-            If Sentinel121.GetLength(strLicenseDescriptor) >= IntConstants.GetFlag(36500) Then
+            If Len(strLicenseDescriptor) >= IntConstants.GetFlag(36500) Then
 
                 Dim strDeveloperName As String
 
-                strDeveloperName = InstanceHolder0734.GetValue()
+                strDeveloperName = Environment.UserName
 
-                strLicenseDescriptor = SelfHolder1352.Format(strLicenseDescriptor, Holder1332.BuildPath(StringResources.GetString(203761), strDeveloperName, StringResources.GetString(8566)), "")
+                strLicenseDescriptor = Replace(strLicenseDescriptor, StringResources.GetString(203761) & strDeveloperName & StringResources.GetString(8566), "")
 
             End If
 
         End If
 
-        SettingsApplier.Apply(SingletonHolder1173.GetValue(Me), strLicenseDescriptor)
+        Me.LabelItemEdition.Text = strLicenseDescriptor
 
-        strStyle = InstanceHolder242.Combine(StringResources.GetString(203772), StringResources.GetString(203795))
+        strStyle = ReportRunner.jnGetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203795))
 
         ' When the saved style matches this value, a fixed style replaces parsing, so the parse
         ' never sees it.
-        If SelfHolder0193.Compare(strStyle, StringResources.GetString(573), IntConstants.GetFlag(36504) <> 0) = 0 Then
+        If CompilerServices.Operators.CompareString(strStyle, StringResources.GetString(573), IntConstants.GetFlag(36504) <> 0) = 0 Then
 
-            InstanceHolder1237.SetValue(SentinelHolder084.GetValue(Me), IntConstants.GetFlag(36508))
+            SentinelHolder084.GetValue(Me).SelectedIndex = IntConstants.GetFlag(36508)
 
         Else
 
-            InstanceHolder1237.SetValue(SentinelHolder084.GetValue(Me), InstanceHolder0587.Parse(strStyle))
+            SentinelHolder084.GetValue(Me).SelectedIndex = CInt(strStyle)
 
         End If
 
-        strColor1 = InstanceHolder242.Combine(StringResources.GetString(203772), StringResources.GetString(203806))
+        strColor1 = ReportRunner.jnGetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203806))
 
         ' The same sentinel check as the style. On a match, a default scheme is applied and its
         ' four parts are saved back, so later runs take the parse branch.
-        If SelfHolder0193.Compare(strColor1, StringResources.GetString(573), IntConstants.GetFlag(36512) <> 0) = 0 Then
+        If CompilerServices.Operators.CompareString(strColor1, StringResources.GetString(573), IntConstants.GetFlag(36512) <> 0) = 0 Then
 
-            SelfHolder0583.SetValue(InstanceHolder423.GetValue(Me), DefaultHolder014.GetValue())
+            Me.ColorPickerDropDownDocumentor.SelectedColor = Color.Empty
 
-            SingletonMarker027.Save(StringResources.GetString(203772), StringResources.GetString(203806), SingletonHolder14210.ToText(Holder135.GetValue(InstanceHolder0256.GetValue(InstanceHolder423.GetValue(Me)))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203806), CStr(Me.ColorPickerDropDownDocumentor.SelectedColor.A))
 
-            SingletonMarker027.Save(StringResources.GetString(203772), StringResources.GetString(203819), SingletonHolder14210.ToText(Deodar.GetValue(InstanceHolder0256.GetValue(InstanceHolder423.GetValue(Me)))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203819), CStr(Me.ColorPickerDropDownDocumentor.SelectedColor.R))
 
-            SingletonMarker027.Save(StringResources.GetString(203772), StringResources.GetString(203832), SingletonHolder14210.ToText(InstanceHolder153.GetValue(InstanceHolder0256.GetValue(InstanceHolder423.GetValue(Me)))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203832), CStr(Me.ColorPickerDropDownDocumentor.SelectedColor.G))
 
-            SingletonMarker027.Save(StringResources.GetString(203772), StringResources.GetString(203845), SingletonHolder14210.ToText(AudioAdapter.GetValue(InstanceHolder0256.GetValue(InstanceHolder423.GetValue(Me)))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203845), CStr(Me.ColorPickerDropDownDocumentor.SelectedColor.B))
 
         Else
 
-            strColor1 = InstanceHolder242.Combine(StringResources.GetString(203772), StringResources.GetString(203806))
-            strColor2 = InstanceHolder242.Combine(StringResources.GetString(203772), StringResources.GetString(203819))
-            strColor3 = InstanceHolder242.Combine(StringResources.GetString(203772), StringResources.GetString(203832))
-            strColor4 = InstanceHolder242.Combine(StringResources.GetString(203772), StringResources.GetString(203845))
+            strColor1 = ReportRunner.jnGetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203806))
+            strColor2 = ReportRunner.jnGetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203819))
+            strColor3 = ReportRunner.jnGetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203832))
+            strColor4 = ReportRunner.jnGetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203845))
 
             ' Each colour part must parse. No fallback is shown for an unparsable value.
-            SelfHolder0583.SetValue(InstanceHolder423.GetValue(Me), Dogwood.Create(InstanceHolder0587.Parse(strColor1), InstanceHolder0587.Parse(strColor2), InstanceHolder0587.Parse(strColor3), InstanceHolder0587.Parse(strColor4)))
+            Me.ColorPickerDropDownDocumentor.SelectedColor = Color.FromArgb(CInt(strColor1), CInt(strColor2), CInt(strColor3), CInt(strColor4))
 
         End If
 
-        Sentinel1302.Apply(Me)
+        Me.Refresh()
 
         ' Runs only after the style and colours have been applied.
         If bHideStyleAndColorCustomization Then
 
-            ScriptGateway.Invoke(Me)
+            Me.ribbonStyleCustomization.Visible = False
 
         End If
 

@@ -25,8 +25,8 @@ Partial Public Class frmMAINBatch
     ''' </summary>
     Private Sub ButtonItemRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs, Optional ByVal strAllOrOne As String = "ALL") Handles ButtonItemRun.Click
 
-        SelfReferenceHolder70.Log(ResourceStrings.GetString(465935))
-        Dim strMarker As String = InstanceHolder04916.FromText("")
+        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(465935))
+        Dim strMarker As String = jnFunctions.jnGetDTStamp("")
         Dim strPendingFile As String
         Dim strTempFileName As String
         Dim intPause As Integer
@@ -39,51 +39,51 @@ Partial Public Class frmMAINBatch
 
         ' Only this product does the system-state check. Two states stop the run before the
         ' licence check, and any other state lets it go on.
-        If SelfHolder0193.Compare(Marker0202.GetTypeName(SessionState.Current().gProductShortName), Marker0202.GetTypeByName(ResourceStrings.GetString(2829)), CBool(SettingsReader.GetFlag(113132))) = 0 Then
-            Dim strSystemState As String = Marker0202.GetTypeName(DriftwoodSlot.GetLocation(InstanceHolder242.Combine(ResourceStrings.GetString(47460), ResourceStrings.GetString(47473))))
-            If SelfHolder0193.Compare(strSystemState, ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113136))) = 0 Then
-                SingletonHolder10611.ShowMessage(SessionState.Current().gSystemDownMessage)
-                SelfReferenceHolder70.Log(SessionState.Current().gSystemDownMessage)
-                SelfReferenceHolder70.Log(SessionState.Current().gSystemDownMessage)
-                SelfReferenceHolder70.Log(SessionState.Current().gSystemDownMessage)
+        If CompilerServices.Operators.CompareString(LCase(My.Application.gProductShortName), LCase(ResourceStrings.GetString(2829)), CBool(SettingsReader.GetFlag(113132))) = 0 Then
+            Dim strSystemState As String = LCase(DriftwoodSlot.GetLocation(InstanceHolder242.Combine(ResourceStrings.GetString(47460), ResourceStrings.GetString(47473))))
+            If CompilerServices.Operators.CompareString(strSystemState, ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113136))) = 0 Then
+                jnFunctions.jnMsgBoxOKInformation(My.Application.gSystemDownMessage)
+                ReportRunner.jnJNRRLogFileUpdate(My.Application.gSystemDownMessage)
+                ReportRunner.jnJNRRLogFileUpdate(My.Application.gSystemDownMessage)
+                ReportRunner.jnJNRRLogFileUpdate(My.Application.gSystemDownMessage)
                 Exit Sub
             End If
-            If SelfHolder0193.Compare(strSystemState, ResourceStrings.GetString(47508), CBool(SettingsReader.GetFlag(113140))) = 0 Then
-                SingletonHolder10611.ShowMessage(ResourceStrings.GetString(465972))
-                SelfReferenceHolder70.Log(ResourceStrings.GetString(465972))
+            If CompilerServices.Operators.CompareString(strSystemState, ResourceStrings.GetString(47508), CBool(SettingsReader.GetFlag(113140))) = 0 Then
+                jnFunctions.jnMsgBoxOKInformation(ResourceStrings.GetString(465972))
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(465972))
                 Exit Sub
             End If
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(466180))
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(466180))
         End If
 
         ' Without this licence right, nothing in the form is changed before the method returns.
-        If Not SessionState.Current().gLicenseCanRunBatchesOrViewReports Then
-            SingletonHolder10611.ShowMessage(InstanceHolder06410.Build(SessionState.Current().gLicenseErrorMessage, ResourceStrings.GetString(456816)))
+        If Not My.Application.gLicenseCanRunBatchesOrViewReports Then
+            jnFunctions.jnMsgBoxOKInformation(My.Application.gLicenseErrorMessage & ResourceStrings.GetString(456816))
             Exit Sub
         End If
 
         ' A batch file name matching this pattern needs an extra confirmation. One answer stops
         ' the run, and any other answer goes on.
         If SentinelBirch.IsMatch(strBatchFileName) Then
-            If CInt(InstanceHolder1328.Ask(ResourceStrings.GetString(466267))) = SettingsReader.GetFlag(113144) Then
+            If CInt(jnFunctions.jnMsgBoxYesorNoQuestion(ResourceStrings.GetString(466267))) = SettingsReader.GetFlag(113144) Then
                 Exit Sub
             End If
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(466507))
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(466507))
         End If
 
-        Dim strEdition As String = SessionState.Current().gBatchLicenseEdition
+        Dim strEdition As String = My.Application.gBatchLicenseEdition
         ' These three editions may only run one batch file name. Any other name stops with a
         ' message before any UI state is changed.
-        If SelfHolder0193.Compare(strEdition, ResourceStrings.GetString(2253), CBool(SettingsReader.GetFlag(113148))) = 0 OrElse (SelfHolder0193.Compare(strEdition, ResourceStrings.GetString(253282), CBool(SettingsReader.GetFlag(113152))) = 0 OrElse SelfHolder0193.Compare(strEdition, ResourceStrings.GetString(50072), CBool(SettingsReader.GetFlag(113156))) = 0) Then
-            If SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder0473.GetFileName(SessionState.Current().gCurrentXMLFileName)), ResourceStrings.GetString(457853), CBool(SettingsReader.GetFlag(113160))) <> 0 Then
-                SingletonHolder10611.ShowMessage(ResourceStrings.GetString(466697))
+        If CompilerServices.Operators.CompareString(strEdition, ResourceStrings.GetString(2253), CBool(SettingsReader.GetFlag(113148))) = 0 OrElse (CompilerServices.Operators.CompareString(strEdition, ResourceStrings.GetString(253282), CBool(SettingsReader.GetFlag(113152))) = 0 OrElse CompilerServices.Operators.CompareString(strEdition, ResourceStrings.GetString(50072), CBool(SettingsReader.GetFlag(113156))) = 0) Then
+            If CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(My.Application.gCurrentXMLFileName)), ResourceStrings.GetString(457853), CBool(SettingsReader.GetFlag(113160))) <> 0 Then
+                jnFunctions.jnMsgBoxOKInformation(ResourceStrings.GetString(466697))
                 Exit Sub
             End If
-        ElseIf SelfHolder0193.Compare(strEdition, ResourceStrings.GetString(253287), CBool(SettingsReader.GetFlag(113164))) = 0 Then
+        ElseIf CompilerServices.Operators.CompareString(strEdition, ResourceStrings.GetString(253287), CBool(SettingsReader.GetFlag(113164))) = 0 Then
             ' This edition accepts any of five file names. The name is looked up again for each
             ' comparison, not stored once.
-            If Not (SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder0473.GetFileName(SessionState.Current().gCurrentXMLFileName)), ResourceStrings.GetString(457853), CBool(SettingsReader.GetFlag(113168))) = SettingsReader.GetFlag(113172) Or SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder0473.GetFileName(SessionState.Current().gCurrentXMLFileName)), ResourceStrings.GetString(459350), CBool(SettingsReader.GetFlag(113176))) = SettingsReader.GetFlag(113180) Or SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder0473.GetFileName(SessionState.Current().gCurrentXMLFileName)), ResourceStrings.GetString(459371), CBool(SettingsReader.GetFlag(113184))) = SettingsReader.GetFlag(113188) Or SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder0473.GetFileName(SessionState.Current().gCurrentXMLFileName)), ResourceStrings.GetString(459392), CBool(SettingsReader.GetFlag(113192))) = SettingsReader.GetFlag(113196) Or SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder0473.GetFileName(SessionState.Current().gCurrentXMLFileName)), ResourceStrings.GetString(459413), CBool(SettingsReader.GetFlag(113200))) = SettingsReader.GetFlag(113204)) Then
-                SingletonHolder10611.ShowMessage(ResourceStrings.GetString(466943))
+            If Not (CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(My.Application.gCurrentXMLFileName)), ResourceStrings.GetString(457853), CBool(SettingsReader.GetFlag(113168))) = SettingsReader.GetFlag(113172) Or CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(My.Application.gCurrentXMLFileName)), ResourceStrings.GetString(459350), CBool(SettingsReader.GetFlag(113176))) = SettingsReader.GetFlag(113180) Or CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(My.Application.gCurrentXMLFileName)), ResourceStrings.GetString(459371), CBool(SettingsReader.GetFlag(113184))) = SettingsReader.GetFlag(113188) Or CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(My.Application.gCurrentXMLFileName)), ResourceStrings.GetString(459392), CBool(SettingsReader.GetFlag(113192))) = SettingsReader.GetFlag(113196) Or CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(My.Application.gCurrentXMLFileName)), ResourceStrings.GetString(459413), CBool(SettingsReader.GetFlag(113200))) = SettingsReader.GetFlag(113204)) Then
+                jnFunctions.jnMsgBoxOKInformation(ResourceStrings.GetString(466943))
                 Exit Sub
             End If
         End If
@@ -91,70 +91,70 @@ Partial Public Class frmMAINBatch
         ' The whole run sits inside this condition. With bConfirmRunButton off, OrElse skips the
         ' question. With it on, an answer that equals the stored flag ends the method without a
         ' message.
-        If Not bConfirmRunButton OrElse CInt(InstanceHolder1328.Ask(ResourceStrings.GetString(467323))) <> SettingsReader.GetFlag(113208) Then
+        If Not bConfirmRunButton OrElse CInt(jnFunctions.jnMsgBoxYesorNoQuestion(ResourceStrings.GetString(467323))) <> SettingsReader.GetFlag(113208) Then
 
             strPendingFile = InstanceHolder14412.GetPending()
             Dim intAnswer As Integer
-            If SelfHolder0193.Compare(strPendingFile, "", CBool(SettingsReader.GetFlag(113212))) <> 0 Then
-                intAnswer = CInt(Holder0383.Ask(InstanceHolder06410.Build(InstanceHolder06410.Build(ResourceStrings.GetString(467404), strPendingFile), ResourceStrings.GetString(467538))))
+            If CompilerServices.Operators.CompareString(strPendingFile, "", CBool(SettingsReader.GetFlag(113212))) <> 0 Then
+                intAnswer = CInt(jnFunctions.jnMsgBoxYesOrNoOrCancelWarningExclamation(ResourceStrings.GetString(467404) & strPendingFile & ResourceStrings.GetString(467538)))
                 ' VB takes the first Case whose value matches. If two of these settings hold the
                 ' same value, the later case can never be reached.
                 Select Case intAnswer
                     Case SettingsReader.GetFlag(113216)
-                        SingletonHolder10611.ShowMessage(ResourceStrings.GetString(468208))
+                        jnFunctions.jnMsgBoxOKInformation(ResourceStrings.GetString(468208))
                         Exit Sub
                     Case SettingsReader.GetFlag(113220)
                         ' When this answer is given and the pending file is gone, CopyFile is
                         ' called and the run stops. The third answer goes on without any check.
-                        If Not InstanceHolder1283.Exists(strPendingFile) Then
-                            OsierHolder.CopyFile(ResourceStrings.GetString(467936))
+                        If Not IO.File.Exists(strPendingFile) Then
+                            jnFunctions.jnMsgBoxOKWarningExclamation(ResourceStrings.GetString(467936))
                             Exit Sub
                         End If
                     Case SettingsReader.GetFlag(113224)
                     Case Else
-                        SingletonHolder10611.ShowMessage(ResourceStrings.GetString(468208))
+                        jnFunctions.jnMsgBoxOKInformation(ResourceStrings.GetString(468208))
                         Exit Sub
                 End Select
             End If
 
             ' The progress owner is set up and shown before any row runs. It is hidden and its
             ' list disposed only at the end of the run.
-            StaticHolder099.GetOwner(InstanceHolder00315.GetTemplateListBox()).bShowCancelButton = CBool(SettingsReader.GetFlag(113228))
-            Marker1352.SetText(YewSlot.GetLabel(StaticHolder099.GetOwner(InstanceHolder00315.GetTemplateListBox())), ResourceStrings.GetString(468237))
-            SingletonHolder0297.Show(StaticHolder099.GetOwner(InstanceHolder00315.GetTemplateListBox()))
-            Sentinel146.SetVisible(StaticHolder099.GetOwner(InstanceHolder00315.GetTemplateListBox()), CBool(SettingsReader.GetFlag(113232)))
-            InstanceHolder01713.Refresh(SessionState.Current())
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(468300))
+            My.Forms.frmProgress.bShowCancelButton = CBool(SettingsReader.GetFlag(113228))
+            My.Forms.frmProgress.LabelXProgress.Text = ResourceStrings.GetString(468237)
+            My.Forms.frmProgress.Show()
+            My.Forms.frmProgress.Enabled = CBool(SettingsReader.GetFlag(113232))
+            My.Application.DoEvents()
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468300))
             ' This write is paired with the write near the end of the method. There is no Exit Sub
             ' between the two, so both always run once the run starts. Adding an early return in
             ' the loop would leave the first state in place.
             InstanceHolder01617.Write(ResourceStrings.GetString(47448))
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(468319))
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468319))
             ' These two controls stay disabled for the whole run and are enabled again only after
             ' the monitoring writes near the end.
-            ControlEnabler2.SetEnabled(SingletonMarker035.GetControl(Me), CBool(SettingsReader.GetFlag(113236)))
-            ControlEnabler2.SetEnabled(SelfHolder098.GetControl(Me), CBool(SettingsReader.GetFlag(113240)))
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(468354))
+            Me.RibbonControl1.Enabled = CBool(SettingsReader.GetFlag(113236))
+            Me.jnDataGridViewXBatchJobList.Enabled = CBool(SettingsReader.GetFlag(113240))
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468354))
             ' The parameter-burst flag is taken from one fixed row before the loop. It then holds
             ' for every row, so each row's handling and the final summary all follow that single
             ' row's setting.
-            ReportRunner.bIsAParameterBurst = Holder0992.Check(XMLCurrentDataTable, StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113244)))
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(468407))
+            ReportRunner.bIsAParameterBurst = Holder0992.Check(XMLCurrentDataTable, StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113244)))
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468407))
             ' One temporary file name is built per run and passed to every RunReport call,
             ' including each group of a burst.
-            strTempFileName = SingletonHolder13914.AppendMessage(SessionState.Current().gTempFolderUnique, ResourceStrings.GetString(468478), InstanceHolder04916.FromText(""), ResourceStrings.GetString(9777))
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(468519))
+            strTempFileName = My.Application.gTempFolderUnique & ResourceStrings.GetString(468478) & jnFunctions.jnGetDTStamp("") & ResourceStrings.GetString(9777)
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468519))
             PathMarker.Prepare(Me, strAllOrOne)
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(468560))
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468560))
             bBatchEditActive = CBool(SettingsReader.GetFlag(113248))
-            BatchInitializer.Run()
+            ReportRunner.jn_Do_New_Batch_RUN__Initialize()
             ' The portal user name is read once from a fixed row. It is used both for the start
             ' record and for the batch record at the end.
-            ReportRunner.strWebPortalUserName = Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113252)), ResourceStrings.GetString(468619)))
+            ReportRunner.strWebPortalUserName = Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113252)), ResourceStrings.GetString(468619)))
 
             ' The monitor is checked against two flag values here, and the same pair of values is
             ' checked again at the end. A change to either check must be made in both places.
-            If SessionState.Current().gbGlobalMonitorFlag = SettingsReader.GetFlag(113256) Or SessionState.Current().gbGlobalMonitorFlag = SettingsReader.GetFlag(113260) Then
+            If My.Application.gbGlobalMonitorFlag = SettingsReader.GetFlag(113256) Or My.Application.gbGlobalMonitorFlag = SettingsReader.GetFlag(113260) Then
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmSessionID = ReportRunner.strWRMSessionID
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLastSQLRuleNameRun = ""
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLastSQLCommandRun = ""
@@ -162,41 +162,41 @@ Partial Public Class frmMAINBatch
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLastFileNameRun = ""
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLastMailRuleNameRun = ""
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLastMailSubjectRun = ""
-                ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmBatchFileName = SessionState.Current().gCurrentXMLFileName
-                If SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), ResourceStrings.GetString(573), CBool(SettingsReader.GetFlag(113264))) <> 0 AndAlso SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), "", CBool(SettingsReader.GetFlag(113264))) <> 0 Then
+                ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmBatchFileName = My.Application.gCurrentXMLFileName
+                If CompilerServices.Operators.CompareString(Trim(ReportRunner.strWebPortalUserName), ResourceStrings.GetString(573), CBool(SettingsReader.GetFlag(113264))) <> 0 AndAlso CompilerServices.Operators.CompareString(Trim(ReportRunner.strWebPortalUserName), "", CBool(SettingsReader.GetFlag(113264))) <> 0 Then
                     ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmUserID = ReportRunner.strWebPortalUserName
                 Else
                     ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmUserID = ReportRunner.jnRRWhatRunningMonitorS.jnCurrentUserID
                 End If
-                ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLogFileData = Birch.ReadText(ReportRunner.strProductLogFileName)
-                ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmDateTimeStart = InstanceHolder0467.Format(SelfReferenceHolder83.Now(), SessionState.Current().gGlobalMonitoringDateTimeFormat)
+                ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmLogFileData = IO.File.ReadAllText(ReportRunner.strProductLogFileName)
+                ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmDateTimeStart = DateTime.Now.ToString(My.Application.gGlobalMonitoringDateTimeFormat)
                 ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmReportFileName = ""
-                ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmDateTimeLastUpdated = InstanceHolder0467.Format(SelfReferenceHolder83.Now(), SessionState.Current().gGlobalMonitoringDateTimeFormat)
-                ReportRunner.jnRRWhatRunningMonitorS._ConnectionString = SessionState.Current().gGlobalMonitoringConnectionString
-                ReportRunner.jnRRWhatRunningMonitorS._DatabaseOwner = SessionState.Current().gGlobalMonitoringSchema
-                SingletonHolder0505.Connect(ReportRunner.jnRRWhatRunningMonitorS)
+                ReportRunner.jnRRWhatRunningMonitorS.oWhatsRunningMonitor.wrmDateTimeLastUpdated = DateTime.Now.ToString(My.Application.gGlobalMonitoringDateTimeFormat)
+                ReportRunner.jnRRWhatRunningMonitorS._ConnectionString = My.Application.gGlobalMonitoringConnectionString
+                ReportRunner.jnRRWhatRunningMonitorS._DatabaseOwner = My.Application.gGlobalMonitoringSchema
+                ReportRunner.jnRRWhatRunningMonitorS.ConnectToServer()
                 ' The record is saved only when the connection reports the expected return code.
                 ' Disconnect is called only in that branch, so a failed connect is just logged.
                 If ReportRunner.jnRRWhatRunningMonitorS._IsConnected And ReportRunner.jnRRWhatRunningMonitorS._LastReturnCode = SettingsReader.GetFlag(113268) Then
-                    ThistleSlot.Save(ReportRunner.jnRRWhatRunningMonitorS, ResourceStrings.GetString(276163))
+                    ReportRunner.jnRRWhatRunningMonitorS.InsertAReportRunnerStatisticsToSQLRecord(ResourceStrings.GetString(276163))
                     If ReportRunner.jnRRWhatRunningMonitorS._LastReturnCode = 0 Then
-                        SelfReferenceHolder70.Log(ResourceStrings.GetString(468654))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468654))
                     Else
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(468784), ReportRunner.jnRRWhatRunningMonitorS._LastErrorMessage))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468784) & ReportRunner.jnRRWhatRunningMonitorS._LastErrorMessage)
                     End If
-                    Token128.Disconnect(ReportRunner.jnRRWhatRunningMonitorS)
+                    ReportRunner.jnRRWhatRunningMonitorS.DisconnectFromServer()
                 Else
-                    SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(468784), ReportRunner.jnRRWhatRunningMonitorS._LastErrorMessage))
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468784) & ReportRunner.jnRRWhatRunningMonitorS._LastErrorMessage)
                 End If
             End If
 
-            intPause = SelfHolder0523.GetInterval()
+            intPause = jnINICheckForThrottleBatchJobsSeconds()
             strStatus = ""
             ' This starting value is overwritten by the For statement below.
             intRow = SettingsReader.GetFlag(113272)
             ' With an empty table this bound falls below the start value and the loop body never
             ' runs.
-            Dim intLastRow As Integer = RowCounter.Count(Ipe.GetRows(XMLCurrentDataTable)) - SettingsReader.GetFlag(113276)
+            Dim intLastRow As Integer = XMLCurrentDataTable.Rows.Count - SettingsReader.GetFlag(113276)
 
             Dim bUseBurstFile As Boolean
             Dim strBurstFile As String
@@ -223,49 +223,49 @@ Partial Public Class frmMAINBatch
                 ' The pause is skipped before the first row, so the delay only comes between
                 ' reports.
                 If intPause > SettingsReader.GetFlag(113284) AndAlso intRow > SettingsReader.GetFlag(113288) Then
-                    SelfReferenceHolder70.Log(Holder1332.BuildPath(ResourceStrings.GetString(468942), SingletonHolder0122.ToText(intPause), ResourceStrings.GetString(468995)))
-                    SharedHolder0992.SetStatus(Me, Holder1332.BuildPath(ResourceStrings.GetString(468942), SingletonHolder0122.ToText(intPause), ResourceStrings.GetString(468995)))
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
+                    SharedHolder0992.SetStatus(Me, ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
                     AudioContext.Increment(intPause)
                 End If
-                SingletonHolder0762.SetValue(Holder1242.GetProgressBar(Me), SingletonHolder03312.GetValue(Holder1242.GetProgressBar(Me)) + SettingsReader.GetFlag(113292))
+                Me.jnProgressBarX1.Value = CInt(Me.jnProgressBarX1.Value) + SettingsReader.GetFlag(113292)
                 ' Only the matching strAllOrOne value gets a row-count label and a computed
                 ' percentage. Otherwise the label and progress value are fixed.
-                If SelfHolder0193.Compare(Marker0202.GetTypeName(strAllOrOne), ResourceStrings.GetString(226583), CBool(SettingsReader.GetFlag(113296))) = 0 Then
-                    Dim lblStatus As DevComponents.DotNetBar.LabelItem = SingletonHolder00413.GetStatusLabel(Me)
+                If CompilerServices.Operators.CompareString(LCase(strAllOrOne), ResourceStrings.GetString(226583), CBool(SettingsReader.GetFlag(113296))) = 0 Then
+                    Dim lblStatus As DevComponents.DotNetBar.LabelItem = Me.lblBarStatus
                     ' The array length and every index come from settings. Each index must be less
                     ' than the length, or the assignment throws.
                     Dim strParts As String() = New String(SettingsReader.GetFlag(113300) - 1) {}
                     strParts(SettingsReader.GetFlag(113304)) = ResourceStrings.GetString(469048)
-                    strParts(SettingsReader.GetFlag(113308)) = SingletonHolder0122.ToText(intRow + SettingsReader.GetFlag(113312))
+                    strParts(SettingsReader.GetFlag(113308)) = CStr((intRow + SettingsReader.GetFlag(113312)))
                     strParts(SettingsReader.GetFlag(113316)) = ResourceStrings.GetString(112649)
-                    strParts(SettingsReader.GetFlag(113320)) = SingletonHolder0122.ToText(RowCounter.Count(Ipe.GetRows(XMLCurrentDataTable)))
+                    strParts(SettingsReader.GetFlag(113320)) = CStr(XMLCurrentDataTable.Rows.Count)
                     strParts(SettingsReader.GetFlag(113324)) = ResourceStrings.GetString(141204)
-                    Holder055.SetText(lblStatus, SharedHolder107.Join(strParts))
+                    lblStatus.Text = SharedHolder107.Join(strParts)
                     ' VB's / operator yields a Double, so a ratio such as 3/8 stays 0.375 before
                     ' it is scaled. It does not drop to 0 as integer division would.
-                    ReportRunner.intGMProgressValue = CInt(InstanceHolder11114.ToInt((intRow + SettingsReader.GetFlag(113328)) / RowCounter.Count(Ipe.GetRows(XMLCurrentDataTable)) * SettingsReader.GetIntFactor(113332)))
+                    ReportRunner.intGMProgressValue = CInt(CInt(((intRow + SettingsReader.GetFlag(113328)) / XMLCurrentDataTable.Rows.Count * SettingsReader.GetIntFactor(113332))))
                     ReportRunner.strGMProgressText = ""
                 Else
-                    Holder055.SetText(SingletonHolder00413.GetStatusLabel(Me), ResourceStrings.GetString(469079))
+                    Me.lblBarStatus.Text = ResourceStrings.GetString(469079)
                     ReportRunner.intGMProgressValue = SettingsReader.GetFlag(113340)
                     ReportRunner.strGMProgressText = ""
                 End If
-                SelfReferenceHolder70.Log(ResourceStrings.GetString(149114))
-                SelfReferenceHolder70.Log(ResourceStrings.GetString(469190))
-                SelfReferenceHolder70.Log(Holder030.GetText(SingletonHolder00413.GetStatusLabel(Me)))
-                SelfReferenceHolder70.Log(ResourceStrings.GetString(469190))
-                SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(469245), Marker0202.GetTypeName(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(247565))))))
-                ControlTagSetter.SetImage(SingletonHolder00413.GetStatusLabel(Me), EagerJetty.GetImage())
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(149114))
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469190))
+                ReportRunner.jnJNRRLogFileUpdate(Me.lblBarStatus.Text)
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469190))
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469245) & LCase(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(247565)))))
+                Me.lblBarStatus.Image = EagerJetty.GetImage()
 
                 ' Rows are skipped, marked or run depending on this chain. Only the final Else
                 ' branch runs a report or changes the selection in the grid.
-                If SelfHolder0193.Compare(Marker0202.GetTypeName(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967)))), ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113344))) = 0 Then
-                    SelfReferenceHolder70.Log(ResourceStrings.GetString(469260))
-                ElseIf SelfHolder0193.Compare(Marker0202.GetTypeName(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967)))), ResourceStrings.GetString(229677), CBool(SettingsReader.GetFlag(113348))) <> SettingsReader.GetFlag(113352) And SelfHolder0193.Compare(Marker0202.GetTypeName(strAllOrOne), ResourceStrings.GetString(465882), CBool(SettingsReader.GetFlag(113356))) = SettingsReader.GetFlag(113360) Then
-                    SelfReferenceHolder70.Log(ResourceStrings.GetString(469341))
-                ElseIf SelfHolder0193.Compare(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(456467))), ResourceStrings.GetString(296225), CBool(SettingsReader.GetFlag(113364))) = SettingsReader.GetFlag(113368) And ReportRunner.bIsAParameterBurst Then
-                    Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(469444))
-                    SelfReferenceHolder70.Log(ResourceStrings.GetString(469497))
+                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967)))), ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113344))) = 0 Then
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469260))
+                ElseIf CompilerServices.Operators.CompareString(LCase(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967)))), ResourceStrings.GetString(229677), CBool(SettingsReader.GetFlag(113348))) <> SettingsReader.GetFlag(113352) And CompilerServices.Operators.CompareString(LCase(strAllOrOne), ResourceStrings.GetString(465882), CBool(SettingsReader.GetFlag(113356))) = SettingsReader.GetFlag(113360) Then
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469341))
+                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(456467))), ResourceStrings.GetString(296225), CBool(SettingsReader.GetFlag(113364))) = SettingsReader.GetFlag(113368) And ReportRunner.bIsAParameterBurst Then
+                    Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(469444))
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469497))
                 Else
                     ' This flag is reset for every row so that a skip on one row does not carry
                     ' over to the next.
@@ -274,24 +274,24 @@ Partial Public Class frmMAINBatch
                     ' A notification report first saves the whole batch table to a temporary XML
                     ' file. A write failure is only logged, and the report still runs with that
                     ' file name set.
-                    If Sentinel4.Check(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(247565)))) Then
-                        DefaultSlotA.SetMode(CBool(SettingsReader.GetFlag(113372)))
+                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(247565)))) Then
+                        ReportRunner.bIsANotificationReport = CBool(SettingsReader.GetFlag(113372))
                         ReportRunner.bIsANotificationReport = CBool(SettingsReader.GetFlag(113376))
-                        ReportRunner.strNotificationReportXMLFileSaveAs = SingletonHolder13914.AppendMessage(SessionState.Current().gTempFolderUnique, ResourceStrings.GetString(469773), InstanceHolder04916.FromText(""), ResourceStrings.GetString(110892))
-                        ReportRunner.strNotificationReportXMLFileDisplayAs = SessionState.Current().gCurrentXMLFileName
+                        ReportRunner.strNotificationReportXMLFileSaveAs = My.Application.gTempFolderUnique & ResourceStrings.GetString(469773) & jnFunctions.jnGetDTStamp("") & ResourceStrings.GetString(110892)
+                        ReportRunner.strNotificationReportXMLFileDisplayAs = My.Application.gCurrentXMLFileName
                         Try
-                            Using xmlWriter As System.Xml.XmlTextWriter = StaticHolder066.Create(ReportRunner.strNotificationReportXMLFileSaveAs, FileService.GetEncoding())
-                                Holder1144.SetFormatting(xmlWriter, CType(SettingsReader.GetFlag(113380), System.Xml.Formatting))
-                                SingletonHolder18.SetOption(xmlWriter, CBool(SettingsReader.GetFlag(113384)))
-                                SingletonHolder0113.WriteXml(XMLCurrentDataTable, xmlWriter)
+                            Using xmlWriter As System.Xml.XmlTextWriter = New System.Xml.XmlTextWriter(ReportRunner.strNotificationReportXMLFileSaveAs, System.Text.Encoding.Default)
+                                xmlWriter.Formatting = CType(SettingsReader.GetFlag(113380), System.Xml.Formatting)
+                                xmlWriter.Namespaces = CBool(SettingsReader.GetFlag(113384))
+                                XMLCurrentDataTable.WriteXml(xmlWriter)
                             End Using
                         Catch ex As Exception
-                            SelfReferenceHolder70.Log(SingletonHolder13914.AppendMessage(ResourceStrings.GetString(469802), ReportRunner.strNotificationReportXMLFileSaveAs, ResourceStrings.GetString(9867), Bryony.GetMessage(ex)))
+                            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469802) & ReportRunner.strNotificationReportXMLFileSaveAs & ResourceStrings.GetString(9867) & ex.Message)
                         End Try
                         ' bIsABurstNotificationReport is only ever set here and never cleared in
                         ' this method. Once any notification row sets it, the cleanup after the
                         ' loop takes the notification branch.
-                        If ReportRunner.bIsAParameterBurst Or Sentinel121.Length(Trimmer.TrimText(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113388)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113392) Then
+                        If ReportRunner.bIsAParameterBurst Or Len(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113388)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113392) Then
                             ReportRunner.bIsABurstNotificationReport = CBool(SettingsReader.GetFlag(113396))
                         End If
                     Else
@@ -303,45 +303,45 @@ Partial Public Class frmMAINBatch
                     ' another row's value in its status.
                     If ReportRunner.bIsAParameterBurst And intRow > SettingsReader.GetFlag(113404) Then
                         If Not ReportRunner.bIsANotificationReport Then
-                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), Holder1332.BuildPath(ResourceStrings.GetString(469859), Kauri.Clean(ConfigLookup.GetPart(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))), ResourceStrings.GetString(26850)))
-                            ReportRunner.vBurstValue = Kauri.Clean(ConfigLookup.GetPart(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098)))
+                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(469859) & System.Convert.ToString(jnFunctions.jnParseField(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))).Trim().Trim("'"c, """"c) & ResourceStrings.GetString(26850))
+                            ReportRunner.vBurstValue = System.Convert.ToString(jnFunctions.jnParseField(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))).Trim().Trim("'"c, """"c)
                         Else
-                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(333131))
+                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(333131))
                         End If
                     Else
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(333131))
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(333131))
                     End If
 
                     ' The start time is written to intRow's row, while the finish time below goes
                     ' to the row under the grid cursor. They are the same row only while the
                     ' cursor stays in step.
-                    Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(469884), Holder1332.BuildPath(JasmineSlot.FormatDate(Clock.Now()), ResourceStrings.GetString(8566), SingletonHolder1224.FormatTime(Clock.Now())))
+                    Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(469884), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                     ' The current record is read from the row under the grid cursor, not from
                     ' intRow. The two stay in step only because MoveNext runs at the end of every
                     ' pass, so a new path that skips that call would write status and time to the
                     ' wrong row.
-                    strCurrentRecordGUID = Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(111163)))
-                    InstanceHolder0397.SelectRecord(Me, strCurrentRecordGUID)
-                    SingletonMarker036.SetSelected(InstanceHolder114.GetItem(InstanceHolder65.GetItems(SelfHolder098.GetControl(Me)), intRow), CBool(SettingsReader.GetFlag(113408)))
-                    Marker1132.Refresh(Me)
+                    strCurrentRecordGUID = Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(111163)))
+                    Me.jnSelectJobRecord(strCurrentRecordGUID, False)
+                    InstanceHolder114.GetItem(InstanceHolder65.GetItems(SelfHolder098.GetControl(Me)), intRow).Selected = CBool(SettingsReader.GetFlag(113408))
+                    Me.Refresh()
                     bUseBurstFile = CBool(SettingsReader.GetFlag(113412))
                     strBurstFile = ""
 
                     ' A group burst needs a file named by this column in the bursting folder. When
                     ' the file is missing, the row is marked as an error and skipped rather than
                     ' run without groups.
-                    If Sentinel121.Length(Trimmer.TrimText(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113416) Then
-                        strBurstFile = Holder1332.BuildPath(SessionState.Current().gAppDataBurstingFolder, ResourceStrings.GetString(6679), Trimmer.TrimText(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(456209)))))
-                        If FileExistenceChecker2.Exists(strBurstFile) Then
-                            SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(469917), strBurstFile))
+                    If Len(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113416) Then
+                        strBurstFile = My.Application.gAppDataBurstingFolder & ResourceStrings.GetString(6679) & Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(456209))))
+                        If IO.File.Exists(strBurstFile) Then
+                            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469917) & strBurstFile)
                             bUseBurstFile = CBool(SettingsReader.GetFlag(113420))
-                            SelfReferenceHolder70.Log(ResourceStrings.GetString(469970))
-                            SelfReferenceHolder70.Log(ResourceStrings.GetString(470162))
+                            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469970))
+                            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470162))
                             SharedHolder0992.SetStatus(Me, ResourceStrings.GetString(470193))
                         Else
-                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), Holder1332.BuildPath(ResourceStrings.GetString(470226), strBurstFile, ResourceStrings.GetString(470283)))
-                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), "")
-                            SingletonHolder0483.MarkError()
+                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470226) & strBurstFile & ResourceStrings.GetString(470283))
+                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                            Beep()
                             bSkipToNextReport = True
                         End If
                     End If
@@ -353,33 +353,33 @@ Partial Public Class frmMAINBatch
                         ReportRunner.bNumberMailFiles = CBool(SettingsReader.GetFlag(113424))
                         ' The empty table created here is replaced straight away by the one loaded
                         ' from the burst file.
-                        dtBurst = InstanceHolder09311.Create()
+                        dtBurst = New DataTable()
                         dtBurst = InstanceHolder202.Load(strBurstFile)
-                        dvBurst = SelfHolder1383.CreateView(dtBurst)
+                        dvBurst = New DataView(dtBurst)
                         ' The burst mode comes from one fixed row of the burst file view. It
                         ' decides between marking the row done unrun and running it.
-                        strBurstMode = Marker0202.GetTypeName(Trimmer.TrimText(Token132.ToText(InstanceHolder0739.GetValue(InstanceHolder0102.GetRow(dvBurst, SettingsReader.GetFlag(113428)), ResourceStrings.GetString(406117)))))
-                        If SelfHolder0193.Compare(strBurstMode, ResourceStrings.GetString(215028), CBool(SettingsReader.GetFlag(113432))) = 0 Then
-                            SelfReferenceHolder70.Log(ResourceStrings.GetString(470386))
-                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470415))
-                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), Holder1332.BuildPath(JasmineSlot.FormatDate(Clock.Now()), ResourceStrings.GetString(8566), SingletonHolder1224.FormatTime(Clock.Now())))
+                        strBurstMode = LCase(Trim(Convert.ToString(InstanceHolder0739.GetValue(InstanceHolder0102.GetRow(dvBurst, SettingsReader.GetFlag(113428)), ResourceStrings.GetString(406117)))))
+                        If CompilerServices.Operators.CompareString(strBurstMode, ResourceStrings.GetString(215028), CBool(SettingsReader.GetFlag(113432))) = 0 Then
+                            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470386))
+                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470415))
+                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                             SingletonHolder0017.MarkDone()
                             bSkipToNextReport = True
                         Else
-                            SelfReferenceHolder70.Log(ResourceStrings.GetString(470547))
+                            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470547))
                             SharedHolder0992.SetStatus(Me, ResourceStrings.GetString(470608))
                             ' This first run of a group-burst row passes an empty selection. The
                             ' group loop below reads
                             ' ReportRunner.jnRRBatchBurstingGroupValuesArrayList only after it
                             ' returns.
-                            If InstanceHolder0713.RunReport(strBatchFileName, StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113436)), "", ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
-                                SelfReferenceHolder70.Log(ResourceStrings.GetString(470714))
-                                SingletonHolder0762.SetValue(Holder1242.GetProgressBar(Me), Marker089.GetMaximum(Holder1242.GetProgressBar(Me)))
-                                Sentinel372.Refresh(Holder1242.GetProgressBar(Me))
+                            If ReportRunner.jnRunJobReport(strBatchFileName, StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113436)), "", ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
+                                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470714))
+                                Me.jnProgressBarX1.Value = Me.jnProgressBarX1.Maximum
+                                Me.jnProgressBarX1.Refresh()
                             Else
-                                Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), strStatus)
-                                Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), "")
-                                SingletonHolder0483.MarkError()
+                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                                Beep()
                                 bSkipToNextReport = True
                             End If
                         End If
@@ -387,10 +387,10 @@ Partial Public Class frmMAINBatch
                         If Not bSkipToNextReport Then
                             ' In this burst mode every group value is kept. Any other mode first
                             ' drops values that are missing from the burst view.
-                            If SelfHolder0193.Compare(strBurstMode, ResourceStrings.GetString(226583), CBool(SettingsReader.GetFlag(113440))) = 0 Then
-                                SelfReferenceHolder70.Log(ResourceStrings.GetString(470793))
+                            If CompilerServices.Operators.CompareString(strBurstMode, ResourceStrings.GetString(226583), CBool(SettingsReader.GetFlag(113440))) = 0 Then
+                                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470793))
                             Else
-                                SelfReferenceHolder70.Log(ResourceStrings.GetString(470820))
+                                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470820))
                                 Dim bRemoved As Boolean
                                 ' Each RemoveAt shifts later items down and the For bound was
                                 ' fixed when the loop started, so the scan stops after one removal
@@ -399,11 +399,11 @@ Partial Public Class frmMAINBatch
                                 ' burst view.
                                 Do
                                     bRemoved = False
-                                    intLast = SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList) - SettingsReader.GetFlag(113444)
+                                    intLast = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count - SettingsReader.GetFlag(113444)
                                     For intIndex = SettingsReader.GetFlag(113448) To intLast Step SettingsReader.GetFlag(113456)
-                                        strGroupValue = Trimmer.TrimText(ConfigLookup.GetPart(Token132.ToText(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intIndex)), SettingsReader.GetFlag(113452), ResourceStrings.GetString(292861)))
+                                        strGroupValue = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intIndex)), SettingsReader.GetFlag(113452), ResourceStrings.GetString(292861)))
                                         If Not InstanceHolder03212.Contains(dvBurst, ResourceStrings.GetString(425420), strGroupValue) Then
-                                            ListEditor.RemoveAt(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intIndex)
+                                            ReportRunner.jnRRBatchBurstingGroupValuesArrayList.RemoveAt(intIndex)
                                             bRemoved = True
                                             Exit For
                                         End If
@@ -414,127 +414,127 @@ Partial Public Class frmMAINBatch
                             ' An empty list means no group matched, so the row is marked done and
                             ' never run. This check also keeps the progress and average-time
                             ' divisions below from dividing by a zero count.
-                            If SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList) = 0 Then
-                                Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470857))
-                                Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), Holder1332.BuildPath(JasmineSlot.FormatDate(Clock.Now()), ResourceStrings.GetString(8566), SingletonHolder1224.FormatTime(Clock.Now())))
+                            If ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count = 0 Then
+                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470857))
+                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                                 SingletonHolder0017.MarkDone()
                                 bSkipToNextReport = True
                             Else
-                                intLastGroup = SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList)
-                                SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(471039), SingletonHolder0122.ToText(intLastGroup)))
+                                intLastGroup = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count
+                                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471039) & CStr(intLastGroup))
                                 strFilter = ""
                                 ' The filter is read from the report file only when the row has no
                                 ' selection text. When the row has a selection, strFilter stays
                                 ' empty and the branch that uses the filter never fires.
-                                If SelfHolder0193.Compare(Trimmer.TrimText(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(456249)))), "", CBool(SettingsReader.GetFlag(113460))) = 0 Then
-                                    SelfReferenceHolder70.Log(ResourceStrings.GetString(471096))
-                                    strFilter = InstanceHolder07916.ReadFilter(Trimmer.TrimText(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(247565)))))
-                                    SelfReferenceHolder70.Log(ResourceStrings.GetString(471179))
+                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(456249)))), "", CBool(SettingsReader.GetFlag(113460))) = 0 Then
+                                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471096))
+                                    strFilter = InstanceHolder07916.ReadFilter(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(247565)))))
+                                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471179))
                                 Else
-                                    SelfReferenceHolder70.Log(ResourceStrings.GetString(471280))
+                                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471280))
                                 End If
                                 ' The progress bar is reset for the group run, with its maximum
                                 ' set to the group count plus a margin.
-                                InstanceHolder00611.SetMaximum(Holder1242.GetProgressBar(Me), SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList) + SettingsReader.GetFlag(113464))
-                                SingletonHolder0762.SetValue(Holder1242.GetProgressBar(Me), SettingsReader.GetFlag(113468))
-                                dtStart = Clock.Now()
+                                Me.jnProgressBarX1.Maximum = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count + SettingsReader.GetFlag(113464)
+                                Me.jnProgressBarX1.Value = SettingsReader.GetFlag(113468)
+                                dtStart = DateTime.Now
                                 ' This bound is fixed for the group loop. Nothing inside the loop
                                 ' may add to or remove from the group list, or the last-group test
                                 ' at the success branch and the progress ratio would drift.
-                                intLastGroup = SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList) - SettingsReader.GetFlag(113472)
+                                intLastGroup = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count - SettingsReader.GetFlag(113472)
 
                                 For intGroup = SettingsReader.GetFlag(113476) To intLastGroup Step SettingsReader.GetFlag(113668)
                                     If intPause > SettingsReader.GetFlag(113480) AndAlso intGroup > SettingsReader.GetFlag(113484) Then
-                                        SelfReferenceHolder70.Log(Holder1332.BuildPath(ResourceStrings.GetString(468942), SingletonHolder0122.ToText(intPause), ResourceStrings.GetString(468995)))
-                                        SharedHolder0992.SetStatus(Me, Holder1332.BuildPath(ResourceStrings.GetString(468942), SingletonHolder0122.ToText(intPause), ResourceStrings.GetString(468995)))
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
+                                        SharedHolder0992.SetStatus(Me, ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
                                         AudioContext.Increment(intPause)
                                     End If
-                                    SingletonHolder0762.SetValue(Holder1242.GetProgressBar(Me), SingletonHolder03312.GetValue(Holder1242.GetProgressBar(Me)) + SettingsReader.GetFlag(113488))
-                                    strBurstValue = SecureValueAccessor.Replace(Trimmer.TrimText(Token132.ToText(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intGroup))), ResourceStrings.GetString(471452), "")
-                                    strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(15095), ResourceStrings.GetString(471475))
+                                    Me.jnProgressBarX1.Value = CInt(Me.jnProgressBarX1.Value) + SettingsReader.GetFlag(113488)
+                                    strBurstValue = Replace(Trim(Convert.ToString(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intGroup))), ResourceStrings.GetString(471452), "")
+                                    strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(15095), ResourceStrings.GetString(471475))
                                     ' The value type is judged by a fixed-length prefix of
                                     ' vBurstValueType, so longer type names with the same start
                                     ' share a branch.
-                                    strValueType = InstanceHolder01320.TakeLeft(Marker0202.GetTypeName(ReportRunner.vBurstValueType), SettingsReader.GetFlag(113492))
-                                    If SelfHolder0193.Compare(strValueType, ResourceStrings.GetString(471480), CBool(SettingsReader.GetFlag(113496))) = 0 Then
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471487), ResourceStrings.GetString(471494))
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471510))
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471510))
-                                        strBurstValue = InstanceHolder06410.Build(strBurstValue, ResourceStrings.GetString(15095))
-                                    ElseIf SelfHolder0193.Compare(strValueType, ResourceStrings.GetString(471521), CBool(SettingsReader.GetFlag(113500))) = 0 OrElse SelfHolder0193.Compare(strValueType, ResourceStrings.GetString(471528), CBool(SettingsReader.GetFlag(113504))) = 0 OrElse SelfHolder0193.Compare(strValueType, ResourceStrings.GetString(471535), CBool(SettingsReader.GetFlag(113508))) = 0 Then
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471487), ResourceStrings.GetString(471494))
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471542))
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471542))
-                                        SelfReferenceHolder70.Log(ResourceStrings.GetString(471551))
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(15098), "")
+                                    strValueType = Strings.Left(LCase(ReportRunner.vBurstValueType), SettingsReader.GetFlag(113492))
+                                    If CompilerServices.Operators.CompareString(strValueType, ResourceStrings.GetString(471480), CBool(SettingsReader.GetFlag(113496))) = 0 Then
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471487), ResourceStrings.GetString(471494))
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471510))
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471510))
+                                        strBurstValue = strBurstValue & ResourceStrings.GetString(15095)
+                                    ElseIf CompilerServices.Operators.CompareString(strValueType, ResourceStrings.GetString(471521), CBool(SettingsReader.GetFlag(113500))) = 0 OrElse CompilerServices.Operators.CompareString(strValueType, ResourceStrings.GetString(471528), CBool(SettingsReader.GetFlag(113504))) = 0 OrElse CompilerServices.Operators.CompareString(strValueType, ResourceStrings.GetString(471535), CBool(SettingsReader.GetFlag(113508))) = 0 Then
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471487), ResourceStrings.GetString(471494))
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471542))
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471542))
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471551))
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(15098), "")
                                         strBurstValue = strBurstValue & ""
-                                    ElseIf SelfHolder0193.Compare(strValueType, ResourceStrings.GetString(471632), CBool(SettingsReader.GetFlag(113512))) = 0 Then
+                                    ElseIf CompilerServices.Operators.CompareString(strValueType, ResourceStrings.GetString(471632), CBool(SettingsReader.GetFlag(113512))) = 0 Then
                                         ' This type splits the value on two different separators
                                         ' and rebuilds it around a fixed middle.
-                                        Dim strFirstPart As String = ConfigLookup.GetPart(strBurstValue, SettingsReader.GetFlag(113516), ResourceStrings.GetString(242549))
-                                        strSecondPart = ConfigLookup.GetPart(strBurstValue, SettingsReader.GetFlag(113520), ResourceStrings.GetString(292861))
-                                        strBurstValue = SingletonHolder13914.AppendMessage(strFirstPart, ResourceStrings.GetString(471639), strSecondPart, ResourceStrings.GetString(471662))
+                                        Dim strFirstPart As String = jnFunctions.jnParseField(strBurstValue, SettingsReader.GetFlag(113516), ResourceStrings.GetString(242549))
+                                        strSecondPart = jnFunctions.jnParseField(strBurstValue, SettingsReader.GetFlag(113520), ResourceStrings.GetString(292861))
+                                        strBurstValue = strFirstPart & ResourceStrings.GetString(471639) & strSecondPart & ResourceStrings.GetString(471662)
                                     Else
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471487), ResourceStrings.GetString(471494))
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471542))
-                                        strBurstValue = SecureValueAccessor.Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471542))
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471487), ResourceStrings.GetString(471494))
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471542))
+                                        strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(471499), ResourceStrings.GetString(471542))
                                         strBurstValue = strBurstValue & ""
                                     End If
                                     ' vBurstValue keeps the raw part of the list item, while
                                     ' strBurstValue carries the rewritten form used in the
                                     ' selection. The progress text and the status label show the
                                     ' raw value, not the rewritten one.
-                                    ReportRunner.vBurstValue = Trimmer.TrimText(ConfigLookup.GetPart(Token132.ToText(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intGroup)), SettingsReader.GetFlag(113524), ResourceStrings.GetString(292861)))
-                                    SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(471667), strBurstValue))
+                                    ReportRunner.vBurstValue = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intGroup)), SettingsReader.GetFlag(113524), ResourceStrings.GetString(292861)))
+                                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471667) & strBurstValue)
 
                                     Dim strStatusParts As String() = New String(SettingsReader.GetFlag(113528) - 1) {}
                                     strStatusParts(SettingsReader.GetFlag(113532)) = ResourceStrings.GetString(471700)
-                                    strStatusParts(SettingsReader.GetFlag(113536)) = SingletonHolder0122.ToText(intGroup + SettingsReader.GetFlag(113540))
+                                    strStatusParts(SettingsReader.GetFlag(113536)) = CStr((intGroup + SettingsReader.GetFlag(113540)))
                                     strStatusParts(SettingsReader.GetFlag(113544)) = ResourceStrings.GetString(112649)
-                                    strStatusParts(SettingsReader.GetFlag(113548)) = SingletonHolder0122.ToText(SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList))
+                                    strStatusParts(SettingsReader.GetFlag(113548)) = CStr(ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count)
                                     strStatusParts(SettingsReader.GetFlag(113552)) = ResourceStrings.GetString(471757)
                                     strStatusParts(SettingsReader.GetFlag(113556)) = DriftwoodSlot.GetLocation(ReportRunner.vBurstValue)
                                     strStatusParts(SettingsReader.GetFlag(113560)) = ResourceStrings.GetString(471772)
                                     SharedHolder0992.SetStatus(Me, SharedHolder107.Join(strStatusParts))
 
                                     strSelection = ""
-                                    strSelection = Trimmer.TrimText(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(456249))))
+                                    strSelection = Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(456249))))
                                     ' The same replacements are applied to both strSelection and
                                     ' strFilter. Either one may become the selection below, so
                                     ' they must be kept in step when one of them is changed.
-                                    Dim strEngine As String = InstanceHolder242.Combine(ResourceStrings.GetString(6725), ResourceStrings.GetString(471777))
-                                    If SelfHolder0193.Compare(strEngine, ResourceStrings.GetString(4016), CBool(SettingsReader.GetFlag(113564))) = 0 Then
-                                        SelfReferenceHolder70.Log(ResourceStrings.GetString(471840))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(471943), ResourceStrings.GetString(173213))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(471952), ResourceStrings.GetString(173213))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(454836), ResourceStrings.GetString(173213))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(471959), ResourceStrings.GetString(26850))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(471968), ResourceStrings.GetString(26850))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(454841), ResourceStrings.GetString(26850))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(471943), ResourceStrings.GetString(173213))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(471952), ResourceStrings.GetString(173213))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(454836), ResourceStrings.GetString(173213))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(471959), ResourceStrings.GetString(26850))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(471968), ResourceStrings.GetString(26850))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(454841), ResourceStrings.GetString(26850))
-                                    ElseIf SelfHolder0193.Compare(strEngine, ResourceStrings.GetString(5835), CBool(SettingsReader.GetFlag(113568))) = 0 Then
-                                        SelfReferenceHolder70.Log(ResourceStrings.GetString(471975))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                    ElseIf SelfHolder0193.Compare(strEngine, ResourceStrings.GetString(5838), CBool(SettingsReader.GetFlag(113572))) = 0 Then
-                                        SelfReferenceHolder70.Log(ResourceStrings.GetString(472096))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strSelection = SecureValueAccessor.Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
-                                        strFilter = SecureValueAccessor.Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                    Dim strEngine As String = ReportRunner.jnGetJNRRSetting(ResourceStrings.GetString(6725), ResourceStrings.GetString(471777))
+                                    If CompilerServices.Operators.CompareString(strEngine, ResourceStrings.GetString(4016), CBool(SettingsReader.GetFlag(113564))) = 0 Then
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471840))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(471943), ResourceStrings.GetString(173213))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(471952), ResourceStrings.GetString(173213))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(454836), ResourceStrings.GetString(173213))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(471959), ResourceStrings.GetString(26850))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(471968), ResourceStrings.GetString(26850))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(454841), ResourceStrings.GetString(26850))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(471943), ResourceStrings.GetString(173213))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(471952), ResourceStrings.GetString(173213))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(454836), ResourceStrings.GetString(173213))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(471959), ResourceStrings.GetString(26850))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(471968), ResourceStrings.GetString(26850))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(454841), ResourceStrings.GetString(26850))
+                                    ElseIf CompilerServices.Operators.CompareString(strEngine, ResourceStrings.GetString(5835), CBool(SettingsReader.GetFlag(113568))) = 0 Then
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471975))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                    ElseIf CompilerServices.Operators.CompareString(strEngine, ResourceStrings.GetString(5838), CBool(SettingsReader.GetFlag(113572))) = 0 Then
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472096))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strSelection = Replace(strSelection, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
+                                        strFilter = Replace(strFilter, ResourceStrings.GetString(375004), ResourceStrings.GetString(8566))
                                     Else
-                                        SelfReferenceHolder70.Log(ResourceStrings.GetString(472332))
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472332))
                                     End If
 
                                     ' In this mode the burst value is combined with an existing
@@ -542,8 +542,8 @@ Partial Public Class frmMAINBatch
                                     ' report when there is not, and stands alone when both are
                                     ' empty. In any other mode the raw rewritten burst value is
                                     ' the whole selection.
-                                    If SelfHolder0193.Compare(InstanceHolder126.GetMode(), ResourceStrings.GetString(472403), CBool(SettingsReader.GetFlag(113576))) = 0 Then
-                                        If Sentinel121.Length(strSelection) > SettingsReader.GetFlag(113580) Then
+                                    If CompilerServices.Operators.CompareString(jnINICheckForMailFormat(), ResourceStrings.GetString(472403), CBool(SettingsReader.GetFlag(113576))) = 0 Then
+                                        If Len(strSelection) > SettingsReader.GetFlag(113580) Then
                                             Dim strSelectionParts As String() = New String(SettingsReader.GetFlag(113584) - 1) {}
                                             strSelectionParts(SettingsReader.GetFlag(113588)) = ResourceStrings.GetString(173213)
                                             strSelectionParts(SettingsReader.GetFlag(113592)) = strSelection
@@ -551,7 +551,7 @@ Partial Public Class frmMAINBatch
                                             strSelectionParts(SettingsReader.GetFlag(113600)) = strBurstValue
                                             strSelectionParts(SettingsReader.GetFlag(113604)) = ResourceStrings.GetString(26850)
                                             strSelection = SharedHolder107.Join(strSelectionParts)
-                                        ElseIf Sentinel121.Length(Trimmer.TrimText(strFilter)) > SettingsReader.GetFlag(113608) Then
+                                        ElseIf Len(Trim(strFilter)) > SettingsReader.GetFlag(113608) Then
                                             Dim strFilterParts As String() = New String(SettingsReader.GetFlag(113612) - 1) {}
                                             strFilterParts(SettingsReader.GetFlag(113616)) = ResourceStrings.GetString(173213)
                                             strFilterParts(SettingsReader.GetFlag(113620)) = strFilter
@@ -560,7 +560,7 @@ Partial Public Class frmMAINBatch
                                             strFilterParts(SettingsReader.GetFlag(113632)) = ResourceStrings.GetString(26850)
                                             strSelection = SharedHolder107.Join(strFilterParts)
                                         Else
-                                            strSelection = Holder1332.BuildPath(ResourceStrings.GetString(173213), strBurstValue, ResourceStrings.GetString(26850))
+                                            strSelection = ResourceStrings.GetString(173213) & strBurstValue & ResourceStrings.GetString(26850)
                                         End If
                                     Else
                                         strSelection = strBurstValue
@@ -568,39 +568,39 @@ Partial Public Class frmMAINBatch
 
                                     ' The group count is known to be non-zero here because an
                                     ' empty list was turned away above.
-                                    ReportRunner.intGMProgressValue = CInt(InstanceHolder11114.ToInt((intGroup + SettingsReader.GetFlag(113636)) / SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList) * SettingsReader.GetIntFactor(113640)))
+                                    ReportRunner.intGMProgressValue = CInt(CInt(((intGroup + SettingsReader.GetFlag(113636)) / ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count * SettingsReader.GetIntFactor(113640))))
                                     ReportRunner.strGMProgressText = ReportRunner.vBurstValue
-                                    SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(472425), strSelection))
-                                    If InstanceHolder0713.RunReport(strBatchFileName, StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113648)), strSelection, ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
-                                        SelfReferenceHolder70.Log(ResourceStrings.GetString(469970))
+                                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472425) & strSelection)
+                                    If ReportRunner.jnRunJobReport(strBatchFileName, StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113648)), strSelection, ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469970))
                                         ' Only the last group writes the row's status and finish
                                         ' time. Earlier successes leave the row untouched, so a
                                         ' failure part way through is what the row shows in the
                                         ' end.
-                                        If intGroup = SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList) - SettingsReader.GetFlag(113652) Then
-                                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), strStatus)
-                                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), Holder1332.BuildPath(JasmineSlot.FormatDate(Clock.Now()), ResourceStrings.GetString(8566), SingletonHolder1224.FormatTime(Clock.Now())))
+                                        If intGroup = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count - SettingsReader.GetFlag(113652) Then
+                                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                                         End If
                                     Else
                                         ' One failed group ends the whole group loop through Exit
                                         ' For. Setting bSkipToNextReport also stops the
                                         ' average-time block and the single-report cancel check
                                         ' from running for this row.
-                                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), strStatus)
-                                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), "")
-                                        SingletonHolder0483.MarkError()
+                                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                                        Beep()
                                         bSkipToNextReport = True
                                         Exit For
                                     End If
-                                    InstanceHolder01713.Refresh(SessionState.Current())
-                                    InstanceHolder01713.Refresh(SessionState.Current())
+                                    My.Application.DoEvents()
+                                    My.Application.DoEvents()
                                     ' strMarker is renewed after each group, so this compares the
                                     ' previous pass's value, or the start-of-method value on the
                                     ' first group, with a new one.
-                                    If SelfHolder0193.Compare(strMarker, InstanceHolder04916.FromText(""), CBool(SettingsReader.GetFlag(113656))) = 0 Then
+                                    If CompilerServices.Operators.CompareString(strMarker, jnFunctions.jnGetDTStamp(""), CBool(SettingsReader.GetFlag(113656))) = 0 Then
                                         AudioContext.Increment(SettingsReader.GetFloat(113660))
                                     End If
-                                    strMarker = InstanceHolder04916.FromText("")
+                                    strMarker = jnFunctions.jnGetDTStamp("")
                                     ' A cancel during the group loop clears the pending-mail flag
                                     ' and picks a status message that depends on it. It also sets
                                     ' bCancelBatch, which skips the average time and ends the
@@ -608,89 +608,89 @@ Partial Public Class frmMAINBatch
                                     If ReportRunner.bCancelButtonPressed Then
                                         If ReportRunner.bThereIsMailToSend Then
                                             ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113664))
-                                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472486))
+                                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472486))
                                         Else
-                                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
+                                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
                                         End If
-                                        SelfReferenceHolder70.Log(ResourceStrings.GetString(472677))
-                                        SelfReferenceHolder70.Log(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967))))
-                                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), "")
-                                        SingletonHolder0483.MarkError()
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472677))
+                                        ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967))))
+                                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                                        Beep()
                                         bCancelBatch = True
                                         Exit For
                                     End If
                                 Next
 
                                 If Not bSkipToNextReport AndAlso Not bCancelBatch Then
-                                    dtEnd = Clock.Now()
-                                    tsElapsed = NetworkContext.Subtract(SingletonHolder0879.GetTime(dtEnd), SingletonHolder0879.GetTime(dtStart))
+                                    dtEnd = DateTime.Now
+                                    tsElapsed = dtEnd.TimeOfDay.Subtract(dtStart.TimeOfDay)
                                     ' A failure while working out or formatting the average is
                                     ' only logged. The report row's status is already final by
                                     ' this point.
                                     Try
                                         Dim intAverage As Integer
                                         Dim tsAverage As TimeSpan
-                                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(472744), InstanceHolder13711.ToText(SentinelIsthmus.TotalSeconds(DateDifference.Between(dtEnd, dtStart)))))
-                                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(472793), SingletonHolder0122.ToText(SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList))))
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472744) & CStr(dtEnd.Subtract(dtStart).TotalSeconds))
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472793) & CStr(ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count))
                                         ' The average is the elapsed whole-run seconds divided by
                                         ' the group count. For example, 90 seconds over 4 groups
                                         ' gives 22.5, which ToInt then turns into a whole number.
                                         ' The TimeSpan constructor spills extra seconds into
                                         ' minutes, so 125 seconds shows as 2 minutes 5 seconds.
-                                        intAverage = CInt(InstanceHolder11114.ToInt(SentinelIsthmus.TotalSeconds(tsElapsed) / SelfHolder136.Count2(ReportRunner.jnRRBatchBurstingGroupValuesArrayList)))
+                                        intAverage = CInt(CInt((tsElapsed.TotalSeconds / ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count)))
                                         tsAverage = New TimeSpan(SettingsReader.GetFlag(113672), SettingsReader.GetFlag(113676), intAverage)
                                         Dim strTimeParts As String() = New String(SettingsReader.GetFlag(113680) - 1) {}
                                         strTimeParts(SettingsReader.GetFlag(113684)) = ResourceStrings.GetString(472836)
-                                        strTimeParts(SettingsReader.GetFlag(113688)) = SingletonHolder0122.ToText(InstanceHolder10816.GetMinutes(tsAverage))
+                                        strTimeParts(SettingsReader.GetFlag(113688)) = CStr(tsAverage.Minutes)
                                         strTimeParts(SettingsReader.GetFlag(113692)) = ResourceStrings.GetString(472901)
-                                        strTimeParts(SettingsReader.GetFlag(113696)) = HollowGlyph.Pad(InstanceHolder1339.GetSeconds(tsAverage))
+                                        strTimeParts(SettingsReader.GetFlag(113696)) = CStr(tsAverage.Seconds)
                                         strTimeParts(SettingsReader.GetFlag(113700)) = ResourceStrings.GetString(156166)
-                                        SelfReferenceHolder70.Log(SharedHolder107.Join(strTimeParts))
+                                        ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(strTimeParts))
                                     Catch ex As Exception
-                                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(472928), Bryony.GetMessage(ex)))
+                                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472928) & ex.Message)
                                     End Try
                                 End If
                             End If
                         End If
-                    ElseIf InstanceHolder0713.RunReport(strBatchFileName, StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113704)), "", ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
+                    ElseIf ReportRunner.jnRunJobReport(strBatchFileName, StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113704)), "", ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
                         ' On success, a parameter burst that is not a notification adds this row's
                         ' burst value to the status. All other cases store the status as returned.
-                        SelfReferenceHolder70.Log(ResourceStrings.GetString(473041))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473041))
                         If ReportRunner.bIsAParameterBurst Then
                             If Not ReportRunner.bIsANotificationReport Then
-                                Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), SingletonHolder13914.AppendMessage(strStatus, ResourceStrings.GetString(26845), Kauri.Clean(ConfigLookup.GetPart(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))), ResourceStrings.GetString(26850)))
+                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus & ResourceStrings.GetString(26845) & System.Convert.ToString(jnFunctions.jnParseField(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))).Trim().Trim("'"c, """"c) & ResourceStrings.GetString(26850))
                             Else
-                                Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), strStatus)
+                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
                             End If
                         Else
-                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), strStatus)
+                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
                         End If
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), Holder1332.BuildPath(JasmineSlot.FormatDate(Clock.Now()), ResourceStrings.GetString(8566), SingletonHolder1224.FormatTime(Clock.Now())))
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                     Else
                         ' A failed single report clears the finish time and counts as an error. It
                         ' does not skip the advance below, because bSkipToNextReport stays unset
                         ' here.
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), strStatus)
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), "")
-                        SingletonHolder0483.MarkError()
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                        Beep()
                     End If
 
                     If Not bSkipToNextReport AndAlso Not bCancelBatch Then
-                        InstanceHolder01713.Refresh(SessionState.Current())
+                        My.Application.DoEvents()
                         AudioContext.Increment(SettingsReader.GetFloat(113708))
                         ' This is the same cancel handling as in the group loop. It runs after a
                         ' single report or after a group run that finished without errors.
                         If ReportRunner.bCancelButtonPressed Then
                             If ReportRunner.bThereIsMailToSend Then
                                 ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113712))
-                                Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472486))
+                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472486))
                             Else
-                                Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
+                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
                             End If
-                            SelfReferenceHolder70.Log(ResourceStrings.GetString(472677))
-                            SelfReferenceHolder70.Log(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967))))
-                            Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetGrid(Me))), ResourceStrings.GetString(461392), "")
-                            SingletonHolder0483.MarkError()
+                            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472677))
+                            ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967))))
+                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                            Beep()
                             bCancelBatch = True
                         End If
                     End If
@@ -698,9 +698,9 @@ Partial Public Class frmMAINBatch
                     ' The advance and refresh happen for every row that was not cancelled,
                     ' including rows whose report failed.
                     If Not bCancelBatch Then
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(473084), Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967)))))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473084) & Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967))))
                         InstanceHolder13.Advance(Me)
-                        InstanceHolder01713.Refresh(SessionState.Current())
+                        My.Application.DoEvents()
                     End If
                 End If
 
@@ -711,134 +711,134 @@ Partial Public Class frmMAINBatch
 
                 ' Pending mail is sent after each row, not only at the end. A send failure
                 ' replaces that row's status with a fixed message.
-                If MailQueue.HasPending(Me, intRow, CBool(SettingsReader.GetFlag(113716))) Then
-                    If Not InstanceHolder12318.Send(ResourceStrings.GetString(5832), "") Then
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
+                If ReportRunner.jnrrCheckToSeeIfMailNeedsToBeSent(Me.XMLCurrentDataTable, intRow, CBool(SettingsReader.GetFlag(113716))) Then
+                    If Not ReportRunner.jnSendTheMail(ResourceStrings.GetString(5832), "") Then
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
                     End If
                     ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113720))
                 End If
-                InstanceHolder01713.Refresh(SessionState.Current())
-                SelfReferenceHolder70.Log(ResourceStrings.GetString(473357))
+                My.Application.DoEvents()
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473357))
                 ' This is the step that keeps the grid cursor matched to intRow for the next pass.
                 ' Every route through the loop reaches it except the Exit For on cancel just
                 ' above.
-                InstanceHolder01715.MoveNext(InstanceHolder01420.GetGrid(Me))
+                InstanceHolder01715.MoveNext(Me.jnDataGridViewXBatchJobList)
             Next
 
             If Not bCancelBatch Then
-                SelfReferenceHolder70.Log(ResourceStrings.GetString(473380))
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473380))
                 ' This last mail send covers anything still queued after the final row. A failure
                 ' is written to the last row.
-                If MailQueue.HasPending(Me, SettingsReader.GetFlag(113728), CBool(SettingsReader.GetFlag(113732))) Then
-                    If Not InstanceHolder12318.Send(ResourceStrings.GetString(5832), "") Then
+                If ReportRunner.jnrrCheckToSeeIfMailNeedsToBeSent(Me.XMLCurrentDataTable, SettingsReader.GetFlag(113728), CBool(SettingsReader.GetFlag(113732))) Then
+                    If Not ReportRunner.jnSendTheMail(ResourceStrings.GetString(5832), "") Then
                         ' After a For loop ends normally, intRow is one step past intLastRow. The
                         ' offset subtracted here has to match the loop step so it lands on the
                         ' last real row. This block runs only when the loop was not cancelled, so
                         ' intRow is never left at a mid-table row.
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow - SettingsReader.GetFlag(113736)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(473423), Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow - SettingsReader.GetFlag(113740)), ResourceStrings.GetString(455967)))))
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113736)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113740)), ResourceStrings.GetString(455967))))
                     End If
                     ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113744))
                 End If
                 ' Merge failures are written to the last row's status and logged. They do not stop
                 ' the remaining steps.
                 If ReportRunner.bPDFMerge Then
-                    SelfReferenceHolder70.Log(ResourceStrings.GetString(473468))
-                    If Not Holder008.MergePdf() Then
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow - SettingsReader.GetFlag(113748)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473497))
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(473423), Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow - SettingsReader.GetFlag(113752)), ResourceStrings.GetString(455967)))))
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473468))
+                    If Not ReportRunner.jnDoPDFProcessing() Then
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113748)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473497))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113752)), ResourceStrings.GetString(455967))))
                     End If
                 End If
                 If ReportRunner.bXLSMerge Then
-                    SelfReferenceHolder70.Log(ResourceStrings.GetString(473665))
-                    If Not DefaultHolder010.MergeXls(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow - SettingsReader.GetFlag(113756)), ResourceStrings.GetString(212462)))) Then
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow - SettingsReader.GetFlag(113760)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473694))
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(473423), Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), intRow - SettingsReader.GetFlag(113764)), ResourceStrings.GetString(455967)))))
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473665))
+                    If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113756)), ResourceStrings.GetString(212462)))) Then
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113760)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473694))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113764)), ResourceStrings.GetString(455967))))
                     End If
                 End If
-                SingletonHolder0762.SetValue(Holder1242.GetProgressBar(Me), Marker089.GetMaximum(Holder1242.GetProgressBar(Me)))
+                Me.jnProgressBarX1.Value = Me.jnProgressBarX1.Maximum
             End If
 
-            SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(473862), SingletonHolder0122.ToText(Holder0422.GetStatus())))
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473862) & CStr(ReportRunner.intBatchRunStatus))
             ' Only status codes 0, 1 and 2 change the label and sound. Any other code leaves the
             ' label as the loop last set it.
-            Select Case Holder0422.GetStatus()
+            Select Case ReportRunner.intBatchRunStatus
                 Case 0
-                    SelfHolder1443.Play(jnMedia.Sound_Batch_Complete)
-                    Holder055.SetText(SingletonHolder00413.GetStatusLabel(Me), ReportRunner.strBatchRanSuccessfully)
-                    ControlTagSetter.SetImage(SingletonHolder00413.GetStatusLabel(Me), EmptyImageProvider.GetImage())
+                    jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Complete)
+                    Me.lblBarStatus.Text = ReportRunner.strBatchRanSuccessfully
+                    Me.lblBarStatus.Image = EmptyImageProvider.GetImage()
                 Case 1
-                    SelfHolder1443.Play(jnMedia.Sound_Batch_Error)
-                    Holder055.SetText(SingletonHolder00413.GetStatusLabel(Me), ReportRunner.strBatchRanUnsuccessfully)
-                    ControlTagSetter.SetImage(SingletonHolder00413.GetStatusLabel(Me), InstanceHolder0220.GetImage())
+                    jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Error)
+                    Me.lblBarStatus.Text = ReportRunner.strBatchRanUnsuccessfully
+                    Me.lblBarStatus.Image = InstanceHolder0220.GetImage()
                 Case 2
-                    Holder055.SetText(SingletonHolder00413.GetStatusLabel(Me), ReportRunner.strBatchRanWarning)
-                    ControlTagSetter.SetImage(SingletonHolder00413.GetStatusLabel(Me), InstanceHolder0618.GetImage())
+                    Me.lblBarStatus.Text = ReportRunner.strBatchRanWarning
+                    Me.lblBarStatus.Image = InstanceHolder0618.GetImage()
             End Select
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(473903))
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473903))
 
             ' A parameter burst puts a summary status on the first row, removes the other rows
             ' from the grid, and then clears XMLCurrentDataTable.
             If ReportRunner.bIsAParameterBurst Then
-                QuarrySlot.MoveFirst(InstanceHolder01420.GetGrid(Me))
-                Select Case Holder0422.GetStatus()
+                QuarrySlot.MoveFirst(Me.jnDataGridViewXBatchJobList)
+                Select Case ReportRunner.intBatchRunStatus
                     Case 0
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113768)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473978))
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113772)), ResourceStrings.GetString(461392), Holder1332.BuildPath(JasmineSlot.FormatDate(Clock.Now()), ResourceStrings.GetString(8566), SingletonHolder1224.FormatTime(Clock.Now())))
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113768)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473978))
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113772)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                     Case 1
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113776)), ResourceStrings.GetString(455967), ResourceStrings.GetString(474055))
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113776)), ResourceStrings.GetString(455967), ResourceStrings.GetString(474055))
                     Case 2
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113780)), ResourceStrings.GetString(455967), ResourceStrings.GetString(474136))
-                        Holder0893.SetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113784)), ResourceStrings.GetString(461392), Holder1332.BuildPath(JasmineSlot.FormatDate(Clock.Now()), ResourceStrings.GetString(8566), SingletonHolder1224.FormatTime(Clock.Now())))
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113780)), ResourceStrings.GetString(455967), ResourceStrings.GetString(474136))
+                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113784)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                 End Select
                 ' The notification cleanup removes a row only while the grid holds more than the
                 ' set count. The other branch removes one row on each step.
                 If ReportRunner.bIsABurstNotificationReport Then
-                    SingletonHolder0406.Reset(InstanceHolder01420.GetGrid(Me))
-                    Dim intLastNotificationRow As Integer = RowCounter.Count(Ipe.GetRows(XMLCurrentDataTable)) - SettingsReader.GetFlag(113788)
+                    QuarrySlot.MoveFirst(Me.jnDataGridViewXBatchJobList)
+                    Dim intLastNotificationRow As Integer = XMLCurrentDataTable.Rows.Count - SettingsReader.GetFlag(113788)
                     For intRow = SettingsReader.GetFlag(113792) To intLastNotificationRow Step SettingsReader.GetFlag(113800)
-                        StaticHolder052.StepForward(InstanceHolder01420.GetGrid(Me))
-                        If Marker0222.GetCount(InstanceHolder01420.GetGrid(Me)) > SettingsReader.GetFlag(113796) Then
-                            InstanceHolder0365.RemoveCurrent(InstanceHolder01420.GetGrid(Me))
+                        InstanceHolder01715.MoveNext(Me.jnDataGridViewXBatchJobList)
+                        If Me.jnDataGridViewXBatchJobList.Rows.Count > SettingsReader.GetFlag(113796) Then
+                            InstanceHolder0365.RemoveCurrent(Me.jnDataGridViewXBatchJobList)
                         End If
                     Next
                 Else
-                    Dim intLastBurstRow As Integer = RowCounter.Count(Ipe.GetRows(XMLCurrentDataTable)) - SettingsReader.GetFlag(113804)
+                    Dim intLastBurstRow As Integer = XMLCurrentDataTable.Rows.Count - SettingsReader.GetFlag(113804)
                     For intRow = SettingsReader.GetFlag(113808) To intLastBurstRow Step SettingsReader.GetFlag(113812)
-                        InstanceHolder01715.MoveNext(InstanceHolder01420.GetGrid(Me))
-                        InstanceHolder0365.RemoveCurrent(InstanceHolder01420.GetGrid(Me))
+                        InstanceHolder01715.MoveNext(Me.jnDataGridViewXBatchJobList)
+                        InstanceHolder0365.RemoveCurrent(Me.jnDataGridViewXBatchJobList)
                     Next
                 End If
-                SentinelIndigo.Refresh(InstanceHolder01420.GetGrid(Me))
+                Me.jnDataGridViewXBatchJobList.Refresh()
                 XMLCurrentDataTable.AcceptChanges()
             End If
 
-            If SessionState.Current().gbGlobalMonitorFlag = SettingsReader.GetFlag(113816) Or SessionState.Current().gbGlobalMonitorFlag = SettingsReader.GetFlag(113820) Then
-                ReportRunner.jnRRWhatRunningMonitorS._ConnectionString = SessionState.Current().gGlobalMonitoringConnectionString
-                ReportRunner.jnRRWhatRunningMonitorS._DatabaseOwner = SessionState.Current().gGlobalMonitoringSchema
-                SingletonHolder0505.Connect(ReportRunner.jnRRWhatRunningMonitorS)
+            If My.Application.gbGlobalMonitorFlag = SettingsReader.GetFlag(113816) Or My.Application.gbGlobalMonitorFlag = SettingsReader.GetFlag(113820) Then
+                ReportRunner.jnRRWhatRunningMonitorS._ConnectionString = My.Application.gGlobalMonitoringConnectionString
+                ReportRunner.jnRRWhatRunningMonitorS._DatabaseOwner = My.Application.gGlobalMonitoringSchema
+                ReportRunner.jnRRWhatRunningMonitorS.ConnectToServer()
                 If ReportRunner.jnRRWhatRunningMonitorS._IsConnected And ReportRunner.jnRRWhatRunningMonitorS._LastReturnCode = SettingsReader.GetFlag(113824) Then
-                    StaticHolder1192.Delete(ReportRunner.jnRRWhatRunningMonitorS, ReportRunner.strWRMSessionID)
+                    ReportRunner.jnRRWhatRunningMonitorS.RemoveWhatsRunningMonitorRecordBySessionID(ReportRunner.strWRMSessionID)
                     If ReportRunner.jnRRWhatRunningMonitorS._LastReturnCode = 0 Then
-                        SelfReferenceHolder70.Log(ResourceStrings.GetString(468654))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468654))
                     Else
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(468784), ReportRunner.jnRRWhatRunningMonitorS._LastErrorMessage))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468784) & ReportRunner.jnRRWhatRunningMonitorS._LastErrorMessage)
                     End If
-                    Token128.Disconnect(ReportRunner.jnRRWhatRunningMonitorS)
+                    ReportRunner.jnRRWhatRunningMonitorS.DisconnectFromServer()
                 Else
-                    SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(468784), ReportRunner.jnRRWhatRunningMonitorS._LastErrorMessage))
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468784) & ReportRunner.jnRRWhatRunningMonitorS._LastErrorMessage)
                 End If
             End If
             ' The monitor object is released whether or not monitoring was on for this run.
             ReportRunner.jnRRWhatRunningMonitorS = Nothing
 
-            If SessionState.Current().gbGlobalMonitorFlag = SettingsReader.GetFlag(113828) Or SessionState.Current().gbGlobalMonitorFlag = SettingsReader.GetFlag(113832) Then
-                ReportRunner.jnRRBatchS.oBatchMaster.bmBatchFileName = Holder1332.BuildPath(InstanceHolder0403.GetFolder(), ResourceStrings.GetString(11536), SessionState.Current().gCurrentXMLFileName)
+            If My.Application.gbGlobalMonitorFlag = SettingsReader.GetFlag(113828) Or My.Application.gbGlobalMonitorFlag = SettingsReader.GetFlag(113832) Then
+                ReportRunner.jnRRBatchS.oBatchMaster.bmBatchFileName = My.Application.gAppLogFileFolder & ResourceStrings.GetString(11536) & My.Application.gCurrentXMLFileName
                 ReportRunner.jnRRBatchS.oBatchMaster.bmBatchLogFileName = ReportRunner.strProductLogFileName
                 ' The burst count starts at a default and is then replaced by the group total for
                 ' a group burst. A parameter burst runs later, so its count wins when both apply.
                 ReportRunner.jnRRBatchS.oBatchMaster.bmBurstCount = SettingsReader.GetFlag(113836)
-                If Sentinel121.Length(Trimmer.TrimText(Token132.ToText(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(Ipe.GetRows(XMLCurrentDataTable), SettingsReader.GetFlag(113840)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113844) Then
+                If Len(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113840)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113844) Then
                     ReportRunner.jnRRBatchS.oBatchMaster.bmIsAGH1Burst = ResourceStrings.GetString(7472)
                     ReportRunner.jnRRBatchS.oBatchMaster.bmBurstCount = ReportRunner.vBurstGroupTotal
                 Else
@@ -846,14 +846,14 @@ Partial Public Class frmMAINBatch
                 End If
                 If ReportRunner.bIsAParameterBurst Then
                     ReportRunner.jnRRBatchS.oBatchMaster.bmIsAParameterBurst = ResourceStrings.GetString(7472)
-                    ReportRunner.jnRRBatchS.oBatchMaster.bmBurstCount = InstanceHolder0656.CountParts(ReportRunner.strParameterBurstValues, ResourceStrings.GetString(15098))
+                    ReportRunner.jnRRBatchS.oBatchMaster.bmBurstCount = Split(ReportRunner.strParameterBurstValues, ResourceStrings.GetString(15098)).Length
                 Else
                     ReportRunner.jnRRBatchS.oBatchMaster.bmIsAParameterBurst = ResourceStrings.GetString(258278)
                 End If
-                ReportRunner.jnRRBatchS.oBatchMaster.bmDateTimeEnd = InstanceHolder0467.Format(SelfReferenceHolder83.Now(), SessionState.Current().gGlobalMonitoringDateTimeFormat)
-                ReportRunner.jnRRBatchS.oBatchMaster.bmBatchExitReturnCode = Holder0422.GetStatus()
+                ReportRunner.jnRRBatchS.oBatchMaster.bmDateTimeEnd = DateTime.Now.ToString(My.Application.gGlobalMonitoringDateTimeFormat)
+                ReportRunner.jnRRBatchS.oBatchMaster.bmBatchExitReturnCode = ReportRunner.intBatchRunStatus
                 If ReportRunner.bIsAParameterBurst Then
-                    Select Case Holder0422.GetStatus()
+                    Select Case ReportRunner.intBatchRunStatus
                         Case 0
                             ReportRunner.jnRRBatchS.oBatchMaster.bmBatchMessage = ResourceStrings.GetString(473978)
                         Case 1
@@ -862,7 +862,7 @@ Partial Public Class frmMAINBatch
                             ReportRunner.jnRRBatchS.oBatchMaster.bmBatchMessage = ResourceStrings.GetString(474136)
                     End Select
                 Else
-                    Select Case Holder0422.GetStatus()
+                    Select Case ReportRunner.intBatchRunStatus
                         Case 0
                             ReportRunner.jnRRBatchS.oBatchMaster.bmBatchMessage = ReportRunner.strBatchRanSuccessfully
                         Case 1
@@ -873,23 +873,23 @@ Partial Public Class frmMAINBatch
                 End If
                 ' A non-empty portal user name replaces the user recorded for the batch and sets
                 ' its event-server field.
-                If SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), ResourceStrings.GetString(573), CBool(SettingsReader.GetFlag(113848))) <> 0 AndAlso SelfHolder0193.Compare(Trimmer.TrimText(ReportRunner.strWebPortalUserName), "", CBool(SettingsReader.GetFlag(113848))) <> 0 Then
+                If CompilerServices.Operators.CompareString(Trim(ReportRunner.strWebPortalUserName), ResourceStrings.GetString(573), CBool(SettingsReader.GetFlag(113848))) <> 0 AndAlso CompilerServices.Operators.CompareString(Trim(ReportRunner.strWebPortalUserName), "", CBool(SettingsReader.GetFlag(113848))) <> 0 Then
                     ReportRunner.jnRRBatchS.oBatchMaster.bmUserID = ReportRunner.strWebPortalUserName
                     ReportRunner.jnRRBatchS.oBatchMaster.bmManualScheduledEventServer = ResourceStrings.GetString(474213)
                 End If
-                ReportRunner.jnRRBatchS._ConnectionString = SessionState.Current().gGlobalMonitoringConnectionString
-                ReportRunner.jnRRBatchS._DatabaseOwner = SessionState.Current().gGlobalMonitoringSchema
-                SingletonHolder0505.Connect(ReportRunner.jnRRBatchS)
+                ReportRunner.jnRRBatchS._ConnectionString = My.Application.gGlobalMonitoringConnectionString
+                ReportRunner.jnRRBatchS._DatabaseOwner = My.Application.gGlobalMonitoringSchema
+                ReportRunner.jnRRBatchS.ConnectToServer()
                 If ReportRunner.jnRRBatchS._IsConnected And ReportRunner.jnRRBatchS._LastReturnCode = SettingsReader.GetFlag(113852) Then
-                    ThistleSlot.Save(ReportRunner.jnRRBatchS, ResourceStrings.GetString(474216))
+                    ReportRunner.jnRRBatchS.InsertAReportRunnerStatisticsToSQLRecord(ResourceStrings.GetString(474216))
                     If ReportRunner.jnRRBatchS._LastReturnCode = 0 Then
-                        SelfReferenceHolder70.Log(ResourceStrings.GetString(474253))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(474253))
                     Else
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(474374), ReportRunner.jnRRBatchS._LastErrorMessage))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(474374) & ReportRunner.jnRRBatchS._LastErrorMessage)
                     End If
-                    Token128.Disconnect(ReportRunner.jnRRBatchS)
+                    ReportRunner.jnRRBatchS.DisconnectFromServer()
                 Else
-                    SelfReferenceHolder70.Log(InstanceHolder06410.Build(ResourceStrings.GetString(474374), ReportRunner.jnRRBatchS._LastErrorMessage))
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(474374) & ReportRunner.jnRRBatchS._LastErrorMessage)
                 End If
             End If
             ReportRunner.jnRRBatchS = Nothing
@@ -897,28 +897,28 @@ Partial Public Class frmMAINBatch
             ' The UI is restored in the same order it was locked at the start, and only after both
             ' monitoring records are written.
             SentinelHolder093.Finish(Me)
-            ControlEnabler2.SetEnabled(SelfHolder098.GetControl(Me), CBool(SettingsReader.GetFlag(113856)))
-            ControlEnabler2.SetEnabled(SingletonMarker035.GetControl(Me), CBool(SettingsReader.GetFlag(113860)))
+            Me.jnDataGridViewXBatchJobList.Enabled = CBool(SettingsReader.GetFlag(113856))
+            Me.RibbonControl1.Enabled = CBool(SettingsReader.GetFlag(113860))
             InstanceHolder01617.Write(ResourceStrings.GetString(47455))
-            Holder011.Hide(StaticHolder099.GetOwner(InstanceHolder00315.GetTemplateListBox()))
-            Marker030.DisposeList(StaticHolder099.GetOwner(InstanceHolder00315.GetTemplateListBox()))
-            SelfReferenceHolder70.Log(ResourceStrings.GetString(474524))
+            My.Forms.frmProgress.Close()
+            My.Forms.frmProgress.Dispose()
+            ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(474524))
 
             strAfterRunFile = ""
             ' The after-run file is picked by the final status. One answer, given when the file is
             ' missing, ends the program through Quit.
-            If Holder0422.GetStatus() = SettingsReader.GetFlag(113864) Or Holder0422.GetStatus() = SettingsReader.GetFlag(113868) Then
-                strAfterRunFile = DefaultHolder098.GetFile()
+            If ReportRunner.intBatchRunStatus = SettingsReader.GetFlag(113864) Or ReportRunner.intBatchRunStatus = SettingsReader.GetFlag(113868) Then
+                strAfterRunFile = jnINICheckForIfBadRunTriggerThisBatch()
             Else
-                strAfterRunFile = InstanceHolder0067.GetFile()
+                strAfterRunFile = jnINICheckForIfGoodRunTriggerThisBatch()
             End If
-            If SelfHolder0193.Compare(strAfterRunFile, "", CBool(SettingsReader.GetFlag(113872))) <> 0 Then
-                Dim intAfterRunAnswer As Integer = CInt(SingletonHolder0103.Ask(InstanceHolder06410.Build(InstanceHolder06410.Build(ResourceStrings.GetString(474549), strAfterRunFile), ResourceStrings.GetString(474681))))
+            If CompilerServices.Operators.CompareString(strAfterRunFile, "", CBool(SettingsReader.GetFlag(113872))) <> 0 Then
+                Dim intAfterRunAnswer As Integer = CInt(jnFunctions.jnMsgBoxYesOrNoOrCancelWarningExclamation(ResourceStrings.GetString(474549) & strAfterRunFile & ResourceStrings.GetString(474681)))
                 Select Case intAfterRunAnswer
                     Case SettingsReader.GetFlag(113876)
                     Case SettingsReader.GetFlag(113880)
-                        If Not InstanceHolder1283.Exists(strAfterRunFile) Then
-                            InstanceHolder10911.Quit(SettingsReader.GetFlag(113888))
+                        If Not IO.File.Exists(strAfterRunFile) Then
+                            Environment.Exit(SettingsReader.GetFlag(113888))
                         End If
                     Case SettingsReader.GetFlag(113884)
                 End Select
@@ -927,13 +927,13 @@ Partial Public Class frmMAINBatch
             strFinalMessage = ""
             ' The closing message is also picked by status and is shown only when it is not blank
             ' after trimming.
-            If Holder0422.GetStatus() = SettingsReader.GetFlag(113892) Or Holder0422.GetStatus() = SettingsReader.GetFlag(113896) Then
-                strFinalMessage = SingletonHolder1185.GetMessage()
+            If ReportRunner.intBatchRunStatus = SettingsReader.GetFlag(113892) Or ReportRunner.intBatchRunStatus = SettingsReader.GetFlag(113896) Then
+                strFinalMessage = jnINICheckForPostBatchIfBADRunSQLPostBatch()
             Else
-                strFinalMessage = SingletonHolder0045.GetMessage()
+                strFinalMessage = jnINICheckForPostBatchIfGOODRunSQLPostBatch()
             End If
-            If SelfHolder0193.Compare(Trimmer.TrimText(strFinalMessage), "", CBool(SettingsReader.GetFlag(113900))) <> 0 Then
-                SingletonHolder10611.ShowMessage(Holder1332.BuildPath(ResourceStrings.GetString(474857), strFinalMessage, ResourceStrings.GetString(475119)))
+            If CompilerServices.Operators.CompareString(Trim(strFinalMessage), "", CBool(SettingsReader.GetFlag(113900))) <> 0 Then
+                jnFunctions.jnMsgBoxOKInformation(ResourceStrings.GetString(474857) & strFinalMessage & ResourceStrings.GetString(475119))
             End If
         End If
     End Sub

@@ -413,7 +413,7 @@ Partial Class frmMAINBatch
         Dim strBatch As String = My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text
         If Trim(strBatch) = "" Then Return Nothing
         Dim intSuffix As Integer = {388538, 476546, 478100}(intKind)
-        Dim strFile As String = Singletons.SingletonHolder13914.AppendMessage(Singletons.InstanceHolder08420.GetFolder(strBatch), Singletons.StringResources.GetString(6679), Singletons.InstanceHolder11722.GetBaseName(strBatch), Singletons.StringResources.GetString(intSuffix))
+        Dim strFile As String = IO.Path.GetDirectoryName(strBatch) & Singletons.StringResources.GetString(6679) & IO.Path.GetFileNameWithoutExtension(strBatch) & Singletons.StringResources.GetString(intSuffix)
         If Not File.Exists(strFile) Then Return Nothing
         Using oStream As New MemoryStream(File.ReadAllBytes(strFile))
             Return New Bitmap(Image.FromStream(oStream))

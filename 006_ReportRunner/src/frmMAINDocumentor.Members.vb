@@ -267,7 +267,7 @@ Partial Public Class frmMAINDocumentor
                 End Using
             Catch ex As Exception
                 m_intErrors += 1
-                Singletons.SelfReferenceHolder70.Log(ex.Message)
+                ReportRunner.jnJNRRLogFileUpdate(ex.Message)
             End Try
             Return oTable
         End Function
@@ -311,7 +311,7 @@ Partial Public Class frmMAINDocumentor
 
     Private Sub jnStartLogging(ByVal oForm As frmMAINDocumentor)
         ReportRunner.bDebugLogOn = True
-        Singletons.SelfReferenceHolder70.Log("Documentor logging started")
+        ReportRunner.jnJNRRLogFileUpdate("Documentor logging started")
     End Sub
 
     ''' <summary>A user may use the Documentor when the licence is authenticated and names the user (or names none).</summary>
@@ -343,7 +343,7 @@ Partial Public Class frmMAINDocumentor
     End Sub
 
     Private Sub jnLogOnRRD(ByVal strMessage As String, ByVal bFlag As Boolean, Optional ByVal dtSince As Date = Nothing)
-        Singletons.SelfReferenceHolder70.Log(strMessage & " " & bFlag.ToString())
+        ReportRunner.jnJNRRLogFileUpdate(strMessage & " " & bFlag.ToString())
     End Sub
 
     ''' <summary>The start is over: settings changed from now on are applied and saved.</summary>
@@ -356,11 +356,11 @@ Partial Public Class frmMAINDocumentor
     End Sub
 
     Private Sub jnStartAutoEmailExecNow(ByVal oForm As frmMAINDocumentor)
-        If gb_AutoEmailALLOnPersonalEvent AndAlso gLicenseCanViewDocumentor Then Singletons.SelfReferenceHolder70.Log("Automatic e-mail started")
+        If gb_AutoEmailALLOnPersonalEvent AndAlso gLicenseCanViewDocumentor Then ReportRunner.jnJNRRLogFileUpdate("Automatic e-mail started")
     End Sub
 
     Private Sub jnSQLConnectionStringNetworkEnvCheck()
-        If GetConnectionString() = "" Then Singletons.SelfReferenceHolder70.Log("The Documentor has no SQL Server connection string")
+        If GetConnectionString() = "" Then ReportRunner.jnJNRRLogFileUpdate("The Documentor has no SQL Server connection string")
     End Sub
 
     Private Sub jnCenterFormOnParentFormEx(ByVal oForm As Form, ByVal oParent As Form, ByVal eState As FormWindowState)
@@ -518,11 +518,11 @@ Partial Public Class frmMAINDocumentor
 
     Private Function jnDisplayMessage(ByVal strMessage As String) As Boolean
         lblBarStatus.Text = strMessage
-        Return Singletons.SelfReferenceHolder70.Log(strMessage)
+        Return ReportRunner.jnJNRRLogFileUpdate(strMessage)
     End Function
 
     Private Sub jnLogException(ByVal ex As Exception)
-        Singletons.SelfReferenceHolder70.Log(ex.ToString())
+        ReportRunner.jnJNRRLogFileUpdate(ex.ToString())
     End Sub
 
     Private Sub jnForm_MsgBox(ByVal strMessage As String)
@@ -534,7 +534,7 @@ Partial Public Class frmMAINDocumentor
     End Sub
 
     Private Function gf_Logging(ByVal strMessage As String) As Boolean
-        Return Singletons.SelfReferenceHolder70.Log(strMessage)
+        Return ReportRunner.jnJNRRLogFileUpdate(strMessage)
     End Function
 
     ''' <summary>The window's own message texts are looked up by their number, as a token made from it.</summary>
@@ -582,7 +582,7 @@ Partial Public Class frmMAINDocumentor
             Process.Start(New ProcessStartInfo(strFile) With {.UseShellExecute = True})
             Return True
         Catch ex As Exception
-            Singletons.SelfReferenceHolder70.Log(ex.Message)
+            ReportRunner.jnJNRRLogFileUpdate(ex.Message)
             Return False
         End Try
     End Function
@@ -664,7 +664,7 @@ Partial Public Class frmMAINDocumentor
 
     Private NotInheritable Class jnFunction
         Friend Shared Function jnAddDateToProductLog(ByVal strMessage As String) As Boolean
-            Return Singletons.SelfReferenceHolder70.Log(Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & strMessage)
+            Return ReportRunner.jnJNRRLogFileUpdate(Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & strMessage)
         End Function
     End Class
 
@@ -682,7 +682,7 @@ Partial Public Class frmMAINDocumentor
 
     ''' <summary>The customer-service report of the debug log: no customer-service address is set here, so it goes to the log.</summary>
     Private Sub jnRRAdminEmailReportContentCS(ByVal strContent As String)
-        Singletons.SelfReferenceHolder70.Log(strContent)
+        ReportRunner.jnJNRRLogFileUpdate(strContent)
     End Sub
 
     ''' <summary>Opens the selected report with the program the system gives it.</summary>
@@ -734,7 +734,7 @@ Partial Public Class frmMAINDocumentor
                 Return True
             Catch ex As Exception
                 LastErrorMessage = "SQLServer_Connect - " & ex.Message
-                Singletons.SelfReferenceHolder70.Log(LastErrorMessage)
+                ReportRunner.jnJNRRLogFileUpdate(LastErrorMessage)
                 Return False
             End Try
         End Function

@@ -169,7 +169,7 @@ Partial Public Class frmMAINMireNiaMaster
     End Property
 
     Private Function jnLogActivity(ByVal strActivity As String) As Boolean
-        Return Singletons.SelfReferenceHolder70.Log("Master console: " & strActivity)
+        Return ReportRunner.jnJNRRLogFileUpdate("Master console: " & strActivity)
     End Function
 
     Private Function CheckForFile(ByVal strFile As String) As Boolean
@@ -242,7 +242,7 @@ Partial Public Class frmMAINMireNiaMaster
             jnWrite("Failed: " & strMessage)
         End Sub
         Private Shared Sub jnWrite(ByVal strLine As String)
-            Singletons.SelfReferenceHolder70.Log(strLine)
+            ReportRunner.jnJNRRLogFileUpdate(strLine)
             Dim oConsole As frmMAINMireNiaMaster = My.Forms.frmMAINMireNiaMaster
             oConsole.RichTextBoxLog.AppendText(Now.ToString("HH:mm:ss") & " " & strLine & vbCrLf)
         End Sub

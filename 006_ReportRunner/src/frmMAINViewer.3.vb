@@ -13,15 +13,15 @@ Partial Public Class frmMAINViewer
     Private Sub jnSaveViewerSettings()
 
         ' When inactive, nothing is saved and the end message is never logged.
-        If Not SelfReferenceHolder25.IsActive() Then
+        If Not jnINIViewer.jnINI_CheckForSaveINISettingsOnExit() Then
 
-            Dim blnLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(325838))
+            Dim blnLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(325838))
             Return
         End If
 
-        Dim blnStartLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(325925))
+        Dim blnStartLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(325925))
 
-        If SelfHolder0193.Compare(strEnterpriseUserReportTags, StringResources.GetString(326000), IntConstants.GetFlag(75008) <> 0) = 0 Then
+        If CompilerServices.Operators.CompareString(strEnterpriseUserReportTags, StringResources.GetString(326000), IntConstants.GetFlag(75008) <> 0) = 0 Then
 
 
             ' Only the folder/DSN save is guarded here. A failure there is logged, and the
@@ -29,17 +29,17 @@ Partial Public Class frmMAINViewer
             Try
 
                 'User-defined starting folder
-                If SelfHolder0193.Compare(InstanceHolder01320.Combine(strTreeStartingDirectory, IntConstants.GetFlag(75012)), StringResources.GetString(11536), IntConstants.GetFlag(75016) <> 0) <> 0 Then
+                If CompilerServices.Operators.CompareString(Strings.Left(strTreeStartingDirectory, IntConstants.GetFlag(75012)), StringResources.GetString(11536), IntConstants.GetFlag(75016) <> 0) <> 0 Then
 
                     If jnCrystal.bSaveMultipleDSNDatabaseAndPaths Then
 
                         ' Separate DSN's for separate users of same enterprise/project
-                        UmberSlot.Apply(SelfHolder0773.FormatValues(Token132.ToText(StaticHolder083.GetValue(FormAccessor.GetControl(Me)))))
+                        jnINIViewer.jnINI_SetMultiUserDSN(Trim(Convert.ToString(Me.ComboBoxOverrideDSN.SelectedItem)))
 
                     Else
                         ' One DSN for one enterprise/project, all records saved at once under the same key name for each user of the enterprise/project
 
-                        SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(326023), SelfHolder0773.FormatValues(Token132.ToText(StaticHolder083.GetValue(FormAccessor.GetControl(Me)))))
+                        ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326023), Trim(Convert.ToString(Me.ComboBoxOverrideDSN.SelectedItem)))
 
                     End If
 
@@ -48,17 +48,17 @@ Partial Public Class frmMAINViewer
 
                     ' The folder comparison matched, so the folder/DSN setting is left as it was
                     ' and the skip is only logged.
-                    Dim blnSkipLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(326040))
+                    Dim blnSkipLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(326040))
 
 
                 End If
 
 
             Catch ex As Exception
-                SingletonHolder078.LogException(ex)
-                Dim y As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(326143))
+                ReportRunner.jnJNRRLogFileUpdate(ex.ToString())
+                Dim y As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(326143))
                 ' Reset runs after logging, so the log entry exists before any state is cleared.
-                InstanceHolder08711.Reset()
+                Cursor.Current = Cursors.Default
             End Try
 
 
@@ -66,11 +66,11 @@ Partial Public Class frmMAINViewer
             If jnCrystal.bSaveMultipleIDs Then
 
                 'Single user of multiple enterprise/projects (one per DSN)
-                HistoryStack.Push(Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+                jnINIViewer.jnINI_SetMultiUserID(Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
 
             Else
                 'Single user of one enterprise/project under the User_Report key
-                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(326277), Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326277), Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
 
             End If
 
@@ -79,15 +79,15 @@ Partial Public Class frmMAINViewer
             If jnCrystal.bSaveMultipleIDs Then
 
                 'Single user, one database, and more than one Enterprise_ID on this instance of Report Runner.
-                InstanceHolder08318.Apply(SelfHolder0502.CountItems(SingletonHolder0555.GetControl(Me)))
-                SingletonHolder06511.Apply(SelfHolder0502.CountItems(InstanceHolder14513.GetControl(Me)))
+                jnINIViewer.jnINI_SetMultiUserID(Me.TextBoxUserID.Text)
+                jnINIViewer.jnINI_SetMultiUserPassword(Me.TextBoxPassword.Text)
             Else
                 ' The first language is written even when the availability check below skips the
                 ' second.
-                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(5666), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(SingletonHolder0555.GetControl(Me))))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(5666), Trim(Me.TextBoxUserID.Text))
 
                 If SelfReferenceHolder125.IsAvailable() Then
-                    BriskIsland.Write(StringResources.GetString(9703), StringResources.GetString(9181), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder14513.GetControl(Me))), IntConstants.GetFlag(75020) <> 0)
+                    BriskIsland.Write(StringResources.GetString(9703), StringResources.GetString(9181), Trim(Me.TextBoxPassword.Text), IntConstants.GetFlag(75020) <> 0)
 
 
                 End If
@@ -99,41 +99,41 @@ Partial Public Class frmMAINViewer
             If jnCrystal.bSaveMultipleDSNDatabaseAndPaths Then
 
                 'Multiple users per one enterprise
-                FontMetrics.Apply(Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
-                InstanceHolder03012.Apply(SelfHolder0773.FormatValues(SelfHolder068.GetSettings(SingletonHolder1073.GetControl(Me))))
-                InstanceHolder04815.Apply(Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
-                Lumen.Apply(SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder11720.GetControl(Me))))
+                jnINIViewer.jnINI_SetMultiUserDSNChecked(Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+                jnINIViewer.jnINI_SetMultiUserDSN(Trim(Me.ComboBoxOverrideDSN.Text))
+                jnINIViewer.jnINI_SetMultiUserDatabaseChecked(Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+                jnINIViewer.jnINI_SetMultiUserDatabase(Trim(Me.TextBoxOverrideDatabase.Text))
             Else
 
                 'Control saving of settings when using multiple databases or separate user profiles
 
-                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(326312), Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
-                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(323787), SelfHolder0773.FormatValues(SelfHolder068.GetSettings(SingletonHolder1073.GetControl(Me))))
-                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(326333), Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
-                SingletonMarker027.Write(StringResources.GetString(9703), StringResources.GetString(226848), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder11720.GetControl(Me))))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326312), Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(323787), Trim(Me.ComboBoxOverrideDSN.Text))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326333), Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(226848), Trim(Me.TextBoxOverrideDatabase.Text))
 
             End If
-        ElseIf SelfHolder0193.Compare(SelfHolder0773.FormatValues(strEnterpriseID), "", IntConstants.GetFlag(75024) <> 0) = 0 Then
+        ElseIf CompilerServices.Operators.CompareString(Trim(strEnterpriseID), "", IntConstants.GetFlag(75024) <> 0) = 0 Then
 
 
             ' This branch writes under section 7475 regardless of either flag, and never saves the
             ' folder or DSN.
-            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(326277), Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
-            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(5666), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(SingletonHolder0555.GetControl(Me))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326277), Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(5666), Trim(Me.TextBoxUserID.Text))
 
             If SelfReferenceHolder125.IsAvailable() Then
-                BriskIsland.Write(StringResources.GetString(7475), StringResources.GetString(9181), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder14513.GetControl(Me))), IntConstants.GetFlag(75028) <> 0)
+                BriskIsland.Write(StringResources.GetString(7475), StringResources.GetString(9181), Trim(Me.TextBoxPassword.Text), IntConstants.GetFlag(75028) <> 0)
             End If
 
-            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(326312), Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
-            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(323787), SelfHolder0773.FormatValues(SelfHolder068.GetSettings(SingletonHolder1073.GetControl(Me))))
-            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(326333), Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
-            SingletonMarker027.Write(StringResources.GetString(7475), StringResources.GetString(226848), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(InstanceHolder11720.GetControl(Me))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326312), Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(323787), Trim(Me.ComboBoxOverrideDSN.Text))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326333), Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(226848), Trim(Me.TextBoxOverrideDatabase.Text))
 
         End If
 
         ' Every path except the inactive early return reaches this log.
-        Dim blnEndLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(326364))
+        Dim blnEndLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(326364))
 
 
     End Sub
@@ -151,7 +151,7 @@ Partial Public Class frmMAINViewer
 
             ' Only an exact match with the configured key value opens the file. Every other key is
             ' ignored.
-            If CInt(SingletonHolder0416.GetKeyData(e)) = IntConstants.GetFlag(75032) Then
+            If CInt(e.KeyData) = IntConstants.GetFlag(75032) Then
 
                 SingletonHolder018.OpenFile(StringResources.GetString(326457), IntConstants.GetFlag(75036) <> 0)
 
@@ -159,9 +159,9 @@ Partial Public Class frmMAINViewer
 
         Catch ex As Exception
 
-            SingletonHolder078.LogException(ex)
-            Dim y As Boolean = SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(202329), Bryony.GetMessage(ex)))
-            InstanceHolder08711.Reset()
+            ReportRunner.jnJNRRLogFileUpdate(ex.ToString())
+            Dim y As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(202329) & ex.Message)
+            Cursor.Current = Cursors.Default
 
         End Try
 

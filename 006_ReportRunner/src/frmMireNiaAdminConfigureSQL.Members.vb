@@ -92,7 +92,7 @@ Partial Class frmMireNiaAdminConfigureSQL
     End Sub
 
     Private Sub WriteLineToActivityLog(ByVal strLine As String)
-        Singletons.SelfReferenceHolder70.Log(strLine)
+        ReportRunner.jnJNRRLogFileUpdate(strLine)
     End Sub
 
     ''' <summary>The work copy of an XML file that is posted to SQL Server, in the program's temp folder.</summary>

@@ -68,11 +68,11 @@ Partial Public Class frmMireNiaAdminGMDashboard
     End Function
 
     Private Function LogMessage(ByVal strMessage As String) As Boolean
-        Return SelfReferenceHolder70.Log(strMessage)
+        Return ReportRunner.jnJNRRLogFileUpdate(strMessage)
     End Function
 
     Private Sub LogThisStackTrace(ByVal strStackTrace As String)
-        SelfReferenceHolder70.Log(strStackTrace)
+        ReportRunner.jnJNRRLogFileUpdate(strStackTrace)
     End Sub
 
 #Region "Window set-up (X1_Initialize)"

@@ -18,7 +18,7 @@ Partial Class frmMireNiaAdminGlobalMonitoring
     ''' <summary>The global monitoring settings file in the program's shared folder.</summary>
     Private ReadOnly Property cCrystalREPORTRUNNERInit As String
         Get
-            Return InstanceHolder06410.Build(My.Application.gMireNiaFolder, StringResources.GetString(5773))
+            Return My.Application.gMireNiaFolder & StringResources.GetString(5773)
         End Get
     End Property
 

@@ -24,8 +24,8 @@ Partial Public Class frmMireNiaAdminReportsList
         Try
             Dim lineText As String = ""
             Dim reportText As String = ""
-            If SelfHolder0193.Compare(SelfHolder0773.FormatValues(SelfHolder0502.CountItems(ControlOwnerProvider.GetValue(Me))), "", IntConstants.GetFlag(67092) <> 0) <> 0 Then
-                reportText = InstanceHolder06410.Build(StringResources.GetString(312368), SelfHolder0773.FormatValues(SelfHolder0502.CountItems(ControlOwnerProvider.GetValue(Me))))
+            If CompilerServices.Operators.CompareString(Trim(Me.Owner.Text), "", IntConstants.GetFlag(67092) <> 0) <> 0 Then
+                reportText = StringResources.GetString(312368) & Trim(Me.Owner.Text)
             Else
                 reportText = StringResources.GetString(312385)
             End If
@@ -35,29 +35,29 @@ Partial Public Class frmMireNiaAdminReportsList
             Dim colWidth2 As Integer = IntConstants.GetFlag(67100)
             Dim colWidth3 As Integer = IntConstants.GetFlag(67104)
             Dim colWidth4 As Integer = IntConstants.GetFlag(67108)
-            Dim tagList As ArrayList = InstanceHolder01812.Create()
+            Dim tagList As ArrayList = New ArrayList()
             ' This first pass must finish before any line is written, because every padded line
             ' depends on the final column widths.
-            For rowIndex As Integer = IntConstants.GetFlag(67116) To StaticHolder113.GetCount(jnDataView) - IntConstants.GetFlag(67112) Step IntConstants.GetFlag(67128)
-                If SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309181))))) > colWidth1 Then
-                    colWidth1 = SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309181)))))
+            For rowIndex As Integer = IntConstants.GetFlag(67116) To jnDataView.Count - IntConstants.GetFlag(67112) Step IntConstants.GetFlag(67128)
+                If Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309181))))) > colWidth1 Then
+                    colWidth1 = Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309181)))))
                 End If
-                If SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309164))))) > colWidth2 Then
-                    colWidth2 = SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309164)))))
+                If Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309164))))) > colWidth2 Then
+                    colWidth2 = Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309164)))))
                 End If
-                If SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309190))))) > colWidth3 Then
-                    colWidth3 = SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309190)))))
+                If Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309190))))) > colWidth3 Then
+                    colWidth3 = Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309190)))))
                 End If
-                If SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309213))))) > colWidth4 Then
-                    colWidth4 = SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309213)))))
+                If Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309213))))) > colWidth4 Then
+                    colWidth4 = Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309213)))))
                 End If
                 ' A row's tag field can hold several tags split by a separator, and each part is
                 ' collected on its own.
-                For partIndex As Integer = IntConstants.GetFlag(67120) To InstanceHolder0656.CountParts(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309222)))), StringResources.GetString(15098)) Step IntConstants.GetFlag(67124)
-                    InstanceHolder1337.AddItem(tagList, BitmapCodec.GetPart(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309222)))), partIndex, StringResources.GetString(15098)))
+                For partIndex As Integer = IntConstants.GetFlag(67120) To Split(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309222)))), StringResources.GetString(15098)).Length Step IntConstants.GetFlag(67124)
+                    tagList.Add(jnFunctions.jnParseField(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309222)))), partIndex, StringResources.GetString(15098)))
                 Next
             Next
-            tagList = Token116.Arrange(tagList, IntConstants.GetFlag(67132) <> 0)
+            tagList = jnFunctions.jnArrayList_RemoveDuplicates(tagList, IntConstants.GetFlag(67132) <> 0)
             ' The widths are adjusted only after the scan, so the widest value in each column is
             ' measured first.
             colWidth1 += IntConstants.GetFlag(67136)
@@ -65,52 +65,52 @@ Partial Public Class frmMireNiaAdminReportsList
             colWidth3 += IntConstants.GetFlag(67144)
             colWidth4 += IntConstants.GetFlag(67148)
             ' For each tag, every row is scanned again, so the work grows with rows times tags.
-            For tagIndex As Integer = IntConstants.GetFlag(67156) To SelfHolder136.Count2(tagList) - IntConstants.GetFlag(67152) Step IntConstants.GetFlag(67232)
+            For tagIndex As Integer = IntConstants.GetFlag(67156) To tagList.Count - IntConstants.GetFlag(67152) Step IntConstants.GetFlag(67232)
                 ' reportText goes in first, so each heading is appended to the text built so far
                 ' rather than replacing it.
                 Dim headerParts(IntConstants.GetFlag(67160) - 1) As String
                 headerParts(IntConstants.GetFlag(67164)) = reportText
                 headerParts(IntConstants.GetFlag(67168)) = StringResources.GetString(179623)
-                headerParts(IntConstants.GetFlag(67172)) = SelfHolder0773.FormatValues(Token132.ToText(SingletonHolder1388.GetItem(tagList, tagIndex)))
+                headerParts(IntConstants.GetFlag(67172)) = Trim(Convert.ToString(SingletonHolder1388.GetItem(tagList, tagIndex)))
                 headerParts(IntConstants.GetFlag(67176)) = StringResources.GetString(207922)
                 ' The underline is as long as the tag text, so a five-character tag gets five
                 ' copies of the underline string.
-                headerParts(IntConstants.GetFlag(67180)) = Marker032.Repeat(SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(SingletonHolder1388.GetItem(tagList, tagIndex)))), StringResources.GetString(292861))
+                headerParts(IntConstants.GetFlag(67180)) = Marker032.Repeat(Len(Trim(Convert.ToString(SingletonHolder1388.GetItem(tagList, tagIndex)))), StringResources.GetString(292861))
                 headerParts(IntConstants.GetFlag(67184)) = StringResources.GetString(207922)
                 reportText = SharedHolder107.Concat(headerParts)
-                For matchIndex As Integer = IntConstants.GetFlag(67192) To StaticHolder113.GetCount(jnDataView) - IntConstants.GetFlag(67188) Step IntConstants.GetFlag(67228)
-                    If HasTagPart(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309222)))), SelfHolder0773.FormatValues(Token132.ToText(SingletonHolder1388.GetItem(tagList, tagIndex)))) Then
+                For matchIndex As Integer = IntConstants.GetFlag(67192) To jnDataView.Count - IntConstants.GetFlag(67188) Step IntConstants.GetFlag(67228)
+                    If HasTagPart(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309222)))), Trim(Convert.ToString(SingletonHolder1388.GetItem(tagList, tagIndex)))) Then
                         Dim lineParts(IntConstants.GetFlag(67196) - 1) As String
-                        lineParts(IntConstants.GetFlag(67200)) = SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309181))))
+                        lineParts(IntConstants.GetFlag(67200)) = Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309181))))
                         ' The padding is the column width minus this value's own length, so the
                         ' next column always starts at the same offset. For example, a width of 12
                         ' and a 5-character value gives 7 copies of the padding string.
-                        lineParts(IntConstants.GetFlag(67204)) = Marker032.Repeat(colWidth1 - SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309181))))), StringResources.GetString(8566))
-                        lineParts(IntConstants.GetFlag(67208)) = SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309164))))
-                        lineParts(IntConstants.GetFlag(67212)) = Marker032.Repeat(colWidth2 - SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309164))))), StringResources.GetString(8566))
-                        lineParts(IntConstants.GetFlag(67216)) = SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309190))))
-                        lineParts(IntConstants.GetFlag(67220)) = Marker032.Repeat(colWidth3 - SharedHolder079.GetLength(SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309190))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67204)) = Marker032.Repeat(colWidth1 - Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309181))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67208)) = Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309164))))
+                        lineParts(IntConstants.GetFlag(67212)) = Marker032.Repeat(colWidth2 - Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309164))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67216)) = Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309190))))
+                        lineParts(IntConstants.GetFlag(67220)) = Marker032.Repeat(colWidth3 - Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309190))))), StringResources.GetString(8566))
                         ' The last column gets no padding because nothing follows it on the line.
-                        lineParts(IntConstants.GetFlag(67224)) = SelfHolder0773.FormatValues(Token132.ToText(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309213))))
+                        lineParts(IntConstants.GetFlag(67224)) = Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309213))))
                         lineText = SharedHolder107.Concat(lineParts)
                         ' Each matching row is appended as its own line under the current heading.
-                        reportText = Holder1332.BuildPath(reportText, lineText, StringResources.GetString(207922))
+                        reportText = reportText & lineText & StringResources.GetString(207922)
                     End If
                 Next
             Next
             ' The file always goes to the same folder and name, so each export overwrites the
             ' previous one.
-            Dim filePath As String = InstanceHolder06410.Build(GildedGlyph.GetFolder(), StringResources.GetString(9812))
+            Dim filePath As String = IO.Path.GetTempPath() & StringResources.GetString(9812)
             Dim saved As Boolean = InstanceHolder0893.WriteText(filePath, reportText, IntConstants.GetFlag(67236) <> 0)
             SingletonHolder018.OpenFile(filePath, IntConstants.GetFlag(67240) <> 0)
         Catch ex As Exception
             ' The exception is logged first, so it is kept even if the steps that record the
             ' message fail.
-            SingletonHolder078.LogException(ex)
+            ReportRunner.jnJNRRLogFileUpdate(ex.ToString())
             Dim lastError As Exception = ex
-            OsierHolder.CopyFile(StringResources.GetString(312424))
-            Dim logged As Boolean = SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(312545), Bryony.GetMessage(lastError)))
-            InstanceHolder08711.Reset()
+            jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(312424))
+            Dim logged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(312545) & lastError.Message)
+            Cursor.Current = Cursors.Default
         End Try
     End Sub
 
@@ -118,8 +118,8 @@ Partial Public Class frmMireNiaAdminReportsList
     ''' Returns True when any separator-split part of the tag field equals the given tag.
     ''' </summary>
     Private Function HasTagPart(tagField As String, tagText As String) As Boolean
-        For partIndex As Integer = IntConstants.GetFlag(67120) To InstanceHolder0656.CountParts(tagField, StringResources.GetString(15098)) Step IntConstants.GetFlag(67124)
-            If Sentinel85.AreEqual(SelfHolder0773.FormatValues(Token132.ToText(BitmapCodec.GetPart(tagField, partIndex, StringResources.GetString(15098)))), tagText) Then
+        For partIndex As Integer = IntConstants.GetFlag(67120) To Split(tagField, StringResources.GetString(15098)).Length Step IntConstants.GetFlag(67124)
+            If InStr(Trim(Token132.ToText(BitmapCodec.GetPart(tagField, partIndex, StringResources.GetString(15098)))), tagText, CompareMethod.Text) > 0 Then
                 Return True
             End If
         Next

@@ -46,7 +46,7 @@ Partial Public Class frmOptionsAndSettings
     End Class
 
     Private Sub writeerror(ByVal strMessage As String)
-        Singletons.SelfReferenceHolder70.Log(strMessage)
+        ReportRunner.jnJNRRLogFileUpdate(strMessage)
     End Sub
 
     ''' <summary>The viewer window's settings need no cross-checks.</summary>
@@ -165,7 +165,7 @@ Partial Public Class frmOptionsAndSettings
         End Function
 
         Friend Shared Sub Write_To_Log_File(ByVal strMessage As String)
-            Singletons.SelfReferenceHolder70.Log(strMessage)
+            ReportRunner.jnJNRRLogFileUpdate(strMessage)
         End Sub
     End Class
 
@@ -247,7 +247,7 @@ Partial Public Class frmOptionsAndSettings
 #Region "Mail tests"
 
     Private Shared Function Log(ByVal strMessage As String) As Boolean
-        Return Singletons.SelfReferenceHolder70.Log(strMessage)
+        Return ReportRunner.jnJNRRLogFileUpdate(strMessage)
     End Function
 
     Private Function LogMessage(ByVal strMessage As String) As Boolean

@@ -15,7 +15,7 @@ Partial Public Class frmScheduler
     ''' here.
     ''' </summary>
     Private Sub ButtonItemTaskSchedulerAnalysis_Click(sender As Object, e As EventArgs) Handles ButtonItemTaskSchedulerAnalysis.Click
-        Dim result As Boolean = Singletons.SingletonHolder0323.SchedulerAnalysis()
+        Dim result As Boolean = ReportRunner.jnSchedulerInformationQuickReport()
     End Sub
 
 End Class

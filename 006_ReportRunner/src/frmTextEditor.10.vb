@@ -28,53 +28,53 @@ Partial Public Class frmTextEditor
         Dim strCurrentlyOpenDocument As String = ""
         ' Under Option Compare Text this comparison ignores case. The PDF form fields menu handler
         ' sets the button to strEditFormScriptButtonText.
-        If InstanceHolder09714.GetText(SingletonHolder019.GetEditButton(Me)) = strEditFormScriptButtonText Then
+        If Me.JnButtonHTMLPreviewOrEditFormScript.Text = strEditFormScriptButtonText Then
             Try
                 ' The editor content is written to a file so it can be read back as INI data, with
                 ' resource 207922 on both sides.
-                Dim strTempFile As String = GildedGlyph.GetBasePath() & StringResources.GetString(6699)
-                Dim bolWritten As Boolean = InstanceHolder0893.WriteText(strTempFile, StringResources.GetString(207922) & InstanceHolder06319.GetContent(SingletonHolder11212.GetEditor(Me)) & StringResources.GetString(207922), IntConstants.GetFlag(97416) <> 0)
+                Dim strTempFile As String = IO.Path.GetTempPath() & StringResources.GetString(6699)
+                Dim bolWritten As Boolean = InstanceHolder0893.WriteText(strTempFile, StringResources.GetString(207922) & Me.TextBoxFileContents.Text & StringResources.GetString(207922), IntConstants.GetFlag(97416) <> 0)
                 ' Resource 573 is both the default passed to the reader and the value tested next,
                 ' so a missing key and a key holding that same value are treated alike.
-                strCurrentlyOpenDocument = IniReader.ReadValue(strTempFile, StringResources.GetString(214276), StringResources.GetString(397480), StringResources.GetString(573))
+                strCurrentlyOpenDocument = IniFileAccess.ReadValue(strTempFile, StringResources.GetString(214276), StringResources.GetString(397480), StringResources.GetString(573))
                 If strCurrentlyOpenDocument = StringResources.GetString(573) Then
-                    OsierHolder.CopyFile(StringResources.GetString(397535))
+                    jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(397535))
                     ' Leaving here skips the open step entirely.
                     Exit Sub
                 End If
             Catch ex As Exception
                 ' Failures are logged, and the open step is skipped.
-                Dim bolLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(397751) & ex.Message)
+                Dim bolLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(397751) & ex.Message)
                 Exit Sub
             End Try
 
             Try
                 ' This is kept in its own Try so that an open failure is logged together with the
                 ' path.
-                If FileExistenceChecker2.FileExists(strCurrentlyOpenDocument) Then
+                If IO.File.Exists(strCurrentlyOpenDocument) Then
                     SingletonHolder018.OpenFile(strCurrentlyOpenDocument, IntConstants.GetFlag(97424) <> 0)
                 Else
-                    OsierHolder.CopyFile(StringResources.GetString(397881) & strCurrentlyOpenDocument & StringResources.GetString(3880))
+                    jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(397881) & strCurrentlyOpenDocument & StringResources.GetString(3880))
                 End If
             Catch ex As Exception
-                Dim bolLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(397920) & strCurrentlyOpenDocument & StringResources.GetString(224329) & ex.Message)
+                Dim bolLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(397920) & strCurrentlyOpenDocument & StringResources.GetString(224329) & ex.Message)
             End Try
 
         Else
             Try
                 ' This branch wraps the content in different resources from the form-field branch.
-                Dim strScriptFile As String = GildedGlyph.GetBasePath() & StringResources.GetString(398023)
-                InstanceHolder0893.WriteText(strScriptFile, StringResources.GetString(398032) & InstanceHolder06319.GetContent(SingletonHolder11212.GetEditor(Me)) & StringResources.GetString(398051), IntConstants.GetFlag(97428) <> 0)
+                Dim strScriptFile As String = IO.Path.GetTempPath() & StringResources.GetString(398023)
+                InstanceHolder0893.WriteText(strScriptFile, StringResources.GetString(398032) & Me.TextBoxFileContents.Text & StringResources.GetString(398051), IntConstants.GetFlag(97428) <> 0)
                 ' The script file has to stay in place until the dialog call returns, and it is
                 ' deleted only after that.
-                SingletonHolder05112.AddItem(EventRelay.GetList(SharedHolder144.GetForm(InstanceHolder00315.GetTemplateListBox())), strScriptFile)
-                Dim dlgResult As DialogResult = SingletonHolder0434.ShowDialog(SharedHolder144.GetForm(InstanceHolder00315.GetTemplateListBox()), Me)
-                Marker030.DisposeList(SharedHolder144.GetForm(InstanceHolder00315.GetTemplateListBox()))
-                SingletonHolder0428.DeleteFile(strScriptFile)
+                SharedHolder144.GetForm(My.MyProject.Forms).Text = strScriptFile
+                Dim dlgResult As DialogResult = SharedHolder144.GetForm(My.MyProject.Forms).ShowDialog(Me)
+                SharedHolder144.GetForm(My.MyProject.Forms).Dispose()
+                jnFunctions.jnDeleteFileName(strScriptFile)
             Catch ex As Exception
                 ' If any step throws, the remaining steps, including DisposeList and DeleteFile,
                 ' are skipped.
-                Dim bolLogged As Boolean = SelfReferenceHolder70.Log(StringResources.GetString(398070) & ex.Message)
+                Dim bolLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(398070) & ex.Message)
             End Try
         End If
     End Sub
@@ -83,136 +83,136 @@ Partial Public Class frmTextEditor
         ' The inserted directive is built from the clicked item itself plus resource 207922, so
         ' editing the item changes what lands in the script. Most handlers below follow this
         ' pattern.
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
     Private Sub MailFormatTEXTToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub BoldbToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(398145))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(398145)
     End Sub
     Private Sub ItalicsiToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(398162))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(398162)
     End Sub
 
     Private Sub ImageimgToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(398179))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(398179)
     End Sub
 
     Private Sub LinkaToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(398367))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(398367)
     End Sub
 
     Private Sub BreakbrToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(398523))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(398523)
     End Sub
 
     Private Sub ParagraphpToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(398536))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(398536)
     End Sub
 
     Private Sub DTStampMailOnOrOffONToolStripMenuItem1_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
     Private Sub DTStampMailOnOrOffOFFToolStripMenuItem1_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub DTStampFTPOnOrOffONToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
     Private Sub DTStampFTPOnOrOffOFFToolStripMenuItem1_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub PDFBurstMergeATTACHONLYBUTDONOTADDCURRENTREPORTToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub PDFBurstMergeAppendCurrentReportFirstOrLastFIRSTToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub PDFBurstMergeAppendCurrentReportFirstOrLastLASTDefaultToolStripMenuItem_Click(sender As Object, e As EventArgs)
         ' Unlike its siblings, the item's text first goes through SelfHolder1352.Format with
         ' resource 398559 and an empty string, so the inserted text can differ from the item.
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), SelfHolder1352.Format(Token132.ToText(sender), StringResources.GetString(398559), "") & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Replace(Convert.ToString(sender), StringResources.GetString(398559), "") & StringResources.GetString(207922)
     End Sub
 
     Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
     Private Sub ToolStripMenuItem15_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub ToolStripMenuItem14_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
     Private Sub ToolStripMenuItem13_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub ZipOnFILEYESToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
     Private Sub ZipOnFILENOToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub ZipPasswordToolStripMenuItem1_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub PDFFormFieldsScriptToolStripMenuItem17_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
         ' JnButtonControl1_Click tests this text, so after this item the button stays in
         ' form-field mode. Nothing in this class switches it back.
-        InstanceHolder13117.SetText(SingletonHolder019.GetEditButton(Me), strEditFormScriptButtonText)
-        Sentinel70.Apply(SingletonHolder019.GetEditButton(Me), IntConstants.GetFlag(97432) <> 0)
+        Me.JnButtonHTMLPreviewOrEditFormScript.Text = strEditFormScriptButtonText
+        Me.JnButtonHTMLPreviewOrEditFormScript.Visible = IntConstants.GetFlag(97432) <> 0
     End Sub
 
     Private Sub ReturnReceiptRequestedYESToolStripMenuItem_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub RemoveBlankLinesFromOutputFilesYESToolStripMenuItemWithValue_Click(sender As Object, e As EventArgs)
         ' Resource 398578 goes before the item text, and the message after the insert is shown on
         ' every click.
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(398578) & Token132.ToText(sender) & StringResources.GetString(207922))
-        SingletonHolder10611.ShowMessage(StringResources.GetString(398934))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(398578) & Convert.ToString(sender) & StringResources.GetString(207922)
+        jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(398934))
     End Sub
 
     Private Sub ToolStripMenuItemPreBatch_Click(sender As Object, e As EventArgs)
         ' This is fixed text from resources, independent of the sender. The post-batch header
         ' works the same way.
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(399430))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(399430)
     End Sub
 
     Private Sub ToolStripMenuItemRunSQLPreBatch_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub ToolStripMenuItemPostBatchHeader_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), StringResources.GetString(399459))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(399459)
     End Sub
 
     Private Sub ToolStripMenuItemRunSQLPostBatchGood_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
     Private Sub ToolStripMenuItemRunSQLPostBatchBad_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), Token132.ToText(sender) & StringResources.GetString(207922))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub ToolStripMenuItemBrowseSQL1_Click(sender As Object, e As EventArgs)
         ' Inserts whatever PickScripts returns. Both browse items use the same call with resource
         ' 7613.
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), InstanceHolder0498.PickScripts(Me, StringResources.GetString(7613)))
+        Me.TextBoxFileContents.SelectedText = InstanceHolder0498.PickScripts(Me, StringResources.GetString(7613))
     End Sub
 
     Private Sub ToolStripMenuItemBrowseSQL2_Click(sender As Object, e As EventArgs)
-        Marker1232.InsertText(SingletonHolder11212.GetEditor(Me), InstanceHolder0498.PickScripts(Me, StringResources.GetString(7613)))
+        Me.TextBoxFileContents.SelectedText = InstanceHolder0498.PickScripts(Me, StringResources.GetString(7613))
     End Sub
 
 #End Region

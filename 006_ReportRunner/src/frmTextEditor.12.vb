@@ -13,39 +13,39 @@ Partial Public Class frmTextEditor
     ''' the right directive to appear.
     ''' </summary>
     Private Sub JnUser22ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub JnUser23ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub JnUser24ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub JnUser25ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub JnUser26ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub JnUser27ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub JnUser28ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub JnUser29ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub JnUser30ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     '-----------------------------------------------------------------------------------------------------------------------------------------
@@ -53,7 +53,7 @@ Partial Public Class frmTextEditor
     Private Sub MakeJNUserXVarsGlobalInThisBatchYESToolStripMenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Unlike the JnUser handlers, this passes a resource string ahead of the sender-derived
         ' part and a different one after it. Keep the three arguments in this order.
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), Holder1332.BuildPath(StringResources.GetString(400259), Token132.ToText(sender), StringResources.GetString(179623)))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(400259) & Convert.ToString(sender) & StringResources.GetString(179623)
     End Sub
 
 
@@ -63,17 +63,17 @@ Partial Public Class frmTextEditor
     Private Sub ToolStripMenuItemBurstTabsYes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Inserts a fixed resource string and never reads sender, so renaming or reusing this menu
         ' item has no effect on the text.
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), StringResources.GetString(400613))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(400613)
     End Sub
 
     Private Sub AutoFilterAllColumnsToolStripMenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub SaveXLSAsXLSXToolStripMenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Same three-part shape as the batch-global handler, but it ends with the same trailing
         ' resource string the JnUser handlers use.
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), Holder1332.BuildPath(StringResources.GetString(400646), Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(400646) & Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     '-----------------------------------------------------------------------------------------------------------------------------------------
@@ -81,17 +81,17 @@ Partial Public Class frmTextEditor
 
     Private Sub ThrottleBatchJobsSecondsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The throttle directive is fixed text and ignores which item was clicked.
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), StringResources.GetString(400830))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(400830)
     End Sub
 
     Private Sub PDFCallExternalProcessToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The middle part comes from a call made on every click, not from the clicked item, so
         ' sender is unused here.
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), Holder1332.BuildPath(StringResources.GetString(400887), SingletonHolder0373.ToText(Marker093.Build()), StringResources.GetString(401305)))
+        Me.TextBoxFileContents.SelectedText = StringResources.GetString(400887) & Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & StringResources.GetString(401305)
     End Sub
 
     Private Sub PDFCallExternalProcessParametersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     ''' <summary>
@@ -99,19 +99,19 @@ Partial Public Class frmTextEditor
     ''' sender.
     ''' </summary>
     Private Sub ToolStripMenuItemOverrideMailID_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub ToolStripMenuItemOverrideMailPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub ToolStripMenuItemOverrideMailServer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub ToolStripMenuItemOverrideMailPort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Marker1232.ToText(SingletonHolder11212.ToText(Me), InstanceHolder06410.Build(Token132.ToText(sender), StringResources.GetString(207922)))
+        Me.TextBoxFileContents.SelectedText = Convert.ToString(sender) & StringResources.GetString(207922)
     End Sub
 
     Private Sub TextBoxFileContents_TextChanged(sender As Object, e As EventArgs)

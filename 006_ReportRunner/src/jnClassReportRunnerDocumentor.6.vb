@@ -7,9 +7,9 @@ Partial Public Class jnClassReportRunnerDocumentor
 	Friend Sub Dispose()
 		' Reporting runs only when the formatted exception text differs from an empty string; a
 		' settings flag chooses how that comparison is made.
-		If Singletons.SelfHolder0193.Compare(ComponentRegistry.Trimmer.FormatValues(_ReportExceptionList), "", ComponentRegistry.SettingsReader.GetFlag(157556) <> 0) <> 0 Then
-			Singletons.OsierHolder.CopyFile(ComponentRegistry.ResourceStrings.GetString(698498))
-			Dim v As Boolean = Singletons.SelfReferenceHolder70.Log(Singletons.Holder1332.BuildPath(ComponentRegistry.ResourceStrings.GetString(699050), _ReportExceptionList, ComponentRegistry.ResourceStrings.GetString(179623)))
+		If CompilerServices.Operators.CompareString(Trim(_ReportExceptionList), "", ComponentRegistry.SettingsReader.GetFlag(157556) <> 0) <> 0 Then
+			jnFunctions.jnMsgBoxOKWarningExclamation(ComponentRegistry.ResourceStrings.GetString(698498))
+			Dim v As Boolean = ReportRunner.jnJNRRLogFileUpdate(ComponentRegistry.ResourceStrings.GetString(699050) & _ReportExceptionList & ComponentRegistry.ResourceStrings.GetString(179623))
 		End If
 
 		' Cleared on every call, after the exception check, whether or not exceptions were

@@ -142,7 +142,7 @@ Partial Public Class jnClassReportRunnerDocumentor
                     ' case-insensitive, so a list entry giving "Region" matches a parameter named
                     ' "REGION". The same list entry is read again further down, with a different
                     ' flag, to get the chosen value.
-                    If rptReportBeingAnalyzed.DataDefinition.ParameterFields(x).Name.ToString() = ConfigLookup.GetPart(jnCrystal.myParameterArrayList(y).ToString(), SettingsReader.GetFlag(157588), ReportRunner.gSeparator) Then
+                    If rptReportBeingAnalyzed.DataDefinition.ParameterFields(x).Name.ToString() = jnFunctions.jnParseField(jnCrystal.myParameterArrayList(y).ToString(), SettingsReader.GetFlag(157588), ReportRunner.gSeparator) Then
                         xmlOutput.WriteStartElement("ReportPrompt")
                         xmlOutput.WriteAttributeString(ResourceStrings.GetString(309181), rptReportBeingAnalyzed.DataDefinition.ParameterFields(x).Name.ToString())
                         xmlOutput.WriteAttributeString(ResourceStrings.GetString(699425), rptReportBeingAnalyzed.DataDefinition.ParameterFields(x).FormulaName.ToString())
@@ -161,7 +161,7 @@ Partial Public Class jnClassReportRunnerDocumentor
                         ' The chosen value is read from the same list entry that matched, with the
                         ' same separator, but the part is picked by the second SettingsReader
                         ' flag.
-                        xmlOutput.WriteAttributeString(ResourceStrings.GetString(699664), ConfigLookup.GetPart(jnCrystal.myParameterArrayList(y).ToString(), SettingsReader.GetFlag(157596), ReportRunner.gSeparator))
+                        xmlOutput.WriteAttributeString(ResourceStrings.GetString(699664), jnFunctions.jnParseField(jnCrystal.myParameterArrayList(y).ToString(), SettingsReader.GetFlag(157596), ReportRunner.gSeparator))
                         xmlOutput.WriteEndElement()
                     End If
                 Next

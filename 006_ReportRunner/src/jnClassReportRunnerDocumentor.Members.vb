@@ -316,7 +316,7 @@ Partial Public Class jnClassReportRunnerDocumentor
 
     ''' <summary>The documenting run's messages go to the program's log.</summary>
     Private Function OpenMessageBox(ByVal strMessage As String) As Boolean
-        Return Singletons.SelfReferenceHolder70.Log(strMessage)
+        Return ReportRunner.jnJNRRLogFileUpdate(strMessage)
     End Function
 
     ''' <summary>The window the documenting run shows its progress in.</summary>

@@ -40,7 +40,7 @@ Partial Public Class jnClassTwilio
 
     Private NotInheritable Class Log
         Friend Shared Sub Write(ByVal strLine As String)
-            Singletons.SelfReferenceHolder70.Log(strLine)
+            ReportRunner.jnJNRRLogFileUpdate(strLine)
         End Sub
     End Class
 

@@ -24,7 +24,7 @@ Partial Module jnCrystal
     ''' Module fields are shared across the whole process, so every form reads and writes this same
     ''' copy. The list is untyped, so its items come back as Object and must be cast.
     ''' </summary>
-    Public myParameterArrayList As ArrayList = Singletons.InstanceHolder01812.Create()
+    Public myParameterArrayList As ArrayList = New ArrayList()
     Public strjnLoginMessages As String = ""
     ''' <summary>
     ''' This starts as Nothing, so readers must check for Nothing before walking the parameter

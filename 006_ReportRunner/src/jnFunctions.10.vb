@@ -219,39 +219,39 @@ Partial Module jnFunctions
 
         'NOW WE CAN USE JNMSGBOXXXXXX BANKED FUNCTIONS OR WE CAN PASS A MSGBOXSTYLE AND A TITLE (OR NOT)
         'TO USE JNMSGBOX() ONLY.  EFFICIENT CODE (RELATIVELY SPEAKING).
-        strMessage = SentinelHolder050.Transform(strMessage, StringResources.GetString(592494), StringResources.GetString(242549))
-        If Marker0202.GetTypeName(strMessage).Contains(Marker0202.GetTypeByName(StringResources.GetString(592499))) Then
+        strMessage = Replace(strMessage, StringResources.GetString(592494), StringResources.GetString(242549))
+        If LCase(strMessage).Contains(LCase(StringResources.GetString(592499))) Then
             strMessage = strMessage & StringResources.GetString(592532)
         End If
         ' The title is always the product name followed by " Information".
-        Dim mResultMsgBox As MsgBoxResult = MsgBox(CStr(strMessage), CInt(MsgBoxStyle.Information), CStr(InstanceHolder1208.Current().gProductName & " Information"))
+        Dim mResultMsgBox As MsgBoxResult = MsgBox(CStr(strMessage), CInt(MsgBoxStyle.Information), CStr(My.Application.gProductName & " Information"))
     End Sub
 
     Public Sub jnMsgBoxOKInformationWithCustomHeader(strMessage As String, strHeader As String)
-        If Marker0202.GetTypeName(strMessage).Contains(Marker0202.GetTypeByName(StringResources.GetString(592499))) Then
+        If LCase(strMessage).Contains(LCase(StringResources.GetString(592499))) Then
             strMessage = strMessage & StringResources.GetString(592532)
         End If
         Dim mResultMsgBox As MsgBoxResult = MsgBox(CStr(strMessage), CInt(MsgBoxStyle.Information), CStr(strHeader))
     End Sub
 
     Public Sub jnMsgBoxOKWarningExclamation(strMessage As String)
-        If Marker0202.GetTypeName(strMessage).Contains(Marker0202.GetTypeByName(StringResources.GetString(592499))) Then
+        If LCase(strMessage).Contains(LCase(StringResources.GetString(592499))) Then
             strMessage = strMessage & StringResources.GetString(592532)
         End If
-        Dim mResultMsgBox As MsgBoxResult = MsgBox(CStr(strMessage), CInt(MsgBoxStyle.Exclamation), InstanceHolder1208.Current().gProductName & " Warning")
+        Dim mResultMsgBox As MsgBoxResult = MsgBox(CStr(strMessage), CInt(MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
     End Sub
 
     Public Function jnMsgBoxYesOrNoWarningExclamation(strMessage As String) As MsgBoxResult
-        If Marker0202.GetTypeName(strMessage).Contains(Marker0202.GetTypeByName(StringResources.GetString(592499))) Then
+        If LCase(strMessage).Contains(LCase(StringResources.GetString(592499))) Then
             strMessage = strMessage & StringResources.GetString(592532)
         End If
         ' Returns MsgBoxResult.Yes or MsgBoxResult.No for the caller to test.
-        Return MsgBox(CStr(strMessage), CInt(MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation), InstanceHolder1208.Current().gProductName & " Warning")
+        Return MsgBox(CStr(strMessage), CInt(MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
     End Function
 
     Public Function jnMsgBoxYesOrNoOrCancelWarningExclamation(strMessage As String) As MsgBoxResult
         ' Unlike the other boxes, the message is shown without the check that may append to it.
-        Return MsgBox(CStr(strMessage), CInt(MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation), InstanceHolder1208.Current().gProductName & " Warning")
+        Return MsgBox(CStr(strMessage), CInt(MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
     End Function
 
 

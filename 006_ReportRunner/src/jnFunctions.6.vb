@@ -21,33 +21,33 @@ Partial Module jnFunctions
 
         Try
             Dim intLoopSQLCountUntilGivingUp As Integer = IntConstants.GetFlag(141384)
-            If Not InstanceHolder1208.Current().gbRunningCommandLine Then
+            If Not My.Application.gbRunningCommandLine Then
                 intLoopSQLCountUntilGivingUp = IntConstants.GetFlag(141388)
             End If
             ' The connection string and the query are cut from the same input by the same split,
             ' taking different items. A single text must therefore carry both.
-            Dim strConnectionString As String = SelfHolder1352.Format(BitmapCodec.GetItem(ConnectionStringFormatter.Apply(strSQLQuery, ""), IntConstants.GetFlag(141392), StringResources.GetString(576491)), StringResources.GetString(407506), "")
-            Dim strSQLQueryToRun As String = SelfHolder1352.Format(BitmapCodec.GetItem(ConnectionStringFormatter.Apply(strSQLQuery, ""), IntConstants.GetFlag(141396), StringResources.GetString(576491)), StringResources.GetString(576491), "")
+            Dim strConnectionString As String = Replace(jnFunctions.jnParseField(ConnectionStringFormatter.Apply(strSQLQuery, ""), IntConstants.GetFlag(141392), StringResources.GetString(576491)), StringResources.GetString(407506), "")
+            Dim strSQLQueryToRun As String = Replace(jnFunctions.jnParseField(ConnectionStringFormatter.Apply(strSQLQuery, ""), IntConstants.GetFlag(141396), StringResources.GetString(576491)), StringResources.GetString(576491), "")
             ' Replacement and the before/after logging only happen when the type check below
             ' matches. Otherwise the query runs unchanged and nothing is logged.
-            If InstanceHolder1208.Current().gReplaceJNVariablesInSQL Then
-                If Sentinel85.AreEqual(Marker0202.GetTypeName(strSQLQueryToRun), Marker0202.GetTypeByName(StringResources.GetString(577672))) Then
-                    If InstanceHolder1208.Current().gShowSQLQueryInLog Then
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(577677), strSQLQueryToRun))
+            If My.Application.gReplaceJNVariablesInSQL Then
+                If InStr(LCase(strSQLQueryToRun), LCase(StringResources.GetString(577672)), CompareMethod.Text) > 0 Then
+                    If My.Application.gShowSQLQueryInLog Then
+                        ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(577677) & strSQLQueryToRun)
                     End If
-                    strSQLQueryToRun = Marker1092.Resolve(strSQLQueryToRun)
-                    If InstanceHolder1208.Current().gShowSQLQueryInLog Then
-                        SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(577706), strSQLQueryToRun))
+                    strSQLQueryToRun = Environment.ExpandEnvironmentVariables(strSQLQueryToRun)
+                    If My.Application.gShowSQLQueryInLog Then
+                        ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(577706) & strSQLQueryToRun)
                     End If
                 End If
             Else
-                If InstanceHolder1208.Current().gShowSQLQueryInLog Then
-                    SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(577733), strSQLQueryToRun))
+                If My.Application.gShowSQLQueryInLog Then
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(577733) & strSQLQueryToRun)
                 End If
             End If
             ' When this check matches, the function returns a fixed text without creating a
             ' jnClassSQL or contacting the database.
-            If SelfHolder0193.Compare(strConnectionString, "", IntConstants.GetFlag(141400) <> 0) = IntConstants.GetFlag(141404) And SelfHolder0193.Compare(strSQLQueryToRun, "", IntConstants.GetFlag(141408) <> 0) = IntConstants.GetFlag(141412) Then
+            If CompilerServices.Operators.CompareString(strConnectionString, "", IntConstants.GetFlag(141400) <> 0) = IntConstants.GetFlag(141404) And CompilerServices.Operators.CompareString(strSQLQueryToRun, "", IntConstants.GetFlag(141408) <> 0) = IntConstants.GetFlag(141412) Then
                 strSQLQuery = StringResources.GetString(577748)
                 Return strSQLQuery
             End If
@@ -58,16 +58,16 @@ Partial Module jnFunctions
                 ' command-line and interactive runs, so the two modes get different numbers of
                 ' attempts before giving up.
                 intLoopSQLCountUntilGivingUp += IntConstants.GetFlag(141416)
-                Dim jnSQL As jnClassSQL = InstanceHolder0802.Create()
+                Dim jnSQL As jnClassSQL = New jnClassSQL()
                 jnSQL._CommandQuery = strSQLQueryToRun
                 jnSQL._ConnectionString = strConnectionString
-                InstanceHolder0916.Execute(jnSQL)
+                jnSQL.CONNECT_ReturnSingleValue()
                 If jnSQL._LastReturnCode = 0 Then
                     strSQLQuery = jnSQL._LastReturnValue
                     jnSQL = Nothing
                     Return strSQLQuery
                 End If
-                SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(577861), jnSQL._LastErrorMessage))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(577861) & jnSQL._LastErrorMessage)
                 strSQLQuery = jnSQL._LastErrorMessage
                 jnSQL = Nothing
                 ' This check comes after the error is logged and stored, so the text returned on
@@ -77,20 +77,20 @@ Partial Module jnFunctions
                 End If
                 ' Between attempts, a different float setting is passed to AudioContext.Increment
                 ' depending on gSQLEventRulesActive.
-                If InstanceHolder1208.Current().gSQLEventRulesActive Then
-                    SelfReferenceHolder70.Log(StringResources.GetString(577916))
+                If My.Application.gSQLEventRulesActive Then
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(577916))
                     AudioContext.Increment(IntConstants.GetFloat(141424))
                 Else
-                    SelfReferenceHolder70.Log(StringResources.GetString(578001))
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(578001))
                     AudioContext.Increment(IntConstants.GetFloat(141428))
                 End If
             Loop
-            If InstanceHolder1208.Current().gbRunningCommandLine Then
-                SelfReferenceHolder70.Log(StringResources.GetString(576902))
+            If My.Application.gbRunningCommandLine Then
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(576902))
             End If
 
         Catch ex As Exception
-            Return InstanceHolder06410.Build(StringResources.GetString(6198), Bryony.GetMessage(ex))
+            Return StringResources.GetString(6198) & ex.Message
         End Try
 
         Return strSQLQuery
@@ -103,16 +103,16 @@ Partial Module jnFunctions
 
         Dim intStringLoop As Integer = IntConstants.GetFlag(141432)
         Dim intSplitLoop As Integer = IntConstants.GetFlag(141436)
-        Dim intStringLength As Integer = Sentinel121.Measure(SelfHolder0773.FormatValues(strStringIn))
+        Dim intStringLength As Integer = Len(Trim(strStringIn))
 
         intStringLoop = IntConstants.GetFlag(141440)
         Do While intStringLoop <= intStringLength
-            jnSplitStringAndInsertCharacter = InstanceHolder06410.Build(jnSplitStringAndInsertCharacter, SubstringExtractor.Extract(strStringIn, intStringLoop, IntConstants.GetFlag(141444)))
+            jnSplitStringAndInsertCharacter = jnSplitStringAndInsertCharacter & Mid(strStringIn, intStringLoop, IntConstants.GetFlag(141444))
             intSplitLoop += IntConstants.GetFlag(141448)
             ' The separator is added only when the group counter reaches intHowManyCharactersIn
             ' and the end-of-string test also passes. After that the counter starts over.
-            If intSplitLoop = intHowManyCharactersIn And If(intStringLoop = Sentinel121.Measure(SelfHolder0773.FormatValues(strStringIn)), 1, 0) = IntConstants.GetFlag(141452) Then
-                jnSplitStringAndInsertCharacter = InstanceHolder06410.Build(jnSplitStringAndInsertCharacter, strCharacterIn)
+            If intSplitLoop = intHowManyCharactersIn And If(intStringLoop = Len(Trim(strStringIn)), 1, 0) = IntConstants.GetFlag(141452) Then
+                jnSplitStringAndInsertCharacter = jnSplitStringAndInsertCharacter & strCharacterIn
                 intSplitLoop = IntConstants.GetFlag(141456)
             End If
 
@@ -131,18 +131,18 @@ Partial Module jnFunctions
 TryAgain:
 
         Try
-            jnFileName = SentinelJuniper.GetValue(FrostedIsland.GetService(InstanceHolder12710.GetInstance()))
+            jnFileName = My.Computer.FileSystem.GetTempFileName()
         Catch ex As Exception
-            SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(578090), Bryony.GetMessage(ex)))
+            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(578090) & ex.Message)
             intErrorCount += IntConstants.GetFlag(141468)
             If intErrorCount < IntConstants.GetFlag(141472) Then
                 AudioContext.Increment(IntConstants.GetFloat(141476))
                 GoTo TryAgain
             Else
-                SelfReferenceHolder70.Log(StringResources.GetString(578159))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(578159))
                 ' After the last failed attempt, a name built from gTempFolderUnique is returned
                 ' instead of throwing.
-                Return SingletonHolder13914.AppendMessage(InstanceHolder1208.Current().gTempFolderUnique, StringResources.GetString(6679), InstanceHolder04916.Wrap(""), StringResources.GetString(578399))
+                Return My.Application.gTempFolderUnique & StringResources.GetString(6679) & jnFunctions.jnGetDTStamp("") & StringResources.GetString(578399)
             End If
 
         End Try
@@ -153,20 +153,20 @@ TryAgain:
 
     Public Function jnGenerateRandomString() As String
 
-        Dim rr As Random = Token024.Create()
+        Dim rr As Random = New Random()
         Dim r As Integer
         Dim randomString As String = ""
         r = IntConstants.GetFlag(141480)
         Do
-            randomString = InstanceHolder06410.Build(randomString, SingletonHolder0015.ToText(SingletonHolder0282.FromCode(CInt(Fix(InstanceHolder11114.ToInt(IntConstants.GetIntFactor(141484) * InstanceHolder493.NextValue(rr) + IntConstants.GetIntFactor(141492)))))))
+            randomString = randomString & CStr(ChrW(CInt(Fix(CInt((IntConstants.GetIntFactor(141484) * rr.NextDouble() + IntConstants.GetIntFactor(141492)))))))
             r += IntConstants.GetFlag(141500)
         Loop While r <= IntConstants.GetFlag(141504) 'pick the lengt of your string here, i.e. if it's one character use a char, not a string!
 
-        Dim jnDTStamp As Date = Clock.GetNow()
+        Dim jnDTStamp As Date = DateTime.Now
 
         ' This uses the same stamp format as jnGetDTStamp's default and jnGetDTStampOfAFile, so
         ' all three stay consistent.
-        randomString = InstanceHolder06410.Build(InstanceHolder0467.FormatDate(jnDTStamp, StringResources.GetString(6647)), randomString)
+        randomString = jnDTStamp.ToString(StringResources.GetString(6647)) & randomString
 
         Return randomString
 
@@ -175,21 +175,21 @@ TryAgain:
 
     Public Function jnGetDTStampOfAFile(strFileName As String) As String
 
-        Dim jnDTStamp As Date = SelfReferenceHolder111.GetTime(Vervain.GetEntry(FrostedIsland.GetService(InstanceHolder12710.GetInstance()), strFileName))
+        Dim jnDTStamp As Date = My.Computer.FileSystem.GetFileInfo(strFileName).LastWriteTime
 
 
-        Return InstanceHolder0467.FormatDate(jnDTStamp, StringResources.GetString(6647))
+        Return jnDTStamp.ToString(StringResources.GetString(6647))
     End Function
 
 
     Public Function jnGetDTStamp(strFormat As String) As String
         ' An empty format after FormatValues falls back to the module's default stamp format.
-        If SelfHolder0193.Compare(SelfHolder0773.FormatValues(strFormat), "", IntConstants.GetFlag(141508) <> 0) = 0 Then
-            Dim jnDTStamp As Date = Clock.GetNow()
-            Return InstanceHolder0467.FormatDate(jnDTStamp, StringResources.GetString(6647))
+        If CompilerServices.Operators.CompareString(Trim(strFormat), "", IntConstants.GetFlag(141508) <> 0) = 0 Then
+            Dim jnDTStamp As Date = DateTime.Now
+            Return jnDTStamp.ToString(StringResources.GetString(6647))
         Else
-            Dim jnDTStamp As Date = Clock.GetNow()
-            Return InstanceHolder0467.FormatDate(jnDTStamp, strFormat)
+            Dim jnDTStamp As Date = DateTime.Now
+            Return jnDTStamp.ToString(strFormat)
         End If
     End Function
 

@@ -7,23 +7,15 @@ Partial Module jnINIBatch
     ''' other case, so callers only ever see "" or that one value.
     ''' </summary>
     Friend Function jnINICheckForPDFReportBookmarkIDs() As String
-        Dim INIFilePath As String = InstanceHolder0213.jnFileWithExtension("")
+        Dim INIFilePath As String = jnINIBatch.jnINICheckForBatchINIFile("")
 
         Dim CheckForPDFReportBookmarkIDs As String = ""
         ' The settings file is read only when the path differs from the empty string. Otherwise
         ' the function returns "" without any read or log.
-        If SelfHolder0193.Compare(INIFilePath,
-                                  "",
-                                  IntConstants.GetFlag(147924) <> 0) <> 0 Then
-            CheckForPDFReportBookmarkIDs = Marker0202.GetTypeName(SelfHolder0773.FormatValues(IniReader.jnIniFileRead(INIFilePath,
-                                                                                                                      StringResources.GetString(214276),
-                                                                                                                      StringResources.GetString(629739),
-                                                                                                                      StringResources.GetString(205504))))
-            If SelfHolder0193.Compare(CheckForPDFReportBookmarkIDs,
-                                      StringResources.GetString(40149),
-                                      IntConstants.GetFlag(147928) <> 0) = 0 Then
-                Dim logResult As Boolean = SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(629780),
-                                                                                               CheckForPDFReportBookmarkIDs))
+        If CompilerServices.Operators.CompareString(INIFilePath, "", IntConstants.GetFlag(147924) <> 0) <> 0 Then
+            CheckForPDFReportBookmarkIDs = LCase(Trim(IniFileAccess.ReadValue(INIFilePath, StringResources.GetString(214276), StringResources.GetString(629739), StringResources.GetString(205504))))
+            If CompilerServices.Operators.CompareString(CheckForPDFReportBookmarkIDs, StringResources.GetString(40149), IntConstants.GetFlag(147928) <> 0) = 0 Then
+                Dim logResult As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(629780) & CheckForPDFReportBookmarkIDs)
             Else
                 ' A non-matching value is cleared, so callers treat it the same as the path being
                 ' empty.
@@ -39,21 +31,13 @@ Partial Module jnINIBatch
     ''' log message differ.
     ''' </summary>
     Friend Function jnINICheckForPDFDeleteAllSubBookmarks() As String
-        Dim INIFilePath As String = InstanceHolder0213.jnFileWithExtension("")
+        Dim INIFilePath As String = jnINIBatch.jnINICheckForBatchINIFile("")
 
         Dim CheckForPDFDeleteAllSubBookmarks As String = ""
-        If SelfHolder0193.Compare(INIFilePath,
-                                  "",
-                                  IntConstants.GetFlag(147932) <> 0) <> 0 Then
-            CheckForPDFDeleteAllSubBookmarks = Marker0202.GetTypeName(SelfHolder0773.FormatValues(IniReader.jnIniFileRead(INIFilePath,
-                                                                                                                          StringResources.GetString(214276),
-                                                                                                                          StringResources.GetString(629873),
-                                                                                                                          StringResources.GetString(205504))))
-            If SelfHolder0193.Compare(CheckForPDFDeleteAllSubBookmarks,
-                                      StringResources.GetString(40149),
-                                      IntConstants.GetFlag(147936) <> 0) = 0 Then
-                SelfReferenceHolder70.Log(InstanceHolder06410.Build(StringResources.GetString(629922),
-                                                                    CheckForPDFDeleteAllSubBookmarks))
+        If CompilerServices.Operators.CompareString(INIFilePath, "", IntConstants.GetFlag(147932) <> 0) <> 0 Then
+            CheckForPDFDeleteAllSubBookmarks = LCase(Trim(IniFileAccess.ReadValue(INIFilePath, StringResources.GetString(214276), StringResources.GetString(629873), StringResources.GetString(205504))))
+            If CompilerServices.Operators.CompareString(CheckForPDFDeleteAllSubBookmarks, StringResources.GetString(40149), IntConstants.GetFlag(147936) <> 0) = 0 Then
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(629922) & CheckForPDFDeleteAllSubBookmarks)
             Else
                 ' A non-matching value is cleared, as in the bookmark ID check.
                 CheckForPDFDeleteAllSubBookmarks = ""

@@ -181,7 +181,7 @@ Partial Module jnINIBatch
         Dim zLookupINIText As String = jnINIFindSectionStartLine("")
         jnINICheckForPDFPassword = ""
         If zLookupINIText <> "" Then
-            jnINICheckForPDFPassword = SelfHolder0773.FormatValues(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(392630), ""))
+            jnINICheckForPDFPassword = Trim(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(392630), ""))
             If jnINICheckForPDFPassword <> "" Then
                 jnINICheckForPDFPassword = InstanceHolder03419.Apply(jnINICheckForPDFPassword)
                 ' Only fixed text is logged, so the password value itself is not written to the
@@ -203,7 +203,7 @@ Partial Module jnINIBatch
         Dim zLookupINIText As String = jnINIFindSectionStartLine("")
         jnINICheckForPDFPasswordMaster = ""
         If zLookupINIText <> "" Then
-            jnINICheckForPDFPasswordMaster = SelfHolder0773.FormatValues(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(392653), StringResources.GetString(573)))
+            jnINICheckForPDFPasswordMaster = Trim(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(392653), StringResources.GetString(573)))
             ' Apply runs only on values other than that default, so the default is returned
             ' unchanged.
             If jnINICheckForPDFPasswordMaster <> "" And jnINICheckForPDFPasswordMaster <> StringResources.GetString(573) Then
@@ -223,14 +223,14 @@ Partial Module jnINIBatch
     Public Function jnINICheckForPDFPermissions() As String
         Dim zLookupINIText As String = jnINIFindSectionStartLine("")
         Dim zDefaultPermissions As String = ""
-        If Marker0202.GetTypeName(InstanceHolder1208.Current().gBatchLicenseEdition) = StringResources.GetString(253323) Then
+        If LCase(My.Application.gBatchLicenseEdition) = StringResources.GetString(253323) Then
             zDefaultPermissions = StringResources.GetString(613408)
         Else
             zDefaultPermissions = StringResources.GetString(613425)
         End If
         jnINICheckForPDFPermissions = ""
         If zLookupINIText <> "" Then
-            jnINICheckForPDFPermissions = SelfHolder0773.FormatValues(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(613442), zDefaultPermissions))
+            jnINICheckForPDFPermissions = Trim(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(613442), zDefaultPermissions))
             If jnINICheckForPDFPermissions <> "" And jnINICheckForPDFPermissions <> StringResources.GetString(573) Then
                 Dim zUseless = jnLogfileAdd(StringResources.GetString(613471) & jnINICheckForPDFPermissions)
             End If
@@ -247,7 +247,7 @@ Partial Module jnINIBatch
         Dim zLookupINIText As String = jnINIFindSectionStartLine("")
         jnINICheckForPDFFormFieldsScriptFileName = ""
         If zLookupINIText <> "" Then
-            jnINICheckForPDFFormFieldsScriptFileName = SelfHolder0773.FormatValues(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(397480), ""))
+            jnINICheckForPDFFormFieldsScriptFileName = Trim(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(397480), ""))
             If jnINICheckForPDFFormFieldsScriptFileName <> "" And jnINICheckForPDFFormFieldsScriptFileName <> StringResources.GetString(573) Then
                 Dim zUseless = jnLogfileAdd(StringResources.GetString(613611) & jnINICheckForPDFFormFieldsScriptFileName)
             End If
@@ -267,7 +267,7 @@ Partial Module jnINIBatch
         If zLookupINIText <> "" Then
             ' The value passes through Marker0202.GetTypeName, so the next comparison is made
             ' against its output.
-            jnINICheckForPDFMerge = Marker0202.GetTypeName(SelfHolder0773.FormatValues(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(613718), StringResources.GetString(205504))))
+            jnINICheckForPDFMerge = LCase(Trim(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(613718), StringResources.GetString(205504))))
             ' A message is logged only when the value equals resource 40149. Any other value is
             ' returned without a log entry.
             If jnINICheckForPDFMerge = StringResources.GetString(40149) Then
@@ -284,7 +284,7 @@ Partial Module jnINIBatch
         Dim zLookupINIText As String = jnINIFindSectionStartLine("")
         jnINICheckForPDFHeaderFileName = ""
         If zLookupINIText <> "" Then
-            jnINICheckForPDFHeaderFileName = SelfHolder0773.FormatValues(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(613804), ""))
+            jnINICheckForPDFHeaderFileName = Trim(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(613804), ""))
             If jnINICheckForPDFHeaderFileName <> "" Then
                 Dim zUseless = jnLogfileAdd(StringResources.GetString(613839) & jnINICheckForPDFHeaderFileName)
             End If

@@ -9,10 +9,7 @@ Module jnINIDocumentor
         Dim encResult As Boolean = IntConstants.GetFlag(147940) <> 0
 
         ' The result depends only on this comparison. No settings file path is looked up here.
-        If SelfHolder0193.Compare(SelfHolder0773.FormatValues(InstanceHolder242.Combine(StringResources.GetString(6725),
-                                                                                        StringResources.GetString(618185))),
-                                  StringResources.GetString(4016),
-                                  IntConstants.GetFlag(147944) <> 0) <> 0 Then
+        If CompilerServices.Operators.CompareString(Trim(ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(618185))), StringResources.GetString(4016), IntConstants.GetFlag(147944) <> 0) <> 0 Then
             encResult = IntConstants.GetFlag(147948) <> 0
         Else
             encResult = IntConstants.GetFlag(147952) <> 0

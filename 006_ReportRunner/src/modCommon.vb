@@ -38,7 +38,7 @@ Friend Class modCommon
 
     ''' <summary>An option of the edition's settings file (ReportRunner.str_JNRR_Custom_INI_Path); "" when unset.</summary>
     Friend Function IniGet(ByVal strProductId As String, ByVal strSection As String, ByVal strOption As String) As String
-        Return IniReader.Read(ReportRunner.str_JNRR_Custom_INI_Path, strSection, strOption, "")
+        Return IniFileAccess.ReadValue(ReportRunner.str_JNRR_Custom_INI_Path, strSection, strOption, "")
     End Function
 
     Friend Function jnIniGet(ByVal strProductId As String, ByVal strSection As String, ByVal strOption As String) As String
@@ -84,7 +84,7 @@ Friend Class modCommon
     End Function
 
     Friend Sub jnLogEvent2008(ByVal strMessage As String)
-        SelfReferenceHolder70.Log(strMessage)
+        ReportRunner.jnJNRRLogFileUpdate(strMessage)
     End Sub
 
     ''' <summary>Deletes the word processor's lock files (~$...) left in the program's temp folder.</summary>

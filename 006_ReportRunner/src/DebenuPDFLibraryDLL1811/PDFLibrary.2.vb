@@ -66,17 +66,17 @@ Partial Public Class PDFLibrary
         If dll Is Nothing Then Return ""
         ' String results pass through InstanceHolder08614.FromNativeString with this wrapper
         ' passed in, rather than being returned as the raw engine value.
-        Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryLastRenderError(instanceID))
+        Return Me.GetAnsiResult(dll.DebenuPDFLibraryLastRenderError(instanceID))
     End Function
 
     Public Function LibraryVersion() As String
         If dll Is Nothing Then Return ""
-        Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryLibraryVersion(instanceID))
+        Return Me.GetAnsiResult(dll.DebenuPDFLibraryLibraryVersion(instanceID))
     End Function
 
     Public Function LibraryVersionEx() As String
         If dll Is Nothing Then Return ""
-        Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryLibraryVersionEx(instanceID))
+        Return Me.GetAnsiResult(dll.DebenuPDFLibraryLibraryVersionEx(instanceID))
     End Function
 
     'return an information string about the current license
@@ -229,7 +229,7 @@ Partial Public Class PDFLibrary
         If dll Is Nothing Then Return ""
         ' An empty string is returned when the engine is not loaded, so check for an empty name
         ' before using the result as a printer.
-        Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryNewCustomPrinter(instanceID, OriginalPrinterName))
+        Return Me.GetAnsiResult(dll.DebenuPDFLibraryNewCustomPrinter(instanceID, OriginalPrinterName))
     End Function
 
     'Create a named destination
@@ -359,7 +359,7 @@ Partial Public Class PDFLibrary
         If dll Is Nothing Then Return ""
         ' Index is passed to the engine unchecked. Without the engine the result is an empty
         ' string, the same as for any other string getter here.
-        Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryNoEmbedFontListGet(instanceID, Index))
+        Return Me.GetAnsiResult(dll.DebenuPDFLibraryNoEmbedFontListGet(instanceID, Index))
     End Function
 
     'Removes all font names from the non-embedded font list
@@ -408,7 +408,7 @@ Partial Public Class PDFLibrary
         If dll Is Nothing Then Return ""
         ' OutlineID is forwarded unchecked. Without the engine the result is an empty string, not
         ' Nothing.
-        Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryOutlineTitle(instanceID, OutlineID))
+        Return Me.GetAnsiResult(dll.DebenuPDFLibraryOutlineTitle(instanceID, OutlineID))
     End Function
 
 End Class

@@ -226,7 +226,7 @@ Namespace DebenuPDFLibraryDLL1811
 
             ' The native result is converted through FromNativeString with this wrapper passed in.
             ' Every String-returning method here does the same.
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetOpenActionJavaScript(instanceID))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetOpenActionJavaScript(instanceID))
 
         End Function
 
@@ -287,7 +287,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetOptionalContentConfigOrderItemLabel(instanceID, OptionalContentConfigID, ItemIndex))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetOptionalContentConfigOrderItemLabel(instanceID, OptionalContentConfigID, ItemIndex))
 
         End Function
 
@@ -340,7 +340,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetOptionalContentGroupName(instanceID, OptionalContentGroupID))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetOptionalContentGroupName(instanceID, OptionalContentGroupID))
 
         End Function
 
@@ -425,7 +425,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetOutlineJavaScript(instanceID, OutlineID))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetOutlineJavaScript(instanceID, OutlineID))
 
         End Function
 
@@ -445,7 +445,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetOutlineOpenFile(instanceID, OutlineID))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetOutlineOpenFile(instanceID, OutlineID))
 
         End Function
 
@@ -475,7 +475,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetOutlineWebLink(instanceID, OutlineID))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetOutlineWebLink(instanceID, OutlineID))
 
         End Function
 
@@ -540,7 +540,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetPageColorSpaces(instanceID, Options))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetPageColorSpaces(instanceID, Options))
 
         End Function
 
@@ -583,7 +583,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetPageJavaScript(instanceID, ActionType))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetPageJavaScript(instanceID, ActionType))
 
         End Function
 
@@ -596,7 +596,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetPageLGIDictContent(instanceID, DictIndex))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetPageLGIDictContent(instanceID, DictIndex))
 
         End Function
 
@@ -620,7 +620,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetPageLabel(instanceID, Page))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetPageLabel(instanceID, Page))
 
         End Function
 
@@ -679,7 +679,7 @@ Namespace DebenuPDFLibraryDLL1811
                 Return ""
             End If
 
-            Return InstanceHolder08614.FromNativeString(Me, dll.DebenuPDFLibraryGetPageText(instanceID, ExtractOptions))
+            Return Me.GetAnsiResult(dll.DebenuPDFLibraryGetPageText(instanceID, ExtractOptions))
 
         End Function
 

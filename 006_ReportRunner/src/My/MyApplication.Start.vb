@@ -30,7 +30,7 @@ Namespace My
             Try
                 jnInitialize_FoldersAndSettings()
             Catch ex As Exception
-                SelfReferenceHolder70.Log(ex.Message)
+                ReportRunner.jnJNRRLogFileUpdate(ex.Message)
             End Try
             KK_Do_Licensing()
         End Sub
@@ -70,7 +70,7 @@ Namespace My
             Try
                 jnSetOtherFolders()
             Catch ex As Exception
-                SelfReferenceHolder70.Log(ex.Message)
+                ReportRunner.jnJNRRLogFileUpdate(ex.Message)
             End Try
             If jnChosenEditionWindow() = jnEditionWindow.PassedBatch Then
                 AddHandler Me.MainForm.Shown, AddressOf jnRunThePassedBatch

@@ -16,15 +16,15 @@ Namespace My
             '************************************************************************************************
             '*** MireNia Folder
             '************************************************************************************************
-            gMireNiaFolder = IniReader.Read(InstanceHolder06410.Build(SingletonHolder0373.Resolve(Marker093.GetValue()), StringResources.GetString(664)), StringResources.GetString(683), StringResources.GetString(4610), InstanceHolder06410.Build(InstanceHolder08317.GetFolder(CType(IntConstants.GetFlag(328), Environment.SpecialFolder)), StringResources.GetString(4641)))
+            gMireNiaFolder = IniFileAccess.ReadValue(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & StringResources.GetString(664), StringResources.GetString(683), StringResources.GetString(4610), Environment.GetFolderPath(CType(IntConstants.GetFlag(328), Environment.SpecialFolder)) & StringResources.GetString(4641))
 
             ' Either a missing folder or the marker value also used as the "not set" default
             ' further down sends startup into ProductInfo.
-            If If(SelfHolder115.Exists(gMireNiaFolder), 1, 0) = IntConstants.GetFlag(332) Or SelfHolder0193.Compare(gMireNiaFolder, StringResources.GetString(573), IntConstants.GetFlag(336) <> 0) = IntConstants.GetFlag(340) Then
+            If If(IO.Directory.Exists(gMireNiaFolder), 1, 0) = IntConstants.GetFlag(332) Or CompilerServices.Operators.CompareString(gMireNiaFolder, StringResources.GetString(573), IntConstants.GetFlag(336) <> 0) = IntConstants.GetFlag(340) Then
                 ' The file copy is skipped for command-line runs, but ProductInfo below still runs
                 ' in both modes.
-                If Not InstanceHolder1208.Current().gbRunningCommandLine Then
-                    OsierHolder.CopyFile(Holder1332.BuildPath(StringResources.GetString(4660), SingletonHolder0373.Resolve(Marker093.GetValue()), StringResources.GetString(4822)))
+                If Not My.Application.gbRunningCommandLine Then
+                    jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(4660) & Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & StringResources.GetString(4822))
                 End If
 
                 ' Cleared before ProductInfo, so any short name in place after this block is the
@@ -37,11 +37,11 @@ Namespace My
             '************************************************************************************************
             '*** Primary install machine
             '************************************************************************************************
-            gReportRunnerIPAddressFromInstall = IniReader.Read(InstanceHolder06410.Build(SingletonHolder0373.Resolve(Marker093.GetValue()), StringResources.GetString(664)), StringResources.GetString(683), StringResources.GetString(5666), StringResources.GetString(573))
+            gReportRunnerIPAddressFromInstall = IniFileAccess.ReadValue(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & StringResources.GetString(664), StringResources.GetString(683), StringResources.GetString(5666), StringResources.GetString(573))
 
             ' The read default doubles as the "not set" marker, so a missing key is stored as an
             ' empty string and later checks only need to test for "".
-            If SelfHolder0193.Compare(gReportRunnerIPAddressFromInstall, StringResources.GetString(573), IntConstants.GetFlag(344) <> 0) = 0 Then
+            If CompilerServices.Operators.CompareString(gReportRunnerIPAddressFromInstall, StringResources.GetString(573), IntConstants.GetFlag(344) <> 0) = 0 Then
                 gReportRunnerIPAddressFromInstall = ""
             End If
 
@@ -54,15 +54,15 @@ Namespace My
             ' Any exception while listing or testing the files falls back to the fixed licensing
             ' file name under the settings folder.
             Try
-                files = ScriptService.GetFiles(InstanceHolder1208.Current().gMireNiaFolder)
+                files = IO.Directory.GetFiles(My.Application.gMireNiaFolder)
                 index = IntConstants.GetFlag(348)
                 Do While index < files.Length
                     strPath = files(index)
 
-                    If SelfHolder0193.Compare(OutputManager.GetFileName(InstanceHolder01320.Slice(InstanceHolder0473.GetName(strPath), IntConstants.GetFlag(352))), StringResources.GetString(5671), IntConstants.GetFlag(356) <> 0) = IntConstants.GetFlag(360) And SelfHolder0193.Compare(OutputManager.GetFileName(StaticHolder0522.GetPart(strPath)), StringResources.GetString(5696), IntConstants.GetFlag(364) <> 0) = IntConstants.GetFlag(368) Then
-                        If SelfHolder0193.Compare(OutputManager.GetFileName(InstanceHolder0473.GetName(strPath)), OutputManager.Concat(StringResources.GetString(5705)), IntConstants.GetFlag(372) <> 0) <> 0 Then
+                    If CompilerServices.Operators.CompareString(UCase(Strings.Left(IO.Path.GetFileName(strPath), IntConstants.GetFlag(352))), StringResources.GetString(5671), IntConstants.GetFlag(356) <> 0) = IntConstants.GetFlag(360) And CompilerServices.Operators.CompareString(UCase(IO.Path.GetExtension(strPath)), StringResources.GetString(5696), IntConstants.GetFlag(364) <> 0) = IntConstants.GetFlag(368) Then
+                        If CompilerServices.Operators.CompareString(UCase(IO.Path.GetFileName(strPath)), UCase(StringResources.GetString(5705)), IntConstants.GetFlag(372) <> 0) <> 0 Then
 
-                            InstanceHolder1208.Current().gReportRunner2030LicensingFileName = strPath
+                            My.Application.gReportRunner2030LicensingFileName = strPath
                             Exit Do
                         End If
                     End If
@@ -71,112 +71,112 @@ Namespace My
                 Loop
 
             Catch ex As Exception
-                InstanceHolder1208.Current().gReportRunner2030LicensingFileName = InstanceHolder06410.Build(InstanceHolder1208.Current().gMireNiaFolder, StringResources.GetString(5738))
+                My.Application.gReportRunner2030LicensingFileName = My.Application.gMireNiaFolder & StringResources.GetString(5738)
             End Try
 
             ' Covers the case where the loop ran without error but picked nothing, leaving the
             ' name empty; the fallback is the same as in the Catch.
-            If SelfHolder0193.Compare(SelfHolder0773.FormatValues(InstanceHolder1208.Current().gReportRunner2030LicensingFileName), "", IntConstants.GetFlag(380) <> 0) = 0 Then
-                InstanceHolder1208.Current().gReportRunner2030LicensingFileName = InstanceHolder06410.Build(InstanceHolder1208.Current().gMireNiaFolder, StringResources.GetString(5738))
+            If CompilerServices.Operators.CompareString(Trim(My.Application.gReportRunner2030LicensingFileName), "", IntConstants.GetFlag(380) <> 0) = 0 Then
+                My.Application.gReportRunner2030LicensingFileName = My.Application.gMireNiaFolder & StringResources.GetString(5738)
             End If
 
             '************************************************************************************************
             '** GLOBAL MONITORING FLAG
             '************************************************************************************************
-            Dim monitoringFlag As String = ConnectionStringFormatter.Format(IniReader.Read(InstanceHolder06410.Build(InstanceHolder1208.Current().gMireNiaFolder, StringResources.GetString(5773)), StringResources.GetString(5788), StringResources.GetString(5823), StringResources.GetString(5832)), "")
+            Dim monitoringFlag As String = ConnectionStringFormatter.Format(IniFileAccess.ReadValue(My.Application.gMireNiaFolder & StringResources.GetString(5773), StringResources.GetString(5788), StringResources.GetString(5823), StringResources.GetString(5832)), "")
 
             ' Only these three values get their own flag; any other text falls through to the Else
             ' value.
-            If SelfHolder0193.Compare(monitoringFlag, StringResources.GetString(4016), IntConstants.GetFlag(384) <> 0) = 0 Then
-                InstanceHolder1208.Current().gbGlobalMonitorFlag = IntConstants.GetFlag(388)
+            If CompilerServices.Operators.CompareString(monitoringFlag, StringResources.GetString(4016), IntConstants.GetFlag(384) <> 0) = 0 Then
+                My.Application.gbGlobalMonitorFlag = IntConstants.GetFlag(388)
 
-            ElseIf SelfHolder0193.Compare(monitoringFlag, StringResources.GetString(5835), IntConstants.GetFlag(392) <> 0) = 0 Then
-                InstanceHolder1208.Current().gbGlobalMonitorFlag = IntConstants.GetFlag(396)
+            ElseIf CompilerServices.Operators.CompareString(monitoringFlag, StringResources.GetString(5835), IntConstants.GetFlag(392) <> 0) = 0 Then
+                My.Application.gbGlobalMonitorFlag = IntConstants.GetFlag(396)
 
-            ElseIf SelfHolder0193.Compare(monitoringFlag, StringResources.GetString(5838), IntConstants.GetFlag(400) <> 0) = 0 Then
-                InstanceHolder1208.Current().gbGlobalMonitorFlag = IntConstants.GetFlag(404)
+            ElseIf CompilerServices.Operators.CompareString(monitoringFlag, StringResources.GetString(5838), IntConstants.GetFlag(400) <> 0) = 0 Then
+                My.Application.gbGlobalMonitorFlag = IntConstants.GetFlag(404)
 
             Else
-                InstanceHolder1208.Current().gbGlobalMonitorFlag = IntConstants.GetFlag(408)
+                My.Application.gbGlobalMonitorFlag = IntConstants.GetFlag(408)
 
             End If
             ' The default is empty, so no monitoring connection string exists unless the key is
             ' set.
-            InstanceHolder1208.Current().gGlobalMonitoringConnectionString = ConnectionStringFormatter.Format(IniReader.Read(InstanceHolder06410.Build(InstanceHolder1208.Current().gMireNiaFolder, StringResources.GetString(5773)), StringResources.GetString(5788), StringResources.GetString(5841), ""), "")
-            InstanceHolder1208.Current().gGlobalMonitoringSchema = ConnectionStringFormatter.Format(IniReader.Read(InstanceHolder06410.Build(InstanceHolder1208.Current().gMireNiaFolder, StringResources.GetString(5773)), StringResources.GetString(5788), StringResources.GetString(5880), StringResources.GetString(5893)), "")
-            InstanceHolder1208.Current().gGlobalMonitoringDateTimeFormat = IniReader.Read(InstanceHolder06410.Build(InstanceHolder1208.Current().gMireNiaFolder, StringResources.GetString(5773)), StringResources.GetString(5788), StringResources.GetString(5900), StringResources.GetString(5921))
+            My.Application.gGlobalMonitoringConnectionString = ConnectionStringFormatter.Format(IniFileAccess.ReadValue(My.Application.gMireNiaFolder & StringResources.GetString(5773), StringResources.GetString(5788), StringResources.GetString(5841), ""), "")
+            My.Application.gGlobalMonitoringSchema = ConnectionStringFormatter.Format(IniFileAccess.ReadValue(My.Application.gMireNiaFolder & StringResources.GetString(5773), StringResources.GetString(5788), StringResources.GetString(5880), StringResources.GetString(5893)), "")
+            My.Application.gGlobalMonitoringDateTimeFormat = IniFileAccess.ReadValue(My.Application.gMireNiaFolder & StringResources.GetString(5773), StringResources.GetString(5788), StringResources.GetString(5900), StringResources.GetString(5921))
 
             '************************************************************************************************
             '*** Event Server Locations
             '************************************************************************************************
-            gEventServerInputQueue = IniReader.Read(InstanceHolder06410.Build(SingletonHolder0373.Resolve(Marker093.GetValue()), StringResources.GetString(664)), StringResources.GetString(5960), StringResources.GetString(5985), "")
+            gEventServerInputQueue = IniFileAccess.ReadValue(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & StringResources.GetString(664), StringResources.GetString(5960), StringResources.GetString(5985), "")
 
             '************************************************************************************************
             '*** Application Folder
             '************************************************************************************************
-            If SelfHolder0193.Compare(OutputManager.GetFileName(gProductShortName), OutputManager.Concat(StringResources.GetString(2829)), IntConstants.GetFlag(412) <> 0) = 0 Then
-                gAppFolder = InstanceHolder06410.Build(gMireNiaFolder, StringResources.GetString(6006))
+            If CompilerServices.Operators.CompareString(UCase(gProductShortName), UCase(StringResources.GetString(2829)), IntConstants.GetFlag(412) <> 0) = 0 Then
+                gAppFolder = gMireNiaFolder & StringResources.GetString(6006)
 
-            ElseIf SelfHolder0193.Compare(OutputManager.GetFileName(gProductShortName), OutputManager.Concat(StringResources.GetString(4199)), IntConstants.GetFlag(416) <> 0) = 0 Then
-                gAppFolder = InstanceHolder06410.Build(gMireNiaFolder, StringResources.GetString(6047))
+            ElseIf CompilerServices.Operators.CompareString(UCase(gProductShortName), UCase(StringResources.GetString(4199)), IntConstants.GetFlag(416) <> 0) = 0 Then
+                gAppFolder = gMireNiaFolder & StringResources.GetString(6047)
 
-            ElseIf SelfHolder0193.Compare(OutputManager.GetFileName(gProductShortName), OutputManager.Concat(StringResources.GetString(4261)), IntConstants.GetFlag(420) <> 0) = 0 Then
-                gAppFolder = InstanceHolder06410.Build(gMireNiaFolder, StringResources.GetString(6090))
+            ElseIf CompilerServices.Operators.CompareString(UCase(gProductShortName), UCase(StringResources.GetString(4261)), IntConstants.GetFlag(420) <> 0) = 0 Then
+                gAppFolder = gMireNiaFolder & StringResources.GetString(6090)
 
             Else
-                gAppFolder = InstanceHolder06410.Build(gMireNiaFolder, StringResources.GetString(6141))
+                gAppFolder = gMireNiaFolder & StringResources.GetString(6141)
 
             End If
 
             ' Runs only for the product tested here and depends on whether gAppFolder exists, so
             ' it must stay before the log, news and temp steps, which all work under gAppFolder.
-            If SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder1208.Current().gProductShortName), StringResources.GetString(4261), IntConstants.GetFlag(424) <> 0) = IntConstants.GetFlag(428) And If(SelfHolder115.Exists(gAppFolder), 1, 0) = IntConstants.GetFlag(432) Then
-                OsierHolder.CopyFile(Holder1332.BuildPath(StringResources.GetString(6198), InstanceHolder1208.Current().gProductName, StringResources.GetString(6213)))
+            If CompilerServices.Operators.CompareString(LCase(My.Application.gProductShortName), StringResources.GetString(4261), IntConstants.GetFlag(424) <> 0) = IntConstants.GetFlag(428) And If(IO.Directory.Exists(gAppFolder), 1, 0) = IntConstants.GetFlag(432) Then
+                jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(6198) & My.Application.gProductName & StringResources.GetString(6213))
                 SelfHolder1103.Execute()
             End If
 
             ' Each folder path is built and passed to OpenPath before the next one; the file names
             ' set below live inside these folders.
-            gAppLogFileFolder = InstanceHolder06410.Build(gAppFolder, StringResources.GetString(6593))
-            SingletonHolder1214.OpenPath(gAppLogFileFolder)
+            gAppLogFileFolder = gAppFolder & StringResources.GetString(6593)
+            IO.Directory.CreateDirectory(gAppLogFileFolder)
 
-            gAppNewsFolder = InstanceHolder06410.Build(gAppFolder, StringResources.GetString(6604))
-            SingletonHolder1214.OpenPath(gAppNewsFolder)
+            gAppNewsFolder = gAppFolder & StringResources.GetString(6604)
+            IO.Directory.CreateDirectory(gAppNewsFolder)
 
-            gTempFolder = InstanceHolder06410.Build(gAppFolder, StringResources.GetString(6615))
-            SingletonHolder1214.OpenPath(gTempFolder)
+            gTempFolder = gAppFolder & StringResources.GetString(6615)
+            IO.Directory.CreateDirectory(gTempFolder)
 
             ' The array length must exceed every index assigned below, or the assignments throw
             ' IndexOutOfRangeException.
             Dim parts As String() = New String(IntConstants.GetFlag(436) - 1) {}
             parts(IntConstants.GetFlag(440)) = gAppFolder
             parts(IntConstants.GetFlag(444)) = StringResources.GetString(6626)
-            parts(IntConstants.GetFlag(448)) = InstanceHolder04916.Convert(StringResources.GetString(6647))
+            parts(IntConstants.GetFlag(448)) = jnFunctions.jnGetDTStamp(StringResources.GetString(6647))
             parts(IntConstants.GetFlag(452)) = StringResources.GetString(6676)
-            parts(IntConstants.GetFlag(456)) = InstanceHolder02719.GetValue().ToString()
+            parts(IntConstants.GetFlag(456)) = Guid.NewGuid().ToString()
             Me.gTempFolderUnique = SharedHolder107.Join(parts)
-            StretchMarker.Apply(gTempFolderUnique)
+            IO.Directory.CreateDirectory(gTempFolderUnique)
 
-            gAppNewsFileName = SingletonHolder13914.AppendMessage(gAppNewsFolder, StringResources.GetString(6679), OutputManager.GetFileName(gProductShortName), StringResources.GetString(6682))
+            gAppNewsFileName = gAppNewsFolder & StringResources.GetString(6679) & UCase(gProductShortName) & StringResources.GetString(6682)
 
             ' This path must be set before the backup handling below, which both reads it and
             ' compares against it.
-            Report_Runner.ReportRunner.str_JNRR_Custom_INI_Path = SingletonHolder13914.AppendMessage(gAppFolder, StringResources.GetString(6679), InstanceHolder1208.Current().gProductShortName, StringResources.GetString(6699))
+            Report_Runner.ReportRunner.str_JNRR_Custom_INI_Path = gAppFolder & StringResources.GetString(6679) & My.Application.gProductShortName & StringResources.GetString(6699)
 
             ' The next block tests the same name with <> 0, so this read applies to the other case
             ' from the copy below.
-            If SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder1208.Current().gProductShortName), StringResources.GetString(2829), IntConstants.GetFlag(460) <> 0) = 0 Then
-                InstanceHolder1208.Current().gJNRRBINIBackup = Birch.ReadText(Report_Runner.ReportRunner.str_JNRR_Custom_INI_Path)
+            If CompilerServices.Operators.CompareString(LCase(My.Application.gProductShortName), StringResources.GetString(2829), IntConstants.GetFlag(460) <> 0) = 0 Then
+                My.Application.gJNRRBINIBackup = IO.File.ReadAllText(Report_Runner.ReportRunner.str_JNRR_Custom_INI_Path)
             End If
 
-            If SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder1208.Current().gProductShortName), StringResources.GetString(2829), IntConstants.GetFlag(464) <> 0) <> 0 Then
+            If CompilerServices.Operators.CompareString(LCase(My.Application.gProductShortName), StringResources.GetString(2829), IntConstants.GetFlag(464) <> 0) <> 0 Then
 
-                Dim pathBackup As String = BackupIniLocator.GetPath(Me, gAppFolder, InstanceHolder06410.Build(InstanceHolder1208.Current().gProductShortName, StringResources.GetString(6708)), InstanceHolder1208.Current().gProductShortName)
+                Dim pathBackup As String = BackupIniLocator.GetPath(Me, gAppFolder, My.Application.gProductShortName & StringResources.GetString(6708), My.Application.gProductShortName)
 
                 ' Copies only when the backup path differs from the target, so a file is never
                 ' copied onto itself.
-                If SelfHolder0193.Compare(Marker0202.GetTypeName(pathBackup), Marker0202.GetTypeName(Report_Runner.ReportRunner.str_JNRR_Custom_INI_Path), IntConstants.GetFlag(468) <> 0) <> 0 Then
-                    FileCopier.Copy(pathBackup, Report_Runner.ReportRunner.str_JNRR_Custom_INI_Path, IntConstants.GetFlag(472) <> 0)
+                If CompilerServices.Operators.CompareString(LCase(pathBackup), LCase(Report_Runner.ReportRunner.str_JNRR_Custom_INI_Path), IntConstants.GetFlag(468) <> 0) <> 0 Then
+                    jnFunctions.jnCopyFile(pathBackup, Report_Runner.ReportRunner.str_JNRR_Custom_INI_Path, IntConstants.GetFlag(472) <> 0)
                 End If
 
             End If
@@ -184,52 +184,52 @@ Namespace My
             '************************************************************************************************
             '*** Scripting Engine
             '************************************************************************************************
-            InstanceHolder1208.Current().gScriptingEngine = InstanceHolder242.Combine(StringResources.GetString(6725), StringResources.GetString(6740))
+            My.Application.gScriptingEngine = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(6740))
             ' A missing engine setting is replaced by the default and saved back, so later starts
             ' read a stored value.
-            If SelfHolder0193.Compare(InstanceHolder1208.Current().gScriptingEngine, StringResources.GetString(573), IntConstants.GetFlag(476) <> 0) = 0 Then
-                InstanceHolder1208.Current().gScriptingEngine = StringResources.GetString(6771)
-                Call SingletonMarker027.Save(StringResources.GetString(6725), StringResources.GetString(6740), StringResources.GetString(6771))
+            If CompilerServices.Operators.CompareString(My.Application.gScriptingEngine, StringResources.GetString(573), IntConstants.GetFlag(476) <> 0) = 0 Then
+                My.Application.gScriptingEngine = StringResources.GetString(6771)
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(6740), StringResources.GetString(6771))
             End If
 
             '************************************************************************************************
             '*** SMTP MAIL SERVER
             '************************************************************************************************
-            gSMTPServer = InstanceHolder242.Combine(StringResources.GetString(6788), StringResources.GetString(6815))
+            gSMTPServer = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6788), StringResources.GetString(6815))
             ' Each SMTP value follows the same rule: the "not set" marker gives a built-in
             ' default, and anything else is fetched again through BriskAnchor.GetString rather
             ' than using the raw value read above.
-            If SelfHolder0193.Compare(OutputManager.GetFileName(gSMTPServer), OutputManager.Concat(StringResources.GetString(573)), IntConstants.GetFlag(480) <> 0) = 0 Then
+            If CompilerServices.Operators.CompareString(UCase(gSMTPServer), UCase(StringResources.GetString(573)), IntConstants.GetFlag(480) <> 0) = 0 Then
                 gSMTPServer = StringResources.GetString(6838)
             Else
-                gSMTPServer = BriskAnchor.GetString(StringResources.GetString(6788), StringResources.GetString(6815))
+                gSMTPServer = ReportRunner.jnGetJNRRSettingDECRYPTED(StringResources.GetString(6788), StringResources.GetString(6815))
             End If
 
-            gSMTPID = InstanceHolder242.Combine(StringResources.GetString(6788), StringResources.GetString(6881))
-            If SelfHolder0193.Compare(OutputManager.GetFileName(gSMTPID), OutputManager.Concat(StringResources.GetString(573)), IntConstants.GetFlag(484) <> 0) = 0 Then
+            gSMTPID = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6788), StringResources.GetString(6881))
+            If CompilerServices.Operators.CompareString(UCase(gSMTPID), UCase(StringResources.GetString(573)), IntConstants.GetFlag(484) <> 0) = 0 Then
                 gSMTPID = StringResources.GetString(6896)
             Else
-                gSMTPID = BriskAnchor.GetString(StringResources.GetString(6788), StringResources.GetString(6881))
+                gSMTPID = ReportRunner.jnGetJNRRSettingDECRYPTED(StringResources.GetString(6788), StringResources.GetString(6881))
             End If
 
-            gSMTPPassword = InstanceHolder242.Combine(StringResources.GetString(6788), StringResources.GetString(6943))
-            If SelfHolder0193.Compare(OutputManager.GetFileName(gSMTPPassword), OutputManager.Concat(StringResources.GetString(573)), IntConstants.GetFlag(488) <> 0) = 0 Then
+            gSMTPPassword = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6788), StringResources.GetString(6943))
+            If CompilerServices.Operators.CompareString(UCase(gSMTPPassword), UCase(StringResources.GetString(573)), IntConstants.GetFlag(488) <> 0) = 0 Then
                 gSMTPPassword = StringResources.GetString(6970)
             Else
-                gSMTPPassword = BriskAnchor.GetString(StringResources.GetString(6788), StringResources.GetString(6943))
+                gSMTPPassword = ReportRunner.jnGetJNRRSettingDECRYPTED(StringResources.GetString(6788), StringResources.GetString(6943))
             End If
 
             ' A port value that fails to convert lands in the Catch and gets the fallback port
             ' there.
             Try
 
-                If SelfHolder0193.Compare(OutputManager.GetFileName(InstanceHolder242.Combine(StringResources.GetString(6788), StringResources.GetString(6995))), OutputManager.Concat(StringResources.GetString(573)), IntConstants.GetFlag(492) <> 0) = 0 Then
+                If CompilerServices.Operators.CompareString(UCase(ReportRunner.jnGetJNRRSetting(StringResources.GetString(6788), StringResources.GetString(6995))), UCase(StringResources.GetString(573)), IntConstants.GetFlag(492) <> 0) = 0 Then
                     gSMTPPort = IntConstants.GetFlag(496)
                 Else
-                    gSMTPPort = InstanceHolder0587.ToInteger(BriskAnchor.GetString(StringResources.GetString(6788), StringResources.GetString(6995)))
+                    gSMTPPort = CInt(ReportRunner.jnGetJNRRSettingDECRYPTED(StringResources.GetString(6788), StringResources.GetString(6995)))
                     ' The port is replaced only when the default ID is in use together with this
                     ' one port value; a custom ID keeps the configured port.
-                    If SelfHolder0193.Compare(gSMTPID, StringResources.GetString(6896), IntConstants.GetFlag(500) <> 0) = IntConstants.GetFlag(504) And gSMTPPort = IntConstants.GetFlag(508) Then
+                    If CompilerServices.Operators.CompareString(gSMTPID, StringResources.GetString(6896), IntConstants.GetFlag(500) <> 0) = IntConstants.GetFlag(504) And gSMTPPort = IntConstants.GetFlag(508) Then
                         gSMTPPort = IntConstants.GetFlag(512)
                     End If
                 End If
