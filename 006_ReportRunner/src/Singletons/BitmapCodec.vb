@@ -1,28 +1,7 @@
 ' Call proxy: forwards to the project's field parser, jnParseField (1-based field of a delimited string).
 Namespace Global.Singletons
     Public NotInheritable Class BitmapCodec
-        Public Shared Function GetPiece(text As String, fieldNumber As Integer, delimiter As String) As String
-            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
-        End Function
-        Public Shared Function Insert(text As String, fieldNumber As Integer, delimiter As String) As String
-            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
-        End Function
         Public Shared Function Invoke(text As String, fieldNumber As Integer, delimiter As String) As String
-            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
-        End Function
-        Public Shared Function Pad(text As String, fieldNumber As Integer, delimiter As String) As String
-            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
-        End Function
-        Public Shared Function Convert(text As String, fieldNumber As Integer, delimiter As String) As String
-            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
-        End Function
-        Public Shared Function Apply(text As String, fieldNumber As Integer, delimiter As String) As String
-            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
-        End Function
-        Public Shared Function GetItem(text As String, fieldNumber As Integer, delimiter As String) As String
-            Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
-        End Function
-        Public Shared Function Extract(text As String, fieldNumber As Integer, delimiter As String) As String
             Return Global.Report_Runner.jnFunctions.jnParseField(text, fieldNumber, delimiter)
         End Function
         Public Shared Function GetPart(text As String, fieldNumber As Integer, delimiter As String) As String

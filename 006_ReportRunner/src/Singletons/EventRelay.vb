@@ -7,8 +7,5 @@ Namespace Global.Singletons
         Public Shared Sub Raise(form As Global.Report_Runner.frmJob, sender As Object, e As EventArgs)
             form.JnButtonBrowseDest.PerformClick()
         End Sub
-        Public Shared Function GetList(form As Form) As Form
-            Return form
-        End Function
     End Class
 End Namespace

@@ -1,18 +1,6 @@
 ' Call proxy: forwards to File.Exists.
 Namespace Global.Singletons
     Public NotInheritable Class FileExistenceChecker2
-        Public Shared Function Exists(path As String) As Boolean
-            Return System.IO.File.Exists(path)
-        End Function
-        Public Shared Function Check(path As String) As Boolean
-            Return System.IO.File.Exists(path)
-        End Function
-        Public Shared Function FileExists(path As String) As Boolean
-            Return System.IO.File.Exists(path)
-        End Function
-        Public Shared Function Execute(path As String) As Boolean
-            Return System.IO.File.Exists(path)
-        End Function
         Public Shared Function Invoke(path As String) As Boolean
             Return System.IO.File.Exists(path)
         End Function

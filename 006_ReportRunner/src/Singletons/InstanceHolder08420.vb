@@ -1,21 +1,6 @@
 ' Call proxy: forwards to Path.GetDirectoryName (Combine joins the further parts to it).
 Namespace Global.Singletons
     Public NotInheritable Class InstanceHolder08420
-        Public Shared Function GetFolder(path As String) As String
-            Return System.IO.Path.GetDirectoryName(path)
-        End Function
-        Public Shared Function Invoke(path As String) As String
-            Return System.IO.Path.GetDirectoryName(path)
-        End Function
-        Public Shared Function GetDirectory(path As String) As String
-            Return System.IO.Path.GetDirectoryName(path)
-        End Function
-        Public Shared Function Run(path As String) As String
-            Return System.IO.Path.GetDirectoryName(path)
-        End Function
-        Public Shared Function Normalize(path As String) As String
-            Return System.IO.Path.GetDirectoryName(path)
-        End Function
         Public Shared Function Combine(path As String, ParamArray rest As String()) As String
             Return System.IO.Path.GetDirectoryName(path) & String.Concat(rest)
         End Function

@@ -1,13 +1,7 @@
 ' Call proxy: whether a check box or option button is checked.
 Namespace Global.Singletons
     Public NotInheritable Class InstanceHolder10412
-        Public Shared Function Invoke(control As Object) As Boolean
-            Return CBool(control.Checked)
-        End Function
         Public Shared Function StringFromBoolean(control As Object) As Boolean
-            Return CBool(control.Checked)
-        End Function
-        Public Shared Function Run(control As Object) As Boolean
             Return CBool(control.Checked)
         End Function
     End Class

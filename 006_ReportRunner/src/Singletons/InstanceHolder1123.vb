@@ -1,9 +1,6 @@
 ' Call proxy: forwards to jnClassMutex.RequestOwnership.
 Namespace Global.Singletons
     Public NotInheritable Class InstanceHolder1123
-        Public Shared Function TryAcquire(mutex As jnClassMutex) As Boolean
-            Return mutex.RequestOwnership()
-        End Function
         Public Shared Function Apply(mutex As jnClassMutex) As Boolean
             Return mutex.RequestOwnership()
         End Function

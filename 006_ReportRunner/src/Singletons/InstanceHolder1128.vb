@@ -4,11 +4,5 @@ Namespace Global.Singletons
         Public Shared Function GetForm(forms As Global.Report_Runner.My.MyProject.MyForms) As Global.Report_Runner.frmMAINBatch
             Return forms.frmMAINBatch
         End Function
-        Public Shared Function GetValue(forms As Global.Report_Runner.My.MyProject.MyForms) As Global.Report_Runner.frmMAINBatch
-            Return forms.frmMAINBatch
-        End Function
-        Public Shared Function GetItem(forms As Global.Report_Runner.My.MyProject.MyForms) As Global.Report_Runner.frmMAINBatch
-            Return forms.frmMAINBatch
-        End Function
     End Class
 End Namespace

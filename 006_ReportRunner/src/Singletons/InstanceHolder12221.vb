@@ -4,11 +4,5 @@ Namespace Global.Singletons
         Public Shared Sub Apply(control As Object, value As Integer)
             control.SelectedIndex = value
         End Sub
-        Public Shared Sub Assign(control As Object, value As Integer)
-            control.SelectedIndex = value
-        End Sub
-        Public Shared Sub Invoke(control As Object, value As Integer)
-            control.SelectedIndex = value
-        End Sub
     End Class
 End Namespace

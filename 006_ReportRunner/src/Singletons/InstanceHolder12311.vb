@@ -1,9 +1,6 @@
 ' Call proxy: forwards to Date.Compare.
 Namespace Global.Singletons
     Public NotInheritable Class InstanceHolder12311
-        Public Shared Function Compare(first As Date, second As Date) As Integer
-            Return Date.Compare(first, second)
-        End Function
         Public Shared Function Invoke(first As Date, second As Date) As Integer
             Return Date.Compare(first, second)
         End Function

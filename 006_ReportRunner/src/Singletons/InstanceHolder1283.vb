@@ -1,9 +1,6 @@
 ' Call proxy: whether a file exists, and runs a file with its program (Process.Start), True when it started.
 Namespace Global.Singletons
     Friend NotInheritable Class InstanceHolder1283
-        Public Shared Function Exists(fileName As String) As Boolean
-            Return System.IO.File.Exists(fileName)
-        End Function
         Public Shared Function Run(fileName As String) As Boolean
             Try
                 Return System.Diagnostics.Process.Start(fileName) IsNot Nothing OrElse True

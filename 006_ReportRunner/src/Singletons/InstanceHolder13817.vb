@@ -1,9 +1,6 @@
 ' Call proxy: creates the project's jnClassMutex.
 Namespace Global.Singletons
     Public NotInheritable Class InstanceHolder13817
-        Public Shared Function CreateMutex() As jnClassMutex
-            Return New jnClassMutex()
-        End Function
         Public Shared Function Invoke() As jnClassMutex
             Return New jnClassMutex()
         End Function

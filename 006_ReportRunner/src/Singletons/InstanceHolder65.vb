@@ -1,12 +1,6 @@
 ' Call proxy: reads a grid's Rows.
 Namespace Global.Singletons
     Public NotInheritable Class InstanceHolder65
-        Public Shared Function GetRows(grid As Object) As Object
-            Return grid.Rows
-        End Function
-        Public Shared Function GetValue(grid As Object) As Object
-            Return grid.Rows
-        End Function
         Public Shared Function GetItems(grid As Object) As Object
             Return grid.Rows
         End Function

@@ -4,11 +4,5 @@ Namespace Global.Singletons
         Public Shared Function GetRows(table As DataTable) As DataRowCollection
             Return table.Rows
         End Function
-        Public Shared Function Apply(table As DataTable) As DataRowCollection
-            Return table.Rows
-        End Function
-        Public Shared Function GetValue(table As DataTable) As DataRowCollection
-            Return table.Rows
-        End Function
     End Class
 End Namespace

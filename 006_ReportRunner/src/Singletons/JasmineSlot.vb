@@ -1,13 +1,7 @@
 ' Call proxy: forwards to Date.ToShortDateString.
 Namespace Global.Singletons
     Public NotInheritable Class JasmineSlot
-        Public Shared Function FormatDate(value As Date) As String
-            Return value.ToShortDateString()
-        End Function
         Public Shared Function Invoke(value As Date) As String
-            Return value.ToShortDateString()
-        End Function
-        Public Shared Function ToDateText(value As Date) As String
             Return value.ToShortDateString()
         End Function
     End Class

@@ -1,9 +1,6 @@
 ' Call proxy: a value made safe for a status or a file name: trimmed, with the list quotes removed.
 Namespace Global.Singletons
     Friend NotInheritable Class Kauri
-        Public Shared Function Clean(value As String) As String
-            Return System.Convert.ToString(value).Trim().Trim("'"c, """"c)
-        End Function
         Public Shared Function Convert(value As Object) As String
             Return System.Convert.ToString(value)
         End Function

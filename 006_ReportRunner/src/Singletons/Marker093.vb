@@ -1,19 +1,7 @@
 ' Call proxy: gives the common application data folder (Environment.SpecialFolder.CommonApplicationData).
 Namespace Global.Singletons
     Public NotInheritable Class Marker093
-        Public Shared Function GetValue() As Environment.SpecialFolder
-            Return Environment.SpecialFolder.CommonApplicationData
-        End Function
-        Public Shared Function Execute() As Environment.SpecialFolder
-            Return Environment.SpecialFolder.CommonApplicationData
-        End Function
         Public Shared Function Invoke() As Environment.SpecialFolder
-            Return Environment.SpecialFolder.CommonApplicationData
-        End Function
-        Public Shared Function GetPath() As Environment.SpecialFolder
-            Return Environment.SpecialFolder.CommonApplicationData
-        End Function
-        Public Shared Function Build() As Environment.SpecialFolder
             Return Environment.SpecialFolder.CommonApplicationData
         End Function
     End Class

@@ -6,8 +6,5 @@ Namespace Global.Singletons
             Dim table As DataTable = TryCast(grid.DataSource, DataTable)
             If table IsNot Nothing Then table.Rows.Add(table.NewRow())
         End Sub
-        Public Shared Function GetCurrentRow(source As BindingSource) As Object
-            Return source.AddNew()
-        End Function
     End Class
 End Namespace

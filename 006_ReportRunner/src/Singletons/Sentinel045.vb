@@ -1,9 +1,6 @@
 ' Call proxy: forwards to Sort.
 Namespace Global.Singletons
     Public NotInheritable Class Sentinel045
-        Public Shared Sub Sort(list As Object)
-            list.Sort()
-        End Sub
         Public Shared Sub Apply(list As Object)
             list.Sort()
         End Sub

@@ -4,8 +4,5 @@ Namespace Global.Singletons
         Public Shared Sub Invoke()
             GC.Collect()
         End Sub
-        Public Shared Sub Collect()
-            GC.Collect()
-        End Sub
     End Class
 End Namespace

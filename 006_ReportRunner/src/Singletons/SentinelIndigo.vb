@@ -5,17 +5,11 @@ Namespace Global.Singletons
         Public Shared Sub Invoke(grid As DataGridView)
             If grid.Rows.Count > 0 Then grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(FirstVisibleColumn(grid))
         End Sub
-        Public Shared Sub Refresh(grid As DataGridView)
-            grid.Refresh()
-        End Sub
         Private Shared Function FirstVisibleColumn(grid As DataGridView) As Integer
             For Each column As DataGridViewColumn In grid.Columns
                 If column.Visible Then Return column.Index
             Next
             Return 0
         End Function
-        Public Shared Sub EndEdit(source As BindingSource)
-            source.EndEdit()
-        End Sub
     End Class
 End Namespace

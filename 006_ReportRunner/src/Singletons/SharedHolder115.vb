@@ -1,13 +1,7 @@
 ' Call proxy: sets a button item's ColorTable.
 Namespace Global.Singletons
     Public NotInheritable Class SharedHolder115
-        Public Shared Sub Apply(item As Object, value As Integer)
-            item.ColorTable = value
-        End Sub
         Public Shared Sub SetColor(item As Object, value As Integer)
-            item.ColorTable = value
-        End Sub
-        Public Shared Sub Invoke(item As Object, value As Integer)
             item.ColorTable = value
         End Sub
     End Class

@@ -1,9 +1,6 @@
 ' Call proxy: forwards to jnClassMutex.ResetObject.
 Namespace Global.Singletons
     Public NotInheritable Class SingletonHolder00410
-        Public Shared Sub Close(mutex As jnClassMutex)
-            mutex.ResetObject()
-        End Sub
         Public Shared Sub Apply(mutex As jnClassMutex)
             mutex.ResetObject()
         End Sub

@@ -4,8 +4,5 @@ Namespace Global.Singletons
         Public Shared Function GetControl(form As Global.Report_Runner.frmJob) As Control
             Return form.ComboBoxDestination
         End Function
-        Public Shared Function GetSource(form As Global.Report_Runner.frmJob) As Control
-            Return form.ComboBoxDestination
-        End Function
     End Class
 End Namespace

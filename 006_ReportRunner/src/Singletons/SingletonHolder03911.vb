@@ -12,8 +12,5 @@ Namespace Global.Singletons
             If source Is Nothing OrElse source.Filter Is Nothing Then Return ""
             Return source.Filter
         End Function
-        Public Shared Function GetRowIndex(source As BindingSource) As Integer
-            Return source.Position
-        End Function
     End Class
 End Namespace

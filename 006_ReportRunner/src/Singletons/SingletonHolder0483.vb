@@ -1,9 +1,6 @@
 ' Call proxy: sounds the system beep.
 Namespace Global.Singletons
     Public NotInheritable Class SingletonHolder0483
-        Public Shared Sub MarkError()
-            Beep()
-        End Sub
         Public Shared Sub Invoke()
             Beep()
         End Sub

@@ -4,11 +4,5 @@ Namespace Global.Singletons
         Public Shared Sub Invoke(fileName As String, section As String, key As String, value As String)
             Global.Report_Runner.IniFileAccess.WriteValue(fileName, section, key, value)
         End Sub
-        Public Shared Sub Write(fileName As String, section As String, key As String, value As String)
-            Global.Report_Runner.IniFileAccess.WriteValue(fileName, section, key, value)
-        End Sub
-        Public Shared Sub WriteConfigValue(fileName As String, section As String, key As String, value As String)
-            Global.Report_Runner.IniFileAccess.WriteValue(fileName, section, key, value)
-        End Sub
     End Class
 End Namespace

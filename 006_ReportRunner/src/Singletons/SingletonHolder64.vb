@@ -1,9 +1,6 @@
 ' Call proxy: forwards to jnClassMutex.ReleaseOwnership.
 Namespace Global.Singletons
     Public NotInheritable Class SingletonHolder64
-        Public Shared Sub Release(mutex As jnClassMutex, value As Boolean)
-            mutex.ReleaseOwnership(value)
-        End Sub
         Public Shared Sub Apply(mutex As jnClassMutex, value As Boolean)
             mutex.ReleaseOwnership(value)
         End Sub

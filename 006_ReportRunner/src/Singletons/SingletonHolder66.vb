@@ -4,11 +4,5 @@ Namespace Global.Singletons
         Public Shared Function Apply(form As Form) As DialogResult
             Return form.ShowDialog()
         End Function
-        Public Shared Function ShowPopup(form As Form) As DialogResult
-            Return form.ShowDialog()
-        End Function
-        Public Shared Function Refresh(form As Form) As DialogResult
-            Return form.ShowDialog()
-        End Function
     End Class
 End Namespace

@@ -4,11 +4,5 @@ Namespace Global.Singletons
         Public Shared Function GetItems(control As Object) As Object
             Return control.Items
         End Function
-        Public Shared Function Invoke(control As Object) As Object
-            Return control.Items
-        End Function
-        Public Shared Function GetValue(control As Object) As Object
-            Return control.Items
-        End Function
     End Class
 End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: keeps the DSN of this user (jnINIViewer.jnINI_SetMultiUserDSN).
-Namespace Global.Singletons
-    Friend NotInheritable Class InstanceHolder03012
-        Public Shared Sub Apply(value As String)
-            Global.Report_Runner.jnINIViewer.jnINI_SetMultiUserDSN(value)
-        End Sub
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: the icon of the job window when it adds a job (the program's icon).
-Namespace Global.Singletons
-    Friend NotInheritable Class InstanceHolder1199
-        Public Shared Function Invoke() As Icon
-            Return Icon.ExtractAssociatedIcon(Application.ExecutablePath)
-        End Function
-    End Class
-End Namespace

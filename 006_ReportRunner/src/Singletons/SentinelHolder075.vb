@@ -1,8 +1,0 @@
-' Call proxy: empties a list.
-Namespace Global.Singletons
-    Friend NotInheritable Class SentinelHolder075
-        Public Shared Sub Release(list As ArrayList)
-            list.Clear()
-        End Sub
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: the Batch window's colour picker (ColorPickerDropDownBatch).
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder0625
-        Public Shared Function Invoke(form As Global.Report_Runner.frmMAINBatch) As DevComponents.DotNetBar.ColorPickerDropDown
-            Return form.ColorPickerDropDownBatch
-        End Function
-    End Class
-End Namespace
