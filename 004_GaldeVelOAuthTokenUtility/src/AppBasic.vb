@@ -1,5 +1,5 @@
 ''' <summary>
-''' The plain helpers that frmDebugTokens.2.vb calls: the log line, message texts, the OK message and the
+''' The plain helpers that frmDebugTokens.TokenRenewal.vb calls: the log line, message texts, the OK message and the
 ''' disposal of a finished object.
 ''' </summary>
 Public Module AppBasic

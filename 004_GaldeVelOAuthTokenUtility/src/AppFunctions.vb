@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' The token set of an environment (P, U, DEV, T, or none) that frmDebugTokens.2.vb re-authenticates and
+''' The token set of an environment (P, U, DEV, T, or none) that frmDebugTokens.TokenRenewal.vb re-authenticates and
 ''' refreshes. Its values are kept as kkClassChilkatTokens keeps them: the client id in the provider INI
 ''' (MyTokens.INI, one group a provider), the access token, refresh token and expiry in the provider's token
 ''' answer, the JSON token file MyOAuth2Tokens&lt;environment&gt;.JSON that the other parts read.

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The window helpers that frmDebugTokens.2.vb calls: a small "Please wait..." window over the form while a
+''' The window helpers that frmDebugTokens.TokenRenewal.vb calls: a small "Please wait..." window over the form while a
 ''' token job runs, and the form's message list (its ListView named listView_Main).
 ''' </summary>
 Public Module AppGUIDev

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Newtonsoft.Json.Linq
 
 ''' <summary>
-''' The members that the Authenticate and Refresh handlers (frmDebugTokens.2.vb) call on the window: the input
+''' The members that the Authenticate and Refresh handlers (frmDebugTokens.TokenRenewal.vb) call on the window: the input
 ''' check, clearing the message list and showing the token file after a new token.
 ''' </summary>
 Partial Public Class frmDebugTokens

@@ -9,7 +9,7 @@ Partial Public Class kkClassTokens
     Private _kkChilkatTokens As kkClassChilkatTokens
 
     ''' <summary>
-    ''' A token set of the window (frmDebugTokens.2.vb), kept in the JSON token file of kkChilkatTokens.
+    ''' A token set of the window (frmDebugTokens.TokenRenewal.vb), kept in the JSON token file of kkChilkatTokens.
     ''' </summary>
     Friend Sub New(ByVal kkChilkatTokens As kkClassChilkatTokens, ByVal strAccessToken As String, ByVal strTokenAdd As String)
         Me.AppendDebugLog("Set Token File Information")

@@ -4,7 +4,7 @@ Imports GaldeVel_OAuth_Token_Utility
 Imports Newtonsoft.Json.Linq
 Imports Xunit
 
-' The window's Authenticate and Refresh (frmDebugTokens.2.vb) on the token set of the environment "Personal":
+' The window's Authenticate and Refresh (frmDebugTokens.TokenRenewal.vb) on the token set of the environment "Personal":
 ' the provider INI and the JSON token file in the root folder, the provider the OAuth2 stand-in on 127.0.0.1.
 Public Class WindowTests
     Implements IDisposable

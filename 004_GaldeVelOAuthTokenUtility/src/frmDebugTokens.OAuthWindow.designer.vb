@@ -51,7 +51,7 @@ Partial Class frmDebugTokens
     Friend WithEvents TextBoxAccessToken As DevComponents.DotNetBar.Controls.TextBoxX
     Friend WithEvents listView_Main As System.Windows.Forms.ListView
 
-    ' The window of frmDebugTokens.vb and frmDebugTokens.2.vb: the declared controls in a plain layout.
+    ' The window of frmDebugTokens.vb and frmDebugTokens.TokenRenewal.vb: the declared controls in a plain layout.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
