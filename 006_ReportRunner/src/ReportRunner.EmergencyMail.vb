@@ -1,4 +1,4 @@
-' The helpers of the emergency notification mail (ReportRunner.24.vb): the log, the program's settings (the product's
+' The helpers of the emergency notification mail (ReportRunner.EmergencyNotification.vb): the log, the program's settings (the product's
 ' section of the settings file, the SMTP section), the mail object and the signing log. The mail object unlocks with
 ' the program's own unlock code, as the Chilkat library asks (the stand-in decides).
 Partial Module ReportRunner

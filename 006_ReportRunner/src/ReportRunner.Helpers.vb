@@ -305,7 +305,7 @@ Partial Module ReportRunner
     End Function
 
     ' -------------------------------------------------------------------------------------------------------------
-    ' What the Batch window's menus call on this module (frmMAINBatch.20.vb, frmMAINBatch.22.vb)
+    ' What the Batch window's menus call on this module (frmMAINBatch.StatusAndMenus.vb, frmMAINBatch.EventsAndLogs.vb)
     ' -------------------------------------------------------------------------------------------------------------
 
     ' The kinds of event rules whose editors the licence opens.
@@ -527,7 +527,7 @@ Friend NotInheritable Class p_oApp
     End Property
 End Class
 
-''' <summary>The batch run's globals as ReportRunner.6.vb names them: the exit code, the product's short name and the
+''' <summary>The batch run's globals as ReportRunner.VariableResets.vb names them: the exit code, the product's short name and the
 ''' command-line switch values.</summary>
 Friend NotInheritable Class gb
     Friend Shared iExitCode As Integer = 0
@@ -578,7 +578,7 @@ End Class
 
 Namespace My
     Partial Friend Class MyApplication
-        ' The operations folder whose sent-summary files the clean-up archives (ReportRunner.12.vb:113-114); no
+        ' The operations folder whose sent-summary files the clean-up archives (ReportRunner.FileCleanup.vb:113-114); no
         ' setting names it here, so it starts empty.
         Friend gOpsFolder As String = ""
     End Class

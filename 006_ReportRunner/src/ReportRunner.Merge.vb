@@ -1,4 +1,4 @@
-' The helpers of the batch's PDF and spreadsheet merge (ReportRunner.8.vb: jnDoPDFProcessing, jnDoXLSProcessing): the
+' The helpers of the batch's PDF and spreadsheet merge (ReportRunner.PdfXlsProcessing.vb: jnDoPDFProcessing, jnDoXLSProcessing): the
 ' batch's output files (jnRRBatchOutputFilesArrayList) are merged into one PDF (through jnQuickPDF_MergeFileList) or
 ' one workbook (through jnClassSmartXLS) in the folder of the first output, with a listing of the merged files.
 Imports System.IO

@@ -1,4 +1,4 @@
-' The names the data-connection replace (ReportRunner.17.vb) reads this dialog's choices by, joined to the dialog's
+' The names the data-connection replace (ReportRunner.DataConnectionReplace.vb) reads this dialog's choices by, joined to the dialog's
 ' controls: "all", the server (the DSN box), the user id and the database. The dialog offers no database type, so
 ' that choice is never made.
 Partial Public Class frmAdvancedDataConnectionReplaceAll

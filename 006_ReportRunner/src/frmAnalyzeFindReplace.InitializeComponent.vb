@@ -1,7 +1,7 @@
 ' The find-in-batches window's designer code, which its form file declares but does not hold: the folder searched, the
 ' text to find (and the replacement), what to search (batches, settings INI, mail header, mail footer, all files), the
 ' case choice, the Find button and the list of files found with the position of the first hit. The Reset and Replace
-' buttons are there but hidden: their handlers (frmAnalyzeFindReplace.4.vb) are another product's update of a
+' buttons are there but hidden: their handlers (frmAnalyzeFindReplace.ResetAndReplace.vb) are another product's update of a
 ' database code and are kept out. Handlers wired at the end.
 Partial Public Class frmAnalyzeFindReplace
 

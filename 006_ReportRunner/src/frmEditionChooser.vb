@@ -2,7 +2,7 @@ Imports Singletons
 
 ''' <summary>
 ''' The edition chooser that My.Application shows when the command line is empty
-''' (My/MyApplication.2.Designer.vb:10-27): five choices, read back through SelectedItem; OK on nothing chosen,
+''' (My/MyApplication.CommandLineStartup.vb:10-27): five choices, read back through SelectedItem; OK on nothing chosen,
 ''' Cancel or closing the window leave no choice, which the caller takes as its last one (quit).
 ''' </summary>
 Public Class frmEditionChooser

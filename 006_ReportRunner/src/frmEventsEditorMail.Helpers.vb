@@ -1,4 +1,4 @@
-' The names the mail rule editor (frmEventsEditorMail.2.vb, .3.vb) calls, written from those calls: the value its
+' The names the mail rule editor (frmEventsEditorMail.Cancel.vb, .3.vb) calls, written from those calls: the value its
 ' Cancel leaves in strLastButton, the text escaping of its OK, and the message of an empty rule name.
 Partial Public Class frmEventsEditorMail
 

@@ -1,6 +1,6 @@
 Imports Singletons
 
-' The helpers the mail rule list (frmEventsListMail.3.vb, .4.vb) calls, written from those calls: the rules table
+' The helpers the mail rule list (frmEventsListMail.EditRule.vb, .4.vb) calls, written from those calls: the rules table
 ' and its XML file, the grid's selection and deletion, the form's message, tag and settings, and the New button's
 ' handler, which adds a rule row and opens it in the editor as Edit does.
 Partial Public Class frmEventsListMail

@@ -1,7 +1,7 @@
 ' The monitoring reports assistant's designer code: the controls its designer file declares (frmGMReportsAssistant.Designer.vb)
 ' and its code uses, in a plain layout: the View and Close buttons at the top; the reports to open (reports viewed,
 ' batches processed); the date scope with its from/to boxes; the sort order. The other designer file
-' (frmGMReportsAssistant.2.Designer.vb) lays out another version's controls that no code of this form uses and is kept
+' (frmGMReportsAssistant.OtherLayout.Designer.vb) lays out another version's controls that no code of this form uses and is kept
 ' out. The handlers are wired at the end.
 Partial Public Class frmGMReportsAssistant
 

@@ -5,7 +5,7 @@
 ' version's window (tabs, grids and panels that no code of this form uses) and is kept out. Handlers wired at the end.
 Partial Public Class frmJNRRDReportsAssistant
 
-    ' The scope choices under the names the documentor window sets their counts by (frmMAINDocumentor.8.vb).
+    ' The scope choices under the names the documentor window sets their counts by (frmMAINDocumentor.RibbonButtons.vb).
     Friend WithEvents rbReportPassThroughSql As System.Windows.Forms.RadioButton
     Friend WithEvents rbReportPassThroughSqlFilteredByFilterValuesInListOfPrimaryKeys As System.Windows.Forms.RadioButton
 

@@ -1,5 +1,5 @@
-' The job window's own work that its code calls and no file held, written from its callers (frmJob.2.vb, frmJob.4.vb,
-' frmMAINBatch.12.vb): it shows the job it is opened for - the batch window's current job, or, when it adds one, the job
+' The job window's own work that its code calls and no file held, written from its callers (frmJob.ViewerAndCancel.vb, frmJob.OkAndClone.vb,
+' frmMAINBatch.AddEditJob.vb): it shows the job it is opened for - the batch window's current job, or, when it adds one, the job
 ' of the new id - and OK writes the fields back into that job of the batch (and into clones of it).
 Imports System.IO
 
@@ -19,7 +19,7 @@ Partial Class frmJob
 
     ' The parameter values of the job ("name=value" a line).
     Private strJobParameters As String = ""
-    ' The destination chosen last: the destination handler (frmJob.12.vb) empties the destination box when it changes.
+    ' The destination chosen last: the destination handler (frmJob.DestinationChange.vb) empties the destination box when it changes.
     Private SharePointCookie As String = ""
 
     ''' <summary>The folder of the program, which the message calls name.</summary>

@@ -2,7 +2,7 @@ Imports System.IO
 Imports Singletons
 
 ' The members of the licensing window that its code (frmLicensing2030.2/.3/.5/.7/.8.vb) and the batch window
-' (frmMAINBatch.22.vb:85-87) call and the window lacks, written from those calls.
+' (frmMAINBatch.EventsAndLogs.vb:85-87) call and the window lacks, written from those calls.
 Partial Public Class frmLicensing2030
 
     Private ReadOnly m_ToolTip As New ToolTip

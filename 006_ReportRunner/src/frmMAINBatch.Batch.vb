@@ -564,7 +564,7 @@ Partial Class frmMAINBatch
     End Class
 
     ' -------------------------------------------------------------------------------------------------------------
-    ' Colour and help (frmMAINBatch.8.vb)
+    ' Colour and help (frmMAINBatch.ColorAndHelp.vb)
     ' -------------------------------------------------------------------------------------------------------------
 
     ''' <summary>Gives the ribbon the colour picked.</summary>
@@ -592,7 +592,7 @@ End Class
 Namespace My
     Partial Friend Module MyProject
         Partial Friend NotInheritable Class MyForms
-            ' The Batch window, as the main menu of the batch edition (frmMAINBatch.10.vb:51-150).
+            ' The Batch window, as the main menu of the batch edition (frmMAINBatch.OpenAndLinks.vb:51-150).
             Public ReadOnly Property frmMainMenu As frmMAINBatch
                 Get
                     Return Me.frmMAINBatch

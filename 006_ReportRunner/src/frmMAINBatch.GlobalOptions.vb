@@ -1,4 +1,4 @@
-' The Global Options dialog the Batch window opens (frmMAINBatch.11.vb:71-90), which no file held: it names the batch
+' The Global Options dialog the Batch window opens (frmMAINBatch.GridAndGlobals.vb:71-90), which no file held: it names the batch
 ' (LabelXBatchFile) and edits the batch's own settings file (<batch>.ini beside it), which the batch settings
 ' (jnINIBatch) read.
 Imports System.IO

@@ -858,7 +858,7 @@ End Namespace
 Namespace My
     Partial Friend Module MyProject
         Partial Friend NotInheritable Class MyForms
-            ' The Documentor reports window, as the Documentor's report button names it when it fails (frmMAINDocumentor.8.vb:234).
+            ' The Documentor reports window, as the Documentor's report button names it when it fails (frmMAINDocumentor.RibbonButtons.vb:234).
             Public ReadOnly Property frmMainAccess As frmJNRRDReportsAssistant
                 Get
                     Return Me.frmJNRRDReportsAssistant

@@ -258,7 +258,7 @@ Partial Public Class frmMAINMireNiaMaster
 
         ''' <summary>
         ''' The edition switch of the program for the edition the console names by its old program name (the switches
-        ''' the program's start reads, My/MyApplication.2.Designer.vb).
+        ''' the program's start reads, My/MyApplication.CommandLineStartup.vb).
         ''' </summary>
         Friend Shared Function jnEditionSwitch(ByVal strProgram As String) As String
             Select Case LCase(strProgram)

@@ -1,4 +1,4 @@
-' kkClassMSALTokenEmail: the Microsoft 365 test mail of the options window (frmOptionsAndSettings.6.vb ButtonTEST_Click,
+' kkClassMSALTokenEmail: the Microsoft 365 test mail of the options window (frmOptionsAndSettings.FormatsAndTest.vb ButtonTEST_Click,
 ' .8.vb ButtonEmergencyTest_Click), written from those two callers, which use two sets of names for the same things.
 ' The token is the cached one: the access_token of the token file that the SMTP user setting names (the program's
 ' convention, as in the SMTP test of .7.vb); no token is fetched here. The mail goes by SMTP (XOAUTH2) to the

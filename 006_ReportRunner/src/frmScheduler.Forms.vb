@@ -1,4 +1,4 @@
-' The small windows the scheduler window opens by their default instances (frmScheduler.16.vb): the task calendar
+' The small windows the scheduler window opens by their default instances (frmScheduler.TaskCalendar.vb): the task calendar
 ' (the task's run times marked on a month calendar), the wait window shown while it is built, and the repeat
 ' window that shows the repeat settings.
 Imports DevComponents.DotNetBar.Schedule

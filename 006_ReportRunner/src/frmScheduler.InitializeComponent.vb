@@ -12,7 +12,7 @@ Partial Class frmScheduler
     Friend WithEvents JnProgressBar2 As DevComponents.DotNetBar.Controls.ProgressBarX
     Friend WithEvents BarScheduler As DevComponents.DotNetBar.Bar
 
-    ' The settings under the names CreateScheduledTask (frmScheduler.13.vb) reads them by.
+    ' The settings under the names CreateScheduledTask (frmScheduler.CreateScheduledTask.vb) reads them by.
     Friend di_MyTaskName, di_TaskDescription, di_SchedulerUserID, di_SchedulerPassword, di_MonthlyDays As DevComponents.DotNetBar.Controls.TextBoxX
     Friend radioButton_ScheduleSingle, radioButton_ScheduleDay, radioButton_ScheduleWeek, radioButton_ScheduleMonth, radioButton_ScheduleCustom As System.Windows.Forms.RadioButton
     Friend radioButton_RunAsUser, radioButton_RunAsCurrentUser, checkBox_HighPriority As System.Windows.Forms.RadioButton

@@ -236,7 +236,7 @@ Partial Public Class frmScheduler
         Return strLog
     End Function
 
-    ' --- the helpers the window's handlers call (frmScheduler.16.vb) ---
+    ' --- the helpers the window's handlers call (frmScheduler.TaskCalendar.vb) ---
 
     ''' <summary>Dims the window while a dialog is open over it; with no opacity given, shows it fully again.</summary>
     Private Sub jnUIImportantOpacity(ByVal frm As Form, Optional ByVal dblOpacity As Double = 1.0)

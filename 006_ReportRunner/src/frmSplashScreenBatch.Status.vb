@@ -5,7 +5,7 @@ Partial Public Class frmSplashScreenBatch
 
     ''' <summary>
     ''' Runs the batch passed on the command line (ReportRunner.jn_Run_A_Passed_Batch_File). It runs behind the
-    ''' licence check, as a run from the batch window does (frmMAINBatch.16.vb:60): without the right to run batches
+    ''' licence check, as a run from the batch window does (frmMAINBatch.RunButton.vb:60): without the right to run batches
     ''' the licence error is shown and logged, and nothing runs.
     ''' </summary>
     Friend Function CheckXMLFile(ByVal strXMLFile As String) As Boolean

@@ -42,7 +42,7 @@ Partial Public Class jnClassReportRunnerStatisticsToSQL
         Return RemoveWhatsRunningMonitorRecordBySessionID(strSessionID)
     End Function
 
-    ' The running-report row (oWhatsRunningMonitor) under the names the report runs use (jnCrystal.2.vb, jnCrystal.3.vb).
+    ' The running-report row (oWhatsRunningMonitor) under the names the report runs use (jnCrystal.PrintReport.vb, jnCrystal.ExportReport.vb).
 
     ''' <summary>Connects (True when connected).</summary>
     Friend Function InitializeLocalConnectionPairs() As Boolean

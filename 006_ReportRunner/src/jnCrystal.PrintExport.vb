@@ -229,7 +229,7 @@ Partial Module ReportRunner
 
     ''' <summary>
     ''' The sub-folder of the temporary folder that the program's temporary files go to, as the print run names its log
-    ''' for the monitoring row (jnCrystal.2.vb): the temporary files keep no sub-folder of their own.
+    ''' for the monitoring row (jnCrystal.PrintReport.vb): the temporary files keep no sub-folder of their own.
     ''' </summary>
     Friend ReadOnly strJNTEMPFiles As String = ""
 

@@ -132,7 +132,7 @@ Partial Module jnINIBatch
 
 #End Region
 
-#Region "jnINIBatch.4.vb: the PDF settings file and the date-stamp back-up folders"
+#Region "jnINIBatch.PdfAndNumbering.vb: the PDF settings file and the date-stamp back-up folders"
 
     Private Const cConf_PDFINI_File As String = "PDF.ini"
     Private Const cConf_INIPDF_Section As String = "PDF"
@@ -222,7 +222,7 @@ Partial Module jnINIBatch
 
 #End Region
 
-#Region "jnINIBatch.5.vb: the mail lists and the PDF merge of the batch's settings"
+#Region "jnINIBatch.PdfMail.vb: the mail lists and the PDF merge of the batch's settings"
 
     Private Const strINISettingsSection As String = "Settings"
     Private bPDFMail As Boolean = False
@@ -350,7 +350,7 @@ Partial Module jnINIBatch
 
 #End Region
 
-#Region "jnINIBatch.6.vb: the program's settings (Settings and FTP sections)"
+#Region "jnINIBatch.GeneralOptions.vb: the program's settings (Settings and FTP sections)"
 
     Private Const cJN_YES As String = "YES"
     Private Const cJN_NO As String = "NO"
@@ -410,7 +410,7 @@ Partial Module jnINIBatch
 
 #End Region
 
-#Region "jnINIBatch.7.vb: the FTP server settings"
+#Region "jnINIBatch.FtpAndHtml.vb: the FTP server settings"
 
     Private Const cgEncryption_Method_Explicit_SSL_TLS As String = "1"
     Private Const cgSSL_Clear_Control_Channel_Yes_String As String = "Yes"
@@ -450,7 +450,7 @@ Partial Module jnINIBatch
 
 #End Region
 
-#Region "jnINIBatch.8.vb: the spreadsheet merge settings"
+#Region "jnINIBatch.ExcelOutput.vb: the spreadsheet merge settings"
 
     Private Const jnConstIniReportSection As String = "Report"
     Private Const jnConstIniImportSection As String = "Import"
@@ -538,7 +538,7 @@ Partial Module jnINIBatch
 
 #End Region
 
-#Region "jnINIBatch.9.vb: the burst-merge and mail-format lines of the batch's settings"
+#Region "jnINIBatch.BurstAndDomains.vb: the burst-merge and mail-format lines of the batch's settings"
 
     Private Const SYSTEM_INI As String = "System"
     Private Const SISTEM_INI As String = "System"
@@ -587,7 +587,7 @@ Partial Module jnINIBatch
 
 #End Region
 
-#Region "jnINIBatch.10.vb: the Options section of the program's settings"
+#Region "jnINIBatch.SqlAndSmartHtml.vb: the Options section of the program's settings"
 
     Private Const C_OPTIONS_SECTION As String = "Options"
     Private Const C_NO_REPLY As String = ""

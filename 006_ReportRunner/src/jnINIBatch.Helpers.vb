@@ -1,7 +1,7 @@
-' The batch settings' helpers the checks of jnINIBatch.2.vb call: jnIniChk gives the running batch's own settings
+' The batch settings' helpers the checks of jnINIBatch.CopiesAndZip.vb call: jnIniChk gives the running batch's own settings
 ' ("key=value" lines of <batch>.ini beside the batch file, "" when there is none), which jnGetIniString reads;
 ' g_strFullUserINI is the program's settings file; the zip password a batch sets is kept in g_strZipPassword. The
-' checks of jnINIBatch.3.vb read the same batch settings (jnINIFindSectionStartLine, jnIniGetValue) and fall back on
+' checks of jnINIBatch.DateStampAndPdf.vb read the same batch settings (jnINIFindSectionStartLine, jnIniGetValue) and fall back on
 ' the GLOBAL section of the program's settings file (pJobSettingsFilePath & pFileName) or on the p* defaults.
 Imports System.IO
 

@@ -1,4 +1,4 @@
-' The settings-file helpers and key names that the viewer's INI readers (jnINIViewer.vb, jnINIViewer.4.vb) call but no
+' The settings-file helpers and key names that the viewer's INI readers (jnINIViewer.vb, jnINIViewer.MultiUserSettings.vb) call but no
 ' file holds, written from their callers: the portable settings file and its reads, the program's config.ini beside
 ' the program with its Application section and keys, the per-user multi-user file, and the encryption of the IDs and
 ' passwords kept there (the program's own jnEncryptIt/jnDeCryptIt).
@@ -47,7 +47,7 @@ Partial Module jnINIViewer
 
 #End Region
 
-#Region "The program's config.ini and the per-user file (jnINIViewer.4.vb)"
+#Region "The program's config.ini and the per-user file (jnINIViewer.MultiUserSettings.vb)"
 
     Private Const GDataININame As String = "\config.ini"
     Private Const sSECTION_APPLICATION As String = "Application"

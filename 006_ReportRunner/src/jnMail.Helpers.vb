@@ -1,6 +1,6 @@
 Imports System.IO
 
-' The names the mail module (jnMail.vb, jnMail.2.vb) calls, written from those calls: the mail settings in the
+' The names the mail module (jnMail.vb, jnMail.ChilkatSmtp.vb) calls, written from those calls: the mail settings in the
 ' registry (jnReg), the product settings file (jnSettings), the SMTP settings and error texts (jnSMTP), the text
 ' helpers (MiscFunctions), and the mail report server's values. A Google account (its ID holds strGoogleMailDomain)
 ' goes to the Google relay web service or refreshes its token through services this program doesn't have here.
@@ -124,7 +124,7 @@ Partial Module jnMail
 
     ''' <summary>The product's settings file ([section] key=value), with a default for a blank value.</summary>
     Friend NotInheritable Class jnSettings
-        ''' <summary>The name the viewer's send-mail window gives strChilkatForm (frmCrystalViewerSendAMail.4.vb).</summary>
+        ''' <summary>The name the viewer's send-mail window gives strChilkatForm (frmCrystalViewerSendAMail.SendMail.vb).</summary>
         Friend Const ReportRunner As String = "ReportRunner"
         Friend Shared Function GetSettingValue(ByVal strSection As String, ByVal strKey As String, Optional ByVal strDefault As String = "") As String
             Dim strValue As String = Global.Report_Runner.ReportRunner.jnGetJNRRSetting(strSection, strKey)

@@ -1,7 +1,7 @@
 Partial Module jnQuickPDF
 
     ''' <summary>
-    ''' Applies a PDF form fields script to a merged PDF. The script language's processing (jnQuickPDF.4.vb) is kept out of
+    ''' Applies a PDF form fields script to a merged PDF. The script language's processing (jnQuickPDF.FieldsAndPassword.vb) is kept out of
     ''' the build: its ~45 commands and list helpers are defined by no file. So a merge that names a script file logs that
     ''' the script was not applied and reports it as failed; a merge without one never calls this.
     ''' </summary>

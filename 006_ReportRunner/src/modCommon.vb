@@ -1,7 +1,7 @@
 Imports Singletons
 
 ''' <summary>
-''' The common start-up helpers that My.Application reaches through jnCommon() (My/MyApplication.4.vb): the edition's
+''' The common start-up helpers that My.Application reaches through jnCommon() (My/MyApplication.SplashAndErrors.vb): the edition's
 ''' splash, the splash options of the edition's settings file, the error marks and the log of the unhandled-exception
 ''' handler. Written from those callers.
 ''' </summary>
@@ -106,7 +106,7 @@ Friend Class modCommon
 End Class
 
 Partial Module ReportRunner
-    ' The common helpers as the unhandled-exception handler reads them (My/MyApplication.4.vb:65,130,138).
+    ' The common helpers as the unhandled-exception handler reads them (My/MyApplication.SplashAndErrors.vb:65,130,138).
     Friend ReadOnly Property jnGlob As modCommon
         Get
             Return modCommon.Instance

@@ -5,7 +5,7 @@ Namespace My
     Partial Friend Class MyApplication
 
         ' The security window (groups and users) opens maximized when set, and offers Active Directory logons to the
-        ' Enterprise Viewer only when that is enabled (frmMireNiaAdminGroupsAndUsersList.6.vb).
+        ' Enterprise Viewer only when that is enabled (frmMireNiaAdminGroupsAndUsersList.FormLoad.vb).
         Public gbMaximizeSecurityScreen As Boolean = False
         Public gbSecurityEnableEnterpriseViewer As Boolean = False
 
@@ -13,7 +13,7 @@ Namespace My
         Public gstrExecutable As String = System.Windows.Forms.Application.ExecutablePath
         Public gstrWorkingDirectory As String = System.Windows.Forms.Application.StartupPath
 
-        ' The level the Master console's logon grants (frmMAINMireNiaMaster.3.vb).
+        ' The level the Master console's logon grants (frmMAINMireNiaMaster.LoadAndLogon.vb).
         Public enumAuthorizedLevel As Integer = 0
 
     End Class

@@ -66,7 +66,7 @@ Namespace My
                 Case jnEditionWindow.MasterConsole
                     Me.MainForm = My.Forms.frmMAINMireNiaMaster
             End Select
-            ' The other folders are read from the main window's bar manager (MyApplication.2.vb:24).
+            ' The other folders are read from the main window's bar manager (MyApplication.OtherFolders.vb:24).
             Try
                 jnSetOtherFolders()
             Catch ex As Exception
@@ -91,7 +91,7 @@ Namespace My
         End Sub
 
         ''' <summary>
-        ''' The splash of the running edition (MyApplication.4.vb): one window a start, made apart from My.Forms so
+        ''' The splash of the running edition (MyApplication.SplashAndErrors.vb): one window a start, made apart from My.Forms so
         ''' that the viewer's logon can still show its own frmSplashScreenViewer as a dialog.
         ''' </summary>
         Friend ReadOnly Property frmSplash As Form
@@ -126,7 +126,7 @@ Namespace My
             Return Report_Runner.modCommon.Instance
         End Function
 
-        ' The window whose bar manager names the bar layout file (MyApplication.2.vb:24). No main window keeps such a
+        ' The window whose bar manager names the bar layout file (MyApplication.OtherFolders.vb:24). No main window keeps such a
         ' bar manager, so the edition's window names the file after itself.
         Friend ReadOnly Property gwReportRunnerSplash_MainForm As Object
             Get
@@ -134,7 +134,7 @@ Namespace My
             End Get
         End Property
 
-        ' Folder and enterprise-logon names of jnSetOtherFolders (MyApplication.2.vb); all empty unless set.
+        ' Folder and enterprise-logon names of jnSetOtherFolders (MyApplication.OtherFolders.vb); all empty unless set.
         Public gRAIDEnvVar As String = ""
         Public gCompanyName As String = ""
         Public gAppFolderName As String = ""

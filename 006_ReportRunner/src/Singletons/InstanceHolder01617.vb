@@ -1,5 +1,5 @@
 ' Call proxy: writes the system state setting that the runs check (ReportRunner.jnSetJNRRSetting, the setting read at
-' frmMAINBatch.16.vb:42 and ReportRunner_Props_and_Vars.vb:56).
+' frmMAINBatch.RunButton.vb:42 and ReportRunner_Props_and_Vars.vb:56).
 Namespace Global.Singletons
     Friend NotInheritable Class InstanceHolder01617
         Public Shared Sub Write(state As String)

@@ -1,4 +1,4 @@
-' Call proxy: the last step of an FTP / SharePoint output file name (ReportRunner.10.vb) after cleanFileName; which change
+' Call proxy: the last step of an FTP / SharePoint output file name (ReportRunner.OutputFileNames.vb) after cleanFileName; which change
 ' the flag asks for can't be told from the callers, so the name is given back as it is.
 Namespace Global.Singletons
     Friend NotInheritable Class SingletonHolder10311

@@ -1,5 +1,5 @@
 ' The rest of kkClassActiveDirectoryLDAPS: the members its callers use under other names (the Viewer's Enterprise
-' logon, frmMAINViewer.13.vb; the admin reports list, frmMireNiaAdminReportsList.5.vb), each on a member of
+' logon, frmMAINViewer.LdapLogin.vb; the admin reports list, frmMireNiaAdminReportsList.LoadAndLdap.vb), each on a member of
 ' kkClassActiveDirectoryLDAPS.vb, and its log.
 Partial Public Class kkClassActiveDirectoryLDAPS
 

@@ -5,7 +5,7 @@ Imports Microsoft.Win32
 
 Partial Module jnNetwork
 
-    ''' <summary>The mail session the report mail sender (jnMail.2.vb, Chilkat_SMTP) sends through; ResetMailMan gives it a new
+    ''' <summary>The mail session the report mail sender (jnMail.ChilkatSmtp.vb, Chilkat_SMTP) sends through; ResetMailMan gives it a new
     ''' one after each send.</summary>
     Friend objMailMan As New Chilkat.MailMan
 

@@ -1,5 +1,5 @@
-' The rest of jnClassSpeech: the members its callers use (the export to WAV in jnCrystal.4.vb and
-' frmCrystalViewerExportOptions.3.vb), each on the text, output file and synthesizer of jnClassSpeech.vb.
+' The rest of jnClassSpeech: the members its callers use (the export to WAV in jnCrystal.ExportToFile.vb and
+' frmCrystalViewerExportOptions.Export.vb), each on the text, output file and synthesizer of jnClassSpeech.vb.
 Partial Public Class jnClassSpeech
 
     ''' <summary>The text to speak (the same as _Text).</summary>

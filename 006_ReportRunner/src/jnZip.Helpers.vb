@@ -1,4 +1,4 @@
-' The rest of jnZip: the calls its callers make under other names (jnMail.2.vb: ZipInitialize/ZipFiles)
+' The rest of jnZip: the calls its callers make under other names (jnMail.ChilkatSmtp.vb: ZipInitialize/ZipFiles)
 ' and the helpers jnZip.vb uses, each on the archive of jnZip.vb.
 Partial Module jnZip
 

@@ -1,4 +1,0 @@
-Partial Public Class frmTextEditor
-    Inherits DevComponents.DotNetBar.Office2007Form
-
-End Class
