@@ -238,7 +238,7 @@ Partial Module ReportRunner
         strWRMSessionID = Guid.NewGuid().ToString()
         jnRRBatchS = New jnClassReportRunnerStatisticsToSQL()
         ' Batch master fields are filled only when the global monitor flag equals one of two
-        ' configured values. Otherwise jnRRBatchS keeps the state NovaSlot.Create gave it.
+        ' configured values. Otherwise jnRRBatchS keeps the state New jnClassReportRunnerStatisticsToSQL gave it.
         If My.Application.gbGlobalMonitorFlag = IntConstants.GetFlag(160376) Or My.Application.gbGlobalMonitorFlag = IntConstants.GetFlag(160380) Then
             jnRRBatchS.oBatchMaster.bmBatchSessionID = Guid.NewGuid().ToString()
             jnRRBatchS.oBatchMaster.bmDateTimeStart = DateTime.Now.ToString(My.Application.gGlobalMonitoringDateTimeFormat)

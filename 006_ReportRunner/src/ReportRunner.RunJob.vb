@@ -1,5 +1,5 @@
-' The per-job runner that both run loops call (frmMAINBatch.RunButton.vb: InstanceHolder0713.RunReport, attended;
-' ReportRunner_Props_and_Vars.vb: InstanceHolder0713.Process, unattended), written from those callers: it runs one
+' The per-job runner that both run loops call (frmMAINBatch.RunButton.vb: jnRunJobReport, attended;
+' ReportRunner_Props_and_Vars.vb: jnProcessJob, unattended), written from those callers: it runs one
 ' job (one row of the batch) through the report engine - logon, parameters, record selection - exports it to the
 ' job's format, delivers it to the job's destination (disk, mail, FTP), zips it where the batch asks, and hands back
 ' the status text the loops write into the row. True when the job ran; False with the reason in the status.

@@ -81,7 +81,7 @@ Partial Public Class frmCrystalViewer
                 rptObject.Close()
 
                 ' Disposal needs this setting and the one checked above. With only the first set,
-                ' the report is handed to Holder1143 but not disposed.
+                ' the report is closed but not disposed.
                 If CompilerServices.Operators.CompareString(ReportRunner.jnGetJNRRSetting(StringResources.GetString(40386), StringResources.GetString(525523)), StringResources.GetString(5832), IntConstants.GetFlag(129028) <> 0) <> 0 Then
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(525530))
                     rptObject.Dispose()

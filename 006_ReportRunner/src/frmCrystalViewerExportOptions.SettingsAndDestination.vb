@@ -87,14 +87,14 @@ Partial Public Class frmCrystalViewerExportOptions
     End Sub
 
     Private Sub JnButtonCancel_Click(sender As Object, e As EventArgs) Handles JnButtonCancel.Click
-        ' The flag is set before Oak.Invoke(Me), so anything that runs during that call sees the
+        ' The flag is set before Me.Hide(), so anything that runs during that call sees the
         ' new value.
         bCancelFormClosing = IntConstants.GetFlag(38564) <> 0
         Me.Hide()
     End Sub
 
     Private Sub ComboBoxOutputFormat_SelectedValueChanged(sender As Object, e As EventArgs) Handles ComboBoxOutputFormat.SelectedValueChanged
-        ' Temporary-only exports take the destination from Holder1304. No extension is applied.
+        ' Temporary-only exports take the destination from jnGetTempFileNameForExport. No extension is applied.
         If bTempExportsOnly Then
             Me.TextBoxDestinationWhere.Text = Me.jnGetTempFileNameForExport()
         ElseIf CompilerServices.Operators.CompareString(LCase(ReportRunner.jnCrystalFormatTypes(Me.ComboBoxOutputFormat.SelectedIndex).Ext), StringResources.GetString(215028), IntConstants.GetFlag(38568) <> 0) <> 0 Then

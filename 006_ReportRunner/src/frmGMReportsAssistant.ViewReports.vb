@@ -95,8 +95,8 @@ Partial Public Class frmGMReportsAssistant
 
             ' Check the Conditions
             Dim vParm1Test As String = Strings.Left(jnFunctions.jnParseField(jnCrystal.pCrystalParm1, SettingsReader.GetFlag(15412), ResourceStrings.GetString(8566)), SettingsReader.GetFlag(15416))
-            ' The test value is taken from parameter 1 through ConfigLookup and then trimmed
-            ' or cut by InstanceHolder01320. A Compare result of 0 counts as a match, and each
+            ' The test value is taken from parameter 1 through jnParseField and then trimmed
+            ' or cut by Left. A Compare result of 0 counts as a match, and each
             ' comparison takes its own case or option flag.
             If CompilerServices.Operators.CompareString(vParm1Test, ResourceStrings.GetString(141376), SettingsReader.GetFlag(15420) <> 0) = 0 OrElse
                CompilerServices.Operators.CompareString(vParm1Test, ResourceStrings.GetString(141381), SettingsReader.GetFlag(15424) <> 0) = 0 OrElse

@@ -25,7 +25,7 @@ Partial Public Class frmJNRRDReportsAssistant
 
     ''' <summary>
     ''' Runs each ticked report in turn, from the first to the fourth. Nothing is passed to
-    ''' StaticHolder1442.Run, so every value it needs must be on jnCrystal before that call.
+    ''' jnCrystal.RunReportAndOpenViewerWindow, so every value it needs must be on jnCrystal before that call.
     ''' </summary>
     Private Sub JnButtonView_Click(sender As Object, e As EventArgs)
 
@@ -98,8 +98,7 @@ Partial Public Class frmJNRRDReportsAssistant
             Dim prefix As String = ComponentRegistry.ResourceStrings.GetString(141353)
             Dim current As String = CStr(c)
             Dim separator As String = ComponentRegistry.ResourceStrings.GetString(112649)
-            ' i is read from the bar before c is written to it at the next SingletonHolder0762
-            ' call. The text therefore pairs the new count with the bar's existing value.
+            ' i is read from the bar before c is written to its Value. The text therefore pairs the new count with the bar's existing value.
             i = My.Forms.frmProgress.ProgressBarItem1.Maximum
             ' The progress text is prefix, then c, then separator, then i.
             progressBar.Text = prefix & current & separator & CStr(i)
@@ -215,7 +214,7 @@ Partial Public Class frmJNRRDReportsAssistant
             i = My.Forms.frmProgress.ProgressBarItem1.Maximum
             progressBar.Text = prefix & current & separator & CStr(i)
             My.Forms.frmProgress.ProgressBarItem1.Value = c
-            ' The first report block makes no Sentinel146 call. This one and the later ones do,
+            ' The first report block doesn't set the window's Enabled. This one and the later ones do,
             ' before the window is refreshed.
             My.Forms.frmProgress.Enabled = ComponentRegistry.SettingsReader.GetFlag(22516) <> 0
             My.Forms.frmProgress.Refresh()

@@ -26,7 +26,7 @@ Partial Public Class frmJob
         If Me.ComboBoxOutputFormat.SelectedIndex > IntConstants.GetFlag(107824) Then
             ' The format name is built into a value whose type name is compared. Only a match with
             ' the expected string, together with the destination test below, changes
-            ' SharedHolder0163.
+            ' ComboBoxOutputFormat.
             If InStr(StringResources.GetString(432693), LCase(Strings.Left(ReportRunner.jnCrystalFormatTypes(Me.ComboBoxOutputFormat.SelectedIndex).Name & StringResources.GetString(214256), IntConstants.GetFlag(107828))), CompareMethod.Text) > 0 Then
                 If CompilerServices.Operators.CompareString(Me.ComboBoxDestination.Text, StringResources.GetString(418604), IntConstants.GetFlag(107832) <> 0) <> 0 Then
                     Me.ComboBoxOutputFormat.Text = StringResources.GetString(214276)
@@ -65,7 +65,7 @@ Partial Public Class frmJob
             Me.ComboBoxOutputFormat.SelectedIndex = IntConstants.GetFlag(107912)
             Me.ComboBoxOutputFormat.Enabled = IntConstants.GetFlag(107916) <> 0
             ' The item is added only when the destination differs from the remembered one.
-            ' Reselecting the same destination leaves InstanceHolder0805 untouched.
+            ' Reselecting the same destination leaves TextBoxDestinationWhere untouched.
             If CompilerServices.Operators.CompareString(SharePointCookie, Me.ComboBoxDestination.Text, IntConstants.GetFlag(107920) <> 0) <> 0 Then
                 Me.TextBoxDestinationWhere.Text = StringResources.GetString(435139)
             End If
@@ -101,7 +101,7 @@ Partial Public Class frmJob
             Me.JnButtonHideShowSwap.Visible = IntConstants.GetFlag(107996) <> 0
             Me.CheckBoxArchiveOutput.Enabled = IntConstants.GetFlag(108000) <> 0
             Me.TextBoxCopies.Enabled = IntConstants.GetFlag(108004) <> 0
-            ' This branch alone shows or hides InstanceHolder14711 from the selected template's
+            ' This branch alone shows or hides JnButtonInstances from the selected template's
             ' bShowInstanceButton. The other branches use a fixed flag.
             If My.Forms.frmMAINBatch.bShowInstanceButton Then
                 Me.JnButtonInstances.Visible = IntConstants.GetFlag(108008) <> 0
@@ -129,7 +129,7 @@ Partial Public Class frmJob
             ' alone is already true. Any failure there surfaces even if the first operand decides
             ' the result.
             If Len(Kauri.Convert(strBurstRSFile)) > IntConstants.GetFlag(108056) Or My.Forms.frmMAINBatch.intOption = IntConstants.GetFlag(108060) Then
-                ' The intOption test picks which of two items goes into InstanceHolder0805, then
+                ' The intOption test picks which of two items goes into TextBoxDestinationWhere, then
                 ' both paths apply the same three enable calls below.
                 If My.Forms.frmMAINBatch.intOption = IntConstants.GetFlag(108064) Then
                     Me.TextBoxDestinationWhere.Text = StringResources.GetString(435258)
@@ -144,7 +144,7 @@ Partial Public Class frmJob
             End If
             Me.JnLabelDestinationWhere.Enabled = IntConstants.GetFlag(108084) <> 0
             ' The formatted result is compared with an empty string. An empty result selects one
-            ' caption for InstanceHolder02220, and anything else selects the other.
+            ' caption for JnLabelDestinationWhere, and anything else selects the other.
             If CompilerServices.Operators.CompareString(Replace(Trim(ReportRunner.jnGetJNRRSetting(StringResources.GetString(7014), StringResources.GetString(435460))), StringResources.GetString(573), ""), "", IntConstants.GetFlag(108088) <> 0) = 0 Then
                 Me.JnLabelDestinationWhere.Text = StringResources.GetString(435509)
             Else
@@ -243,7 +243,7 @@ Partial Public Class frmJob
             Me.JnButtonMoreFTPSettings.Visible = IntConstants.GetFlag(108308) <> 0
             Me.JnButtonHideShowSwap.Visible = IntConstants.GetFlag(108312) <> 0
             ' Unlike the other branches, when the count does not match, this adds a value built
-            ' from the resource string and the current item count of Marker103.
+            ' from the resource string and the current item count of TextBoxCharDelimiterSheetName.
             If Not (InStr(LCase(Me.TextBoxCharDelimiterSheetName.Text), LCase(StringResources.GetString(435245)), CompareMethod.Text) > 0) Then
                 Me.TextBoxCharDelimiterSheetName.Text = StringResources.GetString(435245) & Me.TextBoxCharDelimiterSheetName.Text
             End If

@@ -87,7 +87,7 @@ Partial Public Class frmMAINDocumentor
 
                     ComboItemAdder.Add(Me.ComboBoxExFieldNames.Items, strColumnName)
 
-                    ' Only a name that passes this comparison is also passed to KelpProvider.
+                    ' Only a name that passes this comparison is also written to the control's Text.
                     If CompilerServices.Operators.CompareString(strColumnName, StringResources.GetString(203537), IntConstants.GetFlag(36468) <> 0) = 0 Then
 
                         Me.ComboBoxExFieldNames.Text = strColumnName
@@ -145,7 +145,7 @@ Partial Public Class frmMAINDocumentor
 
             Dim bGradientBackground As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(203574))
 
-            ' Both targets receive the same value read from InstanceHolder423.
+            ' Both targets receive the same value read from ColorPickerDropDownDocumentor.
             Me.PanelBackground.BackColor = Me.ColorPickerDropDownDocumentor.SelectedColor
 
             Me.jnDataGridView.BackgroundColor = Me.ColorPickerDropDownDocumentor.SelectedColor

@@ -62,7 +62,7 @@ Partial Public Class frmMAINViewer
             End Try
 
 
-            ' With several IDs, the profile goes to HistoryStack.Push instead of the shared key.
+            ' With several IDs, the profile goes to jnINIViewer.jnINI_SetMultiUserID instead of the shared key.
             If jnCrystal.bSaveMultipleIDs Then
 
                 'Single user of multiple enterprise/projects (one per DSN)

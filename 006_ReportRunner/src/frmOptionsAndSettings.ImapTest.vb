@@ -129,8 +129,8 @@ Partial Class frmOptionsAndSettings
                 GoTo Step1
             End If
         Else
-            ' On this path the user comes from the Holder1013 field and the secret from the
-            ' InstanceHolder13118 field.
+            ' On this path the user comes from the txtSMTPUsername field and the secret from the
+            ' txtSMTPPassword field.
             imap.AuthMethod = Singletons.StringResources.GetString(512960)
             Dim plainLoginResult As Boolean = imap.Login(Trim(Me.txtSMTPUsername.Text), Trim(Me.txtSMTPPassword.Text))
             Me.lblTestMailStatus.Visible = Singletons.IntConstants.GetFlag(125276) <> 0
@@ -164,7 +164,7 @@ Partial Class frmOptionsAndSettings
                 jnFunctions.jnMsgBoxOKWarningExclamation(Singletons.StringResources.GetString(513063) & imap.LastErrorText)
                 Dim msgResult19 As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(513063) & imap.LastErrorText)
             End If
-            ' SingletonHolder0977 is called on the email on both the failure and the success
+            ' The email is disposed on both the failure and the success
             ' branch before Step1.
             email.Dispose()
         Else

@@ -10,7 +10,7 @@ Partial Public Class frmTextEditor
 
 
     ''' <summary>
-    ''' Loads the file whose path is read from the Holder096 control. It opens a cleaned temporary
+    ''' Loads the file whose path is read from the TextBoxFileName control. It opens a cleaned temporary
     ''' copy when it can, and falls back to reading the file directly. It then applies the stored
     ''' syntax scheme.
     ''' </summary>

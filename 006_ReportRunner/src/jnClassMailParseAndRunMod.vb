@@ -306,7 +306,7 @@ Partial Public Class jnClassMailParseAndRun
                                                     bSaved = IntConstants.GetFlag(56340) <> 0
                                                     ' When field 238307 differs from resource 4016, one
                                                     ' successful copy ends the retries. Otherwise the
-                                                    ' file is also sent using ZipArchive.GetText(mail),
+                                                    ' file is also sent using mail.FromAddress,
                                                     ' the same text the From mask is tested against.
                                                     If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(56344) <> 0) <> 0 Then
                                                         Exit While

@@ -295,7 +295,7 @@ Partial Module jnFunctions
                                     ' value keeps its marker and takes the second set.
                                     If CompilerServices.Operators.CompareString(Strings.Left(strCleanValue, IntConstants.GetFlag(145448)), StringResources.GetString(6676), IntConstants.GetFlag(145452) <> 0) = IntConstants.GetFlag(145456) And CompilerServices.Operators.CompareString(Right(strCleanValue, IntConstants.GetFlag(145460)), StringResources.GetString(6676), IntConstants.GetFlag(145464) <> 0) = IntConstants.GetFlag(145468) Then
                                         strCleanValue = Replace(strCleanValue, StringResources.GetString(6676), "")
-                                        ' Each class returned by SharedHolder079 has its own
+                                        ' Each class returned by Len has its own
                                         ' opening markup. Class 0 is written as a fixed
                                         ' string, and the value itself is left out.
                                         Select Case Len(strCleanValue)

@@ -123,7 +123,7 @@ Module jnNews
             Else
                 Dim bLogNotOnSet As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(673099))
                 ' Only a file that exists gets the date comparison. Its date is read with
-                ' FileDateReader.Read, and the current time with Clock.GetNow.
+                ' File.GetLastWriteTime, and the current time with DateTime.Now.
                 If IO.File.Exists(sNewsPath) Then
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(673136))
                     Dim dtNewsFileDate As DateTime = IO.File.GetLastWriteTime(sNewsPath)
@@ -216,7 +216,7 @@ NewsLoaded:
                 End If
 
                 Dim bLogReset As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(673798))
-                ' DefaultHolder132.Run is called only after the state and interval are set for the
+                ' Application.DoEvents is called only after the state and interval are set for the
                 ' matching product. A product that matches none of the names still reaches this
                 ' call.
                 Application.DoEvents()
@@ -235,7 +235,7 @@ NewsDone:
 
     ''' <summary>
     ''' Runs on each tick to show the next record with its category image. It does nothing when
-    ''' ControlQuery.Check fails for the current product's control. Any error ends in the same
+    ''' the current product's control is not Enabled. Any error ends in the same
     ''' fallback display as running past the end of the list.
     ''' </summary>
     Friend Sub jnLoadANewsRecord()
@@ -247,7 +247,7 @@ NewsDone:
             sProductShortName = LCase(My.Application.gProductShortName)
 
             If CompilerServices.Operators.CompareString(sProductShortName, StringResources.GetString(2829), IntConstants.GetFlag(151912) <> 0) = 0 Then
-                ' If the control does not pass ControlQuery.Check, the tick exits before the index
+                ' If the control is not Enabled, the tick exits before the index
                 ' moves. Skipped ticks therefore never skip records.
                 If Not My.Forms.frmMAINBatch.Timer1.Enabled Then
                     Exit Sub
@@ -288,8 +288,8 @@ NewsDone:
                     My.Forms.frmMAINBatch.lblBarStatus.Text = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(aJNReportRunnerNews, intLastJNReportRunnerNewsRecord)), IntConstants.GetFlag(151944), StringResources.GetString(205412)))
                     My.Forms.frmMAINBatch.lblBarStatus.Tooltip = Convert.ToString(SingletonHolder1388.GetItem(aJNReportRunnerNews, intLastJNReportRunnerNewsRecord))
                     ' The category key is read back from the control with
-                    ' SingletonHolder03913.GetText after SetText above, not from the raw record.
-                    ' If this read moves above SetText, the icon is chosen from the previous
+                    ' the Tooltip after the Text is set above, not from the raw record.
+                    ' If this read moves above that, the icon is chosen from the previous
                     ' tick's text, so each record would get the icon of the record before it.
                     sCurrentLine = LCase(jnFunctions.jnParseField(Convert.ToString(My.Forms.frmMAINBatch.lblBarStatus.Tooltip), IntConstants.GetFlag(151948), StringResources.GetString(205412)))
                     ' This chain maps the key to an image for the label tag. The first match wins.

@@ -197,7 +197,7 @@ Namespace My
             '************************************************************************************************
             gSMTPServer = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6788), StringResources.GetString(6815))
             ' Each SMTP value follows the same rule: the "not set" marker gives a built-in
-            ' default, and anything else is fetched again through BriskAnchor.GetString rather
+            ' default, and anything else is fetched again through ReportRunner.jnGetJNRRSettingDECRYPTED rather
             ' than using the raw value read above.
             If CompilerServices.Operators.CompareString(UCase(gSMTPServer), UCase(StringResources.GetString(573)), IntConstants.GetFlag(480) <> 0) = 0 Then
                 gSMTPServer = StringResources.GetString(6838)
