@@ -70,7 +70,7 @@ Partial Module ReportRunner
                         ' returned.
                         arrFileNames.Sort()
                         For intIndex As Integer = IntConstants.GetFlag(170236) To arrFileNames.Count - IntConstants.GetFlag(170232) Step IntConstants.GetFlag(170240)
-                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759567) & Convert.ToString(SingletonHolder1388.GetItem(arrFileNames, intIndex)))
+                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759567) & Convert.ToString(arrFileNames(intIndex)))
                         Next
                     End If
 
@@ -119,7 +119,7 @@ Partial Module ReportRunner
                             arrAttachments.Add(strFileNameIn)
                         End If
                         For intIndex As Integer = IntConstants.GetFlag(170280) To arrFileNames.Count - IntConstants.GetFlag(170276) Step IntConstants.GetFlag(170284)
-                            arrAttachments.Add(Convert.ToString(SingletonHolder1388.GetItem(arrFileNames, intIndex)))
+                            arrAttachments.Add(Convert.ToString(arrFileNames(intIndex)))
                         Next
                         If CompilerServices.Operators.CompareString(strAttachmentOption, StringResources.GetString(623777), IntConstants.GetFlag(170288) <> 0) = 0 Then
                             arrAttachments.Add(strFileNameIn)
@@ -133,7 +133,7 @@ Partial Module ReportRunner
                         ' previous attachments in place.
                         jnMail.strMailArrayListFileAttachments.Clear()
                         For intIndex As Integer = IntConstants.GetFlag(170300) To arrAttachments.Count - IntConstants.GetFlag(170296) Step IntConstants.GetFlag(170304)
-                            jnMail.strMailArrayListFileAttachments.Add(Convert.ToString(SingletonHolder1388.GetItem(arrAttachments, intIndex)))
+                            jnMail.strMailArrayListFileAttachments.Add(Convert.ToString(arrAttachments(intIndex)))
                         Next
                         ' The temporary list is released only after its items have been copied
                         ' into the mail list.
@@ -183,19 +183,19 @@ Partial Module ReportRunner
                     Else
                         arrFileNames.Sort()
                         For intIndex As Integer = IntConstants.GetFlag(170328) To arrFileNames.Count - IntConstants.GetFlag(170324) Step IntConstants.GetFlag(170332)
-                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759567) & Convert.ToString(SingletonHolder1388.GetItem(arrFileNames, intIndex)))
+                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759567) & Convert.ToString(arrFileNames(intIndex)))
                         Next
                     End If
 
                     Dim arrAttachments As ArrayList = New ArrayList()
                     For intIndex As Integer = IntConstants.GetFlag(170340) To arrFileNames.Count - IntConstants.GetFlag(170336) Step IntConstants.GetFlag(170344)
-                        arrAttachments.Add(Convert.ToString(SingletonHolder1388.GetItem(arrFileNames, intIndex)))
+                        arrAttachments.Add(Convert.ToString(arrFileNames(intIndex)))
                     Next
                     arrAttachments = jnFunctions.jnArrayList_RemoveDuplicates(arrAttachments, IntConstants.GetFlag(170348) <> 0)
 
                     jnMail.strMailArrayListFileAttachments.Clear()
                     For intIndex As Integer = IntConstants.GetFlag(170356) To arrAttachments.Count - IntConstants.GetFlag(170352) Step IntConstants.GetFlag(170360)
-                        jnMail.strMailArrayListFileAttachments.Add(Convert.ToString(SingletonHolder1388.GetItem(arrAttachments, intIndex)))
+                        jnMail.strMailArrayListFileAttachments.Add(Convert.ToString(arrAttachments(intIndex)))
                     Next
                     arrAttachments.Clear()
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(760232))
@@ -236,7 +236,7 @@ Partial Module ReportRunner
                     Else
                         arrFileNames.Sort()
                         For intIndex As Integer = IntConstants.GetFlag(170384) To arrFileNames.Count - IntConstants.GetFlag(170380) Step IntConstants.GetFlag(170388)
-                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(760558) & Convert.ToString(SingletonHolder1388.GetItem(arrFileNames, intIndex)))
+                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(760558) & Convert.ToString(arrFileNames(intIndex)))
                         Next
                     End If
 
@@ -257,7 +257,7 @@ Partial Module ReportRunner
                         arrMergeFiles.Add(strFileNameIn)
                     End If
                     For intIndex As Integer = IntConstants.GetFlag(170404) To arrFileNames.Count - IntConstants.GetFlag(170400) Step IntConstants.GetFlag(170408)
-                        arrMergeFiles.Add(Convert.ToString(SingletonHolder1388.GetItem(arrFileNames, intIndex)))
+                        arrMergeFiles.Add(Convert.ToString(arrFileNames(intIndex)))
                     Next
                     If CompilerServices.Operators.CompareString(strAttachmentOption, StringResources.GetString(623777), IntConstants.GetFlag(170412) <> 0) = 0 Then
                         arrMergeFiles.Add(strFileNameIn)

@@ -156,7 +156,7 @@ Partial Module ReportRunner
             bIsAParameterBurst = Holder0992.Evaluate(dtBatch, StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159400)))
             ' The sort column is chosen from a field of a fixed row, and the rule loop then
             ' runs in that order.
-            If IsNumeric(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159404)), StringResources.GetString(456467)))) Then
+            If IsNumeric(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159404))(StringResources.GetString(456467)))) Then
                 dtBatch = SingletonHolder11514.Order(dtBatch, StringResources.GetString(464981))
             Else
                 dtBatch = SingletonHolder11514.Order(dtBatch, StringResources.GetString(465691))
@@ -171,14 +171,14 @@ Partial Module ReportRunner
             ' Clears the result field of every row that does not hold the preserved value, so
             ' results from an earlier run do not show through.
             For i = IntConstants.GetFlag(159420) To dtBatch.Rows.Count - IntConstants.GetFlag(159416) Step IntConstants.GetFlag(159428)
-                If CompilerServices.Operators.CompareString(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967))), StringResources.GetString(48902), IntConstants.GetFlag(159424) <> 0) <> 0 Then
+                If CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967))), StringResources.GetString(48902), IntConstants.GetFlag(159424) <> 0) <> 0 Then
                     Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), "")
                 End If
             Next
             Application.DoEvents()
 
             ' *** Web portal user
-            strWebPortalUserName = Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159432)), StringResources.GetString(468619)))
+            strWebPortalUserName = Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159432))(StringResources.GetString(468619)))
             ' And evaluates both comparisons. Only a user name that is neither blank nor the
             ' reserved value counts as a web portal run.
             If CompilerServices.Operators.CompareString(strWebPortalUserName, StringResources.GetString(573), IntConstants.GetFlag(159436) <> 0) <> IntConstants.GetFlag(159440) And CompilerServices.Operators.CompareString(strWebPortalUserName, "", IntConstants.GetFlag(159444) <> 0) <> IntConstants.GetFlag(159448) Then
@@ -188,7 +188,7 @@ Partial Module ReportRunner
                 jnstrFileDateTimeStamp = ""
                 jnstrMailDateTimeStamp = ""
                 bLastReturnCode = ReportRunner.jnJNRR_XREF_FileUpdate(StringResources.GetString(718212) & DriftwoodSlot.GetLocation(strBatchFileName) & StringResources.GetString(10311) & IO.Path.GetFileName(strProductLogFileName))
-                strFolderSetting = IO.Path.GetDirectoryName(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159452)), StringResources.GetString(212367))))
+                strFolderSetting = IO.Path.GetDirectoryName(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159452))(StringResources.GetString(212367))))
                 ' The folder is compared only when the folder field contains this marker. Only
                 ' the text after the marker is kept.
                 If InStr(Trim(UCase(strFolderSetting)), UCase(StringResources.GetString(500242)), CompareMethod.Text) > 0 Then
@@ -274,7 +274,7 @@ Partial Module ReportRunner
                 strStatusParts(IntConstants.GetFlag(159548)) = StringResources.GetString(112649)
                 strStatusParts(IntConstants.GetFlag(159552)) = CStr(dtBatch.Rows.Count)
                 strStatusParts(IntConstants.GetFlag(159556)) = StringResources.GetString(471757)
-                strStatusParts(IntConstants.GetFlag(159560)) = IO.Path.GetFileName(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(247565))))
+                strStatusParts(IntConstants.GetFlag(159560)) = IO.Path.GetFileName(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565))))
                 strStatusParts(IntConstants.GetFlag(159564)) = StringResources.GetString(471772)
                 lblStatus.Text = SharedHolder107.Join(strStatusParts)
                 ' VB's / operator divides as floating point, so the rule position over the
@@ -286,19 +286,19 @@ Partial Module ReportRunner
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469190))
                 bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(My.Forms.frmSplashScreenBatch.lblStatus.Text)
                 bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469190))
-                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469245) & LCase(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(247565)))))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469245) & LCase(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))))
                 My.Application.DoEvents()
 
                 ' Rows whose result field matches this value are not run at all, but the mail
                 ' check at the end of the loop still applies to them.
-                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967)))), StringResources.GetString(47448), IntConstants.GetFlag(159580) <> 0) = 0 Then
+                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967)))), StringResources.GetString(47448), IntConstants.GetFlag(159580) <> 0) = 0 Then
                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469260))
-                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(456467))), StringResources.GetString(296225), IntConstants.GetFlag(159584) <> 0) = IntConstants.GetFlag(159588) And bIsAParameterBurst Then
+                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456467))), StringResources.GetString(296225), IntConstants.GetFlag(159584) <> 0) = IntConstants.GetFlag(159588) And bIsAParameterBurst Then
                     Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(469444))
                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469497))
                 Else
                     ' *** Notification report
-                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(247565)))) Then
+                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))) Then
                         ReportRunner.bIsANotificationReport = IntConstants.GetFlag(159592) <> 0
                         bIsANotificationReport = IntConstants.GetFlag(159596) <> 0
                         strNotificationReportXMLFileSaveAs = strBatchFileName
@@ -317,7 +317,7 @@ Partial Module ReportRunner
                         End Try
                         ' A notification counts as a burst notification when the batch is a
                         ' parameter burst or a fixed row names a burst group file.
-                        If bIsAParameterBurst Or Len(Trim(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159608)), StringResources.GetString(456209))))) > IntConstants.GetFlag(159612) Then
+                        If bIsAParameterBurst Or Len(Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159608))(StringResources.GetString(456209))))) > IntConstants.GetFlag(159612) Then
                             bIsABurstNotificationReport = IntConstants.GetFlag(159616) <> 0
                         End If
                     Else
@@ -357,8 +357,8 @@ Partial Module ReportRunner
                     ' A rule that names a burst group file that does not exist is marked as an
                     ' error. Its date field is cleared, and the jump goes to the shared result
                     ' logging.
-                    If Len(Trim(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(456209))))) > IntConstants.GetFlag(159644) Then
-                        strBurstGroupFile = My.Application.gAppDataBurstingFolder & StringResources.GetString(6679) & Trim(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(456209))))
+                    If Len(Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456209))))) > IntConstants.GetFlag(159644) Then
+                        strBurstGroupFile = My.Application.gAppDataBurstingFolder & StringResources.GetString(6679) & Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456209))))
                         If IO.File.Exists(strBurstGroupFile) Then
                             bIsAGroupBurst = IntConstants.GetFlag(159648) <> 0
                             bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469970))
@@ -378,7 +378,7 @@ Partial Module ReportRunner
                         dtBurstGroup = New DataTable()
                         dtBurstGroup = InstanceHolder202.Load(strBurstGroupFile)
                         dvBurstGroup = New DataView(dtBurstGroup)
-                        strBurstGroupType = LCase(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetItem(dvBurstGroup, IntConstants.GetFlag(159656)), StringResources.GetString(406117)))))
+                        strBurstGroupType = LCase(Trim(Convert.ToString(dvBurstGroup(IntConstants.GetFlag(159656))(StringResources.GetString(406117)))))
                         ' This group type is recorded as a warning with a time stamp, and no
                         ' delivery is attempted.
                         If CompilerServices.Operators.CompareString(strBurstGroupType, StringResources.GetString(215028), IntConstants.GetFlag(159660) <> 0) = 0 Then
@@ -417,7 +417,7 @@ RestartGroupScan:
                                 ' carrying on would skip the next entry and read past the
                                 ' shortened list.
                                 For intGroupIndex = IntConstants.GetFlag(159676) To jnRRBatchBurstingGroupValuesArrayList.Count - IntConstants.GetFlag(159672) Step IntConstants.GetFlag(159684)
-                                    strGroupKey = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(jnRRBatchBurstingGroupValuesArrayList, intGroupIndex)), IntConstants.GetFlag(159680), StringResources.GetString(292861)))
+                                    strGroupKey = Trim(jnFunctions.jnParseField(Convert.ToString(jnRRBatchBurstingGroupValuesArrayList(intGroupIndex)), IntConstants.GetFlag(159680), StringResources.GetString(292861)))
                                     ' An entry is kept only when its key is found in this view
                                     ' column.
                                     If Not InstanceHolder03212.Contains(dvBurstGroup, StringResources.GetString(425420), strGroupKey) Then
@@ -440,9 +440,9 @@ RestartGroupScan:
                                 ' and only when the rule has no address of its own. It is
                                 ' reset for each rule, so it never carries over from an
                                 ' earlier rule.
-                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(456249)))), "", IntConstants.GetFlag(159688) <> 0) = 0 Then
+                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456249)))), "", IntConstants.GetFlag(159688) <> 0) = 0 Then
                                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(471096))
-                                    strAlternateAddress = InstanceHolder07916.Parse(Trim(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(247565)))))
+                                    strAlternateAddress = InstanceHolder07916.Parse(Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))))
                                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(718602))
                                 End If
                                 My.Forms.frmSplashScreenBatch.lblStatus.Text = StringResources.GetString(718709)
@@ -460,7 +460,7 @@ RestartGroupScan:
                                         AudioContext.Increment(intPauseEvery)
                                     End If
                                     My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = CInt(My.Forms.frmSplashScreenBatch.ProgressBarX1.Value) + IntConstants.GetFlag(159716)
-                                    strBurstAddress = Replace(Convert.ToString(SingletonHolder1388.GetItem(jnRRBatchBurstingGroupValuesArrayList, intBurstIndex)), StringResources.GetString(471452), "")
+                                    strBurstAddress = Replace(Convert.ToString(jnRRBatchBurstingGroupValuesArrayList(intBurstIndex)), StringResources.GetString(471452), "")
                                     strBurstAddress = Replace(strBurstAddress, StringResources.GetString(15095), StringResources.GetString(471475))
                                     ' The rewrite applied to the burst address depends on this
                                     ' prefix. Every branch leaves strBurstAddress not Nothing.
@@ -490,7 +490,7 @@ RestartGroupScan:
                                         strBurstAddress = Replace(strBurstAddress, StringResources.GetString(471499), StringResources.GetString(471542))
                                         strBurstAddress = If(strBurstAddress, "")
                                     End If
-                                    vBurstValue = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(jnRRBatchBurstingGroupValuesArrayList, intBurstIndex)), IntConstants.GetFlag(159752), StringResources.GetString(292861)))
+                                    vBurstValue = Trim(jnFunctions.jnParseField(Convert.ToString(jnRRBatchBurstingGroupValuesArrayList(intBurstIndex)), IntConstants.GetFlag(159752), StringResources.GetString(292861)))
                                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(718808) & strBurstAddress)
                                     Dim lblBurstStatus As Label = My.Forms.frmSplashScreenBatch.lblStatus
                                     Dim strBurstParts As String() = New String(IntConstants.GetFlag(159756) - 1) {}
@@ -504,7 +504,7 @@ RestartGroupScan:
                                     lblBurstStatus.Text = SharedHolder107.Join(strBurstParts)
 
                                     strMailAddress = ""
-                                    strMailAddress = Trim(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(456249))))
+                                    strMailAddress = Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456249))))
                                     strMailMode = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(471777))
                                     Dim strMailModeCase As String = strMailMode
                                     ' Each mail mode rewrites the rule's address and the
@@ -646,7 +646,7 @@ RestartGroupScan:
 ' group call come here too, so their result is still logged.
 RuleFinished:
                     My.Application.DoEvents()
-                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473084) & Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967))))
+                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473084) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967))))
                     My.Application.DoEvents()
                 End If
 
@@ -674,7 +674,7 @@ RuleFinished:
                     ' the row that takes a failure text is addressed relative to the end of
                     ' that loop. The merge and post-batch steps below use the same offset.
                     Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159976)), StringResources.GetString(455967), StringResources.GetString(473099))
-                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159980)), StringResources.GetString(455967))))
+                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159980))(StringResources.GetString(455967))))
                 End If
                 bThereIsMailToSend = IntConstants.GetFlag(159984) <> 0
             End If
@@ -689,7 +689,7 @@ RuleFinished:
                 ' called.
                 If Not ReportRunner.jnDoPDFProcessing() Then
                     Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159992)), StringResources.GetString(455967), StringResources.GetString(473497))
-                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159996)), StringResources.GetString(455967))))
+                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159996))(StringResources.GetString(455967))))
                 End If
             End If
 
@@ -698,9 +698,9 @@ RuleFinished:
                 My.Forms.frmSplashScreenBatch.lblStatus.Text = StringResources.GetString(719204)
                 My.Application.DoEvents()
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473665))
-                If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160000)), StringResources.GetString(212462)))) Then
+                If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160000))(StringResources.GetString(212462)))) Then
                     Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160004)), StringResources.GetString(455967), StringResources.GetString(473694))
-                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160008)), StringResources.GetString(455967))))
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160008))(StringResources.GetString(455967))))
                 End If
             End If
 
@@ -716,7 +716,7 @@ RuleFinished:
             ' the summary and the follow-up steps.
             If CompilerServices.Operators.CompareString(strPostBatchFile, "", IntConstants.GetFlag(160020) <> 0) <> 0 AndAlso Not InstanceHolder1283.Run(strPostBatchFile) Then
                 Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160024)), StringResources.GetString(455967), StringResources.GetString(719235))
-                bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(SingletonHolder0742.GetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160028)), StringResources.GetString(455967))))
+                bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160028))(StringResources.GetString(455967))))
                 Environment.Exit(IntConstants.GetFlag(160032))
             End If
             My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = My.Forms.frmSplashScreenBatch.ProgressBarX1.Maximum

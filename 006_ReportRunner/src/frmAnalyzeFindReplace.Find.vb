@@ -108,7 +108,7 @@ Partial Public Class frmAnalyzeFindReplace
         Exit Sub
       End If
 
-      Me.jnLoadFoundFileListIfStringFound(Convert.ToString(SingletonHolder1388.GetItem(aArrayListOfBatchXMLFiles, iLoadThis)), strType)
+      Me.jnLoadFoundFileListIfStringFound(Convert.ToString(aArrayListOfBatchXMLFiles(iLoadThis)), strType)
     Next
   End Sub
 

@@ -84,7 +84,7 @@ Partial Public Class frmCrystalViewerExportOptions
                 oComboItem.Image = StaticHolder0592.GetValue()
             End If
 
-            ComboItemAdder.Add(Me.ComboBoxOutputFormat.Items, oComboItem)
+            Me.ComboBoxOutputFormat.Items.Add(oComboItem)
             oComboItem.Dispose()
         Next i
 

@@ -27,7 +27,7 @@ Partial Public Class frmCrystalViewerExportOptions
                         ' A match in any position suppresses storing the folder.
                         If Me.ComboBoxPreviousOutputFolders.Items.Count > IntConstants.GetFlag(38492) Then
                             For index As Integer = IntConstants.GetFlag(38500) To Me.ComboBoxPreviousOutputFolders.Items.Count - IntConstants.GetFlag(38496) Step IntConstants.GetFlag(38512)
-                                If CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder1344.Invoke(Me.ComboBoxPreviousOutputFolders.Items, index)))), LCase(IO.Path.GetDirectoryName(Trim(Me.TextBoxDestinationWhere.Text))), IntConstants.GetFlag(38504) <> 0) = 0 Then
+                                If CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(Me.ComboBoxPreviousOutputFolders.Items(index)))), LCase(IO.Path.GetDirectoryName(Trim(Me.TextBoxDestinationWhere.Text))), IntConstants.GetFlag(38504) <> 0) = 0 Then
                                     found = IntConstants.GetFlag(38508) <> 0
                                 End If
                             Next
@@ -72,7 +72,7 @@ Partial Public Class frmCrystalViewerExportOptions
                     ' Empty slots are skipped, so the list order follows the slot numbers with the
                     ' gaps removed.
                     If CompilerServices.Operators.CompareString(folder, "", IntConstants.GetFlag(38548) <> 0) <> 0 Then
-                        ComboItemAdder.Invoke(Me.ComboBoxPreviousOutputFolders.Items, folder)
+                        Me.ComboBoxPreviousOutputFolders.Items.Add(folder)
                     Else
                         ' The empty slot is written back as an empty string, so the key holds a
                         ' stored value for later reads.

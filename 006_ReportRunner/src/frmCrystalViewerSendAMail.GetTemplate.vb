@@ -25,13 +25,13 @@ Partial Class frmCrystalViewerSendAMail
         For i As Integer = IntConstants.GetFlag(132756) To fileNameList.Count - IntConstants.GetFlag(132752) Step IntConstants.GetFlag(132760)
             ' Entries are rewritten in place by index, so the list keeps its order and count for
             ' the binding below.
-            StaticHolder0812.SetItem(fileNameList, i, Replace(Convert.ToString(SingletonHolder1388.GetItem(fileNameList, i)), My.Application.gAppSettingsFolder & StringResources.GetString(535786), ""))
+            fileNameList(i) = Replace(Convert.ToString(fileNameList(i)), My.Application.gAppSettingsFolder & StringResources.GetString(535786), "")
         Next
 
         ' The picker's item count comes from the form height times a factor, so a taller form
         ' shows more rows.
         My.Forms.frmActiveDirectoryGroups.Height = CInt(CInt((Me.Height * IntConstants.GetIntFactor(132764))))
-        PanMarker.BindList(My.Forms.frmActiveDirectoryGroups, fileNameList)
+        My.Forms.frmActiveDirectoryGroups.BindList(fileNameList)
         My.Forms.frmActiveDirectoryGroups.CheckedListBox1.SelectionMode = CType(IntConstants.GetFlag(132772), SelectionMode)
         My.Forms.frmActiveDirectoryGroups.CheckedListBox1.CheckOnClick = IntConstants.GetFlag(132776) <> 0
 
@@ -51,25 +51,25 @@ Partial Class frmCrystalViewerSendAMail
                 For ii As Integer = IntConstants.GetFlag(132792) To fileNameList.Count - IntConstants.GetFlag(132788) Step IntConstants.GetFlag(132860)
                     Select Case ii
                         Case 0
-                            Me.TextBoxToAddress.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Me.TextBoxToAddress.Text = Convert.ToString(fileNameList(ii))
                         Case 1
-                            Me.TextBoxCCAddress.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Me.TextBoxCCAddress.Text = Convert.ToString(fileNameList(ii))
                         Case 2
-                            Me.TextBoxBCCAddress.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Me.TextBoxBCCAddress.Text = Convert.ToString(fileNameList(ii))
                         Case 3
-                            Me.TextBoxSubject.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Me.TextBoxSubject.Text = Convert.ToString(fileNameList(ii))
                         Case 4
-                            Me.TextBoxToName.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Me.TextBoxToName.Text = Convert.ToString(fileNameList(ii))
                         Case 5
-                            Me.TextBoxFromAddress.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Me.TextBoxFromAddress.Text = Convert.ToString(fileNameList(ii))
                         Case 6
-                            Me.TextBoxFromName.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Me.TextBoxFromName.Text = Convert.ToString(fileNameList(ii))
                         Case 7
-                            Me.TextBoxAttachmentFileName.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Me.TextBoxAttachmentFileName.Text = Convert.ToString(fileNameList(ii))
                         Case 8
                             ' Only the first matching value is applied. A value that matches none
                             ' leaves every option as it was.
-                            Dim tempVer As String = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii))
+                            Dim tempVer As String = Convert.ToString(fileNameList(ii))
 
                             If CompilerServices.Operators.CompareString(tempVer, StringResources.GetString(214276), IntConstants.GetFlag(132796) <> 0) = 0 Then
                                 Me.RadioButtonPDF.Checked = IntConstants.GetFlag(132800) <> 0
@@ -92,12 +92,12 @@ Partial Class frmCrystalViewerSendAMail
                         Case 9
                             ' The first list line is built without the count, unlike every later
                             ' one.
-                            Me.TextBoxMailMessage.Text = Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii)) & StringResources.GetString(207922)
+                            Me.TextBoxMailMessage.Text = Convert.ToString(fileNameList(ii)) & StringResources.GetString(207922)
                         Case Else
                             ' From the second list line on, the list box's current item count is
                             ' built into each entry, so the result depends on what the list
                             ' already holds when loading starts.
-                            Me.TextBoxMailMessage.Text = Me.TextBoxMailMessage.Text & Convert.ToString(SingletonHolder1388.GetItem(fileNameList, ii)) & StringResources.GetString(207922)
+                            Me.TextBoxMailMessage.Text = Me.TextBoxMailMessage.Text & Convert.ToString(fileNameList(ii)) & StringResources.GetString(207922)
                     End Select
                 Next
             End If

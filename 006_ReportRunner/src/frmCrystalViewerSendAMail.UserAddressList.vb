@@ -31,7 +31,7 @@ Partial Public Class frmCrystalViewerSendAMail
             ' Built exactly as the entry added above, so the current recipients can match an
             ' item in the picker.
             My.Forms.frmActiveDirectoryGroups.ListValuesAlreadySelected = Trim(Me.TextBoxToAddress.Text) & StringResources.GetString(205412) & Trim(Me.TextBoxCCAddress.Text)
-            PanMarker.BindList(My.Forms.frmActiveDirectoryGroups, arrFiles)
+            My.Forms.frmActiveDirectoryGroups.BindList(arrFiles)
             My.Forms.frmActiveDirectoryGroups.CheckedListBox1.SelectionMode = CType(IntConstants.GetFlag(132624), SelectionMode)
             My.Forms.frmActiveDirectoryGroups.CheckedListBox1.CheckOnClick = IntConstants.GetFlag(132628) <> 0
             My.Forms.frmActiveDirectoryGroups.bAllowEditing = IntConstants.GetFlag(132632) <> 0
@@ -51,7 +51,7 @@ Partial Public Class frmCrystalViewerSendAMail
             ' the picker are what gets stored.
             arrFiles.Clear()
             For index As Integer = IntConstants.GetFlag(132656) To InstanceHolder1367.GetCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox()))).Count - IntConstants.GetFlag(132652) Step IntConstants.GetFlag(132660)
-                arrFiles.Add(Convert.ToString(SingletonHolder0644.GetItem(InstanceHolder1367.GetCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox()))), index)))
+                arrFiles.Add(Convert.ToString(InstanceHolder1367.GetCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox())))(index)))
             Next
             ' The picker list is disposed only after its items are copied out above; reading
             ' them afterwards would be too late.

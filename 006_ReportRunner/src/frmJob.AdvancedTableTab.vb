@@ -233,12 +233,12 @@ Partial Public Class frmJob
                     ' Walks every object of every main report section by index to find
                     ' subreports. Their tables are listed after the main report's tables.
                     For nSection = IntConstants.GetFlag(109240) To rptDoc.ReportDefinition.Sections.Count - IntConstants.GetFlag(109236) Step IntConstants.GetFlag(109376)
-                        For nObject = IntConstants.GetFlag(109248) To SelfHolder0143.GetItem(rptDoc.ReportDefinition.Sections, nSection).ReportObjects.Count - IntConstants.GetFlag(109244) Step IntConstants.GetFlag(109372)
-                            rSECA = SelfHolder0143.GetItem(rptDoc.ReportDefinition.Sections, nSection)
+                        For nObject = IntConstants.GetFlag(109248) To rptDoc.ReportDefinition.Sections(nSection).ReportObjects.Count - IntConstants.GetFlag(109244) Step IntConstants.GetFlag(109372)
+                            rSECA = rptDoc.ReportDefinition.Sections(nSection)
                             ' The cast below is valid only for objects of the subreport kind.
                             ' CType throws InvalidCastException on any other object.
-                            If CInt(Token012.GetItem(rSECA.ReportObjects, nObject).Kind) = IntConstants.GetFlag(109252) Then
-                                Dim oSubreport As SubreportObject = CType(Token012.GetItem(rSECA.ReportObjects, nObject), SubreportObject)
+                            If CInt(rSECA.ReportObjects(nObject).Kind) = IntConstants.GetFlag(109252) Then
+                                Dim oSubreport As SubreportObject = CType(rSECA.ReportObjects(nObject), SubreportObject)
                                 ' Opened by the name held on the subreport object.
                                 rSubDoc = oSubreport.OpenSubreport(oSubreport.SubreportName)
                                 rTables = rSubDoc.Database.Tables

@@ -34,7 +34,7 @@ Partial Public Class frmJob
 
                 ' Binding happens after ListValuesAlreadySelected is set, so the preselection
                 ' is in place when the list is filled.
-                PanMarker.BindList(My.Forms.frmActiveDirectoryGroups, tmpBrowse)
+                My.Forms.frmActiveDirectoryGroups.BindList(tmpBrowse)
 
                 My.Forms.frmActiveDirectoryGroups.CheckedListBox1.SelectionMode = CType(IntConstants.GetFlag(108712), SelectionMode)
                 My.Forms.frmActiveDirectoryGroups.CheckedListBox1.CheckOnClick = IntConstants.GetFlag(108716) <> 0
@@ -135,7 +135,7 @@ Partial Public Class frmJob
 
                 My.Forms.frmActiveDirectoryGroups.ListValuesAlreadySelected = Replace(Me.TextBoxDestinationWhere.Text, StringResources.GetString(141121), StringResources.GetString(15098))
 
-                PanMarker.BindList(My.Forms.frmActiveDirectoryGroups, tmpBrowse)
+                My.Forms.frmActiveDirectoryGroups.BindList(tmpBrowse)
 
                 My.Forms.frmActiveDirectoryGroups.CheckedListBox1.SelectionMode = CType(IntConstants.GetFlag(108796), SelectionMode)
                 My.Forms.frmActiveDirectoryGroups.CheckedListBox1.CheckOnClick = IntConstants.GetFlag(108800) <> 0
@@ -156,7 +156,7 @@ Partial Public Class frmJob
                 tmpBrowse.Clear()
 
                 For iItem As Integer = IntConstants.GetFlag(108820) To InstanceHolder1367.GetItemCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox()))).Count - IntConstants.GetFlag(108816) Step IntConstants.GetFlag(108824)
-                    Dim iItemAdded As Integer = tmpBrowse.Add(Convert.ToString(SingletonHolder0644.GetItem(InstanceHolder1367.GetItemCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox()))), iItem)))
+                    Dim iItemAdded As Integer = tmpBrowse.Add(Convert.ToString(InstanceHolder1367.GetItemCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox())))(iItem)))
                 Next
 
                 ' Items are copied above, before the list is disposed.

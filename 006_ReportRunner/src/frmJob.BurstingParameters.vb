@@ -126,17 +126,17 @@ Partial Public Class frmJob
                     Dim sBurstByFolder As String = LCase(Singletons.StringResources.GetString(217220))
                     If jnBurstDataView.Count > Singletons.IntConstants.GetFlag(106604) Then
 
-                        sBurstByFolder = LCase(Trim(Singletons.Token132.ToText(Singletons.InstanceHolder0739.GetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106608)), Singletons.StringResources.GetString(406117)))))
+                        sBurstByFolder = LCase(Trim(System.Convert.ToString(jnBurstDataView(Singletons.IntConstants.GetFlag(106608))(Singletons.StringResources.GetString(406117)))))
                     End If
 
-                    If CompilerServices.Operators.CompareString(LCase(Singletons.Token132.ToText(Singletons.StaticHolder083.GetSelectedItem(Singletons.Sentinel027.GetBurstByFolderBox(Me)))), Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106612) <> 0) = 0 Then
+                    If CompilerServices.Operators.CompareString(LCase(System.Convert.ToString(Singletons.StaticHolder083.GetSelectedItem(Singletons.Sentinel027.GetBurstByFolderBox(Me)))), Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106612) <> 0) = 0 Then
                         sBurstByFolder = Singletons.StringResources.GetString(215028)
                     End If
                     ' For these two folder types an existing row is deleted before parameters are
                     ' added. The count check keeps an empty view from being indexed.
                     If CompilerServices.Operators.CompareString(sBurstByFolder, Singletons.StringResources.GetString(226583), Singletons.IntConstants.GetFlag(106616) <> 0) = Singletons.IntConstants.GetFlag(106620) Or CompilerServices.Operators.CompareString(sBurstByFolder, Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106624) <> 0) = Singletons.IntConstants.GetFlag(106628) Then
                         If jnBurstDataView.Count > Singletons.IntConstants.GetFlag(106632) Then
-                            Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106636)).Delete()
+                            jnBurstDataView(Singletons.IntConstants.GetFlag(106636)).Delete()
                         End If
                     End If
 
@@ -150,7 +150,7 @@ Partial Public Class frmJob
                         bOK = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425320))
                         ' The key is cut out of the parameter text. A key already present in the
                         ' view is skipped, so running this again does not duplicate rows.
-                        Dim sBurstKeyValue As String = Trim(jnFunctions.jnParseField(Singletons.Token132.ToText(Singletons.SingletonHolder1388.GetItem(ParameterFieldsInReport, i)), Singletons.IntConstants.GetFlag(106648), Singletons.StringResources.GetString(292861)))
+                        Dim sBurstKeyValue As String = Trim(jnFunctions.jnParseField(System.Convert.ToString(ParameterFieldsInReport(i)), Singletons.IntConstants.GetFlag(106648), Singletons.StringResources.GetString(292861)))
                         Dim bFoundColumn As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425359) & sBurstKeyValue)
 
                         If Not Singletons.InstanceHolder03212.ContainsValue(jnBurstDataView, Singletons.StringResources.GetString(425420), sBurstKeyValue) Then
@@ -161,28 +161,28 @@ Partial Public Class frmJob
                             Dim oRow As Object = Me.jnBurstBindingSource.AddNew()
                             ' Each new row gets a fresh identifier. After the dialog, this column
                             ' is read back as sFileName to build the row filter.
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(111163), Guid.NewGuid())
+                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(111163), Guid.NewGuid())
 
                             ' The loop index is stored so the row keeps the parameter's position
                             ' in the report.
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(233949), i)
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406117), sBurstByFolder)
+                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(233949), i)
+                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406117), sBurstByFolder)
 
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425480), Singletons.StringResources.GetString(4016))
+                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425480), Singletons.StringResources.GetString(4016))
 
                             Dim bIsUserParameter As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425509))
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406190), Trim(jnFunctions.jnParseField(Singletons.Token132.ToText(Singletons.SingletonHolder1388.GetItem(ParameterFieldsInReport, i)), Singletons.IntConstants.GetFlag(106652), Singletons.StringResources.GetString(292861))))
+                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406190), Trim(jnFunctions.jnParseField(System.Convert.ToString(ParameterFieldsInReport(i)), Singletons.IntConstants.GetFlag(106652), Singletons.StringResources.GetString(292861))))
 
                             Dim bKeyValue As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425558))
                             ' This is the column searched by ContainsValue and used as the sort
                             ' key, so it must hold the same text as sBurstKeyValue.
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425420), sBurstKeyValue)
+                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425420), sBurstKeyValue)
 
                             'Adding the value of the specific parameter
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406347), sBurstKeyValue)
+                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406347), sBurstKeyValue)
 
                             'Does not require a value for this type of parameter
-                            Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406431), "")
+                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406431), "")
 
                             ' The email column is filled only when a burst email was found;
                             ' otherwise it keeps whatever the row already holds.
@@ -190,7 +190,7 @@ Partial Public Class frmJob
 
                                 Dim EmailParameterValue As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425625))
 
-                                Singletons.InstanceHolder0187.SetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425708), Singletons.StringResources.GetString(425729))
+                                Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425708), Singletons.StringResources.GetString(425729))
                             End If
 
                             ' Ending the edit commits the row before the next parameter is checked
@@ -241,9 +241,9 @@ Partial Public Class frmJob
                     Me.Opacity = Singletons.IntConstants.GetIntFactor(106660)
 
                     ' This row is read after the dialog closes, so it reflects the user's edits.
-                    Dim sFileName As String = Singletons.Token132.ToText(Singletons.InstanceHolder0739.GetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106668)), Singletons.StringResources.GetString(111163)))
+                    Dim sFileName As String = System.Convert.ToString(jnBurstDataView(Singletons.IntConstants.GetFlag(106668))(Singletons.StringResources.GetString(111163)))
 
-                    Dim sBurstByFolder As String = LCase(Singletons.Token132.ToText(Singletons.InstanceHolder0739.GetItem(Singletons.InstanceHolder0102.GetRow(jnBurstDataView, Singletons.IntConstants.GetFlag(106672)), Singletons.StringResources.GetString(406117))))
+                    Dim sBurstByFolder As String = LCase(System.Convert.ToString(jnBurstDataView(Singletons.IntConstants.GetFlag(106672))(Singletons.StringResources.GetString(406117))))
 
                     ' Two folder types share a filter built from the row identifier; the third
                     ' uses a fixed filter. Any other type leaves the view unfiltered.

@@ -46,7 +46,7 @@ Partial Public Class frmMAINDocumentor
 
         bGridRecordsLoaded = IntConstants.GetFlag(36432) <> 0
 
-        InstanceHolder114.GetValue(Me.jnDataGridView.Rows, IntConstants.GetFlag(36436)).Selected = IntConstants.GetFlag(36440) <> 0
+        Me.jnDataGridView.Rows(IntConstants.GetFlag(36436)).Selected = IntConstants.GetFlag(36440) <> 0
 
         InstanceHolder0096.SetValue(Me.jnProgressBarX1, IntConstants.GetFlag(36444))
 
@@ -79,13 +79,13 @@ Partial Public Class frmMAINDocumentor
 
                 Dim tmpColumn As New DataGridViewTextBoxColumn
 
-                Dim strColumnName As String = Replace(StringResources.GetString(203519) & SharedHolder0972.GetValue(oCurrentDataTable.Columns, intCounter).ColumnName, StringResources.GetString(203526), "")
+                Dim strColumnName As String = Replace(StringResources.GetString(203519) & oCurrentDataTable.Columns(intCounter).ColumnName, StringResources.GetString(203526), "")
 
                 ' A column whose formatted name matches this value is left out of the combo list,
                 ' but its grid column is still created below.
                 If Not (InStr(strColumnName, StringResources.GetString(110822), CompareMethod.Text) > 0) Then
 
-                    ComboItemAdder.Add(Me.ComboBoxExFieldNames.Items, strColumnName)
+                    Me.ComboBoxExFieldNames.Items.Add(strColumnName)
 
                     ' Only a name that passes this comparison is also written to the control's Text.
                     If CompilerServices.Operators.CompareString(strColumnName, StringResources.GetString(203537), IntConstants.GetFlag(36468) <> 0) = 0 Then
@@ -99,7 +99,7 @@ Partial Public Class frmMAINDocumentor
                 tmpColumn.Name = strColumnName
                 ' This setter gets the unformatted table column name. The setters on either side
                 ' get the formatted strColumnName.
-                tmpColumn.DataPropertyName = SharedHolder0972.GetValue(oCurrentDataTable.Columns, intCounter).ColumnName
+                tmpColumn.DataPropertyName = oCurrentDataTable.Columns(intCounter).ColumnName
                 tmpColumn.HeaderText = strColumnName
                 ColumnValueSetter.SetValue(tmpColumn, IntConstants.GetFloat(36472))
 

@@ -150,7 +150,7 @@ Partial Public Class frmMAINBatch
             ReportRunner.jn_Do_New_Batch_RUN__Initialize()
             ' The portal user name is read once from a fixed row. It is used both for the start
             ' record and for the batch record at the end.
-            ReportRunner.strWebPortalUserName = Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113252)), ResourceStrings.GetString(468619)))
+            ReportRunner.strWebPortalUserName = Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113252))(ResourceStrings.GetString(468619)))
 
             ' The monitor is checked against two flag values here, and the same pair of values is
             ' checked again at the end. A change to either check must be made in both places.
@@ -254,16 +254,16 @@ Partial Public Class frmMAINBatch
                 ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469190))
                 ReportRunner.jnJNRRLogFileUpdate(Me.lblBarStatus.Text)
                 ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469190))
-                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469245) & LCase(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(247565)))))
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469245) & LCase(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))))
                 Me.lblBarStatus.Image = EagerJetty.GetImage()
 
                 ' Rows are skipped, marked or run depending on this chain. Only the final Else
                 ' branch runs a report or changes the selection in the grid.
-                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967)))), ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113344))) = 0 Then
+                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967)))), ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113344))) = 0 Then
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469260))
-                ElseIf CompilerServices.Operators.CompareString(LCase(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967)))), ResourceStrings.GetString(229677), CBool(SettingsReader.GetFlag(113348))) <> SettingsReader.GetFlag(113352) And CompilerServices.Operators.CompareString(LCase(strAllOrOne), ResourceStrings.GetString(465882), CBool(SettingsReader.GetFlag(113356))) = SettingsReader.GetFlag(113360) Then
+                ElseIf CompilerServices.Operators.CompareString(LCase(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967)))), ResourceStrings.GetString(229677), CBool(SettingsReader.GetFlag(113348))) <> SettingsReader.GetFlag(113352) And CompilerServices.Operators.CompareString(LCase(strAllOrOne), ResourceStrings.GetString(465882), CBool(SettingsReader.GetFlag(113356))) = SettingsReader.GetFlag(113360) Then
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469341))
-                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(456467))), ResourceStrings.GetString(296225), CBool(SettingsReader.GetFlag(113364))) = SettingsReader.GetFlag(113368) And ReportRunner.bIsAParameterBurst Then
+                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456467))), ResourceStrings.GetString(296225), CBool(SettingsReader.GetFlag(113364))) = SettingsReader.GetFlag(113368) And ReportRunner.bIsAParameterBurst Then
                     Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(469444))
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469497))
                 Else
@@ -274,7 +274,7 @@ Partial Public Class frmMAINBatch
                     ' A notification report first saves the whole batch table to a temporary XML
                     ' file. A write failure is only logged, and the report still runs with that
                     ' file name set.
-                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(247565)))) Then
+                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))) Then
                         ReportRunner.bIsANotificationReport = CBool(SettingsReader.GetFlag(113372))
                         ReportRunner.bIsANotificationReport = CBool(SettingsReader.GetFlag(113376))
                         ReportRunner.strNotificationReportXMLFileSaveAs = My.Application.gTempFolderUnique & ResourceStrings.GetString(469773) & jnFunctions.jnGetDTStamp("") & ResourceStrings.GetString(110892)
@@ -291,7 +291,7 @@ Partial Public Class frmMAINBatch
                         ' bIsABurstNotificationReport is only ever set here and never cleared in
                         ' this method. Once any notification row sets it, the cleanup after the
                         ' loop takes the notification branch.
-                        If ReportRunner.bIsAParameterBurst Or Len(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113388)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113392) Then
+                        If ReportRunner.bIsAParameterBurst Or Len(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113388))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113392) Then
                             ReportRunner.bIsABurstNotificationReport = CBool(SettingsReader.GetFlag(113396))
                         End If
                     Else
@@ -320,9 +320,9 @@ Partial Public Class frmMAINBatch
                     ' intRow. The two stay in step only because MoveNext runs at the end of every
                     ' pass, so a new path that skips that call would write status and time to the
                     ' wrong row.
-                    strCurrentRecordGUID = Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(111163)))
+                    strCurrentRecordGUID = Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(111163)))
                     Me.jnSelectJobRecord(strCurrentRecordGUID, False)
-                    InstanceHolder114.GetItem(InstanceHolder65.GetItems(SelfHolder098.GetControl(Me)), intRow).Selected = CBool(SettingsReader.GetFlag(113408))
+                    InstanceHolder65.GetItems(SelfHolder098.GetControl(Me))(intRow).Selected = CBool(SettingsReader.GetFlag(113408))
                     Me.Refresh()
                     bUseBurstFile = CBool(SettingsReader.GetFlag(113412))
                     strBurstFile = ""
@@ -330,8 +330,8 @@ Partial Public Class frmMAINBatch
                     ' A group burst needs a file named by this column in the bursting folder. When
                     ' the file is missing, the row is marked as an error and skipped rather than
                     ' run without groups.
-                    If Len(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113416) Then
-                        strBurstFile = My.Application.gAppDataBurstingFolder & ResourceStrings.GetString(6679) & Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(456209))))
+                    If Len(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113416) Then
+                        strBurstFile = My.Application.gAppDataBurstingFolder & ResourceStrings.GetString(6679) & Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(456209))))
                         If IO.File.Exists(strBurstFile) Then
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469917) & strBurstFile)
                             bUseBurstFile = CBool(SettingsReader.GetFlag(113420))
@@ -358,7 +358,7 @@ Partial Public Class frmMAINBatch
                         dvBurst = New DataView(dtBurst)
                         ' The burst mode comes from one fixed row of the burst file view. It
                         ' decides between marking the row done unrun and running it.
-                        strBurstMode = LCase(Trim(Convert.ToString(InstanceHolder0739.GetValue(InstanceHolder0102.GetRow(dvBurst, SettingsReader.GetFlag(113428)), ResourceStrings.GetString(406117)))))
+                        strBurstMode = LCase(Trim(Convert.ToString(dvBurst(SettingsReader.GetFlag(113428))(ResourceStrings.GetString(406117)))))
                         If CompilerServices.Operators.CompareString(strBurstMode, ResourceStrings.GetString(215028), CBool(SettingsReader.GetFlag(113432))) = 0 Then
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470386))
                             Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470415))
@@ -401,7 +401,7 @@ Partial Public Class frmMAINBatch
                                     bRemoved = False
                                     intLast = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count - SettingsReader.GetFlag(113444)
                                     For intIndex = SettingsReader.GetFlag(113448) To intLast Step SettingsReader.GetFlag(113456)
-                                        strGroupValue = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intIndex)), SettingsReader.GetFlag(113452), ResourceStrings.GetString(292861)))
+                                        strGroupValue = Trim(jnFunctions.jnParseField(Convert.ToString(ReportRunner.jnRRBatchBurstingGroupValuesArrayList(intIndex)), SettingsReader.GetFlag(113452), ResourceStrings.GetString(292861)))
                                         If Not InstanceHolder03212.Contains(dvBurst, ResourceStrings.GetString(425420), strGroupValue) Then
                                             ReportRunner.jnRRBatchBurstingGroupValuesArrayList.RemoveAt(intIndex)
                                             bRemoved = True
@@ -426,9 +426,9 @@ Partial Public Class frmMAINBatch
                                 ' The filter is read from the report file only when the row has no
                                 ' selection text. When the row has a selection, strFilter stays
                                 ' empty and the branch that uses the filter never fires.
-                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(456249)))), "", CBool(SettingsReader.GetFlag(113460))) = 0 Then
+                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456249)))), "", CBool(SettingsReader.GetFlag(113460))) = 0 Then
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471096))
-                                    strFilter = InstanceHolder07916.ReadFilter(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(247565)))))
+                                    strFilter = InstanceHolder07916.ReadFilter(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))))
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471179))
                                 Else
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471280))
@@ -450,7 +450,7 @@ Partial Public Class frmMAINBatch
                                         AudioContext.Increment(intPause)
                                     End If
                                     Me.jnProgressBarX1.Value = CInt(Me.jnProgressBarX1.Value) + SettingsReader.GetFlag(113488)
-                                    strBurstValue = Replace(Trim(Convert.ToString(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intGroup))), ResourceStrings.GetString(471452), "")
+                                    strBurstValue = Replace(Trim(Convert.ToString(ReportRunner.jnRRBatchBurstingGroupValuesArrayList(intGroup))), ResourceStrings.GetString(471452), "")
                                     strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(15095), ResourceStrings.GetString(471475))
                                     ' The value type is judged by a fixed-length prefix of
                                     ' vBurstValueType, so longer type names with the same start
@@ -484,7 +484,7 @@ Partial Public Class frmMAINBatch
                                     ' strBurstValue carries the rewritten form used in the
                                     ' selection. The progress text and the status label show the
                                     ' raw value, not the rewritten one.
-                                    ReportRunner.vBurstValue = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(ReportRunner.jnRRBatchBurstingGroupValuesArrayList, intGroup)), SettingsReader.GetFlag(113524), ResourceStrings.GetString(292861)))
+                                    ReportRunner.vBurstValue = Trim(jnFunctions.jnParseField(Convert.ToString(ReportRunner.jnRRBatchBurstingGroupValuesArrayList(intGroup)), SettingsReader.GetFlag(113524), ResourceStrings.GetString(292861)))
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471667) & strBurstValue)
 
                                     Dim strStatusParts As String() = New String(SettingsReader.GetFlag(113528) - 1) {}
@@ -498,7 +498,7 @@ Partial Public Class frmMAINBatch
                                     SharedHolder0992.SetStatus(Me, SharedHolder107.Join(strStatusParts))
 
                                     strSelection = ""
-                                    strSelection = Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(456249))))
+                                    strSelection = Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456249))))
                                     ' The same replacements are applied to both strSelection and
                                     ' strFilter. Either one may become the selection below, so
                                     ' they must be kept in step when one of them is changed.
@@ -613,7 +613,7 @@ Partial Public Class frmMAINBatch
                                             Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
                                         End If
                                         ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472677))
-                                        ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967))))
+                                        ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
                                         Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
                                         Beep()
                                         bCancelBatch = True
@@ -688,7 +688,7 @@ Partial Public Class frmMAINBatch
                                 Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
                             End If
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472677))
-                            ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967))))
+                            ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
                             Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
                             Beep()
                             bCancelBatch = True
@@ -698,7 +698,7 @@ Partial Public Class frmMAINBatch
                     ' The advance and refresh happen for every row that was not cancelled,
                     ' including rows whose report failed.
                     If Not bCancelBatch Then
-                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473084) & Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967))))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473084) & Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
                         InstanceHolder13.Advance(Me)
                         My.Application.DoEvents()
                     End If
@@ -736,7 +736,7 @@ Partial Public Class frmMAINBatch
                         ' last real row. This block runs only when the loop was not cancelled, so
                         ' intRow is never left at a mid-table row.
                         Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113736)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
-                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113740)), ResourceStrings.GetString(455967))))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113740))(ResourceStrings.GetString(455967))))
                     End If
                     ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113744))
                 End If
@@ -746,14 +746,14 @@ Partial Public Class frmMAINBatch
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473468))
                     If Not ReportRunner.jnDoPDFProcessing() Then
                         Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113748)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473497))
-                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113752)), ResourceStrings.GetString(455967))))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113752))(ResourceStrings.GetString(455967))))
                     End If
                 End If
                 If ReportRunner.bXLSMerge Then
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473665))
-                    If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113756)), ResourceStrings.GetString(212462)))) Then
+                    If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113756))(ResourceStrings.GetString(212462)))) Then
                         Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113760)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473694))
-                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113764)), ResourceStrings.GetString(455967))))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113764))(ResourceStrings.GetString(455967))))
                     End If
                 End If
                 Me.jnProgressBarX1.Value = Me.jnProgressBarX1.Maximum
@@ -838,7 +838,7 @@ Partial Public Class frmMAINBatch
                 ' The burst count starts at a default and is then replaced by the group total for
                 ' a group burst. A parameter burst runs later, so its count wins when both apply.
                 ReportRunner.jnRRBatchS.oBatchMaster.bmBurstCount = SettingsReader.GetFlag(113836)
-                If Len(Trim(Convert.ToString(SingletonHolder0742.GetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113840)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113844) Then
+                If Len(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113840))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113844) Then
                     ReportRunner.jnRRBatchS.oBatchMaster.bmIsAGH1Burst = ResourceStrings.GetString(7472)
                     ReportRunner.jnRRBatchS.oBatchMaster.bmBurstCount = ReportRunner.vBurstGroupTotal
                 Else

@@ -119,7 +119,7 @@ Partial Public Class frmMAINBatch
 
         ' The count comes from the XMLCurrentDataTable rows matching this form's filter. Above
         ' the threshold the save is refused before Prepare's work is finished.
-        If Len(Trim(Convert.ToString(SingletonHolder0742.Lookup(StaticHolder0182.SelectRows(XMLCurrentDataTable.Rows, SingletonHolder03911.GetFilter(Me.BindingSource1)), ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(114452) Then
+        If Len(Trim(Convert.ToString(StaticHolder0182.SelectRows(XMLCurrentDataTable.Rows, SingletonHolder03911.GetFilter(Me.BindingSource1))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(114452) Then
             jnFunctions.jnMsgBoxOKInformation(ResourceStrings.GetString(478123))
             Me.jnDataGridViewXBatchJobList.Focus()
             Exit Sub

@@ -149,9 +149,9 @@ Partial Public Class frmMAINViewer
             ' The header text is set only when the on-setting matches. Otherwise the header is set
             ' to "".
             If CompilerServices.Operators.CompareString(strCommentsColumnOn, StringResources.GetString(4016), IntConstants.GetFlag(75204) <> 0) = 0 Then
-                SingletonHolder0239.GetColumn(Me.ListViewExReportFileList.Columns, IntConstants.GetFlag(75208)).Text = strCommentsColumnHeader
+                Me.ListViewExReportFileList.Columns(IntConstants.GetFlag(75208)).Text = strCommentsColumnHeader
             Else
-                SingletonHolder0239.GetColumn(Me.ListViewExReportFileList.Columns, IntConstants.GetFlag(75212)).Text = ""
+                Me.ListViewExReportFileList.Columns(IntConstants.GetFlag(75212)).Text = ""
             End If
 
         Else
@@ -178,9 +178,9 @@ Partial Public Class frmMAINViewer
             End If
 
             If CompilerServices.Operators.CompareString(strCommentsColumnOn, StringResources.GetString(4016), IntConstants.GetFlag(75228) <> 0) = 0 Then
-                SingletonHolder0239.GetColumn(Me.ListViewExReportFileList.Columns, IntConstants.GetFlag(75232)).Text = strCommentsColumnHeader
+                Me.ListViewExReportFileList.Columns(IntConstants.GetFlag(75232)).Text = strCommentsColumnHeader
             Else
-                SingletonHolder0239.GetColumn(Me.ListViewExReportFileList.Columns, IntConstants.GetFlag(75236)).Text = ""
+                Me.ListViewExReportFileList.Columns(IntConstants.GetFlag(75236)).Text = ""
             End If
 
             ' Only this branch chooses between the no-directory handler and scrolling. The same

@@ -39,22 +39,22 @@ Partial Public Class frmMireNiaAdminReportsList
             ' This first pass must finish before any line is written, because every padded line
             ' depends on the final column widths.
             For rowIndex As Integer = IntConstants.GetFlag(67116) To jnDataView.Count - IntConstants.GetFlag(67112) Step IntConstants.GetFlag(67128)
-                If Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309181))))) > colWidth1 Then
-                    colWidth1 = Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309181)))))
+                If Len(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309181))))) > colWidth1 Then
+                    colWidth1 = Len(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309181)))))
                 End If
-                If Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309164))))) > colWidth2 Then
-                    colWidth2 = Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309164)))))
+                If Len(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309164))))) > colWidth2 Then
+                    colWidth2 = Len(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309164)))))
                 End If
-                If Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309190))))) > colWidth3 Then
-                    colWidth3 = Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309190)))))
+                If Len(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309190))))) > colWidth3 Then
+                    colWidth3 = Len(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309190)))))
                 End If
-                If Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309213))))) > colWidth4 Then
-                    colWidth4 = Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309213)))))
+                If Len(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309213))))) > colWidth4 Then
+                    colWidth4 = Len(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309213)))))
                 End If
                 ' A row's tag field can hold several tags split by a separator, and each part is
                 ' collected on its own.
-                For partIndex As Integer = IntConstants.GetFlag(67120) To Split(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309222)))), StringResources.GetString(15098)).Length Step IntConstants.GetFlag(67124)
-                    tagList.Add(jnFunctions.jnParseField(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, rowIndex), StringResources.GetString(309222)))), partIndex, StringResources.GetString(15098)))
+                For partIndex As Integer = IntConstants.GetFlag(67120) To Split(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309222)))), StringResources.GetString(15098)).Length Step IntConstants.GetFlag(67124)
+                    tagList.Add(jnFunctions.jnParseField(Trim(Convert.ToString(jnDataView(rowIndex)(StringResources.GetString(309222)))), partIndex, StringResources.GetString(15098)))
                 Next
             Next
             tagList = jnFunctions.jnArrayList_RemoveDuplicates(tagList, IntConstants.GetFlag(67132) <> 0)
@@ -71,27 +71,27 @@ Partial Public Class frmMireNiaAdminReportsList
                 Dim headerParts(IntConstants.GetFlag(67160) - 1) As String
                 headerParts(IntConstants.GetFlag(67164)) = reportText
                 headerParts(IntConstants.GetFlag(67168)) = StringResources.GetString(179623)
-                headerParts(IntConstants.GetFlag(67172)) = Trim(Convert.ToString(SingletonHolder1388.GetItem(tagList, tagIndex)))
+                headerParts(IntConstants.GetFlag(67172)) = Trim(Convert.ToString(tagList(tagIndex)))
                 headerParts(IntConstants.GetFlag(67176)) = StringResources.GetString(207922)
                 ' The underline is as long as the tag text, so a five-character tag gets five
                 ' copies of the underline string.
-                headerParts(IntConstants.GetFlag(67180)) = Marker032.Repeat(Len(Trim(Convert.ToString(SingletonHolder1388.GetItem(tagList, tagIndex)))), StringResources.GetString(292861))
+                headerParts(IntConstants.GetFlag(67180)) = Marker032.Repeat(Len(Trim(Convert.ToString(tagList(tagIndex)))), StringResources.GetString(292861))
                 headerParts(IntConstants.GetFlag(67184)) = StringResources.GetString(207922)
                 reportText = SharedHolder107.Concat(headerParts)
                 For matchIndex As Integer = IntConstants.GetFlag(67192) To jnDataView.Count - IntConstants.GetFlag(67188) Step IntConstants.GetFlag(67228)
-                    If HasTagPart(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309222)))), Trim(Convert.ToString(SingletonHolder1388.GetItem(tagList, tagIndex)))) Then
+                    If HasTagPart(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309222)))), Trim(Convert.ToString(tagList(tagIndex)))) Then
                         Dim lineParts(IntConstants.GetFlag(67196) - 1) As String
-                        lineParts(IntConstants.GetFlag(67200)) = Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309181))))
+                        lineParts(IntConstants.GetFlag(67200)) = Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309181))))
                         ' The padding is the column width minus this value's own length, so the
                         ' next column always starts at the same offset. For example, a width of 12
                         ' and a 5-character value gives 7 copies of the padding string.
-                        lineParts(IntConstants.GetFlag(67204)) = Marker032.Repeat(colWidth1 - Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309181))))), StringResources.GetString(8566))
-                        lineParts(IntConstants.GetFlag(67208)) = Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309164))))
-                        lineParts(IntConstants.GetFlag(67212)) = Marker032.Repeat(colWidth2 - Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309164))))), StringResources.GetString(8566))
-                        lineParts(IntConstants.GetFlag(67216)) = Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309190))))
-                        lineParts(IntConstants.GetFlag(67220)) = Marker032.Repeat(colWidth3 - Len(Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309190))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67204)) = Marker032.Repeat(colWidth1 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309181))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67208)) = Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309164))))
+                        lineParts(IntConstants.GetFlag(67212)) = Marker032.Repeat(colWidth2 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309164))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67216)) = Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309190))))
+                        lineParts(IntConstants.GetFlag(67220)) = Marker032.Repeat(colWidth3 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309190))))), StringResources.GetString(8566))
                         ' The last column gets no padding because nothing follows it on the line.
-                        lineParts(IntConstants.GetFlag(67224)) = Trim(Convert.ToString(InstanceHolder0739.GetField(InstanceHolder0102.GetRow(jnDataView, matchIndex), StringResources.GetString(309213))))
+                        lineParts(IntConstants.GetFlag(67224)) = Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309213))))
                         lineText = SharedHolder107.Concat(lineParts)
                         ' Each matching row is appended as its own line under the current heading.
                         reportText = reportText & lineText & StringResources.GetString(207922)

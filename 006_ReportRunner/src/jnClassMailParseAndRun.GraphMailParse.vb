@@ -25,7 +25,7 @@ Partial Public Class jnClassMailParseAndRun
             Dim bLogHeader As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267179))
             ' The token file path comes from the rule row (field 236096). A missing file ends
             ' the run before any request is made with a token.
-            Dim sTokenFile As String = ConnectionStringFormatter.Format(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236096))), "")
+            Dim sTokenFile As String = ConnectionStringFormatter.Format(Convert.ToString(drowEvent(StringResources.GetString(236096))), "")
             If Not IO.File.Exists(sTokenFile) Then
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267248) & sTokenFile & StringResources.GetString(266411))
                 _LastStatus = IntConstants.GetFlag(57168) <> 0
@@ -72,9 +72,9 @@ Partial Public Class jnClassMailParseAndRun
                                 For Each drowServerFolder As Dictionary(Of String, Object) In drows
                                     ' These criteria come from the rule row, so they are the
                                     ' same for every message in the loop.
-                                    Dim sMailEvent_MailSubject As String = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236215))))
-                                    Dim sMailEvent_ServerMailFolder As String = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236262))))
-                                    Dim sMailEvent_FromAddr As String = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236301))))
+                                    Dim sMailEvent_MailSubject As String = Trim(Convert.ToString(drowEvent(StringResources.GetString(236215))))
+                                    Dim sMailEvent_ServerMailFolder As String = Trim(Convert.ToString(drowEvent(StringResources.GetString(236262))))
+                                    Dim sMailEvent_FromAddr As String = Trim(Convert.ToString(drowEvent(StringResources.GetString(236301))))
                                     Dim bIsSubjectNonZero As Boolean = IntConstants.GetFlag(57204) <> 0
                                     Dim bIsServerMailFolderNonZero As Boolean = IntConstants.GetFlag(57208) <> 0
                                     Dim bIsFromAddressNonZero As Boolean = IntConstants.GetFlag(57212) <> 0
@@ -82,8 +82,8 @@ Partial Public Class jnClassMailParseAndRun
                                     ' A missing key gives an empty string, so a message
                                     ' without an id or sender still goes through matching and
                                     ' logging with "".
-                                    Dim sMailConvoId As String = If(drowServerFolder.ContainsKey(StringResources.GetString(163338)), Convert.ToString(DictionaryAccessor.GetItem(drowServerFolder, StringResources.GetString(163338))), "")
-                                    Dim sMailSendersAddress As String = If(drowServerFolder.ContainsKey(StringResources.GetString(267545)), Convert.ToString(DictionaryAccessor.GetItem(drowServerFolder, StringResources.GetString(267545))), "")
+                                    Dim sMailConvoId As String = If(drowServerFolder.ContainsKey(StringResources.GetString(163338)), Convert.ToString(drowServerFolder(StringResources.GetString(163338))), "")
+                                    Dim sMailSendersAddress As String = If(drowServerFolder.ContainsKey(StringResources.GetString(267545)), Convert.ToString(drowServerFolder(StringResources.GetString(267545))), "")
                                     Dim sMailSubjectToken As String = Token036.Read(Me, drowServerFolder)
                                     Dim dateMailReceivedDateTime As DateTime = Holder0594.GetDate(Me, drowServerFolder)
                                     Dim sMailFolderPath As String = AlertMarker.GetText(Me, drowServerFolder)
@@ -119,7 +119,7 @@ Partial Public Class jnClassMailParseAndRun
                                             If InStr(sMailSubjectToken, sMailEvent_MailSubject, CompareMethod.Text) > 0 Then
                                                 bIsSubjectNonZero = IntConstants.GetFlag(57252) <> 0
                                             End If
-                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(57256) <> 0) = 0 Then
+                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(57256) <> 0) = 0 Then
                                             bIsSubjectNonZero = IntConstants.GetFlag(57260) <> 0
                                         End If
 
@@ -127,7 +127,7 @@ Partial Public Class jnClassMailParseAndRun
                                             If InStr(sMailFolderPath, sMailEvent_ServerMailFolder, CompareMethod.Text) > 0 Then
                                                 bIsServerMailFolderNonZero = IntConstants.GetFlag(57268) <> 0
                                             End If
-                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(57272) <> 0) = 0 Then
+                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(57272) <> 0) = 0 Then
                                             bIsServerMailFolderNonZero = IntConstants.GetFlag(57276) <> 0
                                         End If
 
@@ -135,14 +135,14 @@ Partial Public Class jnClassMailParseAndRun
                                             If InStr(sMailSendersAddress, sMailEvent_FromAddr, CompareMethod.Text) > 0 Then
                                                 bIsFromAddressNonZero = IntConstants.GetFlag(57284) <> 0
                                             End If
-                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(57288) <> 0) = 0 Then
+                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(57288) <> 0) = 0 Then
                                             bIsFromAddressNonZero = IntConstants.GetFlag(57292) <> 0
                                         End If
 
                                         ' Match mode 263514 requires all three criteria, so an
                                         ' empty criterion must count as matched there. Any
                                         ' other mode needs at least one criterion.
-                                        If CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(57296) <> 0) = 0 Then
+                                        If CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(57296) <> 0) = 0 Then
                                             ' And and Or on Booleans evaluate every operand.
                                             ' That is harmless here because the operands are
                                             ' plain flags.
@@ -208,9 +208,9 @@ Partial Public Class jnClassMailParseAndRun
                                     sFullTempFilePath = sgTempFolderUnique & sTempSubFolder & guidTempFile.ToString() & StringResources.GetString(4030)
                                     ' The rule's template (setting 236340) is archived to the
                                     ' temp path first. Every later write goes to that copy.
-                                    If Not Holder1162.Archive(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236340)))), sFullTempFilePath) Then
+                                    If Not Holder1162.Archive(Trim(Convert.ToString(drowEvent(StringResources.GetString(236340)))), sFullTempFilePath) Then
                                         _LastStatus = IntConstants.GetFlag(57400) <> 0
-                                        _LastMessage = StringResources.GetString(264320) & Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236340))) & StringResources.GetString(10743) & sFullTempFilePath
+                                        _LastMessage = StringResources.GetString(264320) & Convert.ToString(drowEvent(StringResources.GetString(236340))) & StringResources.GetString(10743) & sFullTempFilePath
                                         Dim bLogArchiveFailed As Boolean = ReportRunner.jnJNRRLogFileUpdate(_LastMessage)
                                         bFailed = IntConstants.GetFlag(57404) <> 0
                                         ' Returning here skips the remaining messages and the
@@ -231,32 +231,32 @@ Partial Public Class jnClassMailParseAndRun
                                         ' The slot's type selects the value source: the folder
                                         ' path, the sender address, or a literal value taken
                                         ' from the rule.
-                                        Dim sFieldType As String = LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264534) & CStr(iField)))))
+                                        Dim sFieldType As String = LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(264534) & CStr(iField)))))
                                         If CompilerServices.Operators.CompareString(sFieldType, LCase(StringResources.GetString(240480)), IntConstants.GetFlag(57420) <> 0) = 0 Then
                                             sFieldValue = sMailFolderPath
                                             ' Each non-empty setting applies one more step to
                                             ' the value, in order. The second step works on the
                                             ' result of the first.
-                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264569) & CStr(iField)))), "", IntConstants.GetFlag(57424) <> 0) <> 0 Then
-                                                sFieldValue = Trim(jnFunctions.jnParseField(sFieldValue, IntConstants.GetFlag(57428), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264569) & CStr(iField))))))
+                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iField)))), "", IntConstants.GetFlag(57424) <> 0) <> 0 Then
+                                                sFieldValue = Trim(jnFunctions.jnParseField(sFieldValue, IntConstants.GetFlag(57428), Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iField))))))
                                                 bHasFieldValue = IntConstants.GetFlag(57432) <> 0
                                             End If
-                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iField)))), "", IntConstants.GetFlag(57436) <> 0) <> 0 Then
-                                                sFieldValue = Trim(jnFunctions.jnParseField(sFieldValue, IntConstants.GetFlag(57440), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iField))))))
+                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iField)))), "", IntConstants.GetFlag(57436) <> 0) <> 0 Then
+                                                sFieldValue = Trim(jnFunctions.jnParseField(sFieldValue, IntConstants.GetFlag(57440), Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iField))))))
                                                 bHasFieldValue = IntConstants.GetFlag(57444) <> 0
                                             End If
                                         ElseIf CompilerServices.Operators.CompareString(sFieldType, LCase(StringResources.GetString(116258)), IntConstants.GetFlag(57448) <> 0) = 0 Then
                                             sFieldValue = sMailSendersAddress
-                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264569) & CStr(iField)))), "", IntConstants.GetFlag(57452) <> 0) <> 0 Then
-                                                sFieldValue = Trim(jnFunctions.jnParseField(sFieldValue, IntConstants.GetFlag(57456), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264569) & CStr(iField))))))
+                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iField)))), "", IntConstants.GetFlag(57452) <> 0) <> 0 Then
+                                                sFieldValue = Trim(jnFunctions.jnParseField(sFieldValue, IntConstants.GetFlag(57456), Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iField))))))
                                                 bHasFieldValue = IntConstants.GetFlag(57460) <> 0
                                             End If
-                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iField)))), "", IntConstants.GetFlag(57464) <> 0) <> 0 Then
-                                                sFieldValue = Trim(jnFunctions.jnParseField(sFieldValue, IntConstants.GetFlag(57468), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iField))))))
+                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iField)))), "", IntConstants.GetFlag(57464) <> 0) <> 0 Then
+                                                sFieldValue = Trim(jnFunctions.jnParseField(sFieldValue, IntConstants.GetFlag(57468), Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iField))))))
                                                 bHasFieldValue = IntConstants.GetFlag(57472) <> 0
                                             End If
                                         ElseIf CompilerServices.Operators.CompareString(sFieldType, LCase(StringResources.GetString(240495)), IntConstants.GetFlag(57476) <> 0) = 0 Then
-                                            sFieldValue = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iField))))
+                                            sFieldValue = Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iField))))
                                             bHasFieldValue = IntConstants.GetFlag(57480) <> 0
                                         End If
 
@@ -272,25 +272,25 @@ Partial Public Class jnClassMailParseAndRun
                                             Do While iAttempt < IntConstants.GetFlag(57576)
                                                 Dim objsLogAttempt(IntConstants.GetFlag(57496) - 1) As String
                                                 objsLogAttempt(IntConstants.GetFlag(57500)) = StringResources.GetString(264661)
-                                                objsLogAttempt(IntConstants.GetFlag(57504)) = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264730) & CStr(iField))))
+                                                objsLogAttempt(IntConstants.GetFlag(57504)) = Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iField))))
                                                 objsLogAttempt(IntConstants.GetFlag(57508)) = StringResources.GetString(264759)
-                                                objsLogAttempt(IntConstants.GetFlag(57512)) = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264766) & CStr(iField))))
+                                                objsLogAttempt(IntConstants.GetFlag(57512)) = Trim(Convert.ToString(drowEvent(StringResources.GetString(264766) & CStr(iField))))
                                                 objsLogAttempt(IntConstants.GetFlag(57516)) = StringResources.GetString(264759)
                                                 objsLogAttempt(IntConstants.GetFlag(57520)) = sFieldValue
                                                 Dim bLogAttempt As Boolean = ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Concat(objsLogAttempt))
-                                                If InstanceHolder09515.Process(sFullTempFilePath, Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264730) & CStr(iField)))), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264766) & CStr(iField)))), sFieldValue) Then
+                                                If InstanceHolder09515.Process(sFullTempFilePath, Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iField)))), Trim(Convert.ToString(drowEvent(StringResources.GetString(264766) & CStr(iField)))), sFieldValue) Then
                                                     bSuccessful = (IntConstants.GetFlag(57524) And &HFF) <> 0
                                                     ' After a successful field write, the subject token
                                                     ' is also written only when option 238307 equals the
                                                     ' string 4016. Otherwise this field is done.
-                                                    If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(57528) <> 0) <> 0 Then
+                                                    If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(57528) <> 0) <> 0 Then
                                                         Exit Do
                                                     End If
-                                                    Dim bLogSubjectToken As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(264661) & Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264730) & CStr(iField)))) & StringResources.GetString(264793) & sMailSubjectToken)
+                                                    Dim bLogSubjectToken As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(264661) & Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iField)))) & StringResources.GetString(264793) & sMailSubjectToken)
                                                     ' If this second write fails, the loop repeats the
                                                     ' whole attempt, including the field write that
                                                     ' already succeeded.
-                                                    If InstanceHolder09515.Process(sFullTempFilePath, Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264730) & CStr(iField)))), StringResources.GetString(212367), sMailSubjectToken) Then
+                                                    If InstanceHolder09515.Process(sFullTempFilePath, Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iField)))), StringResources.GetString(212367), sMailSubjectToken) Then
                                                         Exit Do
                                                     End If
                                                 End If
@@ -322,7 +322,7 @@ Partial Public Class jnClassMailParseAndRun
                                                 ' The subject is written here only when option
                                                 ' 238307 equals 4016. Otherwise nothing is written
                                                 ' for this slot and the loop ends at once.
-                                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(57584) <> 0) = 0 Then
+                                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(57584) <> 0) = 0 Then
                                                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265009))
                                                     Dim bLogSubjectOnly As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265068) & sMailSubjectToken)
                                                     If InstanceHolder09515.Process(sFullTempFilePath, StringResources.GetString(4016), StringResources.GetString(212367), sMailSubjectToken) Then
@@ -388,25 +388,25 @@ Partial Public Class jnClassMailParseAndRun
                                 ' Option 238352 chooses which of two calls is made for every
                                 ' recorded conversation id. A failure is only logged and does
                                 ' not change the result.
-                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(238352)))), StringResources.GetString(4016), IntConstants.GetFlag(57680) <> 0) = 0 Then
+                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(238352)))), StringResources.GetString(4016), IntConstants.GetFlag(57680) <> 0) = 0 Then
                                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265585))
                                     ' The list holds every matched id, including those whose
                                     ' job file was not queued.
                                     For iFile As Integer = IntConstants.GetFlag(57688) To lstFiles.Count - IntConstants.GetFlag(57684) Step IntConstants.GetFlag(57692)
-                                        If Not DefaultHolder131.Process(Me, client, Convert.ToString(SingletonHolder1388.GetItem(lstFiles, iFile))) Then
-                                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267571) & Convert.ToString(SingletonHolder1388.GetItem(lstFiles, iFile)))
+                                        If Not DefaultHolder131.Process(Me, client, Convert.ToString(lstFiles(iFile))) Then
+                                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267571) & Convert.ToString(lstFiles(iFile)))
                                         Else
-                                            Dim bLogProcessed As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265721) & Convert.ToString(SingletonHolder1388.GetItem(lstFiles, iFile)))
+                                            Dim bLogProcessed As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265721) & Convert.ToString(lstFiles(iFile)))
                                         End If
                                     Next
                                     Dim bLogProcessDone As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265764))
                                 Else
                                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265835))
                                     For iFile As Integer = IntConstants.GetFlag(57700) To lstFiles.Count - IntConstants.GetFlag(57696) Step IntConstants.GetFlag(57704)
-                                        If Not Me.MarkMessageAsRead(client, Convert.ToString(SingletonHolder1388.GetItem(lstFiles, iFile))) Then
-                                            Dim bLogNotMarked As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267642) & Convert.ToString(SingletonHolder1388.GetItem(lstFiles, iFile)))
+                                        If Not Me.MarkMessageAsRead(client, Convert.ToString(lstFiles(iFile))) Then
+                                            Dim bLogNotMarked As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267642) & Convert.ToString(lstFiles(iFile)))
                                         Else
-                                            Dim bLogMarked As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267725) & Convert.ToString(SingletonHolder1388.GetItem(lstFiles, iFile)))
+                                            Dim bLogMarked As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267725) & Convert.ToString(lstFiles(iFile)))
                                         End If
                                     Next
                                 End If

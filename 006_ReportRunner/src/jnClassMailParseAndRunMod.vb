@@ -22,17 +22,17 @@ Partial Public Class jnClassMailParseAndRun
             _LastMessage = StringResources.GetString(262301)
             bReturn = IntConstants.GetFlag(55948) <> 0
         Else
-            mailman.MailHost = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(217497))))
+            mailman.MailHost = Trim(Convert.ToString(drowEvent(StringResources.GetString(217497))))
             ' Field 236167 is read three times from the row. It is applied only when both
             ' comparisons pass.
-            If CompilerServices.Operators.CompareString(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236167))), StringResources.GetString(5832), IntConstants.GetFlag(55952) <> 0) <> IntConstants.GetFlag(55956) And CompilerServices.Operators.CompareString(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236167))), "", IntConstants.GetFlag(55960) <> 0) <> IntConstants.GetFlag(55964) Then
-                mailman.MailPort = CInt(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236167))))
+            If CompilerServices.Operators.CompareString(Convert.ToString(drowEvent(StringResources.GetString(236167))), StringResources.GetString(5832), IntConstants.GetFlag(55952) <> 0) <> IntConstants.GetFlag(55956) And CompilerServices.Operators.CompareString(Convert.ToString(drowEvent(StringResources.GetString(236167))), "", IntConstants.GetFlag(55960) <> 0) <> IntConstants.GetFlag(55964) Then
+                mailman.MailPort = CInt(Convert.ToString(drowEvent(StringResources.GetString(236167))))
             End If
-            mailman.PopUsername = Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236062)))
+            mailman.PopUsername = Convert.ToString(drowEvent(StringResources.GetString(236062)))
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(262350) & mailman.PopUsername)
-            mailman.PopSsl = String.Equals(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236083)))), "True", StringComparison.OrdinalIgnoreCase)
+            mailman.PopSsl = String.Equals(Trim(Convert.ToString(drowEvent(StringResources.GetString(236083)))), "True", StringComparison.OrdinalIgnoreCase)
 
-            Dim sLogin As String = ConnectionStringFormatter.Format(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236096))), "")
+            Dim sLogin As String = ConnectionStringFormatter.Format(Convert.ToString(drowEvent(StringResources.GetString(236096))), "")
             mailman.PopPassword = sLogin
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(262415))
 
@@ -93,9 +93,9 @@ Partial Public Class jnClassMailParseAndRun
                                     mail = bundle.GetEmail(iIndex)
                                     ' The masks depend only on drowEvent, so every message in the
                                     ' bundle is tested against the same three masks.
-                                    Dim sFromMask As String = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236215))))
-                                    Dim sToMask As String = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236262))))
-                                    Dim sCCMask As String = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236301))))
+                                    Dim sFromMask As String = Trim(Convert.ToString(drowEvent(StringResources.GetString(236215))))
+                                    Dim sToMask As String = Trim(Convert.ToString(drowEvent(StringResources.GetString(236262))))
+                                    Dim sCCMask As String = Trim(Convert.ToString(drowEvent(StringResources.GetString(236301))))
                                     Dim bFromMatch As Boolean = IntConstants.GetFlag(56020) <> 0
                                     Dim bToMatch As Boolean = IntConstants.GetFlag(56024) <> 0
                                     Dim bCCMatch As Boolean = IntConstants.GetFlag(56028) <> 0
@@ -131,7 +131,7 @@ Partial Public Class jnClassMailParseAndRun
                                             If InStr(mail.FromAddress, sFromMask, CompareMethod.Text) > 0 Then
                                                 bFromMatch = IntConstants.GetFlag(56068) <> 0
                                             End If
-                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(56072) <> 0) = 0 Then
+                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(56072) <> 0) = 0 Then
                                             bFromMatch = IntConstants.GetFlag(56076) <> 0
                                         End If
 
@@ -146,7 +146,7 @@ Partial Public Class jnClassMailParseAndRun
                                             If InStr(sValue, sToMask, CompareMethod.Text) > 0 Then
                                                 bToMatch = IntConstants.GetFlag(56084) <> 0
                                             End If
-                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(56088) <> 0) = 0 Then
+                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(56088) <> 0) = 0 Then
                                             bToMatch = IntConstants.GetFlag(56092) <> 0
                                         End If
 
@@ -154,14 +154,14 @@ Partial Public Class jnClassMailParseAndRun
                                             If InStr(mail.Subject, sCCMask, CompareMethod.Text) > 0 Then
                                                 bCCMatch = IntConstants.GetFlag(56100) <> 0
                                             End If
-                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(56104) <> 0) = 0 Then
+                                        ElseIf CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(56104) <> 0) = 0 Then
                                             bCCMatch = IntConstants.GetFlag(56108) <> 0
                                         End If
 
                                         ' When the mode equals resource 263514, all three flags
                                         ' must be set. In any other mode one set flag is enough.
                                         ' Either kind of failure logs the message and skips it.
-                                        If CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(56112) <> 0) = 0 Then
+                                        If CompilerServices.Operators.CompareString(LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(236184))))), StringResources.GetString(263514), IntConstants.GetFlag(56112) <> 0) = 0 Then
                                             If Not (bFromMatch And bToMatch And bCCMatch) Then
                                                 Dim asNoMatchAll(IntConstants.GetFlag(56116) - 1) As String
                                                 asNoMatchAll(IntConstants.GetFlag(56120)) = StringResources.GetString(263553)
@@ -219,11 +219,11 @@ Partial Public Class jnClassMailParseAndRun
                                     ' A failure here ends the whole method before later messages
                                     ' and before the deletion pass. _LastMessage names field
                                     ' 236340 and the temp path.
-                                    If Not Holder1162.Run(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236340)))), sTempFile) Then
+                                    If Not Holder1162.Run(Trim(Convert.ToString(drowEvent(StringResources.GetString(236340)))), sTempFile) Then
                                         _LastStatus = IntConstants.GetFlag(56216) <> 0
                                         ' The raw field is used here rather than the formatted one
                                         ' passed to Holder1162.Run above.
-                                        _LastMessage = StringResources.GetString(264320) & Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(236340))) & StringResources.GetString(10743) & sTempFile
+                                        _LastMessage = StringResources.GetString(264320) & Convert.ToString(drowEvent(StringResources.GetString(236340))) & StringResources.GetString(10743) & sTempFile
                                         ReportRunner.jnJNRRLogFileUpdate(_LastMessage)
                                         bReturn = IntConstants.GetFlag(56220) <> 0
                                         GoTo ReleaseMailman
@@ -241,7 +241,7 @@ Partial Public Class jnClassMailParseAndRun
                                         ' Each per-slot field name is a resource prefix with the
                                         ' slot number appended. Every slot number the loop visits
                                         ' must have its fields in drowEvent under that naming.
-                                        Dim sSlotType As String = LCase(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264534) & CStr(iSlot)))))
+                                        Dim sSlotType As String = LCase(Trim(Convert.ToString(drowEvent(StringResources.GetString(264534) & CStr(iSlot)))))
 
                                         ' Three slot types are handled. Any other type leaves
                                         ' sValue empty and bHasValue at its reset value, and the
@@ -258,12 +258,12 @@ Partial Public Class jnClassMailParseAndRun
                                             ' bHasValue changes only when one of the two
                                             ' transforms, from fields 264569 and 264616, is
                                             ' configured for this slot.
-                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264569) & CStr(iSlot)))), "", IntConstants.GetFlag(56240) <> 0) <> 0 Then
-                                                sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56244), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264569) & CStr(iSlot))))))
+                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iSlot)))), "", IntConstants.GetFlag(56240) <> 0) <> 0 Then
+                                                sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56244), Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iSlot))))))
                                                 bHasValue = IntConstants.GetFlag(56248) <> 0
                                             End If
-                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iSlot)))), "", IntConstants.GetFlag(56252) <> 0) <> 0 Then
-                                                sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56256), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iSlot))))))
+                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iSlot)))), "", IntConstants.GetFlag(56252) <> 0) <> 0 Then
+                                                sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56256), Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iSlot))))))
                                                 bHasValue = IntConstants.GetFlag(56260) <> 0
                                             End If
                                         ElseIf CompilerServices.Operators.CompareString(sSlotType, LCase(StringResources.GetString(116258)), IntConstants.GetFlag(56264) <> 0) = 0 Then
@@ -271,18 +271,18 @@ Partial Public Class jnClassMailParseAndRun
                                             ' same mail text that the log lines print, then
                                             ' applies the same two optional transforms.
                                             sValue = DriftwoodSlot.GetLocation(InstanceHolder05317.GetText(mail))
-                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264569) & CStr(iSlot)))), "", IntConstants.GetFlag(56268) <> 0) <> 0 Then
-                                                sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56272), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264569) & CStr(iSlot))))))
+                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iSlot)))), "", IntConstants.GetFlag(56268) <> 0) <> 0 Then
+                                                sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56272), Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iSlot))))))
                                                 bHasValue = IntConstants.GetFlag(56276) <> 0
                                             End If
-                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iSlot)))), "", IntConstants.GetFlag(56280) <> 0) <> 0 Then
-                                                sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56284), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iSlot))))))
+                                            If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iSlot)))), "", IntConstants.GetFlag(56280) <> 0) <> 0 Then
+                                                sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56284), Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iSlot))))))
                                                 bHasValue = IntConstants.GetFlag(56288) <> 0
                                             End If
                                         ElseIf CompilerServices.Operators.CompareString(sSlotType, LCase(StringResources.GetString(240495)), IntConstants.GetFlag(56292) <> 0) = 0 Then
                                             ' For this type, field 264616 is the value itself
                                             ' rather than a transform.
-                                            sValue = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264616) & CStr(iSlot))))
+                                            sValue = Trim(Convert.ToString(drowEvent(StringResources.GetString(264616) & CStr(iSlot))))
                                             bHasValue = IntConstants.GetFlag(56296) <> 0
                                         End If
 
@@ -296,27 +296,27 @@ Partial Public Class jnClassMailParseAndRun
                                             While iTry < IntConstants.GetFlag(56392)
                                                 Dim asCopyMessage(IntConstants.GetFlag(56312) - 1) As String
                                                 asCopyMessage(IntConstants.GetFlag(56316)) = StringResources.GetString(264661)
-                                                asCopyMessage(IntConstants.GetFlag(56320)) = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264730) & CStr(iSlot))))
+                                                asCopyMessage(IntConstants.GetFlag(56320)) = Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iSlot))))
                                                 asCopyMessage(IntConstants.GetFlag(56324)) = StringResources.GetString(264759)
-                                                asCopyMessage(IntConstants.GetFlag(56328)) = Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264766) & CStr(iSlot))))
+                                                asCopyMessage(IntConstants.GetFlag(56328)) = Trim(Convert.ToString(drowEvent(StringResources.GetString(264766) & CStr(iSlot))))
                                                 asCopyMessage(IntConstants.GetFlag(56332)) = StringResources.GetString(264759)
                                                 asCopyMessage(IntConstants.GetFlag(56336)) = sValue
                                                 ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(asCopyMessage))
-                                                If InstanceHolder09515.Run(sTempFile, Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264730) & CStr(iSlot)))), Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264766) & CStr(iSlot)))), sValue) Then
+                                                If InstanceHolder09515.Run(sTempFile, Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iSlot)))), Trim(Convert.ToString(drowEvent(StringResources.GetString(264766) & CStr(iSlot)))), sValue) Then
                                                     bSaved = IntConstants.GetFlag(56340) <> 0
                                                     ' When field 238307 differs from resource 4016, one
                                                     ' successful copy ends the retries. Otherwise the
                                                     ' file is also sent using mail.FromAddress,
                                                     ' the same text the From mask is tested against.
-                                                    If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(56344) <> 0) <> 0 Then
+                                                    If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(56344) <> 0) <> 0 Then
                                                         Exit While
                                                     End If
-                                                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(264661) & Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264730) & CStr(iSlot)))) & StringResources.GetString(264793) & mail.FromAddress)
+                                                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(264661) & Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iSlot)))) & StringResources.GetString(264793) & mail.FromAddress)
                                                     ' If this second call fails, the loop goes round
                                                     ' again and repeats the first call too. The slot
                                                     ' target can therefore receive the same file on more
                                                     ' than one try.
-                                                    If InstanceHolder09515.Run(sTempFile, Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(264730) & CStr(iSlot)))), StringResources.GetString(212367), mail.FromAddress) Then
+                                                    If InstanceHolder09515.Run(sTempFile, Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iSlot)))), StringResources.GetString(212367), mail.FromAddress) Then
                                                         Exit While
                                                     End If
                                                 End If
@@ -342,7 +342,7 @@ Partial Public Class jnClassMailParseAndRun
                                                 ' This branch uses the same 238307 test as the copy
                                                 ' loop. When the test fails, the branch exits at
                                                 ' once and bSaved keeps its value.
-                                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(56400) <> 0) = 0 Then
+                                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(238307)))), StringResources.GetString(4016), IntConstants.GetFlag(56400) <> 0) = 0 Then
                                                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265009))
                                                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265068) & mail.FromAddress)
                                                     If InstanceHolder09515.Run(sTempFile, StringResources.GetString(4016), StringResources.GetString(212367), mail.FromAddress) Then
@@ -409,15 +409,15 @@ Partial Public Class jnClassMailParseAndRun
                                 ' Deletion happens only when field 238352 equals resource 4016,
                                 ' and only after every message has been handled. A failed delete
                                 ' is logged and does not change bReturn.
-                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(SingletonHolder0742.GetValue(drowEvent, StringResources.GetString(238352)))), StringResources.GetString(4016), IntConstants.GetFlag(56500) <> 0) = 0 Then
+                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(238352)))), StringResources.GetString(4016), IntConstants.GetFlag(56500) <> 0) = 0 Then
                                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265585))
                                     Dim iLastId As Integer = alMessageIds.Count - IntConstants.GetFlag(56504)
                                     For iIndex = IntConstants.GetFlag(56508) To iLastId Step IntConstants.GetFlag(56512)
                                         ' Ids are deleted in the order the messages matched.
-                                        If Not mailman.DeleteByUidl(Convert.ToString(SingletonHolder1388.GetItem(alMessageIds, iIndex))) Then
-                                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265648) & Convert.ToString(SingletonHolder1388.GetItem(alMessageIds, iIndex)))
+                                        If Not mailman.DeleteByUidl(Convert.ToString(alMessageIds(iIndex))) Then
+                                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265648) & Convert.ToString(alMessageIds(iIndex)))
                                         Else
-                                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265721) & Convert.ToString(SingletonHolder1388.GetItem(alMessageIds, iIndex)))
+                                            ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265721) & Convert.ToString(alMessageIds(iIndex)))
                                         End If
                                     Next
                                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265764))

@@ -226,10 +226,10 @@ Partial Module jnCrystal
                         ' Column names are built from a base name and the running table counter.
                         ' Each table therefore reads its own numbered set of user, password, DSN
                         ' and database columns.
-                        CrystalCRXUserID = ConnectionStringFormatter.Format(Convert.ToString(SingletonHolder0742.GetField(drBatchRecord, ResourceStrings.GetString(444143) & CStr(intTableCounter_ByRef))), "")
-                        CrystalCRXPassword = ConnectionStringFormatter.Format(Convert.ToString(SingletonHolder0742.GetField(drBatchRecord, ResourceStrings.GetString(444176) & CStr(intTableCounter_ByRef))), "")
-                        CrystalCRXDSN = Convert.ToString(SingletonHolder0742.GetField(drBatchRecord, ResourceStrings.GetString(444063) & CStr(intTableCounter_ByRef)))
-                        CrystalCRXDatabase = Convert.ToString(SingletonHolder0742.GetField(drBatchRecord, ResourceStrings.GetString(444098) & CStr(intTableCounter_ByRef)))
+                        CrystalCRXUserID = ConnectionStringFormatter.Format(Convert.ToString(drBatchRecord(ResourceStrings.GetString(444143) & CStr(intTableCounter_ByRef))), "")
+                        CrystalCRXPassword = ConnectionStringFormatter.Format(Convert.ToString(drBatchRecord(ResourceStrings.GetString(444176) & CStr(intTableCounter_ByRef))), "")
+                        CrystalCRXDSN = Convert.ToString(drBatchRecord(ResourceStrings.GetString(444063) & CStr(intTableCounter_ByRef)))
+                        CrystalCRXDatabase = Convert.ToString(drBatchRecord(ResourceStrings.GetString(444098) & CStr(intTableCounter_ByRef)))
                     End If
                     ' User overrides apply only when pCrystalSetLogon is set. DSN and database are
                     ' replaced only when their own override flags are also set; otherwise the
@@ -259,8 +259,8 @@ Partial Module jnCrystal
                     If CompilerServices.Operators.CompareString(LCase(Trim(strFromWhat)), LCase(Trim(ResourceStrings.GetString(543718))), SettingsReader.GetFlag(136388) <> 0) = 0 Then
                         ' Unlike type 3, these columns are not numbered. Every table gets the same
                         ' credentials from the batch record and keeps its own DSN and database.
-                        CrystalCRXUserID = ConnectionStringFormatter.Format(Convert.ToString(SingletonHolder0742.GetField(drBatchRecord, ResourceStrings.GetString(456236))), "")
-                        CrystalCRXPassword = ConnectionStringFormatter.Format(Convert.ToString(SingletonHolder0742.GetField(drBatchRecord, ResourceStrings.GetString(444289))), "")
+                        CrystalCRXUserID = ConnectionStringFormatter.Format(Convert.ToString(drBatchRecord(ResourceStrings.GetString(456236))), "")
+                        CrystalCRXPassword = ConnectionStringFormatter.Format(Convert.ToString(drBatchRecord(ResourceStrings.GetString(444289))), "")
                     End If
                     If CompilerServices.Operators.CompareString(LCase(Trim(strFromWhat)), LCase(Trim(ResourceStrings.GetString(543769))), SettingsReader.GetFlag(136392) <> 0) = 0 AndAlso pCrystalSetLogon Then
                         CrystalCRXUserID = pCrystalID

@@ -54,7 +54,7 @@ Partial Module jnFunctions
             ' intColCount ends as the highest field count over all lines. If this read fails,
             ' it keeps its initial value and that value is what the second read receives.
             For lineIndex As Integer = IntConstants.GetFlag(145152) To arrLines.Count - IntConstants.GetFlag(145148) Step IntConstants.GetFlag(145156)
-                intFieldCount = Split(Convert.ToString(SingletonHolder1388.GetItem(arrLines, lineIndex)), StringResources.GetString(603083)).Length
+                intFieldCount = Split(Convert.ToString(arrLines(lineIndex)), StringResources.GetString(603083)).Length
                 If intFieldCount > intColCount Then
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(603088) & CStr(intFieldCount))
                     intColCount = intFieldCount
@@ -72,7 +72,7 @@ Partial Module jnFunctions
             Try
                 Dim strArrFieldInfo As String = StringResources.GetString(207922)
                 For fieldIndex As Integer = IntConstants.GetFlag(145168) To arrUnEditedFieldInfo.Count - IntConstants.GetFlag(145164) Step IntConstants.GetFlag(145172)
-                    Dim strNoQuotes As String = Replace(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, fieldIndex)), StringResources.GetString(113158), "")
+                    Dim strNoQuotes As String = Replace(Convert.ToString(arrUnEditedFieldInfo(fieldIndex)), StringResources.GetString(113158), "")
                     strArrFieldInfo = strArrFieldInfo & strNoQuotes & StringResources.GetString(207922)
                 Next
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(207922) & strArrFieldInfo & StringResources.GetString(207922))
@@ -87,8 +87,8 @@ Partial Module jnFunctions
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(603357))
                 Dim strTitleNames As String = StringResources.GetString(603410)
                 For rowIndex As Integer = IntConstants.GetFlag(145184) To arrUnEditedFieldInfo.Count - IntConstants.GetFlag(145180) Step IntConstants.GetFlag(145208)
-                    intFieldCount = Split(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(603083)).Length
-                    Dim strRowText As String = Replace(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(113158), "")
+                    intFieldCount = Split(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(603083)).Length
+                    Dim strRowText As String = Replace(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(113158), "")
                     ' Only the first row with this field count and non-empty text is tested
                     ' against the name list. The outer Exit For leaves after that row whether
                     ' or not a name matched.
@@ -111,7 +111,7 @@ Partial Module jnFunctions
             intColCount = IntConstants.GetFlag(145212)
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(603681))
             For rowIndex As Integer = IntConstants.GetFlag(145220) To arrUnEditedFieldInfo.Count - IntConstants.GetFlag(145216) Step IntConstants.GetFlag(145224)
-                intFieldCount = Split(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(603083)).Length
+                intFieldCount = Split(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(603083)).Length
                 If intFieldCount > intColCount Then
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(603088) & CStr(intFieldCount))
                     intColCount = intFieldCount
@@ -126,7 +126,7 @@ Partial Module jnFunctions
                     ' When no title row was found, this comparison uses the default title
                     ' value, so the search starts just after that position.
                     If rowIndex > intTitleRow Then
-                        intFieldCount = Split(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(603083)).Length
+                        intFieldCount = Split(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(603083)).Length
                         If If(intFieldCount < IntConstants.GetFlag(145240), 1, 0) = IntConstants.GetFlag(145244) And intFieldCount = intColCount Then
                             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(603888) & CStr(intFieldCount))
                             intHeaderRow = rowIndex
@@ -142,9 +142,9 @@ Partial Module jnFunctions
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(604004))
                 Dim intFirstDataRow As Integer = intHeaderRow + IntConstants.GetFlag(145256)
                 For rowIndex As Integer = intFirstDataRow To arrUnEditedFieldInfo.Count - IntConstants.GetFlag(145260) Step IntConstants.GetFlag(145280)
-                    intFieldCount = Split(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(603083)).Length
+                    intFieldCount = Split(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(603083)).Length
                     If intFieldCount = intColCount Then
-                        intFieldCount = Split(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(603083)).Length
+                        intFieldCount = Split(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(603083)).Length
                         For colIndex As Integer = IntConstants.GetFlag(145268) To intFieldCount - IntConstants.GetFlag(145264) Step IntConstants.GetFlag(145276)
                             ' A separator goes before every entry except the first. This gives
                             ' one entry per column, in column order, which the header lookup
@@ -152,7 +152,7 @@ Partial Module jnFunctions
                             If colIndex <> 0 Then
                                 strColumnFormats = strColumnFormats & StringResources.GetString(15098)
                             End If
-                            strCellValue = jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), colIndex + IntConstants.GetFlag(145272), StringResources.GetString(603083))
+                            strCellValue = jnFunctions.jnParseField(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), colIndex + IntConstants.GetFlag(145272), StringResources.GetString(603083))
                             ' A cell matching the quote marker is classified by its cleaned
                             ' value. Cases 1 to 3 give one format, and cases 0, 4, 5 and any
                             ' other value give another. A cell that does not match gets a
@@ -202,7 +202,7 @@ Partial Module jnFunctions
         'Build the table lines, row by row
         Try
             For rowIndex As Integer = IntConstants.GetFlag(145296) To arrUnEditedFieldInfo.Count - IntConstants.GetFlag(145292) Step IntConstants.GetFlag(145476)
-                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(604327) & Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(604327) & Convert.ToString(arrUnEditedFieldInfo(rowIndex)))
                 Dim intCurrentRow As Integer = rowIndex
                 ' The title is tested before the header, so a row that matches both indexes is
                 ' written as the title.
@@ -215,16 +215,16 @@ Partial Module jnFunctions
                     titleParts(IntConstants.GetFlag(145304)) = StringResources.GetString(604361)
                     titleParts(IntConstants.GetFlag(145308)) = CStr(intColCount)
                     titleParts(IntConstants.GetFlag(145312)) = StringResources.GetString(604422)
-                    titleParts(IntConstants.GetFlag(145316)) = Replace(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(113158), "")
+                    titleParts(IntConstants.GetFlag(145316)) = Replace(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(113158), "")
                     titleParts(IntConstants.GetFlag(145320)) = StringResources.GetString(604427)
                     arrHtmlLines.Add(SharedHolder107.Invoke(titleParts))
                     arrHtmlLines.Add(StringResources.GetString(604438))
                 ElseIf intCurrentRow = intHeaderRow Then
                     'Header row, aligned by the column formats
-                    intFieldCount = Split(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(603083)).Length
+                    intFieldCount = Split(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(603083)).Length
                     arrHtmlLines.Add(StringResources.GetString(604352))
                     For colIndex As Integer = IntConstants.GetFlag(145328) To intFieldCount - IntConstants.GetFlag(145324) Step IntConstants.GetFlag(145352)
-                        strCellValue = jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), colIndex + IntConstants.GetFlag(145332), StringResources.GetString(603083))
+                        strCellValue = jnFunctions.jnParseField(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), colIndex + IntConstants.GetFlag(145332), StringResources.GetString(603083))
                         ' The format is picked by the same column position from
                         ' strColumnFormats. Any format that matches none of the three names
                         ' gets the same markup as the first name.
@@ -242,13 +242,13 @@ Partial Module jnFunctions
                     arrHtmlLines.Add(StringResources.GetString(604438))
                 Else
                     'Data row
-                    intFieldCount = Split(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(603083)).Length
+                    intFieldCount = Split(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(603083)).Length
                     arrHtmlLines.Add(StringResources.GetString(604352))
                     ' An empty spanning value becomes a filler row that spans the full width.
                     ' Only non-empty values advance intDataRowCount.
                     If intFieldCount = 0 Then
                         'A single value spans the whole row
-                        Dim strRowValue As String = Trim(Replace(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), StringResources.GetString(113158), ""))
+                        Dim strRowValue As String = Trim(Replace(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(113158), ""))
                         If CompilerServices.Operators.CompareString(strRowValue, "", IntConstants.GetFlag(145356) <> 0) = 0 Then
                             arrHtmlLines.Add(StringResources.GetString(604671) & CStr(intColCount) & StringResources.GetString(604772))
                         Else
@@ -282,7 +282,7 @@ Partial Module jnFunctions
                         ' it, the later unquoted cells in the same row take the second markup.
                         Dim blnFirstCell As Boolean = (IntConstants.GetFlag(145428) And &HFF) <> 0
                         For colIndex As Integer = IntConstants.GetFlag(145436) To intFieldCount - IntConstants.GetFlag(145432) Step IntConstants.GetFlag(145472)
-                            strCellValue = jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(arrUnEditedFieldInfo, rowIndex)), colIndex + IntConstants.GetFlag(145440), StringResources.GetString(603083))
+                            strCellValue = jnFunctions.jnParseField(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), colIndex + IntConstants.GetFlag(145440), StringResources.GetString(603083))
                             If InStr(strCellValue, StringResources.GetString(113158), CompareMethod.Text) > 0 Then
                                 If InStr(strCellValue, StringResources.GetString(271791), CompareMethod.Text) > 0 Then
                                     arrHtmlLines.Add(StringResources.GetString(604958) & Replace(strCellValue, StringResources.GetString(113158), "") & StringResources.GetString(604427))

@@ -285,8 +285,8 @@ NewsDone:
                     ' The control text is the record after BitmapCodec.Insert and
                     ' SelfHolder0773.FormatValues. The caption on the next line gets the
                     ' unformatted record text, so the two can differ for the same record.
-                    My.Forms.frmMAINBatch.lblBarStatus.Text = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(aJNReportRunnerNews, intLastJNReportRunnerNewsRecord)), IntConstants.GetFlag(151944), StringResources.GetString(205412)))
-                    My.Forms.frmMAINBatch.lblBarStatus.Tooltip = Convert.ToString(SingletonHolder1388.GetItem(aJNReportRunnerNews, intLastJNReportRunnerNewsRecord))
+                    My.Forms.frmMAINBatch.lblBarStatus.Text = Trim(jnFunctions.jnParseField(Convert.ToString(aJNReportRunnerNews(intLastJNReportRunnerNewsRecord)), IntConstants.GetFlag(151944), StringResources.GetString(205412)))
+                    My.Forms.frmMAINBatch.lblBarStatus.Tooltip = Convert.ToString(aJNReportRunnerNews(intLastJNReportRunnerNewsRecord))
                     ' The category key is read back from the control with
                     ' the Tooltip after the Text is set above, not from the raw record.
                     ' If this read moves above that, the icon is chosen from the previous
@@ -328,8 +328,8 @@ NewsDone:
                     End If
 
                 ElseIf CompilerServices.Operators.CompareString(sProductShortName, StringResources.GetString(4261), IntConstants.GetFlag(152008) <> 0) = 0 Then
-                    My.Forms.frmMAINDocumentor.lblBarStatus.Text = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(aJNReportRunnerNews, intLastJNReportRunnerNewsRecord)), IntConstants.GetFlag(152012), StringResources.GetString(205412)))
-                    My.Forms.frmMAINDocumentor.lblBarStatus.Tooltip = Convert.ToString(SingletonHolder1388.GetItem(aJNReportRunnerNews, intLastJNReportRunnerNewsRecord))
+                    My.Forms.frmMAINDocumentor.lblBarStatus.Text = Trim(jnFunctions.jnParseField(Convert.ToString(aJNReportRunnerNews(intLastJNReportRunnerNewsRecord)), IntConstants.GetFlag(152012), StringResources.GetString(205412)))
+                    My.Forms.frmMAINDocumentor.lblBarStatus.Tooltip = Convert.ToString(aJNReportRunnerNews(intLastJNReportRunnerNewsRecord))
                     sCurrentLine = LCase(jnFunctions.jnParseField(Convert.ToString(My.Forms.frmMAINDocumentor.lblBarStatus.Tooltip), IntConstants.GetFlag(152016), StringResources.GetString(205412)))
                     If CompilerServices.Operators.CompareString(sCurrentLine, StringResources.GetString(673909), IntConstants.GetFlag(152020) <> 0) = 0 Then
                         My.Forms.frmMAINDocumentor.lblBarStatus.Image = My.Resources.Resources.type_newsletter
@@ -362,8 +362,8 @@ NewsDone:
                     End If
 
                 ElseIf CompilerServices.Operators.CompareString(sProductShortName, StringResources.GetString(4199), IntConstants.GetFlag(152076) <> 0) = 0 Then
-                    My.Forms.frmMAINViewer.lblBarStatus.Text = Trim(jnFunctions.jnParseField(Convert.ToString(SingletonHolder1388.GetItem(aJNReportRunnerNews, intLastJNReportRunnerNewsRecord)), IntConstants.GetFlag(152080), StringResources.GetString(205412)))
-                    My.Forms.frmMAINViewer.lblBarStatus.Tooltip = Convert.ToString(SingletonHolder1388.GetItem(aJNReportRunnerNews, intLastJNReportRunnerNewsRecord))
+                    My.Forms.frmMAINViewer.lblBarStatus.Text = Trim(jnFunctions.jnParseField(Convert.ToString(aJNReportRunnerNews(intLastJNReportRunnerNewsRecord)), IntConstants.GetFlag(152080), StringResources.GetString(205412)))
+                    My.Forms.frmMAINViewer.lblBarStatus.Tooltip = Convert.ToString(aJNReportRunnerNews(intLastJNReportRunnerNewsRecord))
                     sCurrentLine = LCase(jnFunctions.jnParseField(Convert.ToString(My.Forms.frmMAINViewer.lblBarStatus.Tooltip), IntConstants.GetFlag(152084), StringResources.GetString(205412)))
                     If CompilerServices.Operators.CompareString(sCurrentLine, StringResources.GetString(673909), IntConstants.GetFlag(152088) <> 0) = 0 Then
                         My.Forms.frmMAINViewer.lblBarStatus.Image = My.Resources.Resources.type_newsletter
