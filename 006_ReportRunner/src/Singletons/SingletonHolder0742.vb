@@ -1,16 +1,7 @@
 ' Call proxy: reads a field of a data row (row(name)).
 Namespace Global.Singletons
     Public NotInheritable Class SingletonHolder0742
-        Public Shared Function GetValue(row As Object, field As Object) As Object
-            Return row(field)
-        End Function
-        Public Shared Function GetField(row As Object, field As Object) As Object
-            Return row(field)
-        End Function
         Public Shared Function GetItem(row As Object, field As Object) As Object
-            Return row(field)
-        End Function
-        Public Shared Function Lookup(row As Object, field As Object) As Object
             Return row(field)
         End Function
     End Class
