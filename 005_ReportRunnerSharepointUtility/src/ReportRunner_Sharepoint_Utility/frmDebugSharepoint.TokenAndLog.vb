@@ -43,7 +43,7 @@ Partial Public Class frmDebugSharepoint
         Me.LabelPleaseWait.Visible = My.Settings.bDebugMode
     End Sub
 
-    ' The older window's handler (003_VelteRex frmDebugSharepoint.UploadAndDrives.vb), kept in this one: shows the password box's text.
+    ' Shows the password box's text.
     Private Sub ButtonShowPassword_Click(sender As Object, e As EventArgs) Handles ButtonShowPassword.Click
         Dim result = MessageBox.Show(TextBoxPasswordToBeDecrypted.Text)
     End Sub
