@@ -3,11 +3,11 @@ Imports System.Reflection
 Imports Report_Runner
 Imports Xunit
 
-' The jobs of the classes joined in the "rest" area, run through the program's own code: zipping files (jnZip, as the
-' mail senders do), speaking a report to a WAV file (jnClassSpeech, as the WAV export does), editing and saving a
-' settings file (frmTextEditor), and the file helper of jnFunctions the other jobs copy with. The modules and most
-' members are Friend: they are reached by name.
-Public Class RestTests
+' The jobs of the program's helpers, run through its own code: zipping files (jnZip, as the mail senders do),
+' speaking a report to a WAV file (jnClassSpeech, as the WAV export does), editing and saving a settings file
+' (frmTextEditor), and the file helper of jnFunctions the other jobs copy with. The modules and most members are
+' Friend: they are reached by name.
+Public Class HelperJobsTests
 
     Private Shared ReadOnly Program As Assembly = GetType(jnClassSpeech).Assembly
 
@@ -31,7 +31,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub Zip_PutsTheExportedFilesIntoOneArchive()
-        Dim folder As String = NewFolder("rest")
+        Dim folder As String = NewFolder("helpers")
         Dim report As String = Path.Combine(folder, "Sales.pdf")
         Dim data As String = Path.Combine(folder, "Sales.csv")
         File.WriteAllText(report, "%PDF-1.4 report")
@@ -50,7 +50,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub Zip_WithAPassword_EncryptsTheEntries_AndAMissingFileWritesNoArchive()
-        Dim folder As String = NewFolder("rest")
+        Dim folder As String = NewFolder("helpers")
         Dim report As String = Path.Combine(folder, "Report.txt")
         File.WriteAllText(report, "secret figures")
         Dim locked As String = Path.Combine(folder, "Locked.zip")
@@ -66,7 +66,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub Speech_SpeaksTheReportTextToAWavFile()
-        Dim folder As String = NewFolder("rest")
+        Dim folder As String = NewFolder("helpers")
         Dim wave As String = Path.Combine(folder, "Report.wav")
         Dim speech As jnClassSpeech = CType(Activator.CreateInstance(GetType(jnClassSpeech), True), jnClassSpeech)
         speech.TextToSpeak = "Sales by region. North: forty two."
@@ -82,7 +82,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub TextEditor_LoadsTheFile_AndSavesTheEditedText()
-        Dim folder As String = NewFolder("rest")
+        Dim folder As String = NewFolder("helpers")
         Dim settings As String = Path.Combine(folder, "Batch.ini")
         File.WriteAllText(settings, "[Options]" & vbLf & "Subject=Monthly sales")
         Dim editor As New frmTextEditor
@@ -105,7 +105,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub TextEditor_SavingASqlFile_PutsTheMarkerOnALineOfItsOwn()
-        Dim settings As String = Path.Combine(NewFolder("rest"), "Sales.sql")
+        Dim settings As String = Path.Combine(NewFolder("helpers"), "Sales.sql")
         File.WriteAllText(settings, "SELECT Region FROM Sales")
         Dim editor As New frmTextEditor
         Try
@@ -123,7 +123,7 @@ Public Class RestTests
 
     <Fact>
     Public Sub CopyFile_ReportsAFailedCopy_InsteadOfThrowing()
-        Dim folder As String = NewFolder("rest")
+        Dim folder As String = NewFolder("helpers")
         Dim source As String = Path.Combine(folder, "a.txt")
         File.WriteAllText(source, "a")
 
