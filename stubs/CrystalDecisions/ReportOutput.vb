@@ -23,8 +23,8 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
     Friend Module ReportOutput
 
-        Private Const Leading As Double = 11.25
-        Private Const Margin As Double = 36
+        Friend Const Leading As Double = 11.25
+        Friend Const Margin As Double = 36
         Private Const MaximumColumnWidth As Integer = 40
 
         Friend Sub Write(ByVal document As ReportDocument, ByVal format As ExportFormatType, ByVal fileName As String, ByVal formatOptions As Object)

@@ -472,7 +472,7 @@ Namespace CrystalDecisions.Windows.Forms
             End Property
 
             Friend Function LineIndexAt(ByVal location As Point) As Integer
-                Return CInt(Math.Floor((location.Y / PixelScale - 36) / 11.25))
+                Return CInt(Math.Floor((location.Y / PixelScale - ReportOutput.Margin) / ReportOutput.Leading))
             End Function
 
             Friend Function LineAt(ByVal location As Point) As String
@@ -484,11 +484,11 @@ Namespace CrystalDecisions.Windows.Forms
             Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
                 MyBase.OnPaint(e)
                 Dim widest As Integer = Math.Max(1, linesValue.Select(Function(line) line.Length).DefaultIfEmpty(1).Max())
-                Dim fontPoints As Single = CSng(Math.Max(4, Math.Min(9, (PageSize.Width - 72) / (widest * 0.6))))
+                Dim fontPoints As Single = CSng(Math.Max(4, Math.Min(9, (PageSize.Width - 2 * ReportOutput.Margin) / (widest * 0.6))))
                 Using font As New Font(FontFamily.GenericMonospace, fontPoints * PixelScale, GraphicsUnit.Pixel),
                       titleFont As New Font(FontFamily.GenericMonospace, (fontPoints + 2) * PixelScale, FontStyle.Bold, GraphicsUnit.Pixel)
                     For index As Integer = 0 To linesValue.Count - 1
-                        e.Graphics.DrawString(linesValue(index), If(index = 0, titleFont, font), Brushes.Black, 36 * PixelScale, CSng((36 + index * 11.25) * PixelScale))
+                        e.Graphics.DrawString(linesValue(index), If(index = 0, titleFont, font), Brushes.Black, ReportOutput.Margin * PixelScale, CSng((ReportOutput.Margin + index * ReportOutput.Leading) * PixelScale))
                     Next
                 End Using
             End Sub
