@@ -1,5 +1,5 @@
-' The project's message helpers, written from their callers; they show the text in the project's
-' own message boxes (jnMsgBoxOKInformation / jnMsgBoxOKWarningExclamation).
+' The project's message helpers; they show the text in the project's own message boxes
+' (jnMsgBoxOKInformation / jnMsgBoxOKWarningExclamation).
 Partial Module jnFunctions
 
     Friend Sub DisplayMessage(message As String, Optional isError As Boolean = True)

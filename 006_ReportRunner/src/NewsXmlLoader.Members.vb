@@ -1,6 +1,6 @@
-' The members NewsXmlLoader.vb, .8.vb and .11.vb call that no part declares, written from their callers: the
-' parameter limits of the batch XML, the status line and log of the loaders, the value list of a parameter burst,
-' the names of the advanced data connection table, and the folder and wait helpers of jnNewBatch.
+' The members NewsXmlLoader.vb, .8.vb and .11.vb call: the parameter limits of the batch XML, the status line and
+' log of the loaders, the value list of a parameter burst, the names of the advanced data connection table, and
+' the folder and wait helpers of jnNewBatch.
 Partial Module NewsXmlLoader
 
     ' Names of the advanced data connection table (DefineAdvancedDataConnectionRS): its two section columns, and

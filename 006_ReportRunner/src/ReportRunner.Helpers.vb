@@ -1,5 +1,5 @@
-' The members of module ReportRunner that its files call and that no file held: constants, the file and
-' setting helpers, the log-file writers and the Task Scheduler helpers, written from their callers.
+' The members of module ReportRunner that its files call: constants, the file and setting helpers, the
+' log-file writers and the Task Scheduler helpers.
 Imports System.IO
 Imports System.Text.RegularExpressions
 

@@ -1,8 +1,8 @@
 ' The per-job runner that both run loops call (frmMAINBatch.RunButton.vb: jnRunJobReport, attended;
-' ReportRunner_Props_and_Vars.vb: jnProcessJob, unattended), written from those callers: it runs one
-' job (one row of the batch) through the report engine - logon, parameters, record selection - exports it to the
-' job's format, delivers it to the job's destination (disk, mail, FTP), zips it where the batch asks, and hands back
-' the status text the loops write into the row. True when the job ran; False with the reason in the status.
+' ReportRunner_Props_and_Vars.vb: jnProcessJob, unattended): it runs one job (one row of the batch)
+' through the report engine - logon, parameters, record selection - exports it to the job's format, delivers it to
+' the job's destination (disk, mail, FTP), zips it where the batch asks, and hands back the status text the loops
+' write into the row. True when the job ran; False with the reason in the status.
 Imports System.IO
 Imports System.IO.Compression
 Imports System.Net

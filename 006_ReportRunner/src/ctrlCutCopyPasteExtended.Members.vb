@@ -1,5 +1,5 @@
-' The edit commands the cut/copy/paste menu control calls but no file holds, written from its calls: each acts on the
-' text box that has the focus (nothing when there is none).
+' The edit commands the cut/copy/paste menu control calls: each acts on the text box that has the focus (nothing when
+' there is none).
 Partial Public Class ctrlCutCopyPasteExtended
 
     Private Shared Sub Undo(ByVal oBox As TextBox)

@@ -1,6 +1,6 @@
-' The members the data connection control calls but no file holds, written from its calls. The program keeps its
-' reports in no Oracle database, so the DSN list is not read from the Oracle repository keys at construction; it is
-' filled from the machine's ODBC data sources when it drops down (jnRegistry's DSN list).
+' The members the data connection control calls. The program keeps its reports in no Oracle database, so the DSN
+' list is not read from the Oracle repository keys at construction; it is filled from the machine's ODBC data
+' sources when it drops down (jnRegistry's DSN list).
 Partial Public Class ctrlDataConnectionInfo
 
     Private Const ReportsDatabaseUseOracle As Boolean = False

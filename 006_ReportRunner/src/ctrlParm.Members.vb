@@ -1,5 +1,5 @@
-' The helpers that the parameter input controls (ctrlParm*) call but no file holds, written from their callers: the
-' date a pick-list entry stands for, the log of their key presses, and the mark that a value was changed.
+' The helpers that the parameter input controls (ctrlParm*) call: the date a pick-list entry stands for, the log of
+' their key presses, and the mark that a value was changed.
 
 ''' <summary>The date of a parameter's pick-list entry: a date as typed, or today, yesterday or tomorrow by name; any other
 ''' entry is the base date.</summary>

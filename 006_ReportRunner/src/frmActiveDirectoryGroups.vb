@@ -1,9 +1,9 @@
-' The list picker (Active Directory groups for a report's tags, mail recipients, the default mail list, files),
-' written from its callers. The caller gives the values already chosen (ListValuesAlreadySelected, "[A], [B]" or
-' "A,B"), binds the list (BindList: those values come ticked) and shows it; after OK, ListValuesFormatted holds the
-' ticked values as "[A],[B]" ("[]" for none; "" after Cancel). With bAllowEditing the list itself can be changed (Add,
-' Remove), and the caller reads it back from CheckedListBox1. Label1 is a caption the caller may set and show; the
-' three check boxes are the options the mail recipient picker shows and ticks. DefaultValues empties it.
+' The list picker (Active Directory groups for a report's tags, mail recipients, the default mail list, files). The
+' caller gives the values already chosen (ListValuesAlreadySelected, "[A], [B]" or "A,B"), binds the list (BindList:
+' those values come ticked) and shows it; after OK, ListValuesFormatted holds the ticked values as "[A],[B]" ("[]" for
+' none; "" after Cancel). With bAllowEditing the list itself can be changed (Add, Remove), and the caller reads it
+' back from CheckedListBox1. Label1 is a caption the caller may set and show; the three check boxes are the options
+' the mail recipient picker shows and ticks. DefaultValues empties it.
 Public Class frmActiveDirectoryGroups
     Inherits System.Windows.Forms.Form
 

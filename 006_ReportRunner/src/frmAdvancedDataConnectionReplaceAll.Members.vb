@@ -1,6 +1,6 @@
-' The members the data-connection replace dialog calls but no file holds, written from its calls: its values are kept
-' in the user's settings store (VB's SaveSetting/GetSetting; an unset value reads "0", which the dialog shows as empty),
-' and the ODBC data source names of a registry key fill the DSN list.
+' The members the data-connection replace dialog calls: its values are kept in the user's settings store (VB's
+' SaveSetting/GetSetting; an unset value reads "0", which the dialog shows as empty), and the ODBC data source names of
+' a registry key fill the DSN list.
 Partial Public Class frmAdvancedDataConnectionReplaceAll
 
     Private Shared Sub SaveRegSetting(ByVal strSection As String, ByVal strKey As String, ByVal strValue As String)

@@ -1,6 +1,6 @@
-' The members the find-in-batches window calls but no file holds, written from its calls: the folder searched (the
-' batches folder) and the form's reset on load, the found-file list under the other name the code uses, the temporary
-' file the list is copied to and opened from, the Explorer program, and the message boxes (jnCommon).
+' The members the find-in-batches window calls: the folder searched (the batches folder) and the form's reset on
+' load, the found-file list under the other name the code uses, the temporary file the list is copied to and opened
+' from, the Explorer program, and the message boxes (jnCommon).
 Imports System.IO
 
 Partial Public Class frmAnalyzeFindReplace

@@ -1,5 +1,5 @@
-' The members of the automatic report viewer window that jnCrystal.AutoViewSavedReport and its own code read but no
-' file holds: its viewer control and timer under their other names, and the report INI setting it reads on load.
+' The members of the automatic report viewer window that jnCrystal.AutoViewSavedReport and its own code read: its
+' viewer control and timer under their other names, and the report INI setting it reads on load.
 Partial Class frmAutoCrystalViewer
 
     Friend ReadOnly Property CrystalReportViewer1 As CrystalDecisions.Windows.Forms.CrystalReportViewer

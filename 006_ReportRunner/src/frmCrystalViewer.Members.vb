@@ -1,5 +1,5 @@
-' The members of the report viewer window that its code and jnCrystal call but no file holds, written from their
-' callers: the zoom, the status log, the countdown text, and the window helpers of the export button.
+' The members of the report viewer window that its code and jnCrystal call: the zoom, the status log, the
+' countdown text, and the window helpers of the export button.
 Imports System.IO
 
 Partial Public Class frmCrystalViewer

@@ -1,6 +1,6 @@
-' The members of the export options window that its export code (DoTheExport) calls but no file holds, written from
-' their callers: the window's boxes under the names that code reads them by, the export settings row, the format
-' options of the character-separated formats, the copy of the finished file, the log, and the text of a speech export.
+' The members of the export options window that its export code (DoTheExport) calls: the window's boxes under the
+' names that code reads them by, the export settings row, the format options of the character-separated formats, the
+' copy of the finished file, the log, and the text of a speech export.
 Imports System.IO
 Imports System.Text.RegularExpressions
 Imports CrystalDecisions.Shared

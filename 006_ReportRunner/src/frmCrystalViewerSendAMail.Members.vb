@@ -1,6 +1,6 @@
-' The members of the send-a-mail window that its export and send code calls but no file holds, written from their
-' callers: the globals and log it reads, the attachment's export options and file checks, the address list file, the
-' mail server choice, the stored mail settings, and the check before sending (the report exported as the attachment).
+' The members of the send-a-mail window that its export and send code calls: the globals and log it reads, the
+' attachment's export options and file checks, the address list file, the mail server choice, the stored mail
+' settings, and the check before sending (the report exported as the attachment).
 Imports System.IO
 Imports CrystalDecisions.Shared
 

@@ -1,5 +1,5 @@
-' The values the file-rule editor (frmEventsEditorFiles.vb) writes and reads, written from their readers: the list
-' turns a flag back into a CheckState with CInt and the status into the switch with CBool (frmEventsListFiles.vb).
+' The values the file-rule editor (frmEventsEditorFiles.vb) writes and reads: the list turns a flag back into a
+' CheckState with CInt and the status into the switch with CBool (frmEventsListFiles.vb).
 Partial Public Class frmEventsEditorFiles
 
     Private Const _CheckedTrue As String = "1"

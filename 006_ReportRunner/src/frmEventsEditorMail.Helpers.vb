@@ -1,5 +1,5 @@
-' The names the mail rule editor (frmEventsEditorMail.Cancel.vb, .3.vb) calls, written from those calls: the value its
-' Cancel leaves in strLastButton, the text escaping of its OK, and the message of an empty rule name.
+' The names the mail rule editor (frmEventsEditorMail.Cancel.vb, .SaveRule.vb) calls: the value its Cancel leaves in
+' strLastButton, the text escaping of its OK, and the message of an empty rule name.
 Partial Public Class frmEventsEditorMail
 
     Private Const cSpace9 As String = "         "

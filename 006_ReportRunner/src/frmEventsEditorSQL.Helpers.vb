@@ -1,7 +1,7 @@
-' The helpers the SQL rule editor (frmEventsEditorSQL.LoadAndClose.vb, .4.vb) calls, written from those calls: its message
-' boxes, the close check, and the query test through jnClassSQL. A query box holds the connection string that the
-' paste buttons put in on its first line and the query on the lines after it; jnClassSQL sends a connection string
-' that names a "DSN Connection" through ODBC and any other through SQL Server.
+' The helpers the SQL rule editor (frmEventsEditorSQL.LoadAndClose.vb, .ButtonHandlers.vb) calls: its message boxes, the close check, and
+' the query test through jnClassSQL. A query box holds the connection string that the paste buttons put in on its
+' first line and the query on the lines after it; jnClassSQL sends a connection string that names a "DSN
+' Connection" through ODBC and any other through SQL Server.
 Partial Public Class frmEventsEditorSQL
 
     Private Sub ShowPopup(ByVal strMessage As String)

@@ -1,7 +1,7 @@
 Imports System.Xml
 
-' The helpers the file-rule list (frmEventsListFiles.vb) calls, written from those calls: the rules table and its
-' XML file, the grid's view and its saved column widths, the list's message boxes.
+' The helpers the file-rule list (frmEventsListFiles.vb) calls: the rules table and its XML file, the grid's view
+' and its saved column widths, the list's message boxes.
 Partial Public Class frmEventsListFiles
 
     ''' <summary>The picture at the right of the title bar, which the window that opens the list fills.</summary>

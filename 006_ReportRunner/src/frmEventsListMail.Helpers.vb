@@ -1,8 +1,8 @@
 Imports Singletons
 
-' The helpers the mail rule list (frmEventsListMail.EditRule.vb, .4.vb) calls, written from those calls: the rules table
-' and its XML file, the grid's selection and deletion, the form's message, tag and settings, and the New button's
-' handler, which adds a rule row and opens it in the editor as Edit does.
+' The helpers the mail rule list (frmEventsListMail.EditRule.vb, .ButtonsAndLoad.vb) calls: the rules table and its XML file, the
+' grid's selection and deletion, the form's message, tag and settings, and the New button's handler, which adds a
+' rule row and opens it in the editor as Edit does.
 Partial Public Class frmEventsListMail
 
     ''' <summary>The rules table: every column of the grid's rule columns, empty text by default; the reply and delete

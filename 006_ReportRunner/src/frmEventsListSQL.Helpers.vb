@@ -1,8 +1,8 @@
 Imports System.IO
 
-' The helpers the SQL-rule list (frmEventsListSQL.vb) calls, written from those calls: its file helpers (jIO,
-' jEML.eml_IO, jTextControl), the table de-duplication (gOS), the text comparison (jnutility), its log and error
-' reporting, and the form's own state while it loads and closes.
+' The helpers the SQL-rule list (frmEventsListSQL.vb) calls: its file helpers (jIO, jEML.eml_IO, jTextControl),
+' the table de-duplication (gOS), the text comparison (jnutility), its log and error reporting, and the form's
+' own state while it loads and closes.
 Partial Public Class frmEventsListSQL
 
     ''' <summary>The picture at the right of the title bar, which the window that opens the list fills.</summary>

@@ -1,6 +1,6 @@
-' The members the monitoring reports assistant calls but no file holds, written from its calls: the preset dates
-' follow the checked scope (AdjustDateRadioButtonLogic, ButtonStartOver_Click), the parameter list is emptied for the
-' next report, and the report database logon is read from the registry (HKCU\<K.RegistryMasterKey>\CRDB).
+' The members the monitoring reports assistant calls: the preset dates follow the checked scope
+' (AdjustDateRadioButtonLogic, ButtonStartOver_Click), the parameter list is emptied for the next report, and the
+' report database logon is read from the registry (HKCU\<K.RegistryMasterKey>\CRDB).
 Partial Public Class frmGMReportsAssistant
 
     ''' <summary>Fills the from/to boxes from the checked scope.</summary>

@@ -1,6 +1,6 @@
-' The global parameter editor's members its code and its opener (frmGlobalParameters.vb) call that no file holds: the
-' seven option controls the opener shows or hides per kind of parameter, and the message, question, test and link
-' helpers of the editor.
+' The global parameter editor's members its code and its opener (frmGlobalParameters.vb) call: the seven option
+' controls the opener shows or hides per kind of parameter, and the message, question, test and link helpers of the
+' editor.
 Partial Class frmGlobalEditor
 
     Friend WithEvents OptionControl1 As New Panel()

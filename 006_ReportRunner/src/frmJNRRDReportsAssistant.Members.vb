@@ -1,6 +1,6 @@
-' The members the documentor's reports assistant calls but no file holds, written from its calls: the report settings
-' it reads before each report (pStrRTR.ReadSetting: the user's settings store, section and key as named; nothing stored
-' gives the default), their decoding (CStringEncrypt), the documentor's connection string (pStrSQL) and the program (app).
+' The members the documentor's reports assistant calls: the report settings it reads before each report
+' (pStrRTR.ReadSetting: the user's settings store, section and key as named; nothing stored gives the default), their
+' decoding (CStringEncrypt), the documentor's connection string (pStrSQL) and the program (app).
 Partial Public Class frmJNRRDReportsAssistant
 
     Private NotInheritable Class pStrRTR

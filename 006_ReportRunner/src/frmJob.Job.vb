@@ -1,6 +1,6 @@
-' The job window's own work that its code calls and no file held, written from its callers (frmJob.ViewerAndCancel.vb, frmJob.OkAndClone.vb,
-' frmMAINBatch.AddEditJob.vb): it shows the job it is opened for - the batch window's current job, or, when it adds one, the job
-' of the new id - and OK writes the fields back into that job of the batch (and into clones of it).
+' The job window's own work that its code calls (frmJob.ViewerAndCancel.vb, frmJob.OkAndClone.vb, frmMAINBatch.AddEditJob.vb): it shows the job it is
+' opened for - the batch window's current job, or, when it adds one, the job of the new id - and OK writes the fields
+' back into that job of the batch (and into clones of it).
 Imports System.IO
 
 Partial Class frmJob

@@ -1,5 +1,5 @@
-' What the FTP options dialog reads and writes through names no file holds: its settings, kept per FTP server in the FTP
-' section of the program's settings file (InisysIO), the program's folder (gCommon) and the Cancel button's name.
+' What the FTP options dialog reads and writes: its settings, kept per FTP server in the FTP section of the program's
+' settings file (InisysIO), the program's folder (gCommon) and the Cancel button's name.
 Partial Class frmJobFTPOptions
     Private Const cgblnCancel As String = "Cancel"
 End Class

@@ -1,6 +1,6 @@
-' The members of the Batch window that its code calls and that no file held, written from their callers: the batch
-' file as the open, save, save-as and close code reach it, the job grid, the status bar, and the window's buttons whose
-' only handlers were other programs' (New, Save, Delete Job, Expressions).
+' The members of the Batch window that its code calls: the batch file as the open, save, save-as and close code reach
+' it, the job grid, the status bar, and the window's buttons whose only handlers were other programs' (New, Save,
+' Delete Job, Expressions).
 Imports System.IO
 
 Partial Class frmMAINBatch

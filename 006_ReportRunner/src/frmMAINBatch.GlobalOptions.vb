@@ -1,6 +1,5 @@
-' The Global Options dialog the Batch window opens (frmMAINBatch.GridAndGlobals.vb:71-90), which no file held: it names the batch
-' (LabelXBatchFile) and edits the batch's own settings file (<batch>.ini beside it), which the batch settings
-' (jnINIBatch) read.
+' The Global Options dialog the Batch window opens (frmMAINBatch.GridAndGlobals.vb:71-90): it names the batch (LabelXBatchFile)
+' and edits the batch's own settings file (<batch>.ini beside it), which the batch settings (jnINIBatch) read.
 Imports System.IO
 
 Friend Class frmBatchGlobalOptions

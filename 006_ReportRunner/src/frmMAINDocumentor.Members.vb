@@ -1,7 +1,6 @@
-' The members of the Documentor window that its code calls but no file holds, written from their callers: the
-' documented-reports list and the grid that shows it, the Cancel button of a documenting run, the window's settings
-' names, the status, message and sound helpers, the sign-on and licence state, the help files and the small windows
-' these open.
+' The members of the Documentor window that its code calls: the documented-reports list and the grid that shows it,
+' the Cancel button of a documenting run, the window's settings names, the status, message and sound helpers, the
+' sign-on and licence state, the help files and the small windows these open.
 Imports System.Data.SqlClient
 Imports System.IO
 Imports DevComponents.DotNetBar

@@ -1,7 +1,7 @@
-' The members of the Master console that its code calls but no file holds, written from their callers: the licence and
-' logon state (the enterprise features stay off unless the program's licence is authenticated), the administrator
-' password check, the task log, the enterprise file editing under a named lock, the start of the other editions (the
-' one program with its edition switch), the links and the settings windows.
+' The members of the Master console that its code calls: the licence and logon state (the enterprise features stay off
+' unless the program's licence is authenticated), the administrator password check, the task log, the enterprise file
+' editing under a named lock, the start of the other editions (the one program with its edition switch), the links and
+' the settings windows.
 Imports System.IO
 Imports DevComponents.DotNetBar
 

@@ -1,6 +1,6 @@
-' The members of the Viewer window that its code calls but no file holds, written from their callers: the selected
-' report and folder, the report list and folder tree helpers, the hand-over to jnCrystal that shows a report, the
-' settings the report viewer window copies from this window, and the small windows these open.
+' The members of the Viewer window that its code calls: the selected report and folder, the report list and folder
+' tree helpers, the hand-over to jnCrystal that shows a report, the settings the report viewer window copies from
+' this window, and the small windows these open.
 Imports System.IO
 
 Partial Public Class frmMAINViewer

@@ -1,6 +1,5 @@
-' The members of the Enterprise Viewer SQL set-up that its code calls but no file holds, written from their callers:
-' the title label the Master console sets, the encrypted connection values kept in the user's registry, the messages
-' and the file helpers of the XML import.
+' The members of the Enterprise Viewer SQL set-up that its code calls: the title label the Master console sets, the
+' encrypted connection values kept in the user's registry, the messages and the file helpers of the XML import.
 Imports System.IO
 
 Partial Class frmMireNiaAdminConfigureSQL

@@ -1,6 +1,6 @@
-' The members of the global monitoring dashboard that its code calls but no file holds, written from their callers:
-' the refresh (the monitoring tables read from SQL Server, jnLoadMonitorSQL), the window set-up routines, the SMS alert
-' (PopUpWindow sends it), the settings it reads and the log.
+' The members of the global monitoring dashboard that its code calls: the refresh (the monitoring tables read from SQL
+' Server, jnLoadMonitorSQL), the window set-up routines, the SMS alert (PopUpWindow sends it), the settings it reads
+' and the log.
 Imports Singletons
 
 Partial Public Class frmMireNiaAdminGMDashboard

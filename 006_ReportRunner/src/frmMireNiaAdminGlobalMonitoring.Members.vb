@@ -1,6 +1,6 @@
-' The members of the global monitoring set-up that its code calls but no file holds, written from their callers: the
-' title label the Master console sets, and the global monitoring settings file (the file, section and keys the
-' program reads at its start, My/MyApplication.vb) with its read and write.
+' The members of the global monitoring set-up that its code calls: the title label the Master console sets, and the
+' global monitoring settings file (the file, section and keys the program reads at its start, My/MyApplication.vb)
+' with its read and write.
 Imports System.IO
 Imports Singletons
 

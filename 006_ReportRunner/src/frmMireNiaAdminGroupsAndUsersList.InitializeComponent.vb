@@ -1,8 +1,8 @@
 ' The designer code of the enterprise groups and users list, which frmMireNiaAdminGroupsAndUsersList.vb declares and
-' calls but no file holds (frmMireNiaAdminGroupsAndUsersList.Designer.vb builds another window): the controls of the
-' list in a plain layout (title bar with Close, the buttons and filter box, the users grid, the record count and
-' message labels) and the ones its code uses that no file declares (the Active Directory check box, the sort
-' button and box). The handlers of the load (.6.vb), close (.5.vb) and filter (.8.vb) are wired at the end.
+' calls (frmMireNiaAdminGroupsAndUsersList.Designer.vb builds another window): the controls of the list in a plain
+' layout (title bar with Close, the buttons and filter box, the users grid, the record count and message labels) and
+' the ones its code uses (the Active Directory check box, the sort button and box). The handlers of the load
+' (.6.vb), close (.5.vb) and filter (.8.vb) are wired at the end.
 Partial Public Class frmMireNiaAdminGroupsAndUsersList
 
     ' Controls the code uses that no designer file declared.

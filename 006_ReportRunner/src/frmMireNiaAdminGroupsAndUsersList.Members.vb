@@ -1,6 +1,6 @@
-' The members the groups and users list's load (.6.vb), close (.5.vb) and filter (.8.vb) call and no file holds,
-' written from those calls: the other names of the list's grid and count label, the file helpers (cpIO) and list
-' helpers (jfrmListUtilities) joined to the program's own, and the small window helpers of the load.
+' The members the groups and users list's load (.6.vb), close (.5.vb) and filter (.8.vb) call: the other names
+' of the list's grid and count label, the file helpers (cpIO) and list helpers (jfrmListUtilities) joined to the
+' program's own, and the small window helpers of the load.
 Partial Public Class frmMireNiaAdminGroupsAndUsersList
 
     ' The same controls under the other names the list's code reads them by (set by SetupAdditionalAliases).

@@ -1,4 +1,4 @@
-' The two helpers the report editor calls (frmMireNiaAdminReportsEditor.vb) under names no file holds, joined to the
+' The two helpers the report editor calls (frmMireNiaAdminReportsEditor.vb) under other names, joined to the
 ' program's own: the Yes/No question and the list without repeated names.
 Partial Public Class frmMireNiaAdminReportsEditor
 

@@ -1,14 +1,14 @@
 ' kkClassMSALTokenEmail: the Microsoft 365 test mail of the options window (frmOptionsAndSettings.FormatsAndTest.vb ButtonTEST_Click,
-' .8.vb ButtonEmergencyTest_Click), written from those two callers, which use two sets of names for the same things.
-' The token is the cached one: the access_token of the token file that the SMTP user setting names (the program's
-' convention, as in the SMTP test of .7.vb); no token is fetched here. The mail goes by SMTP (XOAUTH2) to the
-' program's SMTP server through Chilkat.MailMan. Send/SendMSALTokenEmail return 0 when the mail was sent.
+' .MailOptions.vb ButtonEmergencyTest_Click), which use two sets of names for the same things. The token is the cached one: the
+' access_token of the token file that the SMTP user setting names (the program's convention, as in the SMTP test of
+' .SmtpTest.vb); no token is fetched here. The mail goes by SMTP (XOAUTH2) to the program's SMTP server through
+' Chilkat.MailMan. Send/SendMSALTokenEmail return 0 when the mail was sent.
 Imports System.Collections
 
 Public Class kkClassMSALTokenEmail
     Implements IDisposable
 
-    ' The names of the window's test (.6.vb).
+    ' The names of the window's test (.FormatsAndTest.vb).
     Public gReport_Runner_TestMail As Boolean
     Public gSMTPMailFrom As String = ""
     Public gSMTPMailTo As String = ""
@@ -19,7 +19,7 @@ Public Class kkClassMSALTokenEmail
     Public gRecipients As New ArrayList()
     Public gErrorMessage As String = ""
 
-    ' The names of the emergency test (.8.vb).
+    ' The names of the emergency test (.MailOptions.vb).
     Public Property UseCachedToken As Boolean
     Public Property ClientId As String = ""
     Public Property TenantId As String = ""

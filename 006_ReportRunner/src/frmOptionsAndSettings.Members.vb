@@ -1,8 +1,8 @@
-' The members of the options and settings window that its code calls but no file holds, written from their callers.
-' Every option of the window is kept in the user's settings store (VB's SaveSetting/GetSetting, the registry; Mono keeps
-' it under ~/.mono/registry): the viewer settings (WriteValue), the global options (Glo.WriteOptionsMessage), the mail
-' result settings (ResultsSettings) and the SMTP settings ("Email Settings", with the SSL/TLS/S-MIME choice), and each
-' loader reads them back from there. The SMTP settings also become the program's mail settings (gSMTP*).
+' The members of the options and settings window that its code calls. Every option of the window is kept in the user's
+' settings store (VB's SaveSetting/GetSetting, the registry; Mono keeps it under ~/.mono/registry): the viewer settings
+' (WriteValue), the global options (Glo.WriteOptionsMessage), the mail result settings (ResultsSettings) and the SMTP
+' settings ("Email Settings", with the SSL/TLS/S-MIME choice), and each loader reads them back from there. The SMTP
+' settings also become the program's mail settings (gSMTP*).
 Imports System.IO
 
 Partial Public Class frmOptionsAndSettings

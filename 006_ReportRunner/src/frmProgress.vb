@@ -1,7 +1,7 @@
 ' The progress window that the Documentor (refresh of a folder, deleting entries), the batch run, the find and
-' replace and the Enterprise viewer's logon show while they work, written from its callers: an activity line, two
-' progress bars, a progress label and a status line, and a Cancel button the caller may offer (bShowCancelButton);
-' Cancel sets ReportRunner.bCancelButtonPressed, which their loops test.
+' replace and the Enterprise viewer's logon show while they work: an activity line, two progress bars, a progress
+' label and a status line, and a Cancel button the caller may offer (bShowCancelButton); Cancel sets
+' ReportRunner.bCancelButtonPressed, which their loops test.
 Public Class frmProgress
     Inherits System.Windows.Forms.Form
 

@@ -1,6 +1,6 @@
-' The members the proxy settings dialog calls but no file holds, written from its calls: the button results, the
-' marker stored for a blank field, the INI reader and writer (IniFileAccess), the settings encoding
-' (EncryptString/DecryptString), the log and the message boxes.
+' The members the proxy settings dialog calls: the button results, the marker stored for a blank field, the INI
+' reader and writer (IniFileAccess), the settings encoding (EncryptString/DecryptString), the log and the
+' message boxes.
 Partial Public Class frmProxy
 
     Private Const cgsOK As String = "OK"

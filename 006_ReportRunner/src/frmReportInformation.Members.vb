@@ -1,5 +1,5 @@
-' The helpers of the report information window that no file holds, written from their callers: the copy of the report
-' it reads, and the step that ends each of its attempts.
+' The helpers of the report information window: the copy of the report it reads, and the step that ends each of its
+' attempts.
 Imports System.IO
 
 Partial Class frmReportInformation

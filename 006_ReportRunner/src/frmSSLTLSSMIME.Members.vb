@@ -1,6 +1,6 @@
-' The members the SSL/TLS/S-MIME dialog and the options window call but no file holds, written from their callers:
-' the choice is kept in the user's settings store (VB's SaveSetting/GetSetting) under the section gtmSSLTLS_SecureText,
-' one key a line as the dialog's OK writes them; the options window's SMTP test reads the same keys back.
+' The members the SSL/TLS/S-MIME dialog and the options window call: the choice is kept in the user's settings store
+' (VB's SaveSetting/GetSetting) under the section gtmSSLTLS_SecureText, one key a line as the dialog's OK writes them;
+' the options window's SMTP test reads the same keys back.
 Partial Public Class frmSSLTLSSMIME
 
     ''' <summary>The settings section of the secure-mail choice.</summary>

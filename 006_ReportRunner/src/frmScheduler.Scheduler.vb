@@ -1,8 +1,8 @@
-' The scheduler window's list of schedules and the members its code calls that no file holds: the schedule table
-' (GlobalSchedule.xml in the settings folder) shown in the grid and the schedule chooser with each task's next run
-' time, new / edit / delete, the Save button's SaveSchedule, LockEditing, ReloadSchedule and Log; the modules, settings
-' and helpers the window's code reads (clsMain, clsMisc, sModForms, JnModuleTaskSchedulerAnalyze,
-' jnModuleTaskSchedulerOpen). A schedule's task is the Task Scheduler task jnTaskNamePrefix & its task name.
+' The scheduler window's list of schedules and the members its code calls: the schedule table (GlobalSchedule.xml in
+' the settings folder) shown in the grid and the schedule chooser with each task's next run time, new / edit / delete,
+' the Save button's SaveSchedule, LockEditing, ReloadSchedule and Log; the modules, settings and helpers the window's
+' code reads (clsMain, clsMisc, sModForms, JnModuleTaskSchedulerAnalyze, jnModuleTaskSchedulerOpen). A schedule's task
+' is the Task Scheduler task jnTaskNamePrefix & its task name.
 Imports System.IO
 Imports Microsoft.Win32.TaskScheduler
 

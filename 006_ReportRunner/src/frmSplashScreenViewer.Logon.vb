@@ -1,7 +1,7 @@
 Imports System.IO
 
-' The helpers that the viewer's splash and Enterprise logon (frmSplashScreenViewer.vb) call and the program lacks,
-' written from those calls: messages, closing the window, the cached password file and the users file.
+' The helpers that the viewer's splash and Enterprise logon (frmSplashScreenViewer.vb) call: messages, closing the
+' window, the cached password file and the users file.
 Partial Class frmSplashScreenViewer
 
     Private Sub jnShowMessage(ByVal strMessage As String)

@@ -1,7 +1,7 @@
-' The super-batch trigger tree's names its code uses that no file holds. The tree follows a batch's follow-up batches:
-' the batch run next after a good run (IfGoodRunTriggerThisBatch) or a bad run (IfBadRunTriggerThisBatch) of the
-' batch's own settings (<batch>.ini). The modes are the ones its openers pass: the scheduler's "Trigger-Only"
-' (frmScheduler.TaskCalendar.vb) follows the good chain, "ScheduleTrigger" / "BadScheduleTrigger" the good / bad chain.
+' The super-batch trigger tree's names its code uses. The tree follows a batch's follow-up batches: the batch run next
+' after a good run (IfGoodRunTriggerThisBatch) or a bad run (IfBadRunTriggerThisBatch) of the batch's own settings
+' (<batch>.ini). The modes are the ones its openers pass: the scheduler's "Trigger-Only" (frmScheduler.TaskCalendar.vb) follows
+' the good chain, "ScheduleTrigger" / "BadScheduleTrigger" the good / bad chain.
 Imports System.IO
 
 Partial Class frmSuperBatchTriggerTree

@@ -1,7 +1,7 @@
-' The members frmTextEditor's code parts call that no part declares, written from their callers. The parts were written
-' against several layouts of this window: the editor text is TextBoxFileContents whether a part calls it
-' txtEditorScreenLoad, txtEditor or RichTextBoxB, and the file name is TextBoxFileName (lblFileName). The insert
-' commands put their text at the cursor; a text looked up by id is the program's hidden text, which gives its token.
+' The members frmTextEditor's code parts call. The parts were written against several layouts of this window: the
+' editor text is TextBoxFileContents whether a part calls it txtEditorScreenLoad, txtEditor or RichTextBoxB, and the
+' file name is TextBoxFileName (lblFileName). The insert commands put their text at the cursor; a text looked up by id
+' is the program's hidden text, which gives its token.
 Imports System.IO
 
 Partial Public Class frmTextEditor

@@ -1,5 +1,4 @@
-' The helpers frmTwitterPinAuthorization.vb calls, written from their callers: the saved access tokens, the event log
-' line and the help topic.
+' The helpers frmTwitterPinAuthorization.vb calls: the saved access tokens, the event log line and the help topic.
 Partial Class frmTwitterPinAuthorization
 
     ''' <summary>Saves a setting of the program for every server it runs on (the program's settings).</summary>

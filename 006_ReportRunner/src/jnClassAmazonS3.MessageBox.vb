@@ -1,4 +1,4 @@
-' The rest of jnClassAmazonS3: the message box its steps report through (clsMsgBox.Show), written from its callers.
+' The rest of jnClassAmazonS3: the message box its steps report through (clsMsgBox.Show).
 Partial Public Class jnClassAmazonS3
 
     Private NotInheritable Class clsMsgBox

@@ -1,10 +1,10 @@
 Imports Singletons
 
-' The event model the mail check (jnClassMailParseAndRun.vb CheckEvents) reads, written from its calls: the rules
-' table (the mail rule list's file, ReportRunner_MailRulesList.xml, read into the table with the rule columns the
-' check needs), the rule's state, schedule and last run, and the status written back after each check. The rule
-' columns are the mail rule list's (frmEventsListMail.InitializeComponent.vb); a column the file doesn't hold takes
-' its default: every rule a mail rule, checked on each pass, never run before.
+' The event model the mail check (jnClassMailParseAndRun.vb CheckEvents) reads: the rules table (the mail rule
+' list's file, ReportRunner_MailRulesList.xml, read into the table with the rule columns the check needs), the
+' rule's state, schedule and last run, and the status written back after each check. The rule columns are the mail
+' rule list's (frmEventsListMail.InitializeComponent.vb); a column the file doesn't hold takes its default: every
+' rule a mail rule, checked on each pass, never run before.
 Partial Public Class jnClassMailParseAndRun
 
     ''' <summary>A rule's state when it is to be checked (the list's "Enabled").</summary>

@@ -1,8 +1,8 @@
-' The members of the Documentor class that its code and its callers use but no file holds, written from those callers:
-' the report header extraction that LoopDirectoryAndDocumentReports runs on each report (the <report>.rpt.xml beside
-' it, the report's and its subreports' rows for the documented-reports list, and the rrDocumentor rows when the SQL
-' Server connection is open), the save of the documented-reports list, the SQL Server helpers of the class, the
-' folder and file listing, the status and log texts, and the members the Documentor window calls.
+' The members of the Documentor class that its code and its callers use: the report header extraction that
+' LoopDirectoryAndDocumentReports runs on each report (the <report>.rpt.xml beside it, the report's and its
+' subreports' rows for the documented-reports list, and the rrDocumentor rows when the SQL Server connection is open),
+' the save of the documented-reports list, the SQL Server helpers of the class, the folder and file listing, the
+' status and log texts, and the members the Documentor window calls.
 Imports System.Data.SqlClient
 Imports System.IO
 Imports CrystalDecisions.CrystalReports.Engine

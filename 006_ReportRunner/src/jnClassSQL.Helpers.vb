@@ -1,7 +1,7 @@
 Imports System.Runtime.CompilerServices
 
-' The names jnClassSQL.vb calls, written from those calls: its result codes, the program preference of the command
-' timeout, the last-error helpers, its error log and the substring count of its query check.
+' The names jnClassSQL.vb calls: its result codes, the program preference of the command timeout, the last-error
+' helpers, its error log and the substring count of its query check.
 Partial Public Class jnClassSQL
 
     ''' <summary>The results of a query: 0 is success; the timeouts are the command's seconds.</summary>

@@ -1,6 +1,6 @@
-' The names jnClassSQLParseAndRun.vb calls, written from those calls: its progress messages (written to the
-' program's log), the value of a rule field, the paths it compares, the SQL command-line tool it starts, and the
-' program globals it reads (jnCommon).
+' The names jnClassSQLParseAndRun.vb calls: its progress messages (written to the program's log), the value of a
+' rule field, the paths it compares, the SQL command-line tool it starts, and the program globals it reads
+' (jnCommon).
 Partial Public Class jnClassSQLParseAndRun
 
     ''' <summary>The program's globals (My.Application), as this class reads them.</summary>

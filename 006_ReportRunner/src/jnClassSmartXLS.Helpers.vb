@@ -1,5 +1,5 @@
 ' The rest of jnClassSmartXLS: the helpers jnClassSmartXLS.vb calls (its log, its INI settings, the cell index of a
-' cell reference), written from their callers.
+' cell reference).
 Partial Public Class jnClassSmartXLS
 
     ''' <summary>A line of the Excel post-processing log (the product log).</summary>

@@ -1,7 +1,7 @@
-' The members of the SMS class that its code and the dashboard call but no file holds, written from their callers: the
-' instance the dashboard takes, the program settings the class reads ([Twilio] SID, AUTH, PHONE and URL in the Report
-' Runner settings file), the recipient list, the log, and the client that sends to the server the URL setting names
-' (the local SMS server of stubs/TwilioServer on this machine) instead of Twilio's own.
+' The members of the SMS class that its code and the dashboard call: the instance the dashboard takes, the program
+' settings the class reads ([Twilio] SID, AUTH, PHONE and URL in the Report Runner settings file), the recipient list,
+' the log, and the client that sends to the server the URL setting names (the local SMS server of stubs/TwilioServer
+' on this machine) instead of Twilio's own.
 Imports System.Net.Http
 
 Partial Public Class jnClassTwilio

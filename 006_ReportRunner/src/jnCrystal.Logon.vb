@@ -1,6 +1,6 @@
 ' The helpers that jnCrystal's per-driver logon routines (jnLoginAccessMDB, jnLoginExcelXLS, jnLoginADONetXML,
-' jnLoginSQL, jnLoginOLEDB) call but no file holds, written from their callers: their log, the words they compare the
-' logon values with, and the table location helpers.
+' jnLoginSQL, jnLoginOLEDB) call: their log, the words they compare the logon values with, and the table location
+' helpers.
 Imports System.IO
 Imports CrystalDecisions.CrystalReports.Engine
 

@@ -1,6 +1,6 @@
-' The helpers that jnCrystal's report jobs (view, print, export) call but no file holds, written from their callers:
-' the debug log, the program's registry settings, the report's logon, parameters and record count joined to the
-' routines that do that work under their other names, and the report status window.
+' The helpers that jnCrystal's report jobs (view, print, export) call: the debug log, the program's registry
+' settings, the report's logon, parameters and record count joined to the routines that do that work under their
+' other names, and the report status window.
 Imports System.IO
 Imports CrystalDecisions.CrystalReports.Engine
 

@@ -1,6 +1,5 @@
-' The helpers that jnCrystal.jnSetReportParameters calls but no file holds, written from their callers: the value
-' clean-up and formats, the field count of a value list, the trace of each step, and the window that lists the
-' parameters a report uses.
+' The helpers that jnCrystal.jnSetReportParameters calls: the value clean-up and formats, the field count of a
+' value list, the trace of each step, and the window that lists the parameters a report uses.
 Imports CrystalDecisions.CrystalReports.Engine
 
 Partial Module jnCrystal

@@ -1,7 +1,6 @@
-' The helpers that jnCrystal's print and export routines (PrintReportOnly, ExportReportOnly, DoTheExportOnly) call
-' but no file holds, written from their callers: their log, the program settings they read, the logon, parameter and
-' record-count steps joined to the routines that do that work under their other names, the export settings row, and
-' the notices a failed run leaves.
+' The helpers that jnCrystal's print and export routines (PrintReportOnly, ExportReportOnly, DoTheExportOnly) call:
+' their log, the program settings they read, the logon, parameter and record-count steps joined to the routines that
+' do that work under their other names, the export settings row, and the notices a failed run leaves.
 Imports System.IO
 Imports CrystalDecisions.CrystalReports.Engine
 Imports CrystalDecisions.Shared

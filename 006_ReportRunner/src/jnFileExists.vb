@@ -1,4 +1,4 @@
-' The project's file helpers, written from their callers.
+' The project's file helpers.
 Partial Module jnFunctions
 
     Friend Function jnFileExists(fileName As String) As Boolean

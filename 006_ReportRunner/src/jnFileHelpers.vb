@@ -1,5 +1,5 @@
-' The project's file, folder, log and message helpers that jnFunctions calls, written from their callers. The helper
-' classes (jnFile, jnFiles, Functions ...) are Partial: other parts of the program call further members on them.
+' The project's file, folder, log and message helpers that jnFunctions calls. The helper classes (jnFile, jnFiles,
+' Functions ...) are Partial: other parts of the program call further members on them.
 Imports System.IO
 Imports System.Security.Cryptography
 Imports System.Text

@@ -1,6 +1,6 @@
-' The constants and small settings that the helpers of jnFunctions read, written from their callers. Each value
-' is the plain meaning of its name: words for the status texts, markers for the expression syntax, file-name parts,
-' registry names under the program's own key, and the defaults of the settings the helpers consult.
+' The constants and small settings that the helpers of jnFunctions read. Each value is the plain meaning of its
+' name: words for the status texts, markers for the expression syntax, file-name parts, registry names under the
+' program's own key, and the defaults of the settings the helpers consult.
 Partial Module jnFunctions
 
     ' On/off values of the file and folder helpers (jnCopyFile, jnMoveFile, jnDirectoryExists ...)

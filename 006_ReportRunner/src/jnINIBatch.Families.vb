@@ -1,8 +1,7 @@
-' The helper families the batch settings' files (jnINIBatch.vb, .4 - .10) are written against, written from their
-' callers. They all read the same places: the running batch's own settings (<batch>.ini beside the batch file, read
-' as "key=value" lines by jnIniChk / jnGetIniString), and the program's settings file (str_JNRR_INI_Path, sections as
-' the callers name them). Each family keeps the names its file calls; they are private to module jnINIBatch, the only
-' place that calls them.
+' The helper families the batch settings' files (jnINIBatch.vb, .4 - .10) are written against. They all read the same
+' places: the running batch's own settings (<batch>.ini beside the batch file, read as "key=value" lines by jnIniChk
+' / jnGetIniString), and the program's settings file (str_JNRR_INI_Path, sections as the callers name them). Each
+' family keeps the names its file calls; they are private to module jnINIBatch, the only place that calls them.
 Imports System.IO
 Imports System.Text.RegularExpressions
 

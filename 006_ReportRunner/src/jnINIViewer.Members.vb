@@ -1,7 +1,7 @@
-' The settings-file helpers and key names that the viewer's INI readers (jnINIViewer.vb, jnINIViewer.MultiUserSettings.vb) call but no
-' file holds, written from their callers: the portable settings file and its reads, the program's config.ini beside
-' the program with its Application section and keys, the per-user multi-user file, and the encryption of the IDs and
-' passwords kept there (the program's own jnEncryptIt/jnDeCryptIt).
+' The settings-file helpers and key names that the viewer's INI readers (jnINIViewer.vb, jnINIViewer.MultiUserSettings.vb) call: the
+' portable settings file and its reads, the program's config.ini beside the program with its Application section and
+' keys, the per-user multi-user file, and the encryption of the IDs and passwords kept there (the program's own
+' jnEncryptIt/jnDeCryptIt).
 Imports System.IO
 
 Partial Module jnINIViewer

@@ -1,5 +1,6 @@
-' The project's log helpers (in jnFunctions, where callers also reach them as jnFunctions.jnWriteToLog), written from their callers. Every one writes its line through the
-' project's log writer, ReportRunner.jnJNRRLogFileUpdate (the product log file of this run).
+' The project's log helpers (in jnFunctions, where callers also reach them as jnFunctions.jnWriteToLog). Every one
+' writes its line through the project's log writer, ReportRunner.jnJNRRLogFileUpdate (the product log file of this
+' run).
 Partial Module jnFunctions
 
     ''' <summary>Logs the message; the further arguments some callers pass (target, kind, flag) are not used.</summary>

@@ -1,9 +1,9 @@
 Imports System.IO
 
-' The names the mail module (jnMail.vb, jnMail.ChilkatSmtp.vb) calls, written from those calls: the mail settings in the
-' registry (jnReg), the product settings file (jnSettings), the SMTP settings and error texts (jnSMTP), the text
-' helpers (MiscFunctions), and the mail report server's values. A Google account (its ID holds strGoogleMailDomain)
-' goes to the Google relay web service or refreshes its token through services this program doesn't have here.
+' The names the mail module (jnMail.vb, jnMail.ChilkatSmtp.vb) calls: the mail settings in the registry (jnReg), the product
+' settings file (jnSettings), the SMTP settings and error texts (jnSMTP), the text helpers (MiscFunctions), and the
+' mail report server's values. A Google account (its ID holds strGoogleMailDomain) goes to the Google relay web
+' service or refreshes its token through services this program doesn't have here.
 Partial Module jnMail
 
     ''' <summary>The registry section of the mail settings (the options' Mail tab).</summary>

@@ -1,6 +1,6 @@
-' The rest of jnNetwork: the helpers jnNetwork.vb calls that no file declares, written from their callers (its debug
-' log, its waits, its registry key under the program's key, the Chilkat unlocks, the machine facts of clsNetwork), and
-' the mail session its callers send through (objMailMan).
+' The rest of jnNetwork: the helpers jnNetwork.vb calls (its debug log, its waits, its registry key under the
+' program's key, the Chilkat unlocks, the machine facts of clsNetwork), and the mail session its callers send through
+' (objMailMan).
 Imports Microsoft.Win32
 
 Partial Module jnNetwork

@@ -1,4 +1,4 @@
-' The project's small string helpers, written from their callers.
+' The project's small string helpers.
 Partial Module jnFunctions
 
     ''' <summary>The fieldNumber-th (1-based) field of text split at delimiter; "" when there is none.</summary>

@@ -1,6 +1,6 @@
 ' The helpers that jnQuickPDF's PDF jobs (merge, linearize, content streams, bookmark title, image, counts) and
-' jnClassDebenu's print call, written from their callers: the library object, the results that the library's calls are
-' compared with, file copies and the log.
+' jnClassDebenu's print call: the library object, the results that the library's calls are compared with, file copies
+' and the log.
 Imports Report_Runner.DebenuPDFLibraryDLL1811
 
 Partial Module jnQuickPDF

@@ -1,5 +1,5 @@
-' The helpers the registry module's listings call but no file holds, written from their callers: the program's name,
-' the system's and the process's bitness, and the reads of a key's values.
+' The helpers the registry module's listings call: the program's name, the system's and the process's bitness, and
+' the reads of a key's values.
 Partial Module jnRegistry
 
     Private NotInheritable Class jnApplication

@@ -1,5 +1,5 @@
-' The project's settings, registry, conversion and expression helpers that jnFunctions calls, written from their
-' callers. Settings live under the program's key of the current user's registry (Mono keeps it in its own store).
+' The project's settings, registry, conversion and expression helpers that jnFunctions calls. Settings live under
+' the program's key of the current user's registry (Mono keeps it in its own store).
 Imports Microsoft.Win32
 
 Partial Module jnFunctions

@@ -1,4 +1,4 @@
-' The project's string and list helpers that jnFunctions calls, written from their callers.
+' The project's string and list helpers that jnFunctions calls.
 Imports System.Runtime.CompilerServices
 
 Partial Module jnFunctions

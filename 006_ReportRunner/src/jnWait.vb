@@ -1,4 +1,4 @@
-' The project's wait and window helpers, written from their callers.
+' The project's wait and window helpers.
 Partial Module jnFunctions
 
     ''' <summary>Waits the given number of seconds, letting window messages run.</summary>

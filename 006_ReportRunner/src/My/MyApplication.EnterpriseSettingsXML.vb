@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Xml.Linq
 
 ' The helpers that the other folders and the enterprise-viewer logon settings (My.Application.jnSetOtherFolders,
-' MyApplication.OtherFolders.vb) call and the program lacks, written from those calls.
+' MyApplication.OtherFolders.vb) call.
 
 Friend Module jnFileSystem
     Friend Sub CreateDirectory(ByVal strRoot As String, ByVal strFolder As String, ByVal strSubFolder As String)
