@@ -243,8 +243,7 @@ Partial Public Class frmMAINMireNiaMaster
         End Sub
         Private Shared Sub jnWrite(ByVal strLine As String)
             ReportRunner.jnJNRRLogFileUpdate(strLine)
-            Dim oConsole As frmMAINMireNiaMaster = My.Forms.frmMAINMireNiaMaster
-            oConsole.RichTextBoxLog.AppendText(Now.ToString("HH:mm:ss") & " " & strLine & vbCrLf)
+            My.Forms.frmMAINMireNiaMaster.RichTextBoxLog.AppendText(Now.ToString("HH:mm:ss") & " " & strLine & vbCrLf)
         End Sub
     End Class
 
