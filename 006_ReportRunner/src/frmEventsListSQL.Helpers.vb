@@ -148,14 +148,14 @@ Partial Public Class frmEventsListSQL
         Friend Shared Function DedupeDataTable(ByVal dtRules As DataTable, ByVal strKeyColumn As String) As DataTable
             Dim colSeen As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             For Each drowRule As DataRow In dtRules.Select()
-                If Not colSeen.Add(CStr(Nz2(drowRule(strKeyColumn)))) Then
+                If Not colSeen.Add(CStr(DBNullToEmpty(drowRule(strKeyColumn)))) Then
                     dtRules.Rows.Remove(drowRule)
                 End If
             Next
             dtRules.AcceptChanges()
             Return dtRules
         End Function
-        Private Shared Function Nz2(ByVal objValue As Object) As Object
+        Private Shared Function DBNullToEmpty(ByVal objValue As Object) As Object
             Return If(IsDBNull(objValue), "", objValue)
         End Function
     End Class
