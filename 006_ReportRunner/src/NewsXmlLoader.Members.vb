@@ -1,4 +1,4 @@
-' The members NewsXmlLoader.vb, .8.vb and .11.vb call: the parameter limits of the batch XML, the status line and
+' The members NewsXmlLoader.vb, .AdvancedDataConnection.vb and .NewBatchFolder.vb call: the parameter limits of the batch XML, the status line and
 ' log of the loaders, the value list of a parameter burst, the names of the advanced data connection table, and
 ' the folder and wait helpers of jnNewBatch.
 Partial Module NewsXmlLoader

@@ -1,7 +1,7 @@
-' The designer code of the mail rule editor: the controls frmEventsEditorMail.vb, .2.Designer.vb and .3.designer.vb
+' The designer code of the mail rule editor: the controls frmEventsEditorMail.vb, .RuleControls.Designer.vb and .ParseControls.designer.vb
 ' declare (rule name, mailbox server, port, SSL, user and password or token file, search words, batch template, the
 ' ten parse rows, on/off switch, auto-reply and delete check boxes), in a plain layout, with the OK and Cancel
-' handlers of frmEventsEditorMail.SaveRule.vb and .2.vb wired. (frmEventsEditorMail.designer.vb builds another window.)
+' handlers of frmEventsEditorMail.SaveRule.vb and .Cancel.vb wired. (frmEventsEditorMail.designer.vb builds another window.)
 Partial Public Class frmEventsEditorMail
 
     Public Sub New()

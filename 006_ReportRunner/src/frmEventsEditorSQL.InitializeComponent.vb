@@ -1,7 +1,7 @@
 ' The designer code of the SQL rule editor: the controls frmEventsEditorSQL.vb declares (rule name, trigger,
 ' pre- and after-batch queries, batch file, time window, on/off switch, test and paste buttons), the ones the rule
 ' list fills (frmEventsListSQL.vb: run-this-batch check box, dates) in a plain layout, and the handlers of
-' frmEventsEditorSQL.LoadAndClose.vb and .4.vb wired to them. (frmEventsEditorSQL.TabbedWindow.Designer.vb builds another, tabbed window.)
+' frmEventsEditorSQL.LoadAndClose.vb and .ButtonHandlers.vb wired to them. (frmEventsEditorSQL.TabbedWindow.Designer.vb builds another, tabbed window.)
 Partial Public Class frmEventsEditorSQL
 
     Friend WithEvents CheckBoxRunThisBatch As DevComponents.DotNetBar.Controls.CheckBoxX

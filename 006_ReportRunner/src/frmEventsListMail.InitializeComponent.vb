@@ -2,7 +2,7 @@ Imports Singletons
 
 ' The designer code of the mail rule list: the controls frmEventsListMail.designer.vb declares (grid, binding source,
 ' title bar, New/Edit/Delete/Close buttons) and the ones its code uses (tool strip, header picture, the grid's rule
-' columns colMail_*), in a plain layout, with the handlers of frmEventsListMail.EditRule.vb and .4.vb wired. The grid's
+' columns colMail_*), in a plain layout, with the handlers of frmEventsListMail.EditRule.vb and .ButtonsAndLoad.vb wired. The grid's
 ' columns are the columns of the rules file (ReportRunner_MailRulesList.xml) under the names the mail check reads
 ' (jnClassMailParseAndRunMod.vb); a parse row's columns carry the row's number.
 Partial Public Class frmEventsListMail

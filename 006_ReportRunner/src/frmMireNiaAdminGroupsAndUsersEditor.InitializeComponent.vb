@@ -1,7 +1,7 @@
 ' The designer code of the group and user editor, which frmMireNiaAdminGroupsAndUsersEditor.vb declares and calls:
 ' its declared controls in a plain layout (the user's login, names, e-mail, password, group and report tags, the
 ' report login choice with its ID and password, the three hide options; OK and Cancel at the bottom), the tag and
-' group lists with the items the report editor's lists hold. Cancel's handler (.2.vb) is wired by its Handles clause,
+' group lists with the items the report editor's lists hold. Cancel's handler (.CancelAndClosing.vb) is wired by its Handles clause,
 ' the closing prompt here.
 Partial Public Class frmMireNiaAdminGroupsAndUsersEditor
 

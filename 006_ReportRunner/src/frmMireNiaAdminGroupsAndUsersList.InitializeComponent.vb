@@ -2,7 +2,7 @@
 ' calls (frmMireNiaAdminGroupsAndUsersList.Designer.vb builds another window): the controls of the list in a plain
 ' layout (title bar with Close, the buttons and filter box, the users grid, the record count and message labels) and
 ' the ones its code uses (the Active Directory check box, the sort button and box). The handlers of the load
-' (.6.vb), close (.5.vb) and filter (.8.vb) are wired at the end.
+' (.FormLoad.vb), close (.CloseAndSave.vb) and filter (.Filter.vb) are wired at the end.
 Partial Public Class frmMireNiaAdminGroupsAndUsersList
 
     ' Controls the code uses that no designer file declared.

@@ -1,4 +1,4 @@
-' The members the groups and users list's load (.6.vb), close (.5.vb) and filter (.8.vb) call: the other names
+' The members the groups and users list's load (.FormLoad.vb), close (.CloseAndSave.vb) and filter (.Filter.vb) call: the other names
 ' of the list's grid and count label, the file helpers (cpIO) and list helpers (jfrmListUtilities) joined to the
 ' program's own, and the small window helpers of the load.
 Partial Public Class frmMireNiaAdminGroupsAndUsersList

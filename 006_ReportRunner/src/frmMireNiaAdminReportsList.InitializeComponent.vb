@@ -1,6 +1,6 @@
 ' The designer code of the enterprise reports list, which frmMireNiaAdminReportsList.vb declares and calls
 ' (frmMireNiaAdminReportsList.Designer.vb builds another window): its declared controls in a plain layout (title bar
-' with Close, the buttons and filter box, the reports grid, the record count). The handler of the list by tag (.10.vb)
+' with Close, the buttons and filter box, the reports grid, the record count). The handler of the list by tag (.QuickListByTag.vb)
 ' is wired at the end.
 Partial Public Class frmMireNiaAdminReportsList
 
