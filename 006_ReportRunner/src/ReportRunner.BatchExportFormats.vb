@@ -229,7 +229,7 @@ Partial Module ReportRunner
         N += 1
         With jnCrystalFormatTypes(N)
             .Code = "NOTESEMAIL"
-            .Name = "Lotus Notes" 'bug on older Crystal 8.5 (as below for some older versions of Crystal)
+            .Name = "ConnectionLogonProperties Notes" 'bug on older Crystal 8.5 (as below for some older versions of Crystal)
             .crValue = CrystalDecisions.Shared.ExportFormatType.CrystalReport
             .Ext = "RTF"
         End With
@@ -250,7 +250,7 @@ Partial Module ReportRunner
         N += 1
         With jnCrystalFormatTypes(N)
             .Code = "DOMINOEMAIL"
-            .Name = "Lotus Domino Mail"
+            .Name = "ConnectionLogonProperties Domino Mail"
             .crValue = CrystalDecisions.Shared.ExportFormatType.CrystalReport
             .Ext = "RTF"
         End With

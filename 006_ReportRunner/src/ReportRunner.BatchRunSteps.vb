@@ -128,7 +128,7 @@ Partial Module ReportRunner
                         ' Compares a field of the current row with the same field of a later row.
                         ' It also checks the type of the file named in that later row. Both rows
                         ' are read by index, so this can fail near the end of the table.
-                        If CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber)(StringResources.GetString(212367))), Convert.ToString(StaticHolder0182.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber + IntConstants.GetFlag(160244))(StringResources.GetString(212367))), IntConstants.GetFlag(160248) <> 0) <> IntConstants.GetFlag(160252) Or CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(Convert.ToString(StaticHolder0182.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber + IntConstants.GetFlag(160256))(StringResources.GetString(247565))))), LCase(StringResources.GetString(475457)), IntConstants.GetFlag(160260) <> 0) = IntConstants.GetFlag(160264) Then
+                        If CompilerServices.Operators.CompareString(Convert.ToString(DataRowLookup.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber)(StringResources.GetString(212367))), Convert.ToString(DataRowLookup.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber + IntConstants.GetFlag(160244))(StringResources.GetString(212367))), IntConstants.GetFlag(160248) <> 0) <> IntConstants.GetFlag(160252) Or CompilerServices.Operators.CompareString(LCase(IO.Path.GetFileName(Convert.ToString(DataRowLookup.GetRow(pXMLCurrentDataTable.Rows, iRecordNumber + IntConstants.GetFlag(160256))(StringResources.GetString(247565))))), LCase(StringResources.GetString(475457)), IntConstants.GetFlag(160260) <> 0) = IntConstants.GetFlag(160264) Then
                             bSendMail = IntConstants.GetFlag(160268) <> 0
                         Else
                             bSendMail = IntConstants.GetFlag(160272) <> 0
@@ -180,7 +180,7 @@ Partial Module ReportRunner
             arrParts(IntConstants.GetFlag(160312)) = StringResources.GetString(667913)
             ' The text built above is one of the joined parts, so it is kept when strSignature is
             ' reassigned.
-            strSignature = SharedHolder107.ConcatAll(arrParts)
+            strSignature = PartsJoiner.ConcatAll(arrParts)
             strSignature = strSignature & StringResources.GetString(721093)
         End If
         Return strSignature

@@ -22,7 +22,7 @@ Partial Module ReportRunner
     Friend Sub jnCheckForPromptEachReportForLogonOrUseINIIDAndPasswordToRunPassedReports()
         ' Stored credentials take priority: this branch returns early, so the prompt values below
         ' are not read.
-        If InstanceHolder0029.IsSet() Then
+        If CommonLogonCheck.IsSet() Then
             jnCrystal.pCrystalID = Trim(ReportRunner.jnGetJNRRSetting(ResourceStrings.GetString(9703), ResourceStrings.GetString(5666)))
             Dim jnIDLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(709544))
             jnCrystal.pCrystalPassword = Trim(ReportRunner.jnGetJNRRSettingDECRYPTED(ResourceStrings.GetString(9703), ResourceStrings.GetString(9181)))

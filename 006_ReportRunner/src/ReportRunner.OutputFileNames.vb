@@ -81,11 +81,11 @@ Partial Module ReportRunner
             strOutputFileName = cleanFileName(strOutputFileName)
             ' The override and built-name paths pass different flags to Apply, so each setting
             ' must be changed in its own place.
-            strOutputFileName = Singletons.SingletonHolder10311.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165456) <> 0)
+            strOutputFileName = Singletons.UploadFileNameFinisher.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165456) <> 0)
             jnProcessFTPOutputFileName = strOutputFileName
         Else
             strOutputFileName = cleanFileName(strOutputFileName)
-            strOutputFileName = Singletons.SingletonHolder10311.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165460) <> 0)
+            strOutputFileName = Singletons.UploadFileNameFinisher.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165460) <> 0)
             If jnstrMailOverrideExtension = Singletons.StringResources.GetString(47448) Then
                 jnProcessFTPOutputFileName = strOutputFileName
             Else
@@ -109,11 +109,11 @@ Partial Module ReportRunner
             ReportRunner.jnJNRRLogFileUpdate("/report_path=" & vOutputFile)
             strOutputFileName = jnGlobals.gTempFolderUnique & "M_" & xFS.GetFileName(Trim(vOutputFile))
             strOutputFileName = cleanFileName(strOutputFileName)
-            strOutputFileName = Singletons.SingletonHolder10311.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165476) <> 0)
+            strOutputFileName = Singletons.UploadFileNameFinisher.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165476) <> 0)
             jnProcessSharepointOutputFileName = strOutputFileName
         Else
             strOutputFileName = cleanFileName(strOutputFileName)
-            strOutputFileName = Singletons.SingletonHolder10311.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165480) <> 0)
+            strOutputFileName = Singletons.UploadFileNameFinisher.Apply(strOutputFileName, Singletons.IntConstants.GetFlag(165480) <> 0)
             If jnstrMailOverrideExtension = Singletons.StringResources.GetString(47448) Then
                 jnProcessSharepointOutputFileName = strOutputFileName
             Else

@@ -40,7 +40,7 @@ Partial Module ReportRunner
             ' carries the unresolved input folder.
             If CompilerServices.Operators.CompareString(strInputFolder, "", IntConstants.GetFlag(170220) <> 0) = 0 Then
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(758949))
-                SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(758949))
+                BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(758949))
                 blnSuccess = IntConstants.GetFlag(170224) <> 0
             Else
                 strInputFolder = Environment.ExpandEnvironmentVariables(strInputFolder)
@@ -49,7 +49,7 @@ Partial Module ReportRunner
                 ' resolved path and not the configured text.
                 If Not IO.Directory.Exists(strInputFolder) Then
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759123))
-                    SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759123))
+                    BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759123))
                     blnSuccess = IntConstants.GetFlag(170228) <> 0
                 Else
                     Dim arrFileNames As ArrayList = New ArrayList()
@@ -62,7 +62,7 @@ Partial Module ReportRunner
                     ' stop the branch. The loops below then add no burst files, and processing
                     ' continues with whatever the input file alone gives.
                     If arrFileNames.Count = 0 Then
-                        SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759508))
+                        BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759508))
                     Else
                         ' Sorting here fixes the order of the log lines below and of every
                         ' later list built from arrFileNames. Attachment and merge order
@@ -84,7 +84,7 @@ Partial Module ReportRunner
                     If CompilerServices.Operators.CompareString(strTemplateFile, "", IntConstants.GetFlag(170244) <> 0) <> 0 Then
                         If Not IO.File.Exists(strTemplateFile) Then
                             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(721355) & strTemplateFile & StringResources.GetString(3880))
-                            SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(721355) & strTemplateFile & StringResources.GetString(3880))
+                            BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(721355) & strTemplateFile & StringResources.GetString(3880))
                             blnSuccess = IntConstants.GetFlag(170248) <> 0
                             Return blnSuccess
                         End If
@@ -94,11 +94,11 @@ Partial Module ReportRunner
                     ' If Process fails, only the flag changes. The copy and the attachment
                     ' rebuild are skipped, so the mail list keeps whatever it held before this
                     ' call.
-                    If Not SharedHolder121.Process(strFileNameIn, strExtension, strWorkFolder, strTemplateFile) Then
+                    If Not BurstTemplateMerger.Process(strFileNameIn, strExtension, strWorkFolder, strTemplateFile) Then
                         blnSuccess = IntConstants.GetFlag(170252) <> 0
                     Else
                         ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759772))
-                        Dim strFileNameToUse As String = SingletonHolder05311.GetValue(IntConstants.GetFlag(170256) <> 0)
+                        Dim strFileNameToUse As String = BurstMergeFileName.GetValue(IntConstants.GetFlag(170256) <> 0)
                         If CompilerServices.Operators.CompareString(Trim(strFileNameToUse), "", IntConstants.GetFlag(170260) <> 0) <> 0 Then
                             If Not jnFunctions.jnCopyFile(strFileNameIn, strFileNameToUse, IntConstants.GetFlag(170264) <> 0) Then
                                 blnSuccess = IntConstants.GetFlag(170268) <> 0
@@ -164,14 +164,14 @@ Partial Module ReportRunner
             Dim strInputFolder As String = ReportRunner.jnGetJNRRSetting("BurstMerge", "InputFolder").Replace("~", "")
             If CompilerServices.Operators.CompareString(strInputFolder, "", IntConstants.GetFlag(170312) <> 0) = 0 Then
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(758949))
-                SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(758949))
+                BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(758949))
                 blnSuccess = IntConstants.GetFlag(170316) <> 0
             Else
                 strInputFolder = Environment.ExpandEnvironmentVariables(strInputFolder)
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759064) & strInputFolder)
                 If Not IO.Directory.Exists(strInputFolder) Then
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759123))
-                    SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759123))
+                    BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759123))
                     blnSuccess = IntConstants.GetFlag(170320) <> 0
                 Else
                     Dim arrFileNames As ArrayList = New ArrayList()
@@ -179,7 +179,7 @@ Partial Module ReportRunner
                     arrFileNames.AddRange(IO.Directory.GetFiles(strInputFolder, strCRTOutPutFolder))
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759352))
                     If arrFileNames.Count = 0 Then
-                        SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759508))
+                        BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759508))
                     Else
                         arrFileNames.Sort()
                         For intIndex As Integer = IntConstants.GetFlag(170328) To arrFileNames.Count - IntConstants.GetFlag(170324) Step IntConstants.GetFlag(170332)
@@ -217,14 +217,14 @@ Partial Module ReportRunner
             Dim strInputFolder As String = ReportRunner.jnGetJNRRSetting("BurstMerge", "InputFolder").Replace("~", "")
             If CompilerServices.Operators.CompareString(strInputFolder, "", IntConstants.GetFlag(170368) <> 0) = 0 Then
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(758949))
-                SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(758949))
+                BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(758949))
                 blnSuccess = IntConstants.GetFlag(170372) <> 0
             Else
                 strInputFolder = Environment.ExpandEnvironmentVariables(strInputFolder)
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759064) & strInputFolder)
                 If Not IO.Directory.Exists(strInputFolder) Then
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(759123))
-                    SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759123))
+                    BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759123))
                     blnSuccess = IntConstants.GetFlag(170376) <> 0
                 Else
                     Dim arrFileNames As ArrayList = New ArrayList()
@@ -232,7 +232,7 @@ Partial Module ReportRunner
                     arrFileNames.AddRange(IO.Directory.GetFiles(strInputFolder, strCRTOutPutFolder))
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(760424))
                     If arrFileNames.Count = 0 Then
-                        SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759508))
+                        BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(759508))
                     Else
                         arrFileNames.Sort()
                         For intIndex As Integer = IntConstants.GetFlag(170384) To arrFileNames.Count - IntConstants.GetFlag(170380) Step IntConstants.GetFlag(170388)
@@ -274,16 +274,16 @@ Partial Module ReportRunner
                     If CompilerServices.Operators.CompareString(strTemplateFile, "", IntConstants.GetFlag(170424) <> 0) <> 0 Then
                         If Not IO.File.Exists(strTemplateFile) Then
                             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(721355) & strTemplateFile & StringResources.GetString(3880))
-                            SingletonHolder04012.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(721355) & strTemplateFile & StringResources.GetString(3880))
+                            BurstMergeProblemLog.Report(strInputFolder, strCRTOutPutFolder, StringResources.GetString(721355) & strTemplateFile & StringResources.GetString(3880))
                             blnSuccess = IntConstants.GetFlag(170428) <> 0
                             Return blnSuccess
                         End If
                     End If
 
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(760611))
-                    StaticHolder015.Process(arrMergeFiles, strFileNameIn, strExtension, strWorkFolder, strTemplateFile)
+                    BurstFileListMerger.Process(arrMergeFiles, strFileNameIn, strExtension, strWorkFolder, strTemplateFile)
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(760664))
-                    Dim strFileNameToUse As String = SingletonHolder05311.GetValue(IntConstants.GetFlag(170432) <> 0)
+                    Dim strFileNameToUse As String = BurstMergeFileName.GetValue(IntConstants.GetFlag(170432) <> 0)
                     If CompilerServices.Operators.CompareString(Trim(strFileNameToUse), "", IntConstants.GetFlag(170436) <> 0) <> 0 Then
                         ' A failed copy returns before the mail list is cleared, so the
                         ' earlier attachments stay.
@@ -309,7 +309,7 @@ Partial Module ReportRunner
             ' known at this point, so the same resource string is passed for both folder
             ' arguments.
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(760780) & LCase(ReportRunner.jnGetJNRRSetting("BurstMerge", "Option").Replace("~", "")))
-            SingletonHolder04012.Report(StringResources.GetString(203519), StringResources.GetString(203519), StringResources.GetString(760780) & LCase(ReportRunner.jnGetJNRRSetting("BurstMerge", "Option").Replace("~", "")))
+            BurstMergeProblemLog.Report(StringResources.GetString(203519), StringResources.GetString(203519), StringResources.GetString(760780) & LCase(ReportRunner.jnGetJNRRSetting("BurstMerge", "Option").Replace("~", "")))
             blnSuccess = IntConstants.GetFlag(170448) <> 0
         End If
 

@@ -50,18 +50,18 @@ Partial Module ReportRunner
             ' Tasks that fail the prefix test below get no row at all.
             For Each task In service.RootFolder.Tasks
 
-                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755727) & DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task)))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755727) & DriftwoodSlot.GetLocation(TaskNameReader.GetInfo(task)))
 
                 ' Compares the leftmost characters of the task name, up to the length given by
                 ' the constant, with the prefix. Non-matching tasks are skipped without
                 ' logging.
-                If CompilerServices.Operators.CompareString(Strings.Left(DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task)), IntConstants.GetFlag(167064)), StringResources.GetString(354000), IntConstants.GetFlag(167068) <> 0) = 0 Then
+                If CompilerServices.Operators.CompareString(Strings.Left(DriftwoodSlot.GetLocation(TaskNameReader.GetInfo(task)), IntConstants.GetFlag(167064)), StringResources.GetString(354000), IntConstants.GetFlag(167068) <> 0) = 0 Then
 
                     ' sNameText and sReadableText come from the same task value. They differ
                     ' only in the constants passed to the rounding and padding calls.
-                    Dim sNameText As String = jnFunctions.jnParseField(UCase(StaticHolder078.ToText(SingletonHolder1027.Round(Marker0172.GetValue(InstanceHolder09818.GetValue(task)), IntConstants.GetFlag(167072)))), IntConstants.GetFlag(167076), UCase(StringResources.GetString(755756))) & UCase(StringResources.GetString(755756))
+                    Dim sNameText As String = jnFunctions.jnParseField(UCase(ValueToTextConverter.ToText(QuotedArgumentTrimmer.Unquote(TaskActionArgumentsReader.GetValue(TaskDefinitionReader.GetValue(task)), IntConstants.GetFlag(167072)))), IntConstants.GetFlag(167076), UCase(StringResources.GetString(755756))) & UCase(StringResources.GetString(755756))
 
-                    Dim sReadableText As String = Trim(jnFunctions.jnParseField(UCase(StaticHolder078.ToText(SingletonHolder1027.Round(Marker0172.GetValue(InstanceHolder09818.GetValue(task)), IntConstants.GetFlag(167080)))), IntConstants.GetFlag(167084), UCase(StringResources.GetString(755756))))
+                    Dim sReadableText As String = Trim(jnFunctions.jnParseField(UCase(ValueToTextConverter.ToText(QuotedArgumentTrimmer.Unquote(TaskActionArgumentsReader.GetValue(TaskDefinitionReader.GetValue(task)), IntConstants.GetFlag(167080)))), IntConstants.GetFlag(167084), UCase(StringResources.GetString(755756))))
 
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755807))
 
@@ -139,20 +139,20 @@ Partial Module ReportRunner
                             StringToBuildFromArray(IntConstants.GetFlag(167144)) = Replace(runTimes(CInt(i)).ToShortTimeString(), StringResources.GetString(8566), "")
                             StringToBuildFromArray(IntConstants.GetFlag(167148)) = StringResources.GetString(10311)
 
-                            sReadableDescriptions = SharedHolder107.Combine(StringToBuildFromArray)
+                            sReadableDescriptions = PartsJoiner.Combine(StringToBuildFromArray)
                         Next
                     Catch ex As Exception
                         sReadableDescriptions = ""
                     End Try
 
-                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755898) & DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task)))
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(755898) & DriftwoodSlot.GetLocation(TaskNameReader.GetInfo(task)))
 
                     ' Value and separator alternate, and the same string wraps both ends of
                     ' the row. Changing a slot index or count shifts every later column
                     ' against the header.
                     Dim sLineParts(IntConstants.GetFlag(167156) - 1) As String
                     sLineParts(IntConstants.GetFlag(167160)) = StringResources.GetString(113158)
-                    sLineParts(IntConstants.GetFlag(167164)) = DriftwoodSlot.GetLocation(SingletonHolder10714.GetInfo(task))
+                    sLineParts(IntConstants.GetFlag(167164)) = DriftwoodSlot.GetLocation(TaskNameReader.GetInfo(task))
                     sLineParts(IntConstants.GetFlag(167168)) = StringResources.GetString(755941)
                     sLineParts(IntConstants.GetFlag(167172)) = sNameText
                     sLineParts(IntConstants.GetFlag(167176)) = StringResources.GetString(755941)
@@ -174,7 +174,7 @@ Partial Module ReportRunner
                     sLineParts(IntConstants.GetFlag(167232)) = StringResources.GetString(755941)
                     sLineParts(IntConstants.GetFlag(167236)) = sLastRunTaskResult
                     sLineParts(IntConstants.GetFlag(167240)) = StringResources.GetString(113158)
-                    arlData.Add(SharedHolder107.Combine(sLineParts))
+                    arlData.Add(PartsJoiner.Combine(sLineParts))
                 End If
 
             Next task
@@ -183,7 +183,7 @@ Partial Module ReportRunner
 
             ' The whole file is written in one call after all rows are collected. A failure in
             ' the loop means no file is written.
-            If InstanceHolder0893.WriteFile(sfileNameAndPath, CType(arlData.ToArray(GetType(String)), String()), IntConstants.GetFlag(167244) <> 0) Then
+            If TextFileWriter.WriteFile(sfileNameAndPath, CType(arlData.ToArray(GetType(String)), String()), IntConstants.GetFlag(167244) <> 0) Then
                 If bWithReportPrompt Then
                     If jnFunctions.jnMsgBoxYesorNoQuestion(sfileNameAndPath & StringResources.GetString(756003)) = IntConstants.GetFlag(167248) Then
                     End If

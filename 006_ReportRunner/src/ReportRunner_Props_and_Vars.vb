@@ -55,7 +55,7 @@ Partial Module ReportRunner
             ' value, leaves at once for any other value, and ends the whole batch as an error
             ' when the setting holds the stop value.
             Do
-                strRegistryValue = LCase(DriftwoodSlot.GetLocation(InstanceHolder242.Combine(StringResources.GetString(47460), StringResources.GetString(47473))))
+                strRegistryValue = LCase(DriftwoodSlot.GetLocation(RunnerSettingReader.Read(StringResources.GetString(47460), StringResources.GetString(47473))))
                 If CompilerServices.Operators.CompareString(strRegistryValue, StringResources.GetString(47448), IntConstants.GetFlag(159256) <> 0) = 0 Then
                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(My.Application.gSystemDownMessage)
                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(My.Application.gSystemDownMessage)
@@ -97,7 +97,7 @@ Partial Module ReportRunner
             jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(717101) & strBatchFileName)
             Application.DoEvents()
             Beep()
-        ElseIf SentinelBirch.IsMatch(strBatchFileName) Then
+        ElseIf TempBatchFileCheck.IsMatch(strBatchFileName) Then
             My.Forms.frmSplashScreenBatch.lblStatus.Text = StringResources.GetString(717249)
             My.Forms.frmSplashScreenBatch.ProgressBarX1.Visible = IntConstants.GetFlag(159308) <> 0
             AudioContext.Increment(IntConstants.GetFloat(159312))
@@ -153,13 +153,13 @@ Partial Module ReportRunner
             strTempFolderPath = My.Application.gTempFolderUnique & StringResources.GetString(468478) & jnFunctions.jnGetDTStamp("") & StringResources.GetString(9777)
             ' Whether this is a parameter burst is decided once, from a fixed row, before the
             ' rows are sorted.
-            bIsAParameterBurst = Holder0992.Evaluate(dtBatch, StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159400)))
+            bIsAParameterBurst = ParameterBurstCheck.Evaluate(dtBatch, DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(159400)))
             ' The sort column is chosen from a field of a fixed row, and the rule loop then
             ' runs in that order.
-            If IsNumeric(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159404))(StringResources.GetString(456467)))) Then
-                dtBatch = SingletonHolder11514.Order(dtBatch, StringResources.GetString(464981))
+            If IsNumeric(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(159404))(StringResources.GetString(456467)))) Then
+                dtBatch = TableColumnSorter.Order(dtBatch, StringResources.GetString(464981))
             Else
-                dtBatch = SingletonHolder11514.Order(dtBatch, StringResources.GetString(465691))
+                dtBatch = TableColumnSorter.Order(dtBatch, StringResources.GetString(465691))
             End If
             ' The bar maximum leaves room beyond the rule count for the step after the
             ' remaining mail. The bar is set to its maximum at the end in any case.
@@ -171,14 +171,14 @@ Partial Module ReportRunner
             ' Clears the result field of every row that does not hold the preserved value, so
             ' results from an earlier run do not show through.
             For i = IntConstants.GetFlag(159420) To dtBatch.Rows.Count - IntConstants.GetFlag(159416) Step IntConstants.GetFlag(159428)
-                If CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967))), StringResources.GetString(48902), IntConstants.GetFlag(159424) <> 0) <> 0 Then
-                    Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), "")
+                If CompilerServices.Operators.CompareString(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967))), StringResources.GetString(48902), IntConstants.GetFlag(159424) <> 0) <> 0 Then
+                    RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), "")
                 End If
             Next
             Application.DoEvents()
 
             ' *** Web portal user
-            strWebPortalUserName = Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159432))(StringResources.GetString(468619)))
+            strWebPortalUserName = Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(159432))(StringResources.GetString(468619)))
             ' And evaluates both comparisons. Only a user name that is neither blank nor the
             ' reserved value counts as a web portal run.
             If CompilerServices.Operators.CompareString(strWebPortalUserName, StringResources.GetString(573), IntConstants.GetFlag(159436) <> 0) <> IntConstants.GetFlag(159440) And CompilerServices.Operators.CompareString(strWebPortalUserName, "", IntConstants.GetFlag(159444) <> 0) <> IntConstants.GetFlag(159448) Then
@@ -188,7 +188,7 @@ Partial Module ReportRunner
                 jnstrFileDateTimeStamp = ""
                 jnstrMailDateTimeStamp = ""
                 bLastReturnCode = ReportRunner.jnJNRR_XREF_FileUpdate(StringResources.GetString(718212) & DriftwoodSlot.GetLocation(strBatchFileName) & StringResources.GetString(10311) & IO.Path.GetFileName(strProductLogFileName))
-                strFolderSetting = IO.Path.GetDirectoryName(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159452))(StringResources.GetString(212367))))
+                strFolderSetting = IO.Path.GetDirectoryName(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(159452))(StringResources.GetString(212367))))
                 ' The folder is compared only when the folder field contains this marker. Only
                 ' the text after the marker is kept.
                 If InStr(Trim(UCase(strFolderSetting)), UCase(StringResources.GetString(500242)), CompareMethod.Text) > 0 Then
@@ -198,7 +198,7 @@ Partial Module ReportRunner
                     If CompilerServices.Operators.CompareString(UCase(strRegistrySetting), UCase(StringResources.GetString(573)), IntConstants.GetFlag(159460) <> 0) = IntConstants.GetFlag(159464) Or CompilerServices.Operators.CompareString(Trim(strRegistrySetting), "", IntConstants.GetFlag(159468) <> 0) = IntConstants.GetFlag(159472) Then
                         ' No folder is recorded yet, so this run's folder is stored and later
                         ' portal runs are checked against it.
-                        BriskIsland.Save(StringResources.GetString(6725), StringResources.GetString(500185), strFolderSetting, IntConstants.GetFlag(159476) <> 0)
+                        EncryptedSettingWriter.Save(StringResources.GetString(6725), StringResources.GetString(500185), strFolderSetting, IntConstants.GetFlag(159476) <> 0)
                     Else
                         strRegistrySetting = ReportRunner.jnGetJNRRSettingDECRYPTED(StringResources.GetString(6725), StringResources.GetString(500185))
                         ' The folder recorded on the first web portal run becomes binding:
@@ -274,9 +274,9 @@ Partial Module ReportRunner
                 strStatusParts(IntConstants.GetFlag(159548)) = StringResources.GetString(112649)
                 strStatusParts(IntConstants.GetFlag(159552)) = CStr(dtBatch.Rows.Count)
                 strStatusParts(IntConstants.GetFlag(159556)) = StringResources.GetString(471757)
-                strStatusParts(IntConstants.GetFlag(159560)) = IO.Path.GetFileName(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565))))
+                strStatusParts(IntConstants.GetFlag(159560)) = IO.Path.GetFileName(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565))))
                 strStatusParts(IntConstants.GetFlag(159564)) = StringResources.GetString(471772)
-                lblStatus.Text = SharedHolder107.Join(strStatusParts)
+                lblStatus.Text = PartsJoiner.Join(strStatusParts)
                 ' VB's / operator divides as floating point, so the rule position over the
                 ' total is not cut to zero before it is scaled. This code runs only inside the
                 ' loop, where the row count is not zero.
@@ -286,19 +286,19 @@ Partial Module ReportRunner
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469190))
                 bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(My.Forms.frmSplashScreenBatch.lblStatus.Text)
                 bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469190))
-                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469245) & LCase(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))))
+                ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469245) & LCase(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))))
                 My.Application.DoEvents()
 
                 ' Rows whose result field matches this value are not run at all, but the mail
                 ' check at the end of the loop still applies to them.
-                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967)))), StringResources.GetString(47448), IntConstants.GetFlag(159580) <> 0) = 0 Then
+                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967)))), StringResources.GetString(47448), IntConstants.GetFlag(159580) <> 0) = 0 Then
                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469260))
-                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456467))), StringResources.GetString(296225), IntConstants.GetFlag(159584) <> 0) = IntConstants.GetFlag(159588) And bIsAParameterBurst Then
-                    Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(469444))
+                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(456467))), StringResources.GetString(296225), IntConstants.GetFlag(159584) <> 0) = IntConstants.GetFlag(159588) And bIsAParameterBurst Then
+                    RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(469444))
                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469497))
                 Else
                     ' *** Notification report
-                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))) Then
+                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))) Then
                         ReportRunner.bIsANotificationReport = IntConstants.GetFlag(159592) <> 0
                         bIsANotificationReport = IntConstants.GetFlag(159596) <> 0
                         strNotificationReportXMLFileSaveAs = strBatchFileName
@@ -317,7 +317,7 @@ Partial Module ReportRunner
                         End Try
                         ' A notification counts as a burst notification when the batch is a
                         ' parameter burst or a fixed row names a burst group file.
-                        If bIsAParameterBurst Or Len(Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(159608))(StringResources.GetString(456209))))) > IntConstants.GetFlag(159612) Then
+                        If bIsAParameterBurst Or Len(Trim(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(159608))(StringResources.GetString(456209))))) > IntConstants.GetFlag(159612) Then
                             bIsABurstNotificationReport = IntConstants.GetFlag(159616) <> 0
                         End If
                     Else
@@ -328,20 +328,20 @@ Partial Module ReportRunner
                     ' *** Parameter burst value
                     If bIsAParameterBurst And i <> IntConstants.GetFlag(159628) Then
                         If Not bIsANotificationReport Then
-                            Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(469859) & System.Convert.ToString(jnFunctions.jnParseField(strParameterBurstValues, i, StringResources.GetString(15098))).Trim().Trim("'"c, """"c) & StringResources.GetString(26850))
+                            RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(469859) & System.Convert.ToString(jnFunctions.jnParseField(strParameterBurstValues, i, StringResources.GetString(15098))).Trim().Trim("'"c, """"c) & StringResources.GetString(26850))
                             ' The value is picked by the row's position after the sort above,
                             ' so the order of the burst value list has to match the sorted row
                             ' order, not the order in the file.
                             vBurstValue = System.Convert.ToString(jnFunctions.jnParseField(strParameterBurstValues, i, StringResources.GetString(15098))).Trim().Trim("'"c, """"c)
                         Else
-                            Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(333131))
+                            RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(333131))
                         End If
                     Else
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(333131))
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(333131))
                     End If
                     ' Stamps the time the rule started, apart from the date field written when
                     ' the rule finishes.
-                    Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(469884), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
+                    RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(469884), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
                     My.Application.DoEvents()
                     If CompilerServices.Operators.CompareString(strPendingValue, jnFunctions.jnGetDTStamp(""), IntConstants.GetFlag(159632) <> 0) = 0 Then
                         AudioContext.Increment(IntConstants.GetFloat(159636))
@@ -357,16 +357,16 @@ Partial Module ReportRunner
                     ' A rule that names a burst group file that does not exist is marked as an
                     ' error. Its date field is cleared, and the jump goes to the shared result
                     ' logging.
-                    If Len(Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456209))))) > IntConstants.GetFlag(159644) Then
-                        strBurstGroupFile = My.Application.gAppDataBurstingFolder & StringResources.GetString(6679) & Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456209))))
+                    If Len(Trim(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(456209))))) > IntConstants.GetFlag(159644) Then
+                        strBurstGroupFile = My.Application.gAppDataBurstingFolder & StringResources.GetString(6679) & Trim(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(456209))))
                         If IO.File.Exists(strBurstGroupFile) Then
                             bIsAGroupBurst = IntConstants.GetFlag(159648) <> 0
                             bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469970))
                             bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(470162))
                             My.Forms.frmSplashScreenBatch.lblStatus.Text = StringResources.GetString(470193)
                         Else
-                            Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(718444))
-                            Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), "")
+                            RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(718444))
+                            RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), "")
                             Beep()
                             GoTo RuleFinished
                         End If
@@ -376,31 +376,31 @@ Partial Module ReportRunner
                         ' Set before the group file is loaded.
                         bNumberMailFiles = IntConstants.GetFlag(159652) <> 0
                         dtBurstGroup = New DataTable()
-                        dtBurstGroup = InstanceHolder202.Load(strBurstGroupFile)
+                        dtBurstGroup = XmlTableFileReader.Load(strBurstGroupFile)
                         dvBurstGroup = New DataView(dtBurstGroup)
                         strBurstGroupType = LCase(Trim(Convert.ToString(dvBurstGroup(IntConstants.GetFlag(159656))(StringResources.GetString(406117)))))
                         ' This group type is recorded as a warning with a time stamp, and no
                         ' delivery is attempted.
                         If CompilerServices.Operators.CompareString(strBurstGroupType, StringResources.GetString(215028), IntConstants.GetFlag(159660) <> 0) = 0 Then
                             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(470386))
-                            Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(470415))
-                            Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
-                            SingletonHolder0017.MarkWarning()
+                            RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(470415))
+                            RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
+                            BatchWarningMarker.MarkWarning()
                         Else
                             bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(470547))
                             My.Forms.frmSplashScreenBatch.lblStatus.Text = StringResources.GetString(470608)
                             ' This first call runs the rule with an empty address. The group
                             ' value list below is used only after it succeeds; a failure ends
                             ' this rule with an error.
-                            If ReportRunner.jnProcessJob(strBatchFileName, StaticHolder0182.GetRow(dtBatch.Rows, i), strRuleResultMessage, StringResources.GetString(644491), IntConstants.GetFlag(159664) <> 0, "", bIsANotificationReport, strTempFolderPath, bReadLastRecordForVariables) Then
+                            If ReportRunner.jnProcessJob(strBatchFileName, DataRowLookup.GetRow(dtBatch.Rows, i), strRuleResultMessage, StringResources.GetString(644491), IntConstants.GetFlag(159664) <> 0, "", bIsANotificationReport, strTempFolderPath, bReadLastRecordForVariables) Then
                                 bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(470714))
                                 ' On success the bar jumps to its maximum before it is
                                 ' rescaled for the group values.
                                 My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = My.Forms.frmSplashScreenBatch.ProgressBarX1.Maximum
                                 My.Forms.frmSplashScreenBatch.ProgressBarX1.Refresh()
                             Else
-                                Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
-                                Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), "")
+                                RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
+                                RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), "")
                                 Beep()
                                 GoTo RuleFinished
                             End If
@@ -420,7 +420,7 @@ RestartGroupScan:
                                     strGroupKey = Trim(jnFunctions.jnParseField(Convert.ToString(jnRRBatchBurstingGroupValuesArrayList(intGroupIndex)), IntConstants.GetFlag(159680), StringResources.GetString(292861)))
                                     ' An entry is kept only when its key is found in this view
                                     ' column.
-                                    If Not InstanceHolder03212.Contains(dvBurstGroup, StringResources.GetString(425420), strGroupKey) Then
+                                    If Not DataViewColumnSearch.Contains(dvBurstGroup, StringResources.GetString(425420), strGroupKey) Then
                                         jnRRBatchBurstingGroupValuesArrayList.RemoveAt(intGroupIndex)
                                         GoTo RestartGroupScan
                                     End If
@@ -430,9 +430,9 @@ RestartGroupScan:
                             ' An empty group list, either as returned or after filtering, is a
                             ' warning and not an error, and nothing is delivered.
                             If jnRRBatchBurstingGroupValuesArrayList.Count = 0 Then
-                                Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(470857))
-                                Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
-                                SingletonHolder0017.MarkWarning()
+                                RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(470857))
+                                RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
+                                BatchWarningMarker.MarkWarning()
                             Else
                                 bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(471039) & CStr(jnRRBatchBurstingGroupValuesArrayList.Count))
                                 strAlternateAddress = ""
@@ -440,9 +440,9 @@ RestartGroupScan:
                                 ' and only when the rule has no address of its own. It is
                                 ' reset for each rule, so it never carries over from an
                                 ' earlier rule.
-                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456249)))), "", IntConstants.GetFlag(159688) <> 0) = 0 Then
+                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(456249)))), "", IntConstants.GetFlag(159688) <> 0) = 0 Then
                                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(471096))
-                                    strAlternateAddress = InstanceHolder07916.Parse(Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))))
+                                    strAlternateAddress = SelectionFormulaReader.Parse(Trim(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(247565)))))
                                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(718602))
                                 End If
                                 My.Forms.frmSplashScreenBatch.lblStatus.Text = StringResources.GetString(718709)
@@ -501,10 +501,10 @@ RestartGroupScan:
                                     strBurstParts(IntConstants.GetFlag(159780)) = StringResources.GetString(471757)
                                     strBurstParts(IntConstants.GetFlag(159784)) = DriftwoodSlot.GetLocation(vBurstValue)
                                     strBurstParts(IntConstants.GetFlag(159788)) = StringResources.GetString(471772)
-                                    lblBurstStatus.Text = SharedHolder107.Join(strBurstParts)
+                                    lblBurstStatus.Text = PartsJoiner.Join(strBurstParts)
 
                                     strMailAddress = ""
-                                    strMailAddress = Trim(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(456249))))
+                                    strMailAddress = Trim(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(456249))))
                                     strMailMode = ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(471777))
                                     Dim strMailModeCase As String = strMailMode
                                     ' Each mail mode rewrites the rule's address and the
@@ -562,7 +562,7 @@ RestartGroupScan:
                                                 strAddressParts(IntConstants.GetFlag(159828)) = StringResources.GetString(472410)
                                                 strAddressParts(IntConstants.GetFlag(159832)) = strMailAddress
                                                 strAddressParts(IntConstants.GetFlag(159836)) = StringResources.GetString(26850)
-                                                strMailAddress = SharedHolder107.Join(strAddressParts)
+                                                strMailAddress = PartsJoiner.Join(strAddressParts)
                                             ElseIf Len(Trim(strAlternateAddress)) > IntConstants.GetFlag(159840) Then
                                                 Dim strAddressParts As String() = New String(IntConstants.GetFlag(159844) - 1) {}
                                                 strAddressParts(IntConstants.GetFlag(159848)) = StringResources.GetString(173213)
@@ -570,7 +570,7 @@ RestartGroupScan:
                                                 strAddressParts(IntConstants.GetFlag(159856)) = StringResources.GetString(472410)
                                                 strAddressParts(IntConstants.GetFlag(159860)) = strAlternateAddress
                                                 strAddressParts(IntConstants.GetFlag(159864)) = StringResources.GetString(26850)
-                                                strMailAddress = SharedHolder107.Join(strAddressParts)
+                                                strMailAddress = PartsJoiner.Join(strAddressParts)
                                             Else
                                                 strMailAddress = StringResources.GetString(173213) & strBurstAddress & StringResources.GetString(26850)
                                             End If
@@ -586,7 +586,7 @@ RestartGroupScan:
                                             strAddressParts(IntConstants.GetFlag(159888)) = StringResources.GetString(472410)
                                             strAddressParts(IntConstants.GetFlag(159892)) = strBurstAddress
                                             strAddressParts(IntConstants.GetFlag(159896)) = StringResources.GetString(26850)
-                                            strMailAddress = SharedHolder107.Join(strAddressParts)
+                                            strMailAddress = PartsJoiner.Join(strAddressParts)
                                         ElseIf Len(Trim(strAlternateAddress)) > IntConstants.GetFlag(159900) Then
                                             Dim strAddressParts As String() = New String(IntConstants.GetFlag(159904) - 1) {}
                                             strAddressParts(IntConstants.GetFlag(159908)) = StringResources.GetString(173213)
@@ -594,7 +594,7 @@ RestartGroupScan:
                                             strAddressParts(IntConstants.GetFlag(159916)) = StringResources.GetString(472410)
                                             strAddressParts(IntConstants.GetFlag(159920)) = strBurstAddress
                                             strAddressParts(IntConstants.GetFlag(159924)) = StringResources.GetString(26850)
-                                            strMailAddress = SharedHolder107.Join(strAddressParts)
+                                            strMailAddress = PartsJoiner.Join(strAddressParts)
                                         Else
                                             strMailAddress = StringResources.GetString(173213) & strBurstAddress & StringResources.GetString(26850)
                                         End If
@@ -611,7 +611,7 @@ RestartGroupScan:
                                     ' This call gets the address built for this burst value.
                                     ' The call for a rule outside a group gets an empty
                                     ' address.
-                                    If ReportRunner.jnProcessJob(strBatchFileName, StaticHolder0182.GetRow(dtBatch.Rows, i), strRuleResultMessage, StringResources.GetString(644491), IntConstants.GetFlag(159940) <> 0, strMailAddress, bIsANotificationReport, strTempFolderPath, bReadLastRecordForVariables) Then
+                                    If ReportRunner.jnProcessJob(strBatchFileName, DataRowLookup.GetRow(dtBatch.Rows, i), strRuleResultMessage, StringResources.GetString(644491), IntConstants.GetFlag(159940) <> 0, strMailAddress, bIsANotificationReport, strTempFolderPath, bReadLastRecordForVariables) Then
                                         bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469970))
                                         ' The rule's result and time are written only after
                                         ' the last burst value is delivered. A failure on any
@@ -619,34 +619,34 @@ RestartGroupScan:
                                         ' values are not delivered, while the earlier ones
                                         ' have already gone out.
                                         If intBurstIndex = jnRRBatchBurstingGroupValuesArrayList.Count - IntConstants.GetFlag(159944) Then
-                                            Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
-                                            Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
+                                            RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
+                                            RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
                                         End If
                                     Else
                                         ' Clearing the date field tells a failed rule apart
                                         ' from one that finished. Successful paths stamp the
                                         ' date and time.
-                                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
-                                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), "")
+                                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
+                                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), "")
                                         Beep()
                                         Exit For
                                     End If
                                 Next
                             End If
                         End If
-                    ElseIf ReportRunner.jnProcessJob(strBatchFileName, StaticHolder0182.GetRow(dtBatch.Rows, i), strRuleResultMessage, StringResources.GetString(644491), IntConstants.GetFlag(159952) <> 0, "", bIsANotificationReport, strTempFolderPath, bReadLastRecordForVariables) Then
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
+                    ElseIf ReportRunner.jnProcessJob(strBatchFileName, DataRowLookup.GetRow(dtBatch.Rows, i), strRuleResultMessage, StringResources.GetString(644491), IntConstants.GetFlag(159952) <> 0, "", bIsANotificationReport, strTempFolderPath, bReadLastRecordForVariables) Then
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
                     Else
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), "")
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), strRuleResultMessage)
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(461392), "")
                         Beep()
                     End If
 ' Shared end of each rule that was run. The jumps for a missing group file and a failed first
 ' group call come here too, so their result is still logged.
 RuleFinished:
                     My.Application.DoEvents()
-                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473084) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967))))
+                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473084) & Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i)(StringResources.GetString(455967))))
                     My.Application.DoEvents()
                 End If
 
@@ -657,7 +657,7 @@ RuleFinished:
                     My.Forms.frmSplashScreenBatch.lblStatus.Text = StringResources.GetString(652262)
                     My.Application.DoEvents()
                     If Not ReportRunner.jnSendTheMail(StringResources.GetString(5832), "") Then
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(473099))
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i), StringResources.GetString(455967), StringResources.GetString(473099))
                     End If
                     bThereIsMailToSend = IntConstants.GetFlag(159960) <> 0
                 End If
@@ -673,8 +673,8 @@ RuleFinished:
                     ' After the rule loop, i still holds the value the loop left it with, so
                     ' the row that takes a failure text is addressed relative to the end of
                     ' that loop. The merge and post-batch steps below use the same offset.
-                    Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159976)), StringResources.GetString(455967), StringResources.GetString(473099))
-                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159980))(StringResources.GetString(455967))))
+                    RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159976)), StringResources.GetString(455967), StringResources.GetString(473099))
+                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159980))(StringResources.GetString(455967))))
                 End If
                 bThereIsMailToSend = IntConstants.GetFlag(159984) <> 0
             End If
@@ -688,8 +688,8 @@ RuleFinished:
                 ' A failed merge changes only the row text and the log. MarkError is not
                 ' called.
                 If Not ReportRunner.jnDoPDFProcessing() Then
-                    Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159992)), StringResources.GetString(455967), StringResources.GetString(473497))
-                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159996))(StringResources.GetString(455967))))
+                    RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159992)), StringResources.GetString(455967), StringResources.GetString(473497))
+                    bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(159996))(StringResources.GetString(455967))))
                 End If
             End If
 
@@ -698,9 +698,9 @@ RuleFinished:
                 My.Forms.frmSplashScreenBatch.lblStatus.Text = StringResources.GetString(719204)
                 My.Application.DoEvents()
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473665))
-                If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160000))(StringResources.GetString(212462)))) Then
-                    Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160004)), StringResources.GetString(455967), StringResources.GetString(473694))
-                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160008))(StringResources.GetString(455967))))
+                If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160000))(StringResources.GetString(212462)))) Then
+                    RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160004)), StringResources.GetString(455967), StringResources.GetString(473694))
+                    ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160008))(StringResources.GetString(455967))))
                 End If
             End If
 
@@ -714,9 +714,9 @@ RuleFinished:
             End If
             ' AndAlso skips the run when no file is set. A failed run sets the code read by
             ' the summary and the follow-up steps.
-            If CompilerServices.Operators.CompareString(strPostBatchFile, "", IntConstants.GetFlag(160020) <> 0) <> 0 AndAlso Not InstanceHolder1283.Run(strPostBatchFile) Then
-                Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160024)), StringResources.GetString(455967), StringResources.GetString(719235))
-                bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160028))(StringResources.GetString(455967))))
+            If CompilerServices.Operators.CompareString(strPostBatchFile, "", IntConstants.GetFlag(160020) <> 0) <> 0 AndAlso Not FileLauncher.Run(strPostBatchFile) Then
+                RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160024)), StringResources.GetString(455967), StringResources.GetString(719235))
+                bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160028))(StringResources.GetString(455967))))
                 Environment.Exit(IntConstants.GetFlag(160032))
             End If
             My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = My.Forms.frmSplashScreenBatch.ProgressBarX1.Maximum
@@ -737,13 +737,13 @@ RuleFinished:
                     Case 0
                         ' Writes the parameter burst summary to a fixed row, using the same
                         ' messages that the batch master record uses.
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(160036)), StringResources.GetString(455967), StringResources.GetString(473978))
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(160040)), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(160036)), StringResources.GetString(455967), StringResources.GetString(473978))
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(160040)), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
                     Case 1
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(160044)), StringResources.GetString(455967), StringResources.GetString(719292))
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(160044)), StringResources.GetString(455967), StringResources.GetString(719292))
                     Case 2
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(160048)), StringResources.GetString(455967), StringResources.GetString(474136))
-                        Holder0893.SetField(StaticHolder0182.GetRow(dtBatch.Rows, IntConstants.GetFlag(160052)), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(160048)), StringResources.GetString(455967), StringResources.GetString(474136))
+                        RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, IntConstants.GetFlag(160052)), StringResources.GetString(461392), DateTime.Now.ToShortDateString() & StringResources.GetString(8566) & DateTime.Now.ToShortTimeString())
                 End Select
                 If bIsABurstNotificationReport Then
                     If dtBatch.Rows.Count > IntConstants.GetFlag(160056) Then
@@ -751,12 +751,12 @@ RuleFinished:
                         ' row is now at the tail, so the remaining indices stay valid while
                         ' rows go.
                         For i = IntConstants.GetFlag(160064) To dtBatch.Rows.Count - IntConstants.GetFlag(160060) Step IntConstants.GetFlag(160072)
-                            StaticHolder0182.GetRow(dtBatch.Rows, dtBatch.Rows.Count - IntConstants.GetFlag(160068)).Delete()
+                            DataRowLookup.GetRow(dtBatch.Rows, dtBatch.Rows.Count - IntConstants.GetFlag(160068)).Delete()
                         Next
                     End If
                 Else
                     For i = IntConstants.GetFlag(160080) To dtBatch.Rows.Count - IntConstants.GetFlag(160076) Step IntConstants.GetFlag(160088)
-                        StaticHolder0182.GetRow(dtBatch.Rows, dtBatch.Rows.Count - IntConstants.GetFlag(160084)).Delete()
+                        DataRowLookup.GetRow(dtBatch.Rows, dtBatch.Rows.Count - IntConstants.GetFlag(160084)).Delete()
                     Next
                 End If
                 dtBatch.AcceptChanges()
@@ -902,9 +902,9 @@ BatchFinished:
         ' step.
         If My.Application.gbIsEventServer Then
             If ReportRunner.intBatchRunStatus = IntConstants.GetFlag(160200) Or ReportRunner.intBatchRunStatus = IntConstants.GetFlag(160204) Then
-                InstanceHolder08018.Send(strBatchFileName, StringResources.GetString(11469))
+                FollowUpBatchStarter.Send(strBatchFileName, StringResources.GetString(11469))
             Else
-                InstanceHolder08018.Send(strBatchFileName, StringResources.GetString(330556))
+                FollowUpBatchStarter.Send(strBatchFileName, StringResources.GetString(330556))
                 ReportRunner.bPassedBatchIsComplete = True
             End If
         End If

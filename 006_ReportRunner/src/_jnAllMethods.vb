@@ -223,7 +223,7 @@ Partial Module jnINIBatch
             If CompilerServices.Operators.CompareString(jnINICheckForOverrideMailPassword, "", IntConstants.GetFlag(147892) <> 0) <> 0 Then
                 ' Decoding happens only for non-empty values, so an empty key still returns an
                 ' empty string.
-                jnINICheckForOverrideMailPassword = InstanceHolder03419.Decode(jnINICheckForOverrideMailPassword)
+                jnINICheckForOverrideMailPassword = EncryptedSettingDecoder.Decode(jnINICheckForOverrideMailPassword)
                 If CompilerServices.Operators.CompareString(LCase(ReportRunner.jnGetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(38571))), LCase(StringResources.GetString(38604)), IntConstants.GetFlag(147896) <> 0) = 0 Then
                     ' The log shows a fixed mask instead of the password.
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(629293) & "********")

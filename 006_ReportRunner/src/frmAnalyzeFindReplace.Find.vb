@@ -93,7 +93,7 @@ Partial Public Class frmAnalyzeFindReplace
 
     ' Cancel is checked once after the scan call and again before each file, so a cancel keeps the
     ' files already loaded and skips the rest.
-    Sentinel342.Run(New jnClassReportRunnerStatisticsToSQL(), Me.TextBoxFileName.Text, aArrayListOfBatchXMLFiles, strExtensionToScanFirst)
+    BatchFileLister.Run(New jnClassReportRunnerStatisticsToSQL(), Me.TextBoxFileName.Text, aArrayListOfBatchXMLFiles, strExtensionToScanFirst)
     If ReportRunner.bCancelButtonPressed Then
       jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(343758))
       Exit Sub
@@ -193,7 +193,7 @@ Partial Public Class frmAnalyzeFindReplace
       Me.RadioButtonALL.Checked = IntConstants.GetFlag(82180) <> 0
     End If
 
-    InstanceHolder00414.Apply(Me.CheckBoxSearchCaseSensitive, IntConstants.GetFlag(82184))
+    CheckStateSetter.Apply(Me.CheckBoxSearchCaseSensitive, IntConstants.GetFlag(82184))
     Me.JnButtonReplace.Enabled = IntConstants.GetFlag(82188) <> 0
     Me.TextBoxReplace.Enabled = IntConstants.GetFlag(82192) <> 0
 

@@ -25,7 +25,7 @@ Partial Public Class frmCrystalViewer
                         ' Five values are joined with the same separator: four taken from the
                         ' form, including its height, and the zoom last. Readers of this entry
                         ' depend on that order.
-                        jnCrystal.jnRegistrySetReg(IO.Path.GetFileName(Me.Text), StringResources.GetString(240495), SharedHolder107.Invoke(New String() {
+                        jnCrystal.jnRegistrySetReg(IO.Path.GetFileName(Me.Text), StringResources.GetString(240495), PartsJoiner.Invoke(New String() {
                                                        CStr(Me.Left),
                                                        StringResources.GetString(15098),
                                                        CStr(Me.Top),
@@ -36,7 +36,7 @@ Partial Public Class frmCrystalViewer
                                                        StringResources.GetString(15098),
                                                        CStr(intZoomValue)}))
                     Else
-                        jnCrystal.jnRegistrySetReg(IO.Path.GetFileName(Me.Text), StringResources.GetString(240495), SharedHolder107.Invoke(New String() {
+                        jnCrystal.jnRegistrySetReg(IO.Path.GetFileName(Me.Text), StringResources.GetString(240495), PartsJoiner.Invoke(New String() {
                                                        CStr(Me.Left),
                                                        StringResources.GetString(15098),
                                                        CStr(Me.Top),

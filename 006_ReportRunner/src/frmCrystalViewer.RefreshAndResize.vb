@@ -202,17 +202,17 @@ Partial Public Class frmCrystalViewer
     End Sub
 
     Private Sub ReflectionImage1_Click(ByVal sender As Object, ByVal e As EventArgs)
-        Dim sTargetFile As String = InstanceHolder242.Combine(ResourceStrings.GetString(48858), ResourceStrings.GetString(527116))
+        Dim sTargetFile As String = RunnerSettingReader.Read(ResourceStrings.GetString(48858), ResourceStrings.GetString(527116))
         ' VB's And does not short-circuit, so both type comparisons run even for users who are not
         ' authorized. After opening the target file, Return skips the fallback below.
         If SessionState.Current().gDeveloperAuthorized And SelfHolder0193.Compare(Marker0202.GetTypeName(sTargetFile), Marker0202.GetTypeByName(ResourceStrings.GetString(573)), SettingsReader.GetFlag(129360) <> 0) <> SettingsReader.GetFlag(129364) And SelfHolder0193.Compare(Marker0202.GetTypeName(sTargetFile), Marker0202.GetTypeByName(ResourceStrings.GetString(527123)), SettingsReader.GetFlag(129368) <> 0) <> SettingsReader.GetFlag(129372) Then
-            SingletonHolder018.OpenFile(sTargetFile, SettingsReader.GetFlag(129376) <> 0)
+            ShellFileOpener.OpenFile(sTargetFile, SettingsReader.GetFlag(129376) <> 0)
             Return
         End If
         ' The fallback file opens unless the user is authorized and the second comparison equals
         ' its flag.
         If Not (SelfHolder0193.Compare(Marker0202.GetTypeName(sTargetFile), Marker0202.GetTypeByName(ResourceStrings.GetString(527123)), SettingsReader.GetFlag(129380) <> 0) = SettingsReader.GetFlag(129384) And SessionState.Current().gDeveloperAuthorized) Then
-            SingletonHolder018.OpenFile(ResourceStrings.GetString(527130), SettingsReader.GetFlag(129388) <> 0)
+            ShellFileOpener.OpenFile(ResourceStrings.GetString(527130), SettingsReader.GetFlag(129388) <> 0)
         End If
     End Sub
 

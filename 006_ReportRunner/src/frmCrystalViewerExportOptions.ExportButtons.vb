@@ -11,7 +11,7 @@ Partial Public Class frmCrystalViewerExportOptions
                 AndAlso CInt(jnFunctions.jnMsgBoxYesOrNoWarningExclamation(StringResources.GetString(215331) & Trim(Me.TextBoxDestinationWhere.Text) & StringResources.GetString(215356))) = IntConstants.GetFlag(38644) Then
             Exit Sub
         End If
-        If SingletonHolder09613.CanExport(Me) Then
+        If ExportReadyCheck.CanExport(Me) Then
             ' These steps run in this order before Export on every path, and both outcomes below
             ' call Finish and then DisposeList on the same item.
             My.Forms.frmProgress.LabelXProgress.Text = StringResources.GetString(215461)
@@ -47,7 +47,7 @@ Partial Public Class frmCrystalViewerExportOptions
                 OrElse Not IO.File.Exists(Me.TextBoxDestinationWhere.Text) _
                 OrElse CInt(jnFunctions.jnMsgBoxYesOrNoWarningExclamation(StringResources.GetString(215331) & Trim(Me.TextBoxDestinationWhere.Text) & StringResources.GetString(215356))) <> IntConstants.GetFlag(38648) _
                 Then
-            If SingletonHolder09613.CanExport(Me) Then
+            If ExportReadyCheck.CanExport(Me) Then
                 My.Forms.frmProgress.LabelXProgress.Text = StringResources.GetString(215461)
                 My.Forms.frmProgress.Show()
                 My.Application.DoEvents()
@@ -83,7 +83,7 @@ Partial Public Class frmCrystalViewerExportOptions
                 parts(IntConstants.GetFlag(38668)) = StringResources.GetString(8708)
                 ' The extension follows the format currently selected in the combo box.
                 parts(IntConstants.GetFlag(38672)) = ReportRunner.jnCrystalFormatTypes(Me.ComboBoxOutputFormat.SelectedIndex).Ext
-                fileNameBox.Text = SharedHolder107.Join(parts)
+                fileNameBox.Text = PartsJoiner.Join(parts)
             End If
 
         End If
@@ -102,7 +102,7 @@ Partial Public Class frmCrystalViewerExportOptions
         parts(IntConstants.GetFlag(38688)) = jnFunctions.jnGetDTStamp("")
         parts(IntConstants.GetFlag(38692)) = StringResources.GetString(8708)
         parts(IntConstants.GetFlag(38696)) = ReportRunner.jnCrystalFormatTypes(Me.ComboBoxOutputFormat.SelectedIndex).Ext
-        Return SharedHolder107.Join(parts)
+        Return PartsJoiner.Join(parts)
     End Function
 
 End Class

@@ -137,7 +137,7 @@ Partial Public Class frmCrystalViewerExportOptions
         Me.LoadDefaultExportSettings()
 
         Try
-            If Marker120.Check(InstanceHolder14712.Resolve(Me)) Then
+            If CheckedStateReader.Check(PreviousOutputFoldersCombo.Resolve(Me)) Then
                 ' The default choice in the second list depends on how many entries it holds. Any
                 ' failure here is only logged, so the form still finishes loading.
                 If Me.ComboBoxPreviousOutputFolders.Items.Count > IntConstants.GetFlag(38456) Then

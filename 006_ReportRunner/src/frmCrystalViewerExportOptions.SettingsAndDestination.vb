@@ -17,11 +17,11 @@ Partial Public Class frmCrystalViewerExportOptions
             Dim saved As Boolean = IntConstants.GetFlag(38472) <> 0
             ' An empty destination shows a message and leaves the stored folders unchanged.
             If CompilerServices.Operators.CompareString(Trim(Me.TextBoxDestinationWhere.Text), "", IntConstants.GetFlag(38476) <> 0) = 0 Then
-                DefaultHolder083.Invoke(StringResources.GetString(214675), CType(IntConstants.GetFlag(38480), MsgBoxStyle), Nothing)
+                MessageBoxPrompt.Invoke(StringResources.GetString(214675), CType(IntConstants.GetFlag(38480), MsgBoxStyle), Nothing)
                 saved = IntConstants.GetFlag(38484) <> 0
             Else
                 Try
-                    If Marker120.Invoke(InstanceHolder14712.Invoke(Me)) Then
+                    If CheckedStateReader.Invoke(PreviousOutputFoldersCombo.Invoke(Me)) Then
                         Dim found As Boolean = IntConstants.GetFlag(38488) <> 0
                         ' The scan runs over every list item and does not stop at the first match.
                         ' A match in any position suppresses storing the folder.
@@ -40,8 +40,8 @@ Partial Public Class frmCrystalViewerExportOptions
                                 ' Slots are keyed by resource 214732 plus the slot number. Load
                                 ' reads the same keys, so both methods must keep the same slot
                                 ' range.
-                                If CompilerServices.Operators.CompareString(Replace(SelfReferenceHolder96.Invoke(StringResources.GetString(214732) & CStr(slot), IntConstants.GetFlag(38520) <> 0), StringResources.GetString(573), ""), "", IntConstants.GetFlag(38524) <> 0) = 0 Then
-                                    Holder064.Invoke(StringResources.GetString(214732) & CStr(slot), IO.Path.GetDirectoryName(Trim(Me.TextBoxDestinationWhere.Text)), IntConstants.GetFlag(38528) <> 0)
+                                If CompilerServices.Operators.CompareString(Replace(ExportOptionsSettingReader.Invoke(StringResources.GetString(214732) & CStr(slot), IntConstants.GetFlag(38520) <> 0), StringResources.GetString(573), ""), "", IntConstants.GetFlag(38524) <> 0) = 0 Then
+                                    ExportFolderSettingWriter.Invoke(StringResources.GetString(214732) & CStr(slot), IO.Path.GetDirectoryName(Trim(Me.TextBoxDestinationWhere.Text)), IntConstants.GetFlag(38528) <> 0)
                                     Exit Do
                                 End If
                                 slot += IntConstants.GetFlag(38532)
@@ -68,7 +68,7 @@ Partial Public Class frmCrystalViewerExportOptions
             Try
                 Dim slot As Integer = IntConstants.GetFlag(38540)
                 Do
-                    folder = Replace(SelfReferenceHolder96.Invoke(StringResources.GetString(214732) & CStr(slot), IntConstants.GetFlag(38544) <> 0), StringResources.GetString(573), "")
+                    folder = Replace(ExportOptionsSettingReader.Invoke(StringResources.GetString(214732) & CStr(slot), IntConstants.GetFlag(38544) <> 0), StringResources.GetString(573), "")
                     ' Empty slots are skipped, so the list order follows the slot numbers with the
                     ' gaps removed.
                     If CompilerServices.Operators.CompareString(folder, "", IntConstants.GetFlag(38548) <> 0) <> 0 Then
@@ -76,7 +76,7 @@ Partial Public Class frmCrystalViewerExportOptions
                     Else
                         ' The empty slot is written back as an empty string, so the key holds a
                         ' stored value for later reads.
-                        Holder064.Invoke(StringResources.GetString(214732) & CStr(slot), "", IntConstants.GetFlag(38552) <> 0)
+                        ExportFolderSettingWriter.Invoke(StringResources.GetString(214732) & CStr(slot), "", IntConstants.GetFlag(38552) <> 0)
                     End If
                     slot += IntConstants.GetFlag(38556)
                 Loop While slot <= IntConstants.GetFlag(38560)

@@ -44,7 +44,7 @@ Partial Class frmCrystalViewerSendAMail
             ' The file list is reused. It is cleared and then filled with the chosen template's
             ' lines, which the loop below reads.
             fileNameList.Clear()
-            InstanceHolder06817.WriteFile(My.Application.gAppSettingsFolder & StringResources.GetString(535786) & Trim(My.Forms.frmActiveDirectoryGroups.ListValuesFormatted), fileNameList)
+            TextFileLineReader.ReadLines(My.Application.gAppSettingsFolder & StringResources.GetString(535786) & Trim(My.Forms.frmActiveDirectoryGroups.ListValuesFormatted), fileNameList)
 
             ' A template with no more lines than this limit fills nothing.
             If fileNameList.Count > IntConstants.GetFlag(132784) Then
@@ -111,7 +111,7 @@ Partial Class frmCrystalViewerSendAMail
     Private Sub ButtonItemOpenTemplateDirectory_Click(sender As Object, e As EventArgs)
         IO.Directory.CreateDirectory(My.Application.gAppSettingsFolder & StringResources.GetString(535444))
         ' This opens the same folder as the other button, then a path under the settings folder.
-        SingletonHolder018.OpenFile(My.Application.gAppSettingsFolder & StringResources.GetString(535786), IntConstants.GetFlag(132864) <> 0)
+        ShellFileOpener.OpenFile(My.Application.gAppSettingsFolder & StringResources.GetString(535786), IntConstants.GetFlag(132864) <> 0)
     End Sub
 
 End Class

@@ -13,7 +13,7 @@ Partial Public Class frmCrystalViewerSendAMail
 
         Dim arrFiles As ArrayList = New ArrayList()
         Try
-            Dim tmp As String = Replace(DriftwoodSlot.GetLocation(SingletonHolder04811.GetPath(InstanceHolder13723.GetInstance())), StringResources.GetString(6679), StringResources.GetString(47622))
+            Dim tmp As String = Replace(DriftwoodSlot.GetLocation(UserNameReader.GetName(CurrentUserAccess.GetInstance())), StringResources.GetString(6679), StringResources.GetString(47622))
             Dim AddressListSettingsFileName As String = My.Application.gAppSettingsFolder & StringResources.GetString(6679) & tmp & StringResources.GetString(533311)
             If IO.File.Exists(AddressListSettingsFileName) Then
                 ' A failed load does not stop the handler: the file is reset and arrFiles
@@ -50,14 +50,14 @@ Partial Public Class frmCrystalViewerSendAMail
             ' The saved list is rebuilt from the picker's items, so edits and removals made in
             ' the picker are what gets stored.
             arrFiles.Clear()
-            For index As Integer = IntConstants.GetFlag(132656) To InstanceHolder1367.GetCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox()))).Count - IntConstants.GetFlag(132652) Step IntConstants.GetFlag(132660)
-                arrFiles.Add(Convert.ToString(InstanceHolder1367.GetCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox())))(index)))
+            For index As Integer = IntConstants.GetFlag(132656) To CheckedItemsReader.GetCollection(PickerCheckListAccess.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox()))).Count - IntConstants.GetFlag(132652) Step IntConstants.GetFlag(132660)
+                arrFiles.Add(Convert.ToString(CheckedItemsReader.GetCollection(PickerCheckListAccess.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox())))(index)))
             Next
             ' The picker list is disposed only after its items are copied out above; reading
             ' them afterwards would be too late.
             My.Forms.frmActiveDirectoryGroups.Dispose()
             ' Saving happens whether or not the recipient controls were changed.
-            InstanceHolder0893.Save(AddressListSettingsFileName, CType(arrFiles.ToArray(GetType(String)), String()), IntConstants.GetFlag(132664) <> 0)
+            TextFileWriter.Save(AddressListSettingsFileName, CType(arrFiles.ToArray(GetType(String)), String()), IntConstants.GetFlag(132664) <> 0)
 
         Catch ex As Exception
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(535321) & ex.Message)

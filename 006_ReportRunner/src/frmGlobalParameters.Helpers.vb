@@ -1,6 +1,6 @@
 ' The global parameter window's table and grid-setting helpers its code calls: the parameters' table read from its XML
 ' file (an empty one when there is none) with the columns the window uses, and the column widths kept in the program's
-' settings file (read back by InstanceHolder242).
+' settings file (read back by RunnerSettingReader).
 Partial Class frmGlobalParameters
 
     Private Function ReadXmlFileIntoTable(ByVal strFileName As String, ByVal strTableName As String) As DataTable

@@ -14,7 +14,7 @@ Partial Public Class frmJob
         ' raises the event with this form as sender, and leaves.
         If Not bReportAnalyzed Then
             jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(423280))
-            EventBinder.Raise(Me, Me, Nothing)
+            JobBasicTabSelector.Show(Me, Me, Nothing)
             Exit Sub
         End If
         Dim rptDoc As ReportDocument
@@ -30,7 +30,7 @@ Partial Public Class frmJob
         Dim rSECA As Section
         ' Everything below runs only while this control's text differs from the resource
         ' string. The text is set to that string near the end, so repeated clicks do nothing.
-        If CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder083.GetValue(InstanceHolder13412.GetControl(Me))), StringResources.GetString(443487), IntConstants.GetFlag(109072) <> 0) <> 0 Then
+        If CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder083.GetValue(JobArchiveFormatList.GetControl(Me))), StringResources.GetString(443487), IntConstants.GetFlag(109072) <> 0) <> 0 Then
             ' These resets run before the question below, so they happen even if the user
             ' keeps the existing panels.
             Me.LabelXSpecialFormulas.Text = ""
@@ -107,7 +107,7 @@ Partial Public Class frmJob
                         sParts(IntConstants.GetFlag(109144)) = StringResources.GetString(443922)
                         sParts(IntConstants.GetFlag(109148)) = Trim(jnCrystal.jnDatabaseGetTableProperty(rptDoc, oATable.Location, StringResources.GetString(443949)))
                         sParts(IntConstants.GetFlag(109152)) = StringResources.GetString(443962)
-                        grpConnection.Text = SharedHolder107.Join(sParts)
+                        grpConnection.Text = PartsJoiner.Join(sParts)
                         ' Reset for every table, so a match found for an earlier table does
                         ' not carry over.
                         bFound = (IntConstants.GetFlag(109156) And &HFF) <> 0
@@ -122,7 +122,7 @@ Partial Public Class frmJob
                             ' delimiter text on both sides. A saved entry is found only if its
                             ' caption was built the same way, so changing the caption parts or
                             ' their order leaves existing job settings unmatched.
-                            If CompilerServices.Operators.CompareString(oDataConnectionControlAT.GroupBox1.Text, StringResources.GetString(8566) & Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(443969), SingletonHolder0122.FormatIndex(nrValue))))) & StringResources.GetString(8566), IntConstants.GetFlag(109164) <> 0) = 0 Then
+                            If CompilerServices.Operators.CompareString(oDataConnectionControlAT.GroupBox1.Text, StringResources.GetString(8566) & ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(443969), IntegerToText.FormatIndex(nrValue))))) & StringResources.GetString(8566), IntConstants.GetFlag(109164) <> 0) = 0 Then
                                 bFound = (IntConstants.GetFlag(109168) And &HFF) <> 0
                                 Exit For
                             End If
@@ -135,14 +135,14 @@ Partial Public Class frmJob
                             ' Saved settings replace the caption with another saved field,
                             ' wrapped in the same delimiters used for the lookup key. The
                             ' remaining fields are filled from slot nrValue.
-                            oDataConnectionControlAT.GroupBox1.Text = StringResources.GetString(8566) & Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444026), SingletonHolder0122.FormatIndex(nrValue))))) & StringResources.GetString(8566)
-                            oDataConnectionControlAT.cboDSN.Text = Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444063), SingletonHolder0122.FormatIndex(nrValue)))))
-                            oDataConnectionControlAT.txtDatabase.Text = Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444098), SingletonHolder0122.FormatIndex(nrValue)))))
+                            oDataConnectionControlAT.GroupBox1.Text = StringResources.GetString(8566) & ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444026), IntegerToText.FormatIndex(nrValue))))) & StringResources.GetString(8566)
+                            oDataConnectionControlAT.cboDSN.Text = ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444063), IntegerToText.FormatIndex(nrValue)))))
+                            oDataConnectionControlAT.txtDatabase.Text = ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444098), IntegerToText.FormatIndex(nrValue)))))
                             ' Only these two saved fields pass through
                             ' ConnectionStringFormatter. The report-derived values in the
                             ' other branch are added as read.
-                            oDataConnectionControlAT.txtID.Text = ConnectionStringFormatter.Format(Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444143), SingletonHolder0122.FormatIndex(nrValue))))), "")
-                            oDataConnectionControlAT.txtPassword.Text = ConnectionStringFormatter.Format(Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444176), SingletonHolder0122.FormatIndex(nrValue))))), "")
+                            oDataConnectionControlAT.txtID.Text = ConnectionStringFormatter.Format(ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444143), IntegerToText.FormatIndex(nrValue))))), "")
+                            oDataConnectionControlAT.txtPassword.Text = ConnectionStringFormatter.Format(ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444176), IntegerToText.FormatIndex(nrValue))))), "")
                         Else
                             oDataConnectionControlAT.GroupBox1.Text = sDSNC
                             ' The database type is taken from the tail of the connection info.
@@ -202,22 +202,22 @@ Partial Public Class frmJob
                         ' the fill would change what each type shows.
                         If CompilerServices.Operators.CompareString(sDBTypeCheck, UCase(StringResources.GetString(444221)), IntConstants.GetFlag(109200) <> 0) <> 0 Then
                             If CompilerServices.Operators.CompareString(sDBTypeCheck, UCase(StringResources.GetString(444310)), IntConstants.GetFlag(109204) <> 0) = 0 Then
-                                SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                             ElseIf CompilerServices.Operators.CompareString(sDBTypeCheck, UCase(StringResources.GetString(444335)), IntConstants.GetFlag(109208) <> 0) = 0 Then
-                                SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                 ' Besides clearing, these types set the enabled state of the
                                 ' second field from a per-type constant.
                                 oDataConnectionControlAT.txtDatabase.Visible = IntConstants.GetFlag(109212) <> 0
                             ElseIf CompilerServices.Operators.CompareString(sDBTypeCheck, UCase(StringResources.GetString(444367)), IntConstants.GetFlag(109216) <> 0) = 0 Then
-                                SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                 oDataConnectionControlAT.txtDatabase.Visible = IntConstants.GetFlag(109220) <> 0
                             ElseIf CompilerServices.Operators.CompareString(sDBTypeCheck, UCase(StringResources.GetString(444404)), IntConstants.GetFlag(109224) <> 0) = 0 Then
-                                SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                             ElseIf CompilerServices.Operators.CompareString(sDBTypeCheck, UCase(StringResources.GetString(444458)), IntConstants.GetFlag(109228) <> 0) = 0 Then
-                                SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                 oDataConnectionControlAT.txtDatabase.Visible = IntConstants.GetFlag(109232) <> 0
                             Else
-                                SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                             End If
                         End If
                         ' The container now holds the panel. Clearing the local stops the next
@@ -254,19 +254,19 @@ Partial Public Class frmJob
                                     ' table info is also not passed through FormatValues here.
                                     ' Saved entries for subreport tables are found only if
                                     ' they were built in this same form.
-                                    sSubParts(IntConstants.GetFlag(109268)) = IO.Path.GetFileNameWithoutExtension(DriftwoodSlot.GetLocation(SingletonHolder1169.GetDataSource(rSubDoc)))
+                                    sSubParts(IntConstants.GetFlag(109268)) = IO.Path.GetFileNameWithoutExtension(DriftwoodSlot.GetLocation(SubreportNameReader.GetName(rSubDoc)))
                                     sSubParts(IntConstants.GetFlag(109272)) = StringResources.GetString(443877)
                                     sSubParts(IntConstants.GetFlag(109276)) = oATable.Location
                                     sSubParts(IntConstants.GetFlag(109280)) = StringResources.GetString(443922)
                                     sSubParts(IntConstants.GetFlag(109284)) = jnCrystal.jnDatabaseGetTableProperty(rSubDoc, oATable.Location, StringResources.GetString(443949))
                                     sSubParts(IntConstants.GetFlag(109288)) = StringResources.GetString(443962)
-                                    grpSubConnection.Text = SharedHolder107.Join(sSubParts)
+                                    grpSubConnection.Text = PartsJoiner.Join(sSubParts)
                                     ' Reset for every subreport table, as for the main report.
                                     bFound = (IntConstants.GetFlag(109292) And &HFF) <> 0
                                     ' Same slot search as for the main report. nrValue stays
                                     ' on the matching slot for the fill below.
                                     For nrValue = IntConstants.GetFlag(109296) To NewsXmlLoader.gTableMax Step IntConstants.GetFlag(109308)
-                                        If CompilerServices.Operators.CompareString(oDataConnectionControlAT.GroupBox1.Text, StringResources.GetString(8566) & Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(443969), SingletonHolder0122.FormatIndex(nrValue))))) & StringResources.GetString(8566), IntConstants.GetFlag(109300) <> 0) = 0 Then
+                                        If CompilerServices.Operators.CompareString(oDataConnectionControlAT.GroupBox1.Text, StringResources.GetString(8566) & ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(443969), IntegerToText.FormatIndex(nrValue))))) & StringResources.GetString(8566), IntConstants.GetFlag(109300) <> 0) = 0 Then
                                             bFound = (IntConstants.GetFlag(109304) And &HFF) <> 0
                                             Exit For
                                         End If
@@ -277,11 +277,11 @@ Partial Public Class frmJob
                                     sDSNC = jnCrystal.jnDatabaseGetTableProperty(rSubDoc, oATable.Location, StringResources.GetString(443949))
                                     Dim sSubDBType As String
                                     If bFound Then
-                                        oDataConnectionControlAT.GroupBox1.Text = StringResources.GetString(8566) & Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444026), SingletonHolder0122.FormatIndex(nrValue))))) & StringResources.GetString(8566)
-                                        oDataConnectionControlAT.cboDSN.Text = Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444063), SingletonHolder0122.FormatIndex(nrValue)))))
-                                        oDataConnectionControlAT.txtDatabase.Text = Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444098), SingletonHolder0122.FormatIndex(nrValue)))))
-                                        oDataConnectionControlAT.txtID.Text = ConnectionStringFormatter.Format(Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444143), SingletonHolder0122.FormatIndex(nrValue))))), "")
-                                        oDataConnectionControlAT.txtPassword.Text = ConnectionStringFormatter.Format(Kauri.ToStr(Token132.ToText(SingletonHolder0742.GetItem(StaticHolder0182.GetRow(Ipe.GetRows(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), SingletonHolder03911.GetIndex(InstanceHolder01420.GetSelection(InstanceHolder1128.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444176), SingletonHolder0122.FormatIndex(nrValue))))), "")
+                                        oDataConnectionControlAT.GroupBox1.Text = StringResources.GetString(8566) & ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444026), IntegerToText.FormatIndex(nrValue))))) & StringResources.GetString(8566)
+                                        oDataConnectionControlAT.cboDSN.Text = ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444063), IntegerToText.FormatIndex(nrValue)))))
+                                        oDataConnectionControlAT.txtDatabase.Text = ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444098), IntegerToText.FormatIndex(nrValue)))))
+                                        oDataConnectionControlAT.txtID.Text = ConnectionStringFormatter.Format(ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444143), IntegerToText.FormatIndex(nrValue))))), "")
+                                        oDataConnectionControlAT.txtPassword.Text = ConnectionStringFormatter.Format(ObjectTextConverter.ToStr(Token132.ToText(RowFieldReader.GetItem(DataRowLookup.GetRow(TableRowsReader.GetRows(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox()).XMLCurrentDataTable), GridRowAndFilterReader.GetIndex(BatchJobGridAccess.GetJobGrid(BatchWindowAccess.GetForm(InstanceHolder00315.GetTemplateListBox())))), InstanceHolder06410.Build(StringResources.GetString(444176), IntegerToText.FormatIndex(nrValue))))), "")
                                     Else
                                         sDSNC = jnCrystal.jnDatabaseGetTableProperty(rSubDoc, oATable.Location, StringResources.GetString(443949))
                                         oDataConnectionControlAT.GroupBox1.Text = sDSNC
@@ -329,20 +329,20 @@ Partial Public Class frmJob
                                     Dim sSubDBTypeCheck As String = UCase(sDSNC)
                                     If CompilerServices.Operators.CompareString(sSubDBTypeCheck, UCase(StringResources.GetString(444221)), IntConstants.GetFlag(109336) <> 0) <> 0 Then
                                         If CompilerServices.Operators.CompareString(sSubDBTypeCheck, UCase(StringResources.GetString(444310)), IntConstants.GetFlag(109340) <> 0) = 0 Then
-                                            SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                            ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                         ElseIf CompilerServices.Operators.CompareString(sSubDBTypeCheck, UCase(StringResources.GetString(444335)), IntConstants.GetFlag(109344) <> 0) = 0 Then
-                                            SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                            ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                             oDataConnectionControlAT.txtDatabase.Visible = IntConstants.GetFlag(109348) <> 0
                                         ElseIf CompilerServices.Operators.CompareString(sSubDBTypeCheck, UCase(StringResources.GetString(444367)), IntConstants.GetFlag(109352) <> 0) = 0 Then
-                                            SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                            ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                             oDataConnectionControlAT.txtDatabase.Visible = IntConstants.GetFlag(109356) <> 0
                                         ElseIf CompilerServices.Operators.CompareString(sSubDBTypeCheck, UCase(StringResources.GetString(444404)), IntConstants.GetFlag(109360) <> 0) = 0 Then
-                                            SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                            ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                         ElseIf CompilerServices.Operators.CompareString(sSubDBTypeCheck, UCase(StringResources.GetString(444458)), IntConstants.GetFlag(109364) <> 0) = 0 Then
-                                            SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                            ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                             oDataConnectionControlAT.txtDatabase.Visible = IntConstants.GetFlag(109368) <> 0
                                         Else
-                                            SingletonHolder143.Clear(WrenSlot.GetItems(InstanceHolder07214.GetControl(oDataConnectionControlAT)))
+                                            ListClearer.Clear(ListItemsReader.GetItems(DataSourceListAccess.GetControl(oDataConnectionControlAT)))
                                         End If
                                     End If
                                     ' Same hand-over to the container as for main report
@@ -376,8 +376,8 @@ Partial Public Class frmJob
                     ' The message is built from the report path and a resource text. The
                     ' control is then set to one fixed item of its own list.
                     jnFunctions.jnMsgBoxOKInformation(Me.TextBoxReportFileName.Text & StringResources.GetString(3880))
-                    SingletonHolder09611.Run(Me)
-                    Me.ComboBoxArchiveFormat.SelectedItem = SingletonHolder10410.GetItem(Me.ComboBoxArchiveFormat.Items, IntConstants.GetFlag(109384))
+                    JobReportStateReset.Run(Me)
+                    Me.ComboBoxArchiveFormat.SelectedItem = ListItemByIndex.GetItem(Me.ComboBoxArchiveFormat.Items, IntConstants.GetFlag(109384))
                 End If
                 ' The same resource text tested at the top of this handler is written back
                 ' here, both after a rebuild and after the missing-file message. The next

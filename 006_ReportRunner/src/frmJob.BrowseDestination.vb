@@ -22,7 +22,7 @@ Partial Public Class frmJob
 
                 ' If Browse fails, the message is shown and the handler exits before the
                 ' picker or the target is touched.
-                If Not SingletonHolder0587.Browse(tmpBrowse, IntConstants.GetFlag(108708) <> 0, StringResources.GetString(11229)) Then
+                If Not DirectoryMailAddressReader.Browse(tmpBrowse, IntConstants.GetFlag(108708) <> 0, StringResources.GetString(11229)) Then
                     jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(439780))
                     Exit Sub
                 End If
@@ -155,14 +155,14 @@ Partial Public Class frmJob
                 ' save reflects entries changed in the editor.
                 tmpBrowse.Clear()
 
-                For iItem As Integer = IntConstants.GetFlag(108820) To InstanceHolder1367.GetItemCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox()))).Count - IntConstants.GetFlag(108816) Step IntConstants.GetFlag(108824)
-                    Dim iItemAdded As Integer = tmpBrowse.Add(Convert.ToString(InstanceHolder1367.GetItemCollection(InstanceHolder562.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox())))(iItem)))
+                For iItem As Integer = IntConstants.GetFlag(108820) To CheckedItemsReader.GetItemCollection(PickerCheckListAccess.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox()))).Count - IntConstants.GetFlag(108816) Step IntConstants.GetFlag(108824)
+                    Dim iItemAdded As Integer = tmpBrowse.Add(Convert.ToString(CheckedItemsReader.GetItemCollection(PickerCheckListAccess.GetItems(ActiveDirectoryPickerAccessor.GetList(InstanceHolder00315.GetTemplateListBox())))(iItem)))
                 Next
 
                 ' Items are copied above, before the list is disposed.
                 My.Forms.frmActiveDirectoryGroups.Dispose()
 
-                Dim bSaved As Boolean = InstanceHolder0893.Save(My.Application.gAppSettingsDefaultMailFileName, CType(tmpBrowse.ToArray(GetType(String)), String()), IntConstants.GetFlag(108828) <> 0)
+                Dim bSaved As Boolean = TextFileWriter.Save(My.Application.gAppSettingsDefaultMailFileName, CType(tmpBrowse.ToArray(GetType(String)), String()), IntConstants.GetFlag(108828) <> 0)
 
             ' These keys are matched but do nothing.
             Case StringResources.GetString(113550)

@@ -57,7 +57,7 @@ Partial Public Class frmJob
 
         ' This check runs before any work is started, so the user can change the folder option
         ' without a half-built table being left behind.
-        If Singletons.InstanceHolder10412.StringFromBoolean(Singletons.Sentinel075.GetBurstByNTUserNetFolder(Me)) And If(bAdvancedTablesSet, 1, 0) = Singletons.IntConstants.GetFlag(106588) Then
+        If Singletons.CheckBoxCheckedReader.IsChecked(Singletons.BurstByNetFolderCheckBox.GetBurstByNTUserNetFolder(Me)) And If(bAdvancedTablesSet, 1, 0) = Singletons.IntConstants.GetFlag(106588) Then
             jnFunctions.jnMsgBoxOKInformation("If you want to enumerate paths from network folder by user NETFolder, then you will be unable to select Table Entries from an external server table, so do not select button with the database symbol?")
             Return
 
@@ -77,7 +77,7 @@ Partial Public Class frmJob
 
         ' When this returns False, nothing more is built. Whatever sMessage holds at that point is
         ' shown at TheExitCode.
-        If Singletons.BurstPreparation.JumpButton(Me, _
+        If Singletons.BurstPreparation.LoadReport(Me, _
                             RptPrepareBurst, _
                             sMessage _
                         ) Then
@@ -93,12 +93,12 @@ Partial Public Class frmJob
                 My.Application.DoEvents()
                 Dim ParameterFieldsInReport As System.Collections.ArrayList = New ArrayList()
 
-                If Singletons.InstanceHolder0035.GetParameters(RptPrepareBurst, Singletons.IntConstants.GetFlag(106592), ParameterFieldsInReport) Then
+                If Singletons.ParameterNameLister.GetParameters(RptPrepareBurst, Singletons.IntConstants.GetFlag(106592), ParameterFieldsInReport) Then
 
                     Dim strParameterString As String = ""
                     Dim bAllParameterPromptsArePresent As Boolean = Singletons.IntConstants.GetFlag(106596) <> 0
 
-                    Dim bAllParameterDefaultValuesArePresent As Boolean = Singletons.SharedHolder1062.CheckDefaultValues(RptPrepareBurst, strParameterString, bAllParameterPromptsArePresent, Singletons.IntConstants.GetFlag(106600) <> 0)
+                    Dim bAllParameterDefaultValuesArePresent As Boolean = Singletons.ParameterDefaultsChecker.CheckDefaultValues(RptPrepareBurst, strParameterString, bAllParameterPromptsArePresent, Singletons.IntConstants.GetFlag(106600) <> 0)
 
                     ' This table is replaced on the next assignment. The rows loaded from the
                     ' burst file path are the ones that get bound.
@@ -108,7 +108,7 @@ Partial Public Class frmJob
 
                     ' Rows already saved in the burst file are loaded first, so parameters that
                     ' already have a row are kept rather than rebuilt.
-                    XMLBurstDataTable = Singletons.InstanceHolder202.GetUniqueDataTable(Me.jnLabelBurstFileName.Text)
+                    XMLBurstDataTable = Singletons.XmlTableFileReader.LoadOrEmpty(Me.jnLabelBurstFileName.Text)
 
                     bOK = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425066))
                     Me.Cursor = Cursors.WaitCursor
@@ -129,7 +129,7 @@ Partial Public Class frmJob
                         sBurstByFolder = LCase(Trim(System.Convert.ToString(jnBurstDataView(Singletons.IntConstants.GetFlag(106608))(Singletons.StringResources.GetString(406117)))))
                     End If
 
-                    If CompilerServices.Operators.CompareString(LCase(System.Convert.ToString(Singletons.StaticHolder083.GetSelectedItem(Singletons.Sentinel027.GetBurstByFolderBox(Me)))), Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106612) <> 0) = 0 Then
+                    If CompilerServices.Operators.CompareString(LCase(System.Convert.ToString(Singletons.StaticHolder083.GetSelectedItem(Singletons.BurstFolderBoxAccess.GetBurstByFolderBox(Me)))), Singletons.StringResources.GetString(215028), Singletons.IntConstants.GetFlag(106612) <> 0) = 0 Then
                         sBurstByFolder = Singletons.StringResources.GetString(215028)
                     End If
                     ' For these two folder types an existing row is deleted before parameters are
@@ -153,7 +153,7 @@ Partial Public Class frmJob
                         Dim sBurstKeyValue As String = Trim(jnFunctions.jnParseField(System.Convert.ToString(ParameterFieldsInReport(i)), Singletons.IntConstants.GetFlag(106648), Singletons.StringResources.GetString(292861)))
                         Dim bFoundColumn As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425359) & sBurstKeyValue)
 
-                        If Not Singletons.InstanceHolder03212.ContainsValue(jnBurstDataView, Singletons.StringResources.GetString(425420), sBurstKeyValue) Then
+                        If Not Singletons.DataViewColumnSearch.ContainsValue(jnBurstDataView, Singletons.StringResources.GetString(425420), sBurstKeyValue) Then
 
                             Dim bNewRow As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425441))
                             ' Every write below targets the row at the grid's current row index,
@@ -161,28 +161,28 @@ Partial Public Class frmJob
                             Dim oRow As Object = Me.jnBurstBindingSource.AddNew()
                             ' Each new row gets a fresh identifier. After the dialog, this column
                             ' is read back as sFileName to build the row filter.
-                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(111163), Guid.NewGuid())
+                            Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(111163), Guid.NewGuid())
 
                             ' The loop index is stored so the row keeps the parameter's position
                             ' in the report.
-                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(233949), i)
-                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406117), sBurstByFolder)
+                            Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(233949), i)
+                            Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406117), sBurstByFolder)
 
-                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425480), Singletons.StringResources.GetString(4016))
+                            Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425480), Singletons.StringResources.GetString(4016))
 
                             Dim bIsUserParameter As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425509))
-                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406190), Trim(jnFunctions.jnParseField(System.Convert.ToString(ParameterFieldsInReport(i)), Singletons.IntConstants.GetFlag(106652), Singletons.StringResources.GetString(292861))))
+                            Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406190), Trim(jnFunctions.jnParseField(System.Convert.ToString(ParameterFieldsInReport(i)), Singletons.IntConstants.GetFlag(106652), Singletons.StringResources.GetString(292861))))
 
                             Dim bKeyValue As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425558))
                             ' This is the column searched by ContainsValue and used as the sort
                             ' key, so it must hold the same text as sBurstKeyValue.
-                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425420), sBurstKeyValue)
+                            Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425420), sBurstKeyValue)
 
                             'Adding the value of the specific parameter
-                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406347), sBurstKeyValue)
+                            Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406347), sBurstKeyValue)
 
                             'Does not require a value for this type of parameter
-                            Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406431), "")
+                            Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(406431), "")
 
                             ' The email column is filled only when a burst email was found;
                             ' otherwise it keeps whatever the row already holds.
@@ -190,7 +190,7 @@ Partial Public Class frmJob
 
                                 Dim EmailParameterValue As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425625))
 
-                                Singletons.InstanceHolder0187.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425708), Singletons.StringResources.GetString(425729))
+                                Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(425708), Singletons.StringResources.GetString(425729))
                             End If
 
                             ' Ending the edit commits the row before the next parameter is checked
@@ -265,7 +265,7 @@ Partial Public Class frmJob
                     Try
                         ' The file is written only when the dialog was not cancelled.
                         If Not bCancelled Then
-                            Singletons.Holder0834.WriteXml(BurstDataTable, Me.jnLabelBurstFileName.Text)
+                            Singletons.TableXmlWriter.WriteXml(BurstDataTable, Me.jnLabelBurstFileName.Text)
                         End If
 
                     Catch ex As Exception

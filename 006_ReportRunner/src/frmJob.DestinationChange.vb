@@ -38,7 +38,7 @@ Partial Public Class frmJob
         Me.JnButtonChooseJSON.Visible = IntConstants.GetFlag(107844) <> 0
         Me.JnLabelFTPPassword.Visible = IntConstants.GetFlag(107848) <> 0
         Me.TextBoxFTPOrSharepointPassword.Visible = IntConstants.GetFlag(107852) <> 0
-        Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+        Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
         Me.TextBoxFTPOrSharepointDirectory.Left = IntConstants.GetFlag(107856)
         Me.TextBoxFTPOrSharepointDirectory.Top = IntConstants.GetFlag(107860)
         Me.TextBoxFTPOrSharepointDirectory.Height = IntConstants.GetFlag(107864)
@@ -52,13 +52,13 @@ Partial Public Class frmJob
         If CompilerServices.Operators.CompareString(strDestination, StringResources.GetString(420692), IntConstants.GetFlag(107880) <> 0) = 0 Then
             If CompilerServices.Operators.CompareString(LCase(My.Application.gBatchLicenseEdition), StringResources.GetString(253323), IntConstants.GetFlag(107884) <> 0) = 0 Then
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(435044))
-                InstanceHolder12221.Apply(SingletonHolder0247.GetControl(Me), IntConstants.GetFlag(107888))
+                SelectedIndexSetter.Apply(DestinationListAccess.GetControl(Me), IntConstants.GetFlag(107888))
                 Exit Sub
             End If
             Me.JnButtonAttach.Visible = IntConstants.GetFlag(107892) <> 0
             Me.JnButtonBrowseDest.Visible = IntConstants.GetFlag(107896) <> 0
             Me.CheckBoxNotification.Visible = IntConstants.GetFlag(107900) <> 0
-            Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+            Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
             Me.JnButtonFTPOrSharepointOrTwitterTest.Visible = IntConstants.GetFlag(107904) <> 0
             Me.JnButtonFTPOrSharepointOrTwitterTest.Top = iButtonSaveFTPTwitterButtonStart
             Me.TextBoxDestinationWhere.Enabled = IntConstants.GetFlag(107908) <> 0
@@ -73,7 +73,7 @@ Partial Public Class frmJob
             Me.JnLabelDestinationWhere.Text = StringResources.GetString(435158)
             Me.JnButtonMoreFTPSettings.Visible = IntConstants.GetFlag(107928) <> 0
             Me.JnButtonHideShowSwap.Visible = IntConstants.GetFlag(107932) <> 0
-            InstanceHolder00414.Apply(SharedHolder055.GetControl(Me), CType(IntConstants.GetFlag(107936), CheckState))
+            CheckStateSetter.Apply(ArchiveOutputCheckAccess.GetControl(Me), CType(IntConstants.GetFlag(107936), CheckState))
             Me.CheckBoxArchiveOutput.Enabled = IntConstants.GetFlag(107940) <> 0
             Me.TextBoxCopies.Enabled = IntConstants.GetFlag(107944) <> 0
             Me.JnButtonInstances.Visible = IntConstants.GetFlag(107948) <> 0
@@ -84,7 +84,7 @@ Partial Public Class frmJob
             Me.JnButtonAttach.Visible = IntConstants.GetFlag(107960) <> 0
             Me.JnButtonBrowseDest.Visible = IntConstants.GetFlag(107964) <> 0
             Me.CheckBoxNotification.Visible = IntConstants.GetFlag(107968) <> 0
-            Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+            Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
             Me.JnButtonFTPOrSharepointOrTwitterTest.Visible = IntConstants.GetFlag(107972) <> 0
             Me.JnButtonFTPOrSharepointOrTwitterTest.Top = iButtonSaveFTPTwitterButtonStart
             ' On a real change of destination, an empty item is added and EventRelay is raised.
@@ -115,7 +115,7 @@ Partial Public Class frmJob
             Me.JnButtonAttach.Visible = IntConstants.GetFlag(108024) <> 0
             Me.JnButtonBrowseDest.Visible = IntConstants.GetFlag(108028) <> 0
             Me.CheckBoxNotification.Visible = IntConstants.GetFlag(108032) <> 0
-            Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+            Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
             Me.JnButtonFTPOrSharepointOrTwitterTest.Visible = IntConstants.GetFlag(108036) <> 0
             Me.JnButtonFTPOrSharepointOrTwitterTest.Top = iButtonSaveFTPTwitterButtonStart
             Me.TextBoxDestinationWhere.Enabled = IntConstants.GetFlag(108040) <> 0
@@ -128,7 +128,7 @@ Partial Public Class frmJob
             ' Or is not OrElse, so GetItem on the template list box runs even when the length test
             ' alone is already true. Any failure there surfaces even if the first operand decides
             ' the result.
-            If Len(Kauri.Convert(strBurstRSFile)) > IntConstants.GetFlag(108056) Or My.Forms.frmMAINBatch.intOption = IntConstants.GetFlag(108060) Then
+            If Len(ObjectTextConverter.Convert(strBurstRSFile)) > IntConstants.GetFlag(108056) Or My.Forms.frmMAINBatch.intOption = IntConstants.GetFlag(108060) Then
                 ' The intOption test picks which of two items goes into TextBoxDestinationWhere, then
                 ' both paths apply the same three enable calls below.
                 If My.Forms.frmMAINBatch.intOption = IntConstants.GetFlag(108064) Then
@@ -152,7 +152,7 @@ Partial Public Class frmJob
             End If
             Me.JnButtonMoreFTPSettings.Visible = IntConstants.GetFlag(108092) <> 0
             Me.JnButtonHideShowSwap.Visible = IntConstants.GetFlag(108096) <> 0
-            InstanceHolder00414.Apply(SharedHolder055.GetControl(Me), CType(IntConstants.GetFlag(108100), CheckState))
+            CheckStateSetter.Apply(ArchiveOutputCheckAccess.GetControl(Me), CType(IntConstants.GetFlag(108100), CheckState))
             Me.CheckBoxArchiveOutput.Enabled = IntConstants.GetFlag(108104) <> 0
             Me.TextBoxCopies.Enabled = IntConstants.GetFlag(108108) <> 0
             Me.JnButtonInstances.Visible = IntConstants.GetFlag(108112) <> 0
@@ -163,13 +163,13 @@ Partial Public Class frmJob
             Me.JnButtonAttach.Visible = IntConstants.GetFlag(108124) <> 0
             Me.JnButtonBrowseDest.Visible = IntConstants.GetFlag(108128) <> 0
             Me.CheckBoxNotification.Visible = IntConstants.GetFlag(108132) <> 0
-            Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+            Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
             Me.JnButtonFTPOrSharepointOrTwitterTest.Visible = IntConstants.GetFlag(108136) <> 0
             Me.JnButtonFTPOrSharepointOrTwitterTest.Top = iButtonSaveFTPTwitterButtonStart
             If (CLng(CompilerServices.Operators.CompareString(SharePointCookie, Me.ComboBoxDestination.Text, IntConstants.GetFlag(108140) <> 0)) And &HFFFFFFFFL) > (CLng(IntConstants.GetFlag(108144)) And &HFFFFFFFFL) And If((InStr(LCase(SharePointCookie), LCase(StringResources.GetString(420752)), CompareMethod.Text) > 0), 1, 0) = IntConstants.GetFlag(108148) Then
                 Me.TextBoxDestinationWhere.Text = ""
             End If
-            If Len(Kauri.Convert(strBurstRSFile)) > IntConstants.GetFlag(108152) Or My.Forms.frmMAINBatch.intOption = IntConstants.GetFlag(108156) Then
+            If Len(ObjectTextConverter.Convert(strBurstRSFile)) > IntConstants.GetFlag(108152) Or My.Forms.frmMAINBatch.intOption = IntConstants.GetFlag(108156) Then
                 If My.Forms.frmMAINBatch.intOption = IntConstants.GetFlag(108160) Then
                     Me.TextBoxDestinationWhere.Text = StringResources.GetString(435258)
                 Else
@@ -209,7 +209,7 @@ Partial Public Class frmJob
             Me.LabelXHelpURL.Visible = IntConstants.GetFlag(108232) <> 0
             Me.LabelXHelpURL.Text = Me.JnLabelFTPOptions.Text
             Me.CheckBoxNotification.Visible = IntConstants.GetFlag(108236) <> 0
-            Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+            Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
             Me.JnButtonFTPOrSharepointOrTwitterTest.Text = StringResources.GetString(435717)
             Me.JnButtonFTPOrSharepointOrTwitterTest.Visible = IntConstants.GetFlag(108240) <> 0
             Me.JnButtonFTPOrSharepointOrTwitterTest.Top = iButtonSaveFTPTwitterButtonStart
@@ -234,7 +234,7 @@ Partial Public Class frmJob
             Me.JnLabelv20.Visible = IntConstants.GetFlag(108288) <> 0
             Me.LabelXHelpURL.Visible = IntConstants.GetFlag(108292) <> 0
             Me.CheckBoxNotification.Visible = IntConstants.GetFlag(108296) <> 0
-            Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+            Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
             Me.JnButtonFTPOrSharepointOrTwitterTest.Text = StringResources.GetString(435869)
             Me.JnButtonFTPOrSharepointOrTwitterTest.Visible = IntConstants.GetFlag(108300) <> 0
             Me.JnButtonFTPOrSharepointOrTwitterTest.Top = iButtonSaveFTPTwitterButtonStart
@@ -271,7 +271,7 @@ Partial Public Class frmJob
             Me.JnButtonCreateToken.Visible = IntConstants.GetFlag(108384) <> 0
             Me.JnButtonChooseJSON.Visible = IntConstants.GetFlag(108388) <> 0
             Me.CheckBoxNotification.Visible = IntConstants.GetFlag(108392) <> 0
-            Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+            Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
             Me.JnButtonFTPOrSharepointOrTwitterTest.Text = StringResources.GetString(435869)
             Me.JnButtonFTPOrSharepointOrTwitterTest.Visible = IntConstants.GetFlag(108396) <> 0
             Me.JnButtonFTPOrSharepointOrTwitterTest.Top = iButtonSaveFTPTwitterButtonStart
@@ -289,25 +289,25 @@ Partial Public Class frmJob
             ' This destination is always refused. The combo is set back and the remembered value
             ' is not updated.
             jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(436046))
-            InstanceHolder12221.Apply(SingletonHolder0247.GetControl(Me), IntConstants.GetFlag(108428))
+            SelectedIndexSetter.Apply(DestinationListAccess.GetControl(Me), IntConstants.GetFlag(108428))
             Exit Sub
         ElseIf CompilerServices.Operators.CompareString(strDestination, StringResources.GetString(7886), IntConstants.GetFlag(108432) <> 0) = 0 Then
             ' Two gates are checked in order: gBatchLicenseEdition first, then gIsSMSAuthorized.
             ' When both fail, only the first message is shown.
             If Not (InStr(LCase(StringResources.GetString(436192)), LCase(My.Application.gBatchLicenseEdition), CompareMethod.Text) > 0) Then
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(436227))
-                InstanceHolder12221.Apply(SingletonHolder0247.GetControl(Me), IntConstants.GetFlag(108436))
+                SelectedIndexSetter.Apply(DestinationListAccess.GetControl(Me), IntConstants.GetFlag(108436))
                 Exit Sub
             End If
             If Not My.Application.gIsSMSAuthorized Then
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(436591))
-                InstanceHolder12221.Apply(SingletonHolder0247.GetControl(Me), IntConstants.GetFlag(108440))
+                SelectedIndexSetter.Apply(DestinationListAccess.GetControl(Me), IntConstants.GetFlag(108440))
                 Exit Sub
             End If
             Me.JnButtonAttach.Visible = IntConstants.GetFlag(108444) <> 0
             Me.JnButtonBrowseDest.Visible = IntConstants.GetFlag(108448) <> 0
             Me.CheckBoxNotification.Visible = IntConstants.GetFlag(108452) <> 0
-            Me.JnLabelFTPOptions.Visible = Marker120.GetState(SingletonHolder02013.GetControl(Me))
+            Me.JnLabelFTPOptions.Visible = CheckedStateReader.GetState(JobNotificationCheckBox.GetControl(Me))
             Me.JnButtonFTPOrSharepointOrTwitterTest.Visible = IntConstants.GetFlag(108456) <> 0
             Me.ComboBoxOutputFormat.SelectedIndex = IntConstants.GetFlag(108460)
             Me.ComboBoxOutputFormat.Enabled = IntConstants.GetFlag(108464) <> 0
@@ -319,7 +319,7 @@ Partial Public Class frmJob
             Me.JnLabelDestinationWhere.Text = StringResources.GetString(436971)
             Me.JnButtonMoreFTPSettings.Visible = IntConstants.GetFlag(108488) <> 0
             Me.JnButtonHideShowSwap.Visible = IntConstants.GetFlag(108492) <> 0
-            InstanceHolder00414.Apply(SharedHolder055.GetControl(Me), CType(IntConstants.GetFlag(108496), CheckState))
+            CheckStateSetter.Apply(ArchiveOutputCheckAccess.GetControl(Me), CType(IntConstants.GetFlag(108496), CheckState))
             Me.CheckBoxArchiveOutput.Enabled = IntConstants.GetFlag(108500) <> 0
             Me.TextBoxCopies.Enabled = IntConstants.GetFlag(108504) <> 0
             Me.JnButtonInstances.Visible = IntConstants.GetFlag(108508) <> 0

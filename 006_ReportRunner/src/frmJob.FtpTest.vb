@@ -32,7 +32,7 @@ Partial Public Class frmJob
         If CompilerServices.Operators.CompareString(strMode, StringResources.GetString(113550), IntConstants.GetFlag(109436) <> 0) = 0 Then
             ' Run returns a Boolean. True shows the success message; False passes the same
             ' text to CopyFile and Log.
-            If InstanceHolder07311.Run(Me.TextBoxFTPOrSharepointAddress.Text, Me.TextBoxFTPOrSharepointID.Text, Me.TextBoxFTPOrSharepointPassword.Text, Trim(Me.TextBoxFTPOrSharepointDirectory.Text), My.Application.gAppDataFolder & StringResources.GetString(444688), StringResources.GetString(444775), StringResources.GetString(444842)) Then
+            If FtpUploadTest.Run(Me.TextBoxFTPOrSharepointAddress.Text, Me.TextBoxFTPOrSharepointID.Text, Me.TextBoxFTPOrSharepointPassword.Text, Trim(Me.TextBoxFTPOrSharepointDirectory.Text), My.Application.gAppDataFolder & StringResources.GetString(444688), StringResources.GetString(444775), StringResources.GetString(444842)) Then
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(444851) & Me.TextBoxFTPOrSharepointDirectory.Text & StringResources.GetString(445125))
             Else
                 jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(445257))
@@ -45,7 +45,7 @@ Partial Public Class frmJob
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(445433))
             ' When the type check matches, no upload is tried and the user only sees a
             ' message.
-            If CompilerServices.Operators.CompareString(LCase(Holder1353.GetValue()), LCase(StringResources.GetString(218103)), IntConstants.GetFlag(109444) <> 0) = 0 Then
+            If CompilerServices.Operators.CompareString(LCase(SharePointVersion.GetValue()), LCase(StringResources.GetString(218103)), IntConstants.GetFlag(109444) <> 0) = 0 Then
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(445502))
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(445547))
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(445729))
@@ -71,12 +71,12 @@ Partial Public Class frmJob
                     ' throws.
                     Try
                         ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(446236) & Me.TextBoxFTPOrSharepointDirectory.Text)
-                        SessionDownloader.Download(objSharepoint, Me.TextBoxFTPOrSharepointDirectory.Text)
+                        SharePointSignIn.Authorize(objSharepoint, Me.TextBoxFTPOrSharepointDirectory.Text)
                     Catch ex As Exception
                     End Try
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(446321))
                     ' The last argument is always an empty string in this call.
-                    InstanceHolder0942.Execute(objSharepoint, Me.TextBoxFTPOrSharepointDirectory.Text, My.Application.gAppDataFolder & StringResources.GetString(444688), "")
+                    SharePointUploader.Execute(objSharepoint, Me.TextBoxFTPOrSharepointDirectory.Text, My.Application.gAppDataFolder & StringResources.GetString(444688), "")
                     ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(446374) & Me.TextBoxFTPOrSharepointDirectory.Text & StringResources.GetString(445125))
                     jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(446684) & Me.TextBoxFTPOrSharepointDirectory.Text & StringResources.GetString(445125))
                 Catch ex As Exception
@@ -106,7 +106,7 @@ Partial Public Class frmJob
                 args(IntConstants.GetFlag(109488)) = My.Application.gAppDataFolder
                 args(IntConstants.GetFlag(109492)) = StringResources.GetString(447675)
                 args(IntConstants.GetFlag(109496)) = ReportRunner.strProductLogFileName
-                Dim strArguments As String = SharedHolder107.Join(args)
+                Dim strArguments As String = PartsJoiner.Join(args)
 
                 ' This is called before each start of the external program, including the
                 ' retry.

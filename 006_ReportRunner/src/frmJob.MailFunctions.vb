@@ -105,7 +105,7 @@ Partial Public Class frmJob
                 Me.TextBoxReportFileName.Text = sReportFile
                 bDiffParameters = IntConstants.GetFlag(108636) <> 0
                 Me.JnLabelParameters.Text = StringResources.GetString(428288)
-                SingletonHolder09611.Run(Me)
+                JobReportStateReset.Run(Me)
                 HandlerInvoker.Run(Me, Me, Nothing)
             End If
 

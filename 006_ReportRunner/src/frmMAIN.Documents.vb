@@ -48,7 +48,7 @@ Partial Public Class frmMAINDocumentor
 
         Me.jnDataGridView.Rows(IntConstants.GetFlag(36436)).Selected = IntConstants.GetFlag(36440) <> 0
 
-        InstanceHolder0096.SetValue(Me.jnProgressBarX1, IntConstants.GetFlag(36444))
+        ProgressBarValueSetter.SetValue(Me.jnProgressBarX1, IntConstants.GetFlag(36444))
 
         Me.jnDataGridView.Focus()
     End Sub
@@ -101,7 +101,7 @@ Partial Public Class frmMAINDocumentor
                 ' get the formatted strColumnName.
                 tmpColumn.DataPropertyName = oCurrentDataTable.Columns(intCounter).ColumnName
                 tmpColumn.HeaderText = strColumnName
-                ColumnValueSetter.SetValue(tmpColumn, IntConstants.GetFloat(36472))
+                ColumnWidthSetter.SetValue(tmpColumn, IntConstants.GetFloat(36472))
 
                 Me.jnDataGridView.Columns.Add(tmpColumn)
 
@@ -118,7 +118,7 @@ Partial Public Class frmMAINDocumentor
 
         End If
 
-        InstanceHolder0096.SetValue(Me.jnProgressBarX1, IntConstants.GetFlag(36484))
+        ProgressBarValueSetter.SetValue(Me.jnProgressBarX1, IntConstants.GetFlag(36484))
 
         Me.PerformLayout()
 
@@ -163,10 +163,10 @@ Partial Public Class frmMAINDocumentor
     End Sub
 
     Private Sub jnLoadStyleSettings()
-        Me.Text = Trim(My.Application.gProductName) & StringResources.GetString(203749) & SingletonHolder1082.FormatText(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor) & StringResources.GetString(162088)
+        Me.Text = Trim(My.Application.gProductName) & StringResources.GetString(203749) & PlaceholderFormatter.FormatText(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor) & StringResources.GetString(162088)
 
         ' Built from the same parts as the window title above, but joined with BuildPath.
-        Dim strLicenseDescriptor As String = My.Application.gProductName & StringResources.GetString(203754) & SingletonHolder1082.FormatText(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor)
+        Dim strLicenseDescriptor As String = My.Application.gProductName & StringResources.GetString(203754) & PlaceholderFormatter.FormatText(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor)
 
         Dim strStyle, strColor1, strColor2, strColor3, strColor4 As String
 
@@ -194,11 +194,11 @@ Partial Public Class frmMAINDocumentor
         ' never sees it.
         If CompilerServices.Operators.CompareString(strStyle, StringResources.GetString(573), IntConstants.GetFlag(36504) <> 0) = 0 Then
 
-            SentinelHolder084.GetValue(Me).SelectedIndex = IntConstants.GetFlag(36508)
+            DocumentorStyleManagerAccess.GetValue(Me).SelectedIndex = IntConstants.GetFlag(36508)
 
         Else
 
-            SentinelHolder084.GetValue(Me).SelectedIndex = CInt(strStyle)
+            DocumentorStyleManagerAccess.GetValue(Me).SelectedIndex = CInt(strStyle)
 
         End If
 

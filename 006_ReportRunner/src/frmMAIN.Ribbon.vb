@@ -67,7 +67,7 @@ Partial Public Class frmMAINDocumentor
                 ' batch is finished even if the user declines the reload.
                 My.Forms.frmProgress.Hide()
                 My.Forms.frmProgress.Dispose()
-                InstanceHolder03119.SaveSettings(Me)
+                SettingsSaver.SaveSettings(Me)
                 jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Complete)
 
                 ' Only an answer equal to this flag reloads the grid. The order is clear, load,
@@ -79,13 +79,13 @@ Partial Public Class frmMAINDocumentor
                     My.Application.DoEvents()
                     Me.Cursor = Cursors.WaitCursor
                     Me.jnDataGridView.DataSource = Nothing
-                    InstanceHolder1162.LoadGrid(Me)
+                    DocumentorListRefresher.LoadGrid(Me)
                     EditDialogLauncher.Launch(Me, Me, Nothing)
                     Me.jnDataGridView.Refresh()
                     My.Forms.frmProgress.Close()
                     My.Forms.frmProgress.Dispose()
                     jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Complete)
-                    InstanceHolder03119.SaveSettings(Me)
+                    SettingsSaver.SaveSettings(Me)
                 End If
             End If
         End If
@@ -137,7 +137,7 @@ Partial Public Class frmMAINDocumentor
 
                 My.Forms.frmProgress.Hide()
                 My.Forms.frmProgress.Dispose()
-                InstanceHolder03119.SaveSettings(Me)
+                SettingsSaver.SaveSettings(Me)
                 jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Complete)
 
                 ' The same reload sequence as in the add handler runs here, in the same order.
@@ -147,13 +147,13 @@ Partial Public Class frmMAINDocumentor
                     My.Application.DoEvents()
                     Me.Cursor = Cursors.WaitCursor
                     Me.jnDataGridView.DataSource = Nothing
-                    InstanceHolder1162.LoadGrid(Me)
+                    DocumentorListRefresher.LoadGrid(Me)
                     EditDialogLauncher.Launch(Me, Me, Nothing)
                     Me.jnDataGridView.Refresh()
                     My.Forms.frmProgress.Close()
                     My.Forms.frmProgress.Dispose()
                     jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Complete)
-                    InstanceHolder03119.SaveSettings(Me)
+                    SettingsSaver.SaveSettings(Me)
                 End If
             End If
 
@@ -179,7 +179,7 @@ Partial Public Class frmMAINDocumentor
             ' The cell text is passed only through FormatValues, with no directory or file name
             ' split, so the whole value is copied.
             Dim sDocumentFullyQualifiedFileName As String = Trim(Convert.ToString(CType(Me.jnDataGridView.Rows(oRow.Index), DataGridViewRow).Cells(IntConstants.GetFlag(37320)).Value))
-            Holder0703.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
+            ClipboardTextWriter.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
 
         Catch ex As Exception
             ' Failures in the copy handlers are logged but never shown to the user.
@@ -198,7 +198,7 @@ Partial Public Class frmMAINDocumentor
             Dim oRow As DataGridViewRow = Me.jnDataGridView.CurrentRow
             ' The cell text is reduced with GetDirectory before copying.
             Dim sDocumentFullyQualifiedFileName As String = IO.Path.GetDirectoryName(Convert.ToString(CType(Me.jnDataGridView.Rows(oRow.Index), DataGridViewRow).Cells(IntConstants.GetFlag(37324)).Value))
-            Holder0703.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
+            ClipboardTextWriter.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
 
         Catch ex As Exception
             ReportRunner.jnJNRRLogFileUpdate(ex.ToString())
@@ -216,7 +216,7 @@ Partial Public Class frmMAINDocumentor
             Dim oRow As DataGridViewRow = Me.jnDataGridView.CurrentRow
             ' The cell text is reduced with GetFileName before copying.
             Dim sDocumentFullyQualifiedFileName As String = IO.Path.GetFileName(Convert.ToString(CType(Me.jnDataGridView.Rows(oRow.Index), DataGridViewRow).Cells(IntConstants.GetFlag(37328)).Value))
-            Holder0703.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
+            ClipboardTextWriter.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
 
         Catch ex As Exception
             ReportRunner.jnJNRRLogFileUpdate(ex.ToString())

@@ -10,7 +10,7 @@ Partial Public Class frmMAINBatch
         bBatchEditActive = IntConstants.GetFlag(112528) <> 0
         ' Read from the selected row before any grid or table changes, because later steps rewrite
         ' that row; reused by the guard below and for bMustSelectNotificationReportOnly.
-        Dim bRowMatches As Boolean = CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(456467))), StringResources.GetString(296225), IntConstants.GetFlag(112532) <> 0) = IntConstants.GetFlag(112536)
+        Dim bRowMatches As Boolean = CompilerServices.Operators.CompareString(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(456467))), StringResources.GetString(296225), IntConstants.GetFlag(112532) <> 0) = IntConstants.GetFlag(112536)
         Me.jnDataGridViewXBatchJobList.EndEdit()
         ' This guard exits before a new id is created, so a refused add writes nothing to the grid
         ' or the table.
@@ -26,14 +26,14 @@ Partial Public Class frmMAINBatch
         ' When a new batch has been started these grid calls are skipped, so the id is written
         ' into whichever row is already selected.
         If Not bNewBatchStarted Then
-            SelfHolder0753.Invoke(Me.jnDataGridViewXBatchJobList)
-            SentinelIndigo.Invoke(Me.jnDataGridViewXBatchJobList)
+            NewJobRowAdder.Invoke(Me.jnDataGridViewXBatchJobList)
+            GridLastRowSelector.Invoke(Me.jnDataGridViewXBatchJobList)
         End If
 
         ' Every write fetches the selected row again, so the id and the row index land in the same
         ' row only if the selection does not change in between.
-        Holder0893.SetField(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList)), StringResources.GetString(111163), strCurrentRecordGUID)
-        Holder0893.SetField(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList)), StringResources.GetString(233949), SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList))
+        RowFieldSetter.SetField(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList)), StringResources.GetString(111163), strCurrentRecordGUID)
+        RowFieldSetter.SetField(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList)), StringResources.GetString(233949), GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList))
 
         Me.jnSelectJobRecord(strCurrentRecordGUID, True)
         ' This is set after LoadBatch, so it is the burst path the batch holds when the job editor
@@ -43,8 +43,8 @@ Partial Public Class frmMAINBatch
         End If
 
         If bThisIsAPDFBoardBatch Then
-            Holder0893.SetField(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList)), StringResources.GetString(247594), StringResources.GetString(431453))
-            Holder0893.SetField(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList)), StringResources.GetString(212367), StringResources.GetString(434965))
+            RowFieldSetter.SetField(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList)), StringResources.GetString(247594), StringResources.GetString(431453))
+            RowFieldSetter.SetField(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList)), StringResources.GetString(212367), StringResources.GetString(434965))
         End If
 
         My.Forms.frmJob.Text = StringResources.GetString(461825)
@@ -66,14 +66,14 @@ Partial Public Class frmMAINBatch
                 Me.jnDataGridViewXBatchJobList.Visible = IntConstants.GetFlag(112576) <> 0
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(461858))
             Else
-                InstanceHolder0365.Invoke(Me.jnDataGridViewXBatchJobList)
-                SentinelIndigo.Invoke(Me.jnDataGridViewXBatchJobList)
+                CurrentJobRemover.Invoke(Me.jnDataGridViewXBatchJobList)
+                GridLastRowSelector.Invoke(Me.jnDataGridViewXBatchJobList)
                 XMLCurrentDataTable.AcceptChanges()
-                QuarrySlot.Invoke(Me.jnDataGridViewXBatchJobList)
+                GridFirstRowSelector.Invoke(Me.jnDataGridViewXBatchJobList)
                 ' After the grid is rebuilt and the table's changes accepted, the id is read again from the
                 ' newly selected row so the final reload targets that row and not the discarded
                 ' new id.
-                strCurrentRecordGUID = Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(111163)))
+                strCurrentRecordGUID = Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(111163)))
             End If
         End If
 
@@ -95,7 +95,7 @@ Partial Public Class frmMAINBatch
         '-----------------------------------------------------------------------------------------------------------------------
         '   Edit button on the Batch Editor Jobs TAB
         '-----------------------------------------------------------------------------------------------------------------------
-        If SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList) >= IntConstants.GetFlag(112596) Then
+        If GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList) >= IntConstants.GetFlag(112596) Then
             Me.jnDataGridViewXBatchJobList.EndEdit()
 
             bBatchEditActive = IntConstants.GetFlag(112600) <> 0
@@ -105,19 +105,19 @@ Partial Public Class frmMAINBatch
             My.Forms.frmJob.Icon = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
             My.Forms.frmJob.ReflectionImage1.Image = Me.ButtonItemEditJob.Image
 
-            If CompilerServices.Operators.CompareString(Strings.Left(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(455967))), IntConstants.GetFlag(112608)), StringResources.GetString(455988), IntConstants.GetFlag(112612) <> 0) = 0 Then
+            If CompilerServices.Operators.CompareString(Strings.Left(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(455967))), IntConstants.GetFlag(112608)), StringResources.GetString(455988), IntConstants.GetFlag(112612) <> 0) = 0 Then
                 Me.ButtonLogon.ColorTable = IntConstants.GetFlag(112616)
-                Me.ButtonLogon.Text = Replace(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(455967))), StringResources.GetString(461919), "")
+                Me.ButtonLogon.Text = Replace(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(455967))), StringResources.GetString(461919), "")
                 Me.ButtonLogon.Tooltip = StringResources.GetString(461932)
                 Me.ButtonLogon.ColorTable = IntConstants.GetFlag(112620)
             End If
 
             ' When the row's stored burst file passes this check, the batch takes that path;
             ' otherwise the path is cleared so the editor always gets an explicit value.
-            If Len(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(456209)))) > IntConstants.GetFlag(112624) Then
+            If Len(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(456209)))) > IntConstants.GetFlag(112624) Then
                 intOption = IntConstants.GetFlag(112628)
 
-                My.Forms.frmJob.strBurstRSFile = Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(456209)))
+                My.Forms.frmJob.strBurstRSFile = Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(456209)))
 
                 ' When this check is true, the user is told and the path falls back to the same
                 ' built path the add handler uses.
@@ -131,7 +131,7 @@ Partial Public Class frmMAINBatch
 
             ' This check runs after the burst branch, so when it matches it overrides the
             ' intOption set above.
-            If CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(456467))), StringResources.GetString(296225), IntConstants.GetFlag(112632) <> 0) = 0 Then
+            If CompilerServices.Operators.CompareString(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetRowIndex(Me.jnDataGridViewXBatchJobList))(StringResources.GetString(456467))), StringResources.GetString(296225), IntConstants.GetFlag(112632) <> 0) = 0 Then
                 intOption = IntConstants.GetFlag(112636)
             End If
 

@@ -40,7 +40,7 @@ Partial Public Class frmMAINBatch
         ' Only this product does the system-state check. Two states stop the run before the
         ' licence check, and any other state lets it go on.
         If CompilerServices.Operators.CompareString(LCase(My.Application.gProductShortName), LCase(ResourceStrings.GetString(2829)), CBool(SettingsReader.GetFlag(113132))) = 0 Then
-            Dim strSystemState As String = LCase(DriftwoodSlot.GetLocation(InstanceHolder242.Combine(ResourceStrings.GetString(47460), ResourceStrings.GetString(47473))))
+            Dim strSystemState As String = LCase(DriftwoodSlot.GetLocation(RunnerSettingReader.Read(ResourceStrings.GetString(47460), ResourceStrings.GetString(47473))))
             If CompilerServices.Operators.CompareString(strSystemState, ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113136))) = 0 Then
                 jnFunctions.jnMsgBoxOKInformation(My.Application.gSystemDownMessage)
                 ReportRunner.jnJNRRLogFileUpdate(My.Application.gSystemDownMessage)
@@ -64,7 +64,7 @@ Partial Public Class frmMAINBatch
 
         ' A batch file name matching this pattern needs an extra confirmation. One answer stops
         ' the run, and any other answer goes on.
-        If SentinelBirch.IsMatch(strBatchFileName) Then
+        If TempBatchFileCheck.IsMatch(strBatchFileName) Then
             If CInt(jnFunctions.jnMsgBoxYesorNoQuestion(ResourceStrings.GetString(466267))) = SettingsReader.GetFlag(113144) Then
                 Exit Sub
             End If
@@ -93,7 +93,7 @@ Partial Public Class frmMAINBatch
         ' message.
         If Not bConfirmRunButton OrElse CInt(jnFunctions.jnMsgBoxYesorNoQuestion(ResourceStrings.GetString(467323))) <> SettingsReader.GetFlag(113208) Then
 
-            strPendingFile = InstanceHolder14412.GetPending()
+            strPendingFile = PendingBatchFile.GetPending()
             Dim intAnswer As Integer
             If CompilerServices.Operators.CompareString(strPendingFile, "", CBool(SettingsReader.GetFlag(113212))) <> 0 Then
                 intAnswer = CInt(jnFunctions.jnMsgBoxYesOrNoOrCancelWarningExclamation(ResourceStrings.GetString(467404) & strPendingFile & ResourceStrings.GetString(467538)))
@@ -128,7 +128,7 @@ Partial Public Class frmMAINBatch
             ' This write is paired with the write near the end of the method. There is no Exit Sub
             ' between the two, so both always run once the run starts. Adding an early return in
             ' the loop would leave the first state in place.
-            InstanceHolder01617.Write(ResourceStrings.GetString(47448))
+            SystemStateWriter.Write(ResourceStrings.GetString(47448))
             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468319))
             ' These two controls stay disabled for the whole run and are enabled again only after
             ' the monitoring writes near the end.
@@ -138,19 +138,19 @@ Partial Public Class frmMAINBatch
             ' The parameter-burst flag is taken from one fixed row before the loop. It then holds
             ' for every row, so each row's handling and the final summary all follow that single
             ' row's setting.
-            ReportRunner.bIsAParameterBurst = Holder0992.Check(XMLCurrentDataTable, StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113244)))
+            ReportRunner.bIsAParameterBurst = ParameterBurstCheck.Check(XMLCurrentDataTable, DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113244)))
             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468407))
             ' One temporary file name is built per run and passed to every RunReport call,
             ' including each group of a burst.
             strTempFileName = My.Application.gTempFolderUnique & ResourceStrings.GetString(468478) & jnFunctions.jnGetDTStamp("") & ResourceStrings.GetString(9777)
             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468519))
-            PathMarker.Prepare(Me, strAllOrOne)
+            AttendedRunSetup.Prepare(Me, strAllOrOne)
             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468560))
             bBatchEditActive = CBool(SettingsReader.GetFlag(113248))
             ReportRunner.jn_Do_New_Batch_RUN__Initialize()
             ' The portal user name is read once from a fixed row. It is used both for the start
             ' record and for the batch record at the end.
-            ReportRunner.strWebPortalUserName = Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113252))(ResourceStrings.GetString(468619)))
+            ReportRunner.strWebPortalUserName = Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113252))(ResourceStrings.GetString(468619)))
 
             ' The monitor is checked against two flag values here, and the same pair of values is
             ' checked again at the end. A change to either check must be made in both places.
@@ -224,7 +224,7 @@ Partial Public Class frmMAINBatch
                 ' reports.
                 If intPause > SettingsReader.GetFlag(113284) AndAlso intRow > SettingsReader.GetFlag(113288) Then
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
-                    SharedHolder0992.SetStatus(Me, ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
+                    BatchStatusBar.SetStatus(Me, ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
                     AudioContext.Increment(intPause)
                 End If
                 Me.jnProgressBarX1.Value = CInt(Me.jnProgressBarX1.Value) + SettingsReader.GetFlag(113292)
@@ -240,7 +240,7 @@ Partial Public Class frmMAINBatch
                     strParts(SettingsReader.GetFlag(113316)) = ResourceStrings.GetString(112649)
                     strParts(SettingsReader.GetFlag(113320)) = CStr(XMLCurrentDataTable.Rows.Count)
                     strParts(SettingsReader.GetFlag(113324)) = ResourceStrings.GetString(141204)
-                    lblStatus.Text = SharedHolder107.Join(strParts)
+                    lblStatus.Text = PartsJoiner.Join(strParts)
                     ' VB's / operator yields a Double, so a ratio such as 3/8 stays 0.375 before
                     ' it is scaled. It does not drop to 0 as integer division would.
                     ReportRunner.intGMProgressValue = CInt(CInt(((intRow + SettingsReader.GetFlag(113328)) / XMLCurrentDataTable.Rows.Count * SettingsReader.GetIntFactor(113332))))
@@ -254,17 +254,17 @@ Partial Public Class frmMAINBatch
                 ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469190))
                 ReportRunner.jnJNRRLogFileUpdate(Me.lblBarStatus.Text)
                 ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469190))
-                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469245) & LCase(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))))
-                Me.lblBarStatus.Image = EagerJetty.GetImage()
+                ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469245) & LCase(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))))
+                Me.lblBarStatus.Image = RunningStatusImage.GetImage()
 
                 ' Rows are skipped, marked or run depending on this chain. Only the final Else
                 ' branch runs a report or changes the selection in the grid.
-                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967)))), ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113344))) = 0 Then
+                If CompilerServices.Operators.CompareString(LCase(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967)))), ResourceStrings.GetString(47448), CBool(SettingsReader.GetFlag(113344))) = 0 Then
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469260))
-                ElseIf CompilerServices.Operators.CompareString(LCase(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967)))), ResourceStrings.GetString(229677), CBool(SettingsReader.GetFlag(113348))) <> SettingsReader.GetFlag(113352) And CompilerServices.Operators.CompareString(LCase(strAllOrOne), ResourceStrings.GetString(465882), CBool(SettingsReader.GetFlag(113356))) = SettingsReader.GetFlag(113360) Then
+                ElseIf CompilerServices.Operators.CompareString(LCase(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967)))), ResourceStrings.GetString(229677), CBool(SettingsReader.GetFlag(113348))) <> SettingsReader.GetFlag(113352) And CompilerServices.Operators.CompareString(LCase(strAllOrOne), ResourceStrings.GetString(465882), CBool(SettingsReader.GetFlag(113356))) = SettingsReader.GetFlag(113360) Then
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469341))
-                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456467))), ResourceStrings.GetString(296225), CBool(SettingsReader.GetFlag(113364))) = SettingsReader.GetFlag(113368) And ReportRunner.bIsAParameterBurst Then
-                    Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(469444))
+                ElseIf CompilerServices.Operators.CompareString(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456467))), ResourceStrings.GetString(296225), CBool(SettingsReader.GetFlag(113364))) = SettingsReader.GetFlag(113368) And ReportRunner.bIsAParameterBurst Then
+                    RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(469444))
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469497))
                 Else
                     ' This flag is reset for every row so that a skip on one row does not carry
@@ -274,7 +274,7 @@ Partial Public Class frmMAINBatch
                     ' A notification report first saves the whole batch table to a temporary XML
                     ' file. A write failure is only logged, and the report still runs with that
                     ' file name set.
-                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))) Then
+                    If ReportRunner.jnCheckForNotificationReportInBatch(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))) Then
                         ReportRunner.bIsANotificationReport = CBool(SettingsReader.GetFlag(113372))
                         ReportRunner.bIsANotificationReport = CBool(SettingsReader.GetFlag(113376))
                         ReportRunner.strNotificationReportXMLFileSaveAs = My.Application.gTempFolderUnique & ResourceStrings.GetString(469773) & jnFunctions.jnGetDTStamp("") & ResourceStrings.GetString(110892)
@@ -291,7 +291,7 @@ Partial Public Class frmMAINBatch
                         ' bIsABurstNotificationReport is only ever set here and never cleared in
                         ' this method. Once any notification row sets it, the cleanup after the
                         ' loop takes the notification branch.
-                        If ReportRunner.bIsAParameterBurst Or Len(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113388))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113392) Then
+                        If ReportRunner.bIsAParameterBurst Or Len(Trim(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113388))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113392) Then
                             ReportRunner.bIsABurstNotificationReport = CBool(SettingsReader.GetFlag(113396))
                         End If
                     Else
@@ -303,26 +303,26 @@ Partial Public Class frmMAINBatch
                     ' another row's value in its status.
                     If ReportRunner.bIsAParameterBurst And intRow > SettingsReader.GetFlag(113404) Then
                         If Not ReportRunner.bIsANotificationReport Then
-                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(469859) & System.Convert.ToString(jnFunctions.jnParseField(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))).Trim().Trim("'"c, """"c) & ResourceStrings.GetString(26850))
+                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(469859) & System.Convert.ToString(jnFunctions.jnParseField(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))).Trim().Trim("'"c, """"c) & ResourceStrings.GetString(26850))
                             ReportRunner.vBurstValue = System.Convert.ToString(jnFunctions.jnParseField(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))).Trim().Trim("'"c, """"c)
                         Else
-                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(333131))
+                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(333131))
                         End If
                     Else
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(333131))
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(333131))
                     End If
 
                     ' The start time is written to intRow's row, while the finish time below goes
                     ' to the row under the grid cursor. They are the same row only while the
                     ' cursor stays in step.
-                    Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(469884), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
+                    RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(469884), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                     ' The current record is read from the row under the grid cursor, not from
                     ' intRow. The two stay in step only because MoveNext runs at the end of every
                     ' pass, so a new path that skips that call would write status and time to the
                     ' wrong row.
-                    strCurrentRecordGUID = Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(111163)))
+                    strCurrentRecordGUID = Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(111163)))
                     Me.jnSelectJobRecord(strCurrentRecordGUID, False)
-                    InstanceHolder65.GetItems(SelfHolder098.GetControl(Me))(intRow).Selected = CBool(SettingsReader.GetFlag(113408))
+                    GridRowsReader.GetItems(BatchJobGridAccess.GetControl(Me))(intRow).Selected = CBool(SettingsReader.GetFlag(113408))
                     Me.Refresh()
                     bUseBurstFile = CBool(SettingsReader.GetFlag(113412))
                     strBurstFile = ""
@@ -330,17 +330,17 @@ Partial Public Class frmMAINBatch
                     ' A group burst needs a file named by this column in the bursting folder. When
                     ' the file is missing, the row is marked as an error and skipped rather than
                     ' run without groups.
-                    If Len(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113416) Then
-                        strBurstFile = My.Application.gAppDataBurstingFolder & ResourceStrings.GetString(6679) & Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(456209))))
+                    If Len(Trim(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113416) Then
+                        strBurstFile = My.Application.gAppDataBurstingFolder & ResourceStrings.GetString(6679) & Trim(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList))(ResourceStrings.GetString(456209))))
                         If IO.File.Exists(strBurstFile) Then
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469917) & strBurstFile)
                             bUseBurstFile = CBool(SettingsReader.GetFlag(113420))
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469970))
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470162))
-                            SharedHolder0992.SetStatus(Me, ResourceStrings.GetString(470193))
+                            BatchStatusBar.SetStatus(Me, ResourceStrings.GetString(470193))
                         Else
-                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470226) & strBurstFile & ResourceStrings.GetString(470283))
-                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470226) & strBurstFile & ResourceStrings.GetString(470283))
+                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
                             Beep()
                             bSkipToNextReport = True
                         End If
@@ -354,31 +354,31 @@ Partial Public Class frmMAINBatch
                         ' The empty table created here is replaced straight away by the one loaded
                         ' from the burst file.
                         dtBurst = New DataTable()
-                        dtBurst = InstanceHolder202.Load(strBurstFile)
+                        dtBurst = XmlTableFileReader.Load(strBurstFile)
                         dvBurst = New DataView(dtBurst)
                         ' The burst mode comes from one fixed row of the burst file view. It
                         ' decides between marking the row done unrun and running it.
                         strBurstMode = LCase(Trim(Convert.ToString(dvBurst(SettingsReader.GetFlag(113428))(ResourceStrings.GetString(406117)))))
                         If CompilerServices.Operators.CompareString(strBurstMode, ResourceStrings.GetString(215028), CBool(SettingsReader.GetFlag(113432))) = 0 Then
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470386))
-                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470415))
-                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
-                            SingletonHolder0017.MarkDone()
+                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470415))
+                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
+                            BatchWarningMarker.MarkSkipWarning()
                             bSkipToNextReport = True
                         Else
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470547))
-                            SharedHolder0992.SetStatus(Me, ResourceStrings.GetString(470608))
+                            BatchStatusBar.SetStatus(Me, ResourceStrings.GetString(470608))
                             ' This first run of a group-burst row passes an empty selection. The
                             ' group loop below reads
                             ' ReportRunner.jnRRBatchBurstingGroupValuesArrayList only after it
                             ' returns.
-                            If ReportRunner.jnRunJobReport(strBatchFileName, StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113436)), "", ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
+                            If ReportRunner.jnRunJobReport(strBatchFileName, DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113436)), "", ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
                                 ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(470714))
                                 Me.jnProgressBarX1.Value = Me.jnProgressBarX1.Maximum
                                 Me.jnProgressBarX1.Refresh()
                             Else
-                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
-                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                                RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                                RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
                                 Beep()
                                 bSkipToNextReport = True
                             End If
@@ -402,7 +402,7 @@ Partial Public Class frmMAINBatch
                                     intLast = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count - SettingsReader.GetFlag(113444)
                                     For intIndex = SettingsReader.GetFlag(113448) To intLast Step SettingsReader.GetFlag(113456)
                                         strGroupValue = Trim(jnFunctions.jnParseField(Convert.ToString(ReportRunner.jnRRBatchBurstingGroupValuesArrayList(intIndex)), SettingsReader.GetFlag(113452), ResourceStrings.GetString(292861)))
-                                        If Not InstanceHolder03212.Contains(dvBurst, ResourceStrings.GetString(425420), strGroupValue) Then
+                                        If Not DataViewColumnSearch.Contains(dvBurst, ResourceStrings.GetString(425420), strGroupValue) Then
                                             ReportRunner.jnRRBatchBurstingGroupValuesArrayList.RemoveAt(intIndex)
                                             bRemoved = True
                                             Exit For
@@ -415,9 +415,9 @@ Partial Public Class frmMAINBatch
                             ' never run. This check also keeps the progress and average-time
                             ' divisions below from dividing by a zero count.
                             If ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count = 0 Then
-                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470857))
-                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
-                                SingletonHolder0017.MarkDone()
+                                RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(470857))
+                                RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
+                                BatchWarningMarker.MarkSkipWarning()
                                 bSkipToNextReport = True
                             Else
                                 intLastGroup = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count
@@ -426,9 +426,9 @@ Partial Public Class frmMAINBatch
                                 ' The filter is read from the report file only when the row has no
                                 ' selection text. When the row has a selection, strFilter stays
                                 ' empty and the branch that uses the filter never fires.
-                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456249)))), "", CBool(SettingsReader.GetFlag(113460))) = 0 Then
+                                If CompilerServices.Operators.CompareString(Trim(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456249)))), "", CBool(SettingsReader.GetFlag(113460))) = 0 Then
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471096))
-                                    strFilter = InstanceHolder07916.ReadFilter(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))))
+                                    strFilter = SelectionFormulaReader.ReadFilter(Trim(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(247565)))))
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471179))
                                 Else
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(471280))
@@ -446,7 +446,7 @@ Partial Public Class frmMAINBatch
                                 For intGroup = SettingsReader.GetFlag(113476) To intLastGroup Step SettingsReader.GetFlag(113668)
                                     If intPause > SettingsReader.GetFlag(113480) AndAlso intGroup > SettingsReader.GetFlag(113484) Then
                                         ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
-                                        SharedHolder0992.SetStatus(Me, ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
+                                        BatchStatusBar.SetStatus(Me, ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
                                         AudioContext.Increment(intPause)
                                     End If
                                     Me.jnProgressBarX1.Value = CInt(Me.jnProgressBarX1.Value) + SettingsReader.GetFlag(113488)
@@ -495,10 +495,10 @@ Partial Public Class frmMAINBatch
                                     strStatusParts(SettingsReader.GetFlag(113552)) = ResourceStrings.GetString(471757)
                                     strStatusParts(SettingsReader.GetFlag(113556)) = DriftwoodSlot.GetLocation(ReportRunner.vBurstValue)
                                     strStatusParts(SettingsReader.GetFlag(113560)) = ResourceStrings.GetString(471772)
-                                    SharedHolder0992.SetStatus(Me, SharedHolder107.Join(strStatusParts))
+                                    BatchStatusBar.SetStatus(Me, PartsJoiner.Join(strStatusParts))
 
                                     strSelection = ""
-                                    strSelection = Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456249))))
+                                    strSelection = Trim(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(456249))))
                                     ' The same replacements are applied to both strSelection and
                                     ' strFilter. Either one may become the selection below, so
                                     ' they must be kept in step when one of them is changed.
@@ -550,7 +550,7 @@ Partial Public Class frmMAINBatch
                                             strSelectionParts(SettingsReader.GetFlag(113596)) = ResourceStrings.GetString(472410)
                                             strSelectionParts(SettingsReader.GetFlag(113600)) = strBurstValue
                                             strSelectionParts(SettingsReader.GetFlag(113604)) = ResourceStrings.GetString(26850)
-                                            strSelection = SharedHolder107.Join(strSelectionParts)
+                                            strSelection = PartsJoiner.Join(strSelectionParts)
                                         ElseIf Len(Trim(strFilter)) > SettingsReader.GetFlag(113608) Then
                                             Dim strFilterParts As String() = New String(SettingsReader.GetFlag(113612) - 1) {}
                                             strFilterParts(SettingsReader.GetFlag(113616)) = ResourceStrings.GetString(173213)
@@ -558,7 +558,7 @@ Partial Public Class frmMAINBatch
                                             strFilterParts(SettingsReader.GetFlag(113624)) = ResourceStrings.GetString(472410)
                                             strFilterParts(SettingsReader.GetFlag(113628)) = strBurstValue
                                             strFilterParts(SettingsReader.GetFlag(113632)) = ResourceStrings.GetString(26850)
-                                            strSelection = SharedHolder107.Join(strFilterParts)
+                                            strSelection = PartsJoiner.Join(strFilterParts)
                                         Else
                                             strSelection = ResourceStrings.GetString(173213) & strBurstValue & ResourceStrings.GetString(26850)
                                         End If
@@ -571,23 +571,23 @@ Partial Public Class frmMAINBatch
                                     ReportRunner.intGMProgressValue = CInt(CInt(((intGroup + SettingsReader.GetFlag(113636)) / ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count * SettingsReader.GetIntFactor(113640))))
                                     ReportRunner.strGMProgressText = ReportRunner.vBurstValue
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472425) & strSelection)
-                                    If ReportRunner.jnRunJobReport(strBatchFileName, StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113648)), strSelection, ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
+                                    If ReportRunner.jnRunJobReport(strBatchFileName, DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113648)), strSelection, ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
                                         ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(469970))
                                         ' Only the last group writes the row's status and finish
                                         ' time. Earlier successes leave the row untouched, so a
                                         ' failure part way through is what the row shows in the
                                         ' end.
                                         If intGroup = ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count - SettingsReader.GetFlag(113652) Then
-                                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
-                                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
+                                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                                         End If
                                     Else
                                         ' One failed group ends the whole group loop through Exit
                                         ' For. Setting bSkipToNextReport also stops the
                                         ' average-time block and the single-report cancel check
                                         ' from running for this row.
-                                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
-                                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
                                         Beep()
                                         bSkipToNextReport = True
                                         Exit For
@@ -608,13 +608,13 @@ Partial Public Class frmMAINBatch
                                     If ReportRunner.bCancelButtonPressed Then
                                         If ReportRunner.bThereIsMailToSend Then
                                             ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113664))
-                                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472486))
+                                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472486))
                                         Else
-                                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
+                                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
                                         End If
                                         ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472677))
-                                        ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
-                                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                                        ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
+                                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
                                         Beep()
                                         bCancelBatch = True
                                         Exit For
@@ -645,33 +645,33 @@ Partial Public Class frmMAINBatch
                                         strTimeParts(SettingsReader.GetFlag(113692)) = ResourceStrings.GetString(472901)
                                         strTimeParts(SettingsReader.GetFlag(113696)) = CStr(tsAverage.Seconds)
                                         strTimeParts(SettingsReader.GetFlag(113700)) = ResourceStrings.GetString(156166)
-                                        ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(strTimeParts))
+                                        ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Join(strTimeParts))
                                     Catch ex As Exception
                                         ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472928) & ex.Message)
                                     End Try
                                 End If
                             End If
                         End If
-                    ElseIf ReportRunner.jnRunJobReport(strBatchFileName, StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113704)), "", ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
+                    ElseIf ReportRunner.jnRunJobReport(strBatchFileName, DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113704)), "", ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
                         ' On success, a parameter burst that is not a notification adds this row's
                         ' burst value to the status. All other cases store the status as returned.
                         ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473041))
                         If ReportRunner.bIsAParameterBurst Then
                             If Not ReportRunner.bIsANotificationReport Then
-                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus & ResourceStrings.GetString(26845) & System.Convert.ToString(jnFunctions.jnParseField(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))).Trim().Trim("'"c, """"c) & ResourceStrings.GetString(26850))
+                                RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus & ResourceStrings.GetString(26845) & System.Convert.ToString(jnFunctions.jnParseField(ReportRunner.strParameterBurstValues, intRow, ResourceStrings.GetString(15098))).Trim().Trim("'"c, """"c) & ResourceStrings.GetString(26850))
                             Else
-                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                                RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
                             End If
                         Else
-                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
                         End If
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                     Else
                         ' A failed single report clears the finish time and counts as an error. It
                         ' does not skip the advance below, because bSkipToNextReport stays unset
                         ' here.
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), strStatus)
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
                         Beep()
                     End If
 
@@ -683,13 +683,13 @@ Partial Public Class frmMAINBatch
                         If ReportRunner.bCancelButtonPressed Then
                             If ReportRunner.bThereIsMailToSend Then
                                 ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113712))
-                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472486))
+                                RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472486))
                             Else
-                                Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
+                                RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(472646))
                             End If
                             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472677))
-                            ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
-                            Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SingletonHolder03911.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
+                            ReportRunner.jnJNRRLogFileUpdate(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
+                            RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetIndex(Me.jnDataGridViewXBatchJobList)), ResourceStrings.GetString(461392), "")
                             Beep()
                             bCancelBatch = True
                         End If
@@ -698,8 +698,8 @@ Partial Public Class frmMAINBatch
                     ' The advance and refresh happen for every row that was not cancelled,
                     ' including rows whose report failed.
                     If Not bCancelBatch Then
-                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473084) & Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
-                        InstanceHolder13.Advance(Me)
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473084) & Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow)(ResourceStrings.GetString(455967))))
+                        BatchProgressStepper.Advance(Me)
                         My.Application.DoEvents()
                     End If
                 End If
@@ -713,7 +713,7 @@ Partial Public Class frmMAINBatch
                 ' replaces that row's status with a fixed message.
                 If ReportRunner.jnrrCheckToSeeIfMailNeedsToBeSent(Me.XMLCurrentDataTable, intRow, CBool(SettingsReader.GetFlag(113716))) Then
                     If Not ReportRunner.jnSendTheMail(ResourceStrings.GetString(5832), "") Then
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
                     End If
                     ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113720))
                 End If
@@ -722,7 +722,7 @@ Partial Public Class frmMAINBatch
                 ' This is the step that keeps the grid cursor matched to intRow for the next pass.
                 ' Every route through the loop reaches it except the Exit For on cancel just
                 ' above.
-                InstanceHolder01715.MoveNext(Me.jnDataGridViewXBatchJobList)
+                NextGridRowSelector.MoveNext(Me.jnDataGridViewXBatchJobList)
             Next
 
             If Not bCancelBatch Then
@@ -735,8 +735,8 @@ Partial Public Class frmMAINBatch
                         ' offset subtracted here has to match the loop step so it lands on the
                         ' last real row. This block runs only when the loop was not cancelled, so
                         ' intRow is never left at a mid-table row.
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113736)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
-                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113740))(ResourceStrings.GetString(455967))))
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113736)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473099))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113740))(ResourceStrings.GetString(455967))))
                     End If
                     ReportRunner.bThereIsMailToSend = CBool(SettingsReader.GetFlag(113744))
                 End If
@@ -745,15 +745,15 @@ Partial Public Class frmMAINBatch
                 If ReportRunner.bPDFMerge Then
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473468))
                     If Not ReportRunner.jnDoPDFProcessing() Then
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113748)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473497))
-                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113752))(ResourceStrings.GetString(455967))))
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113748)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473497))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113752))(ResourceStrings.GetString(455967))))
                     End If
                 End If
                 If ReportRunner.bXLSMerge Then
                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473665))
-                    If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113756))(ResourceStrings.GetString(212462)))) Then
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113760)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473694))
-                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113764))(ResourceStrings.GetString(455967))))
+                    If Not ReportRunner.jnDoXLSProcessing(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113756))(ResourceStrings.GetString(212462)))) Then
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113760)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473694))
+                        ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473423) & Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow - SettingsReader.GetFlag(113764))(ResourceStrings.GetString(455967))))
                     End If
                 End If
                 Me.jnProgressBarX1.Value = Me.jnProgressBarX1.Maximum
@@ -770,43 +770,43 @@ Partial Public Class frmMAINBatch
                 Case 1
                     jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Error)
                     Me.lblBarStatus.Text = ReportRunner.strBatchRanUnsuccessfully
-                    Me.lblBarStatus.Image = InstanceHolder0220.GetImage()
+                    Me.lblBarStatus.Image = BatchErrorStatusImage.GetImage()
                 Case 2
                     Me.lblBarStatus.Text = ReportRunner.strBatchRanWarning
-                    Me.lblBarStatus.Image = InstanceHolder0618.GetImage()
+                    Me.lblBarStatus.Image = NewsletterImageProvider.GetImage()
             End Select
             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(473903))
 
             ' A parameter burst puts a summary status on the first row, removes the other rows
             ' from the grid, and then clears XMLCurrentDataTable.
             If ReportRunner.bIsAParameterBurst Then
-                QuarrySlot.MoveFirst(Me.jnDataGridViewXBatchJobList)
+                GridFirstRowSelector.MoveFirst(Me.jnDataGridViewXBatchJobList)
                 Select Case ReportRunner.intBatchRunStatus
                     Case 0
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113768)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473978))
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113772)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113768)), ResourceStrings.GetString(455967), ResourceStrings.GetString(473978))
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113772)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                     Case 1
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113776)), ResourceStrings.GetString(455967), ResourceStrings.GetString(474055))
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113776)), ResourceStrings.GetString(455967), ResourceStrings.GetString(474055))
                     Case 2
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113780)), ResourceStrings.GetString(455967), ResourceStrings.GetString(474136))
-                        Holder0893.SetValue(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113784)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113780)), ResourceStrings.GetString(455967), ResourceStrings.GetString(474136))
+                        RowFieldSetter.SetValue(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113784)), ResourceStrings.GetString(461392), DateTime.Now.ToShortDateString() & ResourceStrings.GetString(8566) & DateTime.Now.ToShortTimeString())
                 End Select
                 ' The notification cleanup removes a row only while the grid holds more than the
                 ' set count. The other branch removes one row on each step.
                 If ReportRunner.bIsABurstNotificationReport Then
-                    QuarrySlot.MoveFirst(Me.jnDataGridViewXBatchJobList)
+                    GridFirstRowSelector.MoveFirst(Me.jnDataGridViewXBatchJobList)
                     Dim intLastNotificationRow As Integer = XMLCurrentDataTable.Rows.Count - SettingsReader.GetFlag(113788)
                     For intRow = SettingsReader.GetFlag(113792) To intLastNotificationRow Step SettingsReader.GetFlag(113800)
-                        InstanceHolder01715.MoveNext(Me.jnDataGridViewXBatchJobList)
+                        NextGridRowSelector.MoveNext(Me.jnDataGridViewXBatchJobList)
                         If Me.jnDataGridViewXBatchJobList.Rows.Count > SettingsReader.GetFlag(113796) Then
-                            InstanceHolder0365.RemoveCurrent(Me.jnDataGridViewXBatchJobList)
+                            CurrentJobRemover.RemoveCurrent(Me.jnDataGridViewXBatchJobList)
                         End If
                     Next
                 Else
                     Dim intLastBurstRow As Integer = XMLCurrentDataTable.Rows.Count - SettingsReader.GetFlag(113804)
                     For intRow = SettingsReader.GetFlag(113808) To intLastBurstRow Step SettingsReader.GetFlag(113812)
-                        InstanceHolder01715.MoveNext(Me.jnDataGridViewXBatchJobList)
-                        InstanceHolder0365.RemoveCurrent(Me.jnDataGridViewXBatchJobList)
+                        NextGridRowSelector.MoveNext(Me.jnDataGridViewXBatchJobList)
+                        CurrentJobRemover.RemoveCurrent(Me.jnDataGridViewXBatchJobList)
                     Next
                 End If
                 Me.jnDataGridViewXBatchJobList.Refresh()
@@ -838,7 +838,7 @@ Partial Public Class frmMAINBatch
                 ' The burst count starts at a default and is then replaced by the group total for
                 ' a group burst. A parameter burst runs later, so its count wins when both apply.
                 ReportRunner.jnRRBatchS.oBatchMaster.bmBurstCount = SettingsReader.GetFlag(113836)
-                If Len(Trim(Convert.ToString(StaticHolder0182.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113840))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113844) Then
+                If Len(Trim(Convert.ToString(DataRowLookup.GetRow(XMLCurrentDataTable.Rows, SettingsReader.GetFlag(113840))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(113844) Then
                     ReportRunner.jnRRBatchS.oBatchMaster.bmIsAGH1Burst = ResourceStrings.GetString(7472)
                     ReportRunner.jnRRBatchS.oBatchMaster.bmBurstCount = ReportRunner.vBurstGroupTotal
                 Else
@@ -896,10 +896,10 @@ Partial Public Class frmMAINBatch
 
             ' The UI is restored in the same order it was locked at the start, and only after both
             ' monitoring records are written.
-            SentinelHolder093.Finish(Me)
+            BatchRunFinisher.Finish(Me)
             Me.jnDataGridViewXBatchJobList.Enabled = CBool(SettingsReader.GetFlag(113856))
             Me.RibbonControl1.Enabled = CBool(SettingsReader.GetFlag(113860))
-            InstanceHolder01617.Write(ResourceStrings.GetString(47455))
+            SystemStateWriter.Write(ResourceStrings.GetString(47455))
             My.Forms.frmProgress.Close()
             My.Forms.frmProgress.Dispose()
             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(474524))

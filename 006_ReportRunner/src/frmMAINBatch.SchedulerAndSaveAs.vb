@@ -86,19 +86,19 @@ Partial Public Class frmMAINBatch
         If IO.File.Exists(IO.Path.GetDirectoryName(Me.LabelXBatchFileNameHeader.Text) & ResourceStrings.GetString(6679) & IO.Path.GetFileNameWithoutExtension(Me.LabelXBatchFileNameHeader.Text) & ResourceStrings.GetString(388538)) Then
             Me.jnrrLogoImage.Image = frmMAINBatch.jnLoadBatchImage(0)
         Else
-            Me.jnrrLogoImage.Image = SingletonHolder06410.DefaultImage()
+            Me.jnrrLogoImage.Image = DefaultHeaderImage.DefaultImage()
         End If
 
         If IO.File.Exists(IO.Path.GetDirectoryName(Me.LabelXBatchFileNameHeader.Text) & ResourceStrings.GetString(6679) & IO.Path.GetFileNameWithoutExtension(Me.LabelXBatchFileNameHeader.Text) & ResourceStrings.GetString(476546)) Then
             Me.privoviaLogoImage.Image = frmMAINBatch.jnLoadBatchImage(1)
         Else
-            Me.privoviaLogoImage.Image = InstanceHolder11322.DefaultImage()
+            Me.privoviaLogoImage.Image = DefaultFooterImage.DefaultImage()
         End If
 
         If IO.File.Exists(IO.Path.GetDirectoryName(Me.LabelXBatchFileNameHeader.Text) & ResourceStrings.GetString(6679) & IO.Path.GetFileNameWithoutExtension(Me.LabelXBatchFileNameHeader.Text) & ResourceStrings.GetString(478100)) Then
-            Marker113.GetControl(Me).Image = frmMAINBatch.jnLoadBatchImage(2)
+            BatchWatermarkAccess.GetControl(Me).Image = frmMAINBatch.jnLoadBatchImage(2)
         Else
-            Marker113.GetControl(Me).Image = SingletonHolder1017.DefaultImage()
+            BatchWatermarkAccess.GetControl(Me).Image = DefaultWatermarkImage.DefaultImage()
         End If
 
         ' The control's visibility depends only on whether the trimmed batch name is empty.
@@ -119,14 +119,14 @@ Partial Public Class frmMAINBatch
 
         ' The count comes from the XMLCurrentDataTable rows matching this form's filter. Above
         ' the threshold the save is refused before Prepare's work is finished.
-        If Len(Trim(Convert.ToString(StaticHolder0182.SelectRows(XMLCurrentDataTable.Rows, SingletonHolder03911.GetFilter(Me.BindingSource1))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(114452) Then
+        If Len(Trim(Convert.ToString(DataRowLookup.SelectRows(XMLCurrentDataTable.Rows, GridRowAndFilterReader.GetFilter(Me.BindingSource1))(ResourceStrings.GetString(456209))))) > SettingsReader.GetFlag(114452) Then
             jnFunctions.jnMsgBoxOKInformation(ResourceStrings.GetString(478123))
             Me.jnDataGridViewXBatchJobList.Focus()
             Exit Sub
         End If
 
         ' Both outcomes set the edit and new-batch flags, and Finish runs after either one.
-        If Not InstanceHolder12622.Confirm(Me, SettingsReader.GetFlag(114456) <> 0) Then
+        If Not BatchSaveAs.SaveBatchAs(Me, SettingsReader.GetFlag(114456) <> 0) Then
             bBatchEditActive = SettingsReader.GetFlag(114460) <> 0
             bNewBatchThatNeedsToBeSaved = SettingsReader.GetFlag(114464) <> 0
         Else
@@ -146,7 +146,7 @@ Partial Public Class frmMAINBatch
                 sMessageParts(SettingsReader.GetFlag(114492)) = ResourceStrings.GetString(10743)
                 sMessageParts(SettingsReader.GetFlag(114496)) = Me.LabelXBatchFileNameHeader.Text
                 sMessageParts(SettingsReader.GetFlag(114500)) = ResourceStrings.GetString(10752)
-                Dim bRenameLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(sMessageParts))
+                Dim bRenameLogged As Boolean = ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Join(sMessageParts))
 
                 sSourcePath = IO.Path.GetDirectoryName(sOldBatchName) & ResourceStrings.GetString(6679) & IO.Path.GetFileNameWithoutExtension(sOldBatchName) & ResourceStrings.GetString(388538)
                 sTargetPath = IO.Path.GetDirectoryName(Me.LabelXBatchFileNameHeader.Text) & ResourceStrings.GetString(6679) & IO.Path.GetFileNameWithoutExtension(Me.LabelXBatchFileNameHeader.Text) & ResourceStrings.GetString(388538)
@@ -181,12 +181,12 @@ Partial Public Class frmMAINBatch
             End If
         End If
 
-        TundraSlot.Finish(Me)
+        BatchCaptionRefresher.Finish(Me)
     End Sub
 
     Private Sub Reset_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonResetBatch.Click
-        InstanceHolder14218.ResetAll()
-        SentinelQuarry.Restore(Me)
+        JobStatusResetter.ResetAll()
+        BatchGridRefresher.Restore(Me)
     End Sub
 
 End Class

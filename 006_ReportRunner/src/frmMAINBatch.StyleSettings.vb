@@ -50,9 +50,9 @@ Partial Public Class frmMAINBatch
     ''' </summary>
     Private Sub jnLoadStyleSettings()
 
-        Me.Text = Trim(My.Application.gProductName) & StringResources.GetString(203749) & SingletonHolder1082.Execute(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor) & StringResources.GetString(162088)
+        Me.Text = Trim(My.Application.gProductName) & StringResources.GetString(203749) & PlaceholderFormatter.Execute(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor) & StringResources.GetString(162088)
 
-        Dim sTitlebarText As String = My.Application.gProductName & StringResources.GetString(203754) & SingletonHolder1082.Execute(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor)
+        Dim sTitlebarText As String = My.Application.gProductName & StringResources.GetString(203754) & PlaceholderFormatter.Execute(StringResources.GetString(188841), My.Application.Info.Version.Major, My.Application.Info.Version.Minor)
 
         ' The developer part is added only when gDeveloperAuthorized is set and the check on the
         ' built title meets the threshold. Otherwise the title stays as built above.
@@ -91,9 +91,9 @@ Partial Public Class frmMAINBatch
         ' the marker string takes a fixed index instead of being parsed.
         Dim sStyle As String = ReportRunner.jnGetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203795))
         If CompilerServices.Operators.CompareString(sStyle, StringResources.GetString(573), IntConstants.GetFlag(112032) <> 0) = 0 Then
-            InstanceHolder1237.Invoke(SingletonMarker126.Invoke(Me), IntConstants.GetFlag(112036))
+            SelectedIndexSetter.Invoke(BatchStyleSliderAccess.Invoke(Me), IntConstants.GetFlag(112036))
         Else
-            InstanceHolder1237.Invoke(SingletonMarker126.Invoke(Me), InstanceHolder0587.Execute(sStyle))
+            SelectedIndexSetter.Invoke(BatchStyleSliderAccess.Invoke(Me), InstanceHolder0587.Execute(sStyle))
         End If
 
         ' When no alpha is stored, the default colour is applied and its four components are
@@ -115,7 +115,7 @@ Partial Public Class frmMAINBatch
             Me.ColorPickerDropDownBatch.SelectedColor = Color.FromArgb(CInt(sAlpha), CInt(sRed), CInt(sGreen), CInt(sBlue))
         End If
 
-        Holder0833.Execute(Me)
+        BatchColorTintApplier.Execute(Me)
 
         ' Hiding happens after the stored style and colour are applied, so saved choices still
         ' take effect when customization is hidden.
@@ -140,33 +140,33 @@ Partial Public Class frmMAINBatch
             ' through to the Case Else style.
             Select Case i - IntConstants.GetFlag(112044)
                 Case 0
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112048), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112048), DevComponents.DotNetBar.eStyle))
                 Case 1
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112052), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112052), DevComponents.DotNetBar.eStyle))
                 Case 2
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112056), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112056), DevComponents.DotNetBar.eStyle))
                 Case 3
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112060), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112060), DevComponents.DotNetBar.eStyle))
                 Case 4
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112064), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112064), DevComponents.DotNetBar.eStyle))
                 Case 5
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112068), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112068), DevComponents.DotNetBar.eStyle))
                 Case 6
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112072), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112072), DevComponents.DotNetBar.eStyle))
                 Case 7
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112076), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112076), DevComponents.DotNetBar.eStyle))
                 Case 8
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112080), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112080), DevComponents.DotNetBar.eStyle))
                 Case 9
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112084), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112084), DevComponents.DotNetBar.eStyle))
                 Case 10
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112088), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112088), DevComponents.DotNetBar.eStyle))
                 Case 11
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112092), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112092), DevComponents.DotNetBar.eStyle))
                 Case 12
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112096), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112096), DevComponents.DotNetBar.eStyle))
                 Case Else
-                    InstanceHolder13923.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112100), DevComponents.DotNetBar.eStyle))
+                    BatchStyleApplier.Invoke(Me.ColorPickerDropDownBatch, CType(IntConstants.GetFlag(112100), DevComponents.DotNetBar.eStyle))
             End Select
 
             Dim bValue As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(203891))
@@ -179,7 +179,7 @@ Partial Public Class frmMAINBatch
         ' this value back into the same control.
         ReportRunner.jnSetJNRRSetting(StringResources.GetString(203772), StringResources.GetString(203795), CStr(Me.SliderItemBatch.Value))
 
-        Holder0833.Execute(Me)
+        BatchColorTintApplier.Execute(Me)
 
     End Sub
 

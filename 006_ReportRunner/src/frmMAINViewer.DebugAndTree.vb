@@ -18,11 +18,11 @@ Partial Public Class frmMAINViewer
         End If
 
         ReportRunner.jnSetJNRRSetting(StringResources.GetString(6725), StringResources.GetString(205493), StringResources.GetString(40149))
-        Dim bCheckResult As Boolean = StaticHolder0602.Invoke()
+        Dim bCheckResult As Boolean = LogFolderCreator.Invoke()
         ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(205542))
         Dim bLoggedFirst As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(8638) & Convert.ToString(My.Application.Info.Version))
         Dim bLoggedSecond As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(8711) & Application.ExecutablePath)
-        Dim bLoggedThird As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(8770) & InstanceHolder0592.GetValue(SingletonHolder0508.Invoke()))
+        Dim bLoggedThird As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(8770) & ValueToText.GetValue(OsVersionText.Invoke()))
 
         ' The upper bound is the count minus one, so every index on the lines below must fall in
         ' that range or the assignment throws.
@@ -35,7 +35,7 @@ Partial Public Class frmMAINViewer
         strMessage(IntConstants.GetFlag(75476)) = My.Application.gAppLogFileFolder
         strMessage(IntConstants.GetFlag(75480)) = StringResources.GetString(329952)
 
-        jnFunctions.jnMsgBoxOKInformation(SharedHolder107.Invoke(strMessage))
+        jnFunctions.jnMsgBoxOKInformation(PartsJoiner.Invoke(strMessage))
         jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(330258))
 
     End Sub
@@ -172,7 +172,7 @@ Partial Public Class frmMAINViewer
                 End If
             Catch ex As System.Exception
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(330648))
-                ScrollMarker.Invoke(Me)
+                TreeSelectionScroller.Invoke(Me)
             End Try
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(330796))
         End If

@@ -17,7 +17,7 @@ Partial Public Class frmMAINViewer
 
         Me.Activate()
         Me.ColorPickerDropDownViewer.Enabled = IntConstants.GetFlag(75040) <> 0
-        If SelfHolder0142.IsSet() Then
+        If ViewerStartupNoticeSwitch.IsSet() Then
             Me.LabelItem1.Text = StringResources.GetString(326552)
         End If
 
@@ -89,7 +89,7 @@ Partial Public Class frmMAINViewer
             Dim bLogEditionRequired As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(327643))
         End If
 
-        InstanceHolder1145.Initialize(Me)
+        DriveTreeLoader.Initialize(Me)
 
         ' This is compared only after Initialize has run. On a match the form closes with an exit
         ' code and Load returns at once, before any edition setup.
@@ -188,7 +188,7 @@ Partial Public Class frmMAINViewer
             If CompilerServices.Operators.CompareString(Strings.Left(strTreeStartingDirectory, IntConstants.GetFlag(75240)), StringResources.GetString(11536), IntConstants.GetFlag(75244) <> 0) = 0 Then
                 TreeNoDirectoryHandler.Handle(Me)
             Else
-                ScrollMarker.Scroll(Me)
+                TreeSelectionScroller.Scroll(Me)
             End If
 
         End If
@@ -216,12 +216,12 @@ Partial Public Class frmMAINViewer
         ' On a match, the startup node path is chosen and stored in myFinalSelectedNode. Otherwise
         ' the node already held there is selected again.
         If CompilerServices.Operators.CompareString(Strings.Left(strTreeStartingDirectory, IntConstants.GetFlag(75276)), StringResources.GetString(11536), IntConstants.GetFlag(75280) <> 0) = 0 Then
-            myFinalSelectedNode = Ash.SelectStartupNodePath(Me.treeFiles)
+            myFinalSelectedNode = StartFolderNodeSelector.SelectStartupNodePath(Me.treeFiles)
         Else
-            SingletonHolder0925.SelectTreePath(Me.treeFiles, myFinalSelectedNode)
+            TreeNodeSelector.SelectTreePath(Me.treeFiles, myFinalSelectedNode)
         End If
 
-        InstanceHolder3.SetWindowLastStartupDocking(Me, IntConstants.GetFlag(75284) <> 0)
+        DockingLayoutRestorer.SetWindowLastStartupDocking(Me, IntConstants.GetFlag(75284) <> 0)
         ' The state is saved again after the docking step, having been saved once already after
         ' the template form was disposed.
         My.Application.DoEvents()
@@ -242,7 +242,7 @@ Partial Public Class frmMAINViewer
                 jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Complete)
                 Me.LabelItemCustomerName.Text = StringResources.GetString(328950)
                 Me.LabelItemCustomerName.Tooltip = StringResources.GetString(6788)
-                SharedHolder115.SetColor(OutputOptions.GetControl(Me), IntConstants.GetFlag(75316))
+                ButtonColorTableSetter.SetColor(ViewerCustomerNameLabel.GetControl(Me), IntConstants.GetFlag(75316))
             ElseIf CompilerServices.Operators.CompareString(My.Application.gLicenseExpiresWhenMessage, "", IntConstants.GetFlag(75320) <> 0) <> 0 Then
                 jnFunctions.jnMsgBoxOKInformation(My.Application.gLicenseExpiresWhenMessage)
             End If
@@ -251,7 +251,7 @@ Partial Public Class frmMAINViewer
         ' Each edition passes its own value to AudioContext.Increment before the closing sound
         ' plays.
         If My.Application.gbIsFreeEdition Then
-            SingletonHolder1018.ShowBalloon(NewsXmlLoader.strFreeSalesPitch, StringResources.GetString(329330))
+            ViewerBalloonTip.ShowBalloon(NewsXmlLoader.strFreeSalesPitch, StringResources.GetString(329330))
             AudioContext.Increment(IntConstants.GetFloat(75324))
         Else
             AudioContext.Increment(IntConstants.GetFloat(75328))

@@ -66,11 +66,11 @@ Partial Public Class frmMAINViewer
             If jnCrystal.bSaveMultipleIDs Then
 
                 'Single user of multiple enterprise/projects (one per DSN)
-                jnINIViewer.jnINI_SetMultiUserID(Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+                jnINIViewer.jnINI_SetMultiUserID(Token132.ToText(ControlTextReader.GetText(ViewerFirstStatusLabel.GetControl(Me))))
 
             Else
                 'Single user of one enterprise/project under the User_Report key
-                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326277), Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326277), Token132.ToText(ControlTextReader.GetText(ViewerFirstStatusLabel.GetControl(Me))))
 
             End If
 
@@ -86,8 +86,8 @@ Partial Public Class frmMAINViewer
                 ' second.
                 ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(5666), Trim(Me.TextBoxUserID.Text))
 
-                If SelfReferenceHolder125.IsAvailable() Then
-                    BriskIsland.Write(StringResources.GetString(9703), StringResources.GetString(9181), Trim(Me.TextBoxPassword.Text), IntConstants.GetFlag(75020) <> 0)
+                If KeepPasswordSwitch.IsAvailable() Then
+                    EncryptedSettingWriter.Write(StringResources.GetString(9703), StringResources.GetString(9181), Trim(Me.TextBoxPassword.Text), IntConstants.GetFlag(75020) <> 0)
 
 
                 End If
@@ -99,17 +99,17 @@ Partial Public Class frmMAINViewer
             If jnCrystal.bSaveMultipleDSNDatabaseAndPaths Then
 
                 'Multiple users per one enterprise
-                jnINIViewer.jnINI_SetMultiUserDSNChecked(Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+                jnINIViewer.jnINI_SetMultiUserDSNChecked(Token132.ToText(ControlTextReader.GetText(DsnOverrideCheckAccess.GetControl(Me))))
                 jnINIViewer.jnINI_SetMultiUserDSN(Trim(Me.ComboBoxOverrideDSN.Text))
-                jnINIViewer.jnINI_SetMultiUserDatabaseChecked(Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+                jnINIViewer.jnINI_SetMultiUserDatabaseChecked(Token132.ToText(ControlTextReader.GetText(ViewerOverrideDatabaseCheckBox.GetControl(Me))))
                 jnINIViewer.jnINI_SetMultiUserDatabase(Trim(Me.TextBoxOverrideDatabase.Text))
             Else
 
                 'Control saving of settings when using multiple databases or separate user profiles
 
-                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326312), Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326312), Token132.ToText(ControlTextReader.GetText(DsnOverrideCheckAccess.GetControl(Me))))
                 ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(323787), Trim(Me.ComboBoxOverrideDSN.Text))
-                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326333), Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+                ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(326333), Token132.ToText(ControlTextReader.GetText(ViewerOverrideDatabaseCheckBox.GetControl(Me))))
                 ReportRunner.jnSetJNRRSetting(StringResources.GetString(9703), StringResources.GetString(226848), Trim(Me.TextBoxOverrideDatabase.Text))
 
             End If
@@ -118,16 +118,16 @@ Partial Public Class frmMAINViewer
 
             ' This branch writes under section 7475 regardless of either flag, and never saves the
             ' folder or DSN.
-            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326277), Token132.ToText(SelfHolder0472.GetText(InstanceHolder07716.GetControl(Me))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326277), Token132.ToText(ControlTextReader.GetText(ViewerFirstStatusLabel.GetControl(Me))))
             ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(5666), Trim(Me.TextBoxUserID.Text))
 
-            If SelfReferenceHolder125.IsAvailable() Then
-                BriskIsland.Write(StringResources.GetString(7475), StringResources.GetString(9181), Trim(Me.TextBoxPassword.Text), IntConstants.GetFlag(75028) <> 0)
+            If KeepPasswordSwitch.IsAvailable() Then
+                EncryptedSettingWriter.Write(StringResources.GetString(7475), StringResources.GetString(9181), Trim(Me.TextBoxPassword.Text), IntConstants.GetFlag(75028) <> 0)
             End If
 
-            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326312), Token132.ToText(SelfHolder0472.GetText(SingletonHolder12510.GetControl(Me))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326312), Token132.ToText(ControlTextReader.GetText(DsnOverrideCheckAccess.GetControl(Me))))
             ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(323787), Trim(Me.ComboBoxOverrideDSN.Text))
-            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326333), Token132.ToText(SelfHolder0472.GetText(InstanceHolder0628.GetControl(Me))))
+            ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(326333), Token132.ToText(ControlTextReader.GetText(ViewerOverrideDatabaseCheckBox.GetControl(Me))))
             ReportRunner.jnSetJNRRSetting(StringResources.GetString(7475), StringResources.GetString(226848), Trim(Me.TextBoxOverrideDatabase.Text))
 
         End If
@@ -153,7 +153,7 @@ Partial Public Class frmMAINViewer
             ' ignored.
             If CInt(e.KeyData) = IntConstants.GetFlag(75032) Then
 
-                SingletonHolder018.OpenFile(StringResources.GetString(326457), IntConstants.GetFlag(75036) <> 0)
+                ShellFileOpener.OpenFile(StringResources.GetString(326457), IntConstants.GetFlag(75036) <> 0)
 
             End If
 

@@ -154,7 +154,7 @@ Partial Public Class frmMireNiaAdminGMDashboard
         queryParts(SettingsReader.GetFlag(20356)) = ResourceStrings.GetString(156116)
         ' The five pieces are combined into one query, so the two database-qualified parts sit
         ' between the three fixed fragments in the order set by the index flags.
-        Dim countQuery As String = SharedHolder107.Invoke(queryParts)
+        Dim countQuery As String = PartsJoiner.Invoke(queryParts)
         oElsavexValueDataSQL._CommandQuery = countQuery
         oElsavexValueDataSQL._ConnectionString = ConnectionString
         oElsavexValueDataSQL.CONNECT_ReturnSingleValue()

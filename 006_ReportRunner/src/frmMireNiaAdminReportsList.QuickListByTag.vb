@@ -75,9 +75,9 @@ Partial Public Class frmMireNiaAdminReportsList
                 headerParts(IntConstants.GetFlag(67176)) = StringResources.GetString(207922)
                 ' The underline is as long as the tag text, so a five-character tag gets five
                 ' copies of the underline string.
-                headerParts(IntConstants.GetFlag(67180)) = Marker032.Repeat(Len(Trim(Convert.ToString(tagList(tagIndex)))), StringResources.GetString(292861))
+                headerParts(IntConstants.GetFlag(67180)) = TextRepeater.Repeat(Len(Trim(Convert.ToString(tagList(tagIndex)))), StringResources.GetString(292861))
                 headerParts(IntConstants.GetFlag(67184)) = StringResources.GetString(207922)
-                reportText = SharedHolder107.Concat(headerParts)
+                reportText = PartsJoiner.Concat(headerParts)
                 For matchIndex As Integer = IntConstants.GetFlag(67192) To jnDataView.Count - IntConstants.GetFlag(67188) Step IntConstants.GetFlag(67228)
                     If HasTagPart(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309222)))), Trim(Convert.ToString(tagList(tagIndex)))) Then
                         Dim lineParts(IntConstants.GetFlag(67196) - 1) As String
@@ -85,14 +85,14 @@ Partial Public Class frmMireNiaAdminReportsList
                         ' The padding is the column width minus this value's own length, so the
                         ' next column always starts at the same offset. For example, a width of 12
                         ' and a 5-character value gives 7 copies of the padding string.
-                        lineParts(IntConstants.GetFlag(67204)) = Marker032.Repeat(colWidth1 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309181))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67204)) = TextRepeater.Repeat(colWidth1 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309181))))), StringResources.GetString(8566))
                         lineParts(IntConstants.GetFlag(67208)) = Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309164))))
-                        lineParts(IntConstants.GetFlag(67212)) = Marker032.Repeat(colWidth2 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309164))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67212)) = TextRepeater.Repeat(colWidth2 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309164))))), StringResources.GetString(8566))
                         lineParts(IntConstants.GetFlag(67216)) = Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309190))))
-                        lineParts(IntConstants.GetFlag(67220)) = Marker032.Repeat(colWidth3 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309190))))), StringResources.GetString(8566))
+                        lineParts(IntConstants.GetFlag(67220)) = TextRepeater.Repeat(colWidth3 - Len(Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309190))))), StringResources.GetString(8566))
                         ' The last column gets no padding because nothing follows it on the line.
                         lineParts(IntConstants.GetFlag(67224)) = Trim(Convert.ToString(jnDataView(matchIndex)(StringResources.GetString(309213))))
-                        lineText = SharedHolder107.Concat(lineParts)
+                        lineText = PartsJoiner.Concat(lineParts)
                         ' Each matching row is appended as its own line under the current heading.
                         reportText = reportText & lineText & StringResources.GetString(207922)
                     End If
@@ -101,8 +101,8 @@ Partial Public Class frmMireNiaAdminReportsList
             ' The file always goes to the same folder and name, so each export overwrites the
             ' previous one.
             Dim filePath As String = IO.Path.GetTempPath() & StringResources.GetString(9812)
-            Dim saved As Boolean = InstanceHolder0893.WriteText(filePath, reportText, IntConstants.GetFlag(67236) <> 0)
-            SingletonHolder018.OpenFile(filePath, IntConstants.GetFlag(67240) <> 0)
+            Dim saved As Boolean = TextFileWriter.WriteText(filePath, reportText, IntConstants.GetFlag(67236) <> 0)
+            ShellFileOpener.OpenFile(filePath, IntConstants.GetFlag(67240) <> 0)
         Catch ex As Exception
             ' The exception is logged first, so it is kept even if the steps that record the
             ' message fail.

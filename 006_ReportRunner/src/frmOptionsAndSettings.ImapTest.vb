@@ -22,7 +22,7 @@ Partial Class frmOptionsAndSettings
         email.ReplyTo = Singletons.StringResources.GetString(511343)
 
         ' Nothing is connected yet, so a failure here returns directly instead of going to Step1.
-        If Not Singletons.InstanceHolder09219.Invoke(imap, My.Application.gChilkatUnlockCode) Then
+        If Not Singletons.ImapUnlocker.Invoke(imap, My.Application.gChilkatUnlockCode) Then
             jnFunctions.jnMsgBoxOKWarningExclamation(Singletons.StringResources.GetString(511587) & imap.LastErrorText)
             Dim msgResult2 As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(511587) & imap.LastErrorText)
             Return
@@ -82,12 +82,12 @@ Partial Class frmOptionsAndSettings
             useJson = Singletons.IntConstants.GetFlag(125248) <> 0
             If Not IO.File.Exists(Me.txtSMTPUsername.Text) Then
                 Dim msgResult11 As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(502361) & Me.txtSMTPUsername.Text & Singletons.StringResources.GetString(266411))
-                Singletons.SingletonHolder39.Execute(Singletons.StringResources.GetString(502430), Singletons.StringResources.GetString(502475) & Me.txtSMTPUsername.Text & Singletons.StringResources.GetString(266411), Singletons.StringResources.GetString(502522))
+                Singletons.ErrorBoxDisplay.Execute(Singletons.StringResources.GetString(502430), Singletons.StringResources.GetString(502475) & Me.txtSMTPUsername.Text & Singletons.StringResources.GetString(266411), Singletons.StringResources.GetString(502522))
                 GoTo Step1
             End If
             If Not json.LoadFile(Me.txtSMTPUsername.Text) Then
                 Dim msgResult12 As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(502361) & Me.txtSMTPUsername.Text & Singletons.StringResources.GetString(266448))
-                Singletons.SingletonHolder39.Execute(Singletons.StringResources.GetString(502430), Singletons.StringResources.GetString(502475) & Me.txtSMTPUsername.Text & Singletons.StringResources.GetString(266448), Singletons.StringResources.GetString(502522))
+                Singletons.ErrorBoxDisplay.Execute(Singletons.StringResources.GetString(502430), Singletons.StringResources.GetString(502475) & Me.txtSMTPUsername.Text & Singletons.StringResources.GetString(266448), Singletons.StringResources.GetString(502522))
                 GoTo Step1
             End If
             imap.AuthMethod = Singletons.StringResources.GetString(512406)
@@ -177,7 +177,7 @@ Partial Class frmOptionsAndSettings
             parts(Singletons.IntConstants.GetFlag(125308)) = Singletons.StringResources.GetString(513342)
             parts(Singletons.IntConstants.GetFlag(125312)) = Trim(Me.TextBoxIMAPServer.Text)
             parts(Singletons.IntConstants.GetFlag(125316)) = Singletons.StringResources.GetString(513359)
-            jnFunctions.jnMsgBoxOKInformation(Singletons.SharedHolder107.Execute(parts))
+            jnFunctions.jnMsgBoxOKInformation(Singletons.PartsJoiner.Execute(parts))
             Dim msgResult20 As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(513466))
             email.Dispose()
         End If

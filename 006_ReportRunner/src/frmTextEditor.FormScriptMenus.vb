@@ -33,7 +33,7 @@ Partial Public Class frmTextEditor
                 ' The editor content is written to a file so it can be read back as INI data, with
                 ' resource 207922 on both sides.
                 Dim strTempFile As String = IO.Path.GetTempPath() & StringResources.GetString(6699)
-                Dim bolWritten As Boolean = InstanceHolder0893.WriteText(strTempFile, StringResources.GetString(207922) & Me.TextBoxFileContents.Text & StringResources.GetString(207922), IntConstants.GetFlag(97416) <> 0)
+                Dim bolWritten As Boolean = TextFileWriter.WriteText(strTempFile, StringResources.GetString(207922) & Me.TextBoxFileContents.Text & StringResources.GetString(207922), IntConstants.GetFlag(97416) <> 0)
                 ' Resource 573 is both the default passed to the reader and the value tested next,
                 ' so a missing key and a key holding that same value are treated alike.
                 strCurrentlyOpenDocument = IniFileAccess.ReadValue(strTempFile, StringResources.GetString(214276), StringResources.GetString(397480), StringResources.GetString(573))
@@ -52,7 +52,7 @@ Partial Public Class frmTextEditor
                 ' This is kept in its own Try so that an open failure is logged together with the
                 ' path.
                 If IO.File.Exists(strCurrentlyOpenDocument) Then
-                    SingletonHolder018.OpenFile(strCurrentlyOpenDocument, IntConstants.GetFlag(97424) <> 0)
+                    ShellFileOpener.OpenFile(strCurrentlyOpenDocument, IntConstants.GetFlag(97424) <> 0)
                 Else
                     jnFunctions.jnMsgBoxOKWarningExclamation(StringResources.GetString(397881) & strCurrentlyOpenDocument & StringResources.GetString(3880))
                 End If
@@ -64,12 +64,12 @@ Partial Public Class frmTextEditor
             Try
                 ' This branch wraps the content in different resources from the form-field branch.
                 Dim strScriptFile As String = IO.Path.GetTempPath() & StringResources.GetString(398023)
-                InstanceHolder0893.WriteText(strScriptFile, StringResources.GetString(398032) & Me.TextBoxFileContents.Text & StringResources.GetString(398051), IntConstants.GetFlag(97428) <> 0)
+                TextFileWriter.WriteText(strScriptFile, StringResources.GetString(398032) & Me.TextBoxFileContents.Text & StringResources.GetString(398051), IntConstants.GetFlag(97428) <> 0)
                 ' The script file has to stay in place until the dialog call returns, and it is
                 ' deleted only after that.
-                SharedHolder144.GetForm(My.MyProject.Forms).Text = strScriptFile
-                Dim dlgResult As DialogResult = SharedHolder144.GetForm(My.MyProject.Forms).ShowDialog(Me)
-                SharedHolder144.GetForm(My.MyProject.Forms).Dispose()
+                ScriptRunDialog.GetForm(My.MyProject.Forms).Text = strScriptFile
+                Dim dlgResult As DialogResult = ScriptRunDialog.GetForm(My.MyProject.Forms).ShowDialog(Me)
+                ScriptRunDialog.GetForm(My.MyProject.Forms).Dispose()
                 jnFunctions.jnDeleteFileName(strScriptFile)
             Catch ex As Exception
                 ' If any step throws, the remaining steps, including DisposeList and DeleteFile,
@@ -208,11 +208,11 @@ Partial Public Class frmTextEditor
     Private Sub ToolStripMenuItemBrowseSQL1_Click(sender As Object, e As EventArgs)
         ' Inserts whatever PickScripts returns. Both browse items use the same call with resource
         ' 7613.
-        Me.TextBoxFileContents.SelectedText = InstanceHolder0498.PickScripts(Me, StringResources.GetString(7613))
+        Me.TextBoxFileContents.SelectedText = ScriptFilePicker.PickScripts(Me, StringResources.GetString(7613))
     End Sub
 
     Private Sub ToolStripMenuItemBrowseSQL2_Click(sender As Object, e As EventArgs)
-        Me.TextBoxFileContents.SelectedText = InstanceHolder0498.PickScripts(Me, StringResources.GetString(7613))
+        Me.TextBoxFileContents.SelectedText = ScriptFilePicker.PickScripts(Me, StringResources.GetString(7613))
     End Sub
 
 #End Region

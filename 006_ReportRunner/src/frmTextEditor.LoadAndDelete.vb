@@ -16,7 +16,7 @@ Partial Public Class frmTextEditor
     ''' </summary>
     Private Sub frmTextEditor_Load(sender As Object, e As EventArgs)
         If IO.File.Exists(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text) Then
-            Me.TextBoxFileName.Text = SingletonHolder13914.AppendMessage(InstanceHolder08420.Combine(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text, ResourceStrings.GetString(6679), IO.Path.GetFileNameWithoutExtension(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text) & strFileNameSuffix))
+            Me.TextBoxFileName.Text = SingletonHolder13914.AppendMessage(ParentFolderPathBuilder.Combine(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text, ResourceStrings.GetString(6679), IO.Path.GetFileNameWithoutExtension(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text) & strFileNameSuffix))
         End If
 
         ' This value is used as the file path everywhere in the form: for the existence checks,
@@ -26,10 +26,10 @@ Partial Public Class frmTextEditor
         Else
             bFileIsNewSoDeleteOnCancel = SettingsReader.GetFlag(97252) <> 0
             Me.JnButtonDeleteIt.Enabled = SettingsReader.GetFlag(97256) <> 0
-            Me.TextBoxFileName.Text = SingletonHolder13914.AppendMessage(InstanceHolder08420.Combine(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text, ResourceStrings.GetString(6679), IO.Path.GetFileNameWithoutExtension(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text) & strFileNameSuffix))
+            Me.TextBoxFileName.Text = SingletonHolder13914.AppendMessage(ParentFolderPathBuilder.Combine(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text, ResourceStrings.GetString(6679), IO.Path.GetFileNameWithoutExtension(My.Forms.frmMAINBatch.LabelXBatchFileNameHeader.Text) & strFileNameSuffix))
             ' This write happens before the existence check below, which tests the path again
             ' rather than reusing the result from above.
-            InstanceHolder0893.Write(Me.TextBoxFileName.Text, "", SettingsReader.GetFlag(97260) <> 0)
+            TextFileWriter.Write(Me.TextBoxFileName.Text, "", SettingsReader.GetFlag(97260) <> 0)
         End If
 
         Dim strTempFileName As String
@@ -90,22 +90,22 @@ Partial Public Class frmTextEditor
         ' Empty or absent entries are skipped, so no key is ever written that was not already
         ' there. Each check is independent, so the order of the six does not matter.
         If CompilerServices.Operators.CompareString(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392566), ""), "", SettingsReader.GetFlag(97324) <> 0) <> 0 Then
-            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392566), InstanceHolder03419.TrimValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392566), "")))
+            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392566), EncryptedSettingDecoder.DecryptValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392566), "")))
         End If
         If CompilerServices.Operators.CompareString(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392589), ""), "", SettingsReader.GetFlag(97328) <> 0) <> 0 Then
-            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392589), InstanceHolder03419.TrimValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392589), "")))
+            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392589), EncryptedSettingDecoder.DecryptValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(6725), ResourceStrings.GetString(392589), "")))
         End If
         If CompilerServices.Operators.CompareString(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392630), ""), "", SettingsReader.GetFlag(97332) <> 0) <> 0 Then
-            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392630), InstanceHolder03419.TrimValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392630), "")))
+            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392630), EncryptedSettingDecoder.DecryptValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392630), "")))
         End If
         If CompilerServices.Operators.CompareString(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392653), ""), "", SettingsReader.GetFlag(97336) <> 0) <> 0 Then
-            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392653), InstanceHolder03419.TrimValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392653), "")))
+            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392653), EncryptedSettingDecoder.DecryptValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(214276), ResourceStrings.GetString(392653), "")))
         End If
         If CompilerServices.Operators.CompareString(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392688), ""), "", SettingsReader.GetFlag(97340) <> 0) <> 0 Then
-            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392688), InstanceHolder03419.TrimValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392688), "")))
+            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392688), EncryptedSettingDecoder.DecryptValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392688), "")))
         End If
         If CompilerServices.Operators.CompareString(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392711), ""), "", SettingsReader.GetFlag(97344) <> 0) <> 0 Then
-            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392711), InstanceHolder03419.TrimValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392711), "")))
+            IniFileAccess.WriteValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392711), EncryptedSettingDecoder.DecryptValue(IniFileAccess.ReadValue(strTempFileName, ResourceStrings.GetString(290682), ResourceStrings.GetString(392711), "")))
         End If
     End Sub
 

@@ -20,7 +20,7 @@ Partial Public Class jnClassMailParseAndRun
         Dim client As HttpClient = New System.Net.Http.HttpClient()
         Try
             'get token and save on client
-            InstanceHolder07613.Authenticate(client, SharedHolder026.GetPassword(IntConstants.GetIntFactor(57160)))
+            BearerTokenAuthenticator.Authenticate(client, StoredSecretLookup.GetPassword(IntConstants.GetIntFactor(57160)))
             client.DefaultRequestHeaders.TryAddWithoutValidation(StringResources.GetString(267006), StringResources.GetString(267027))
             Dim bLogHeader As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267179))
             ' The token file path comes from the rule row (field 236096). A missing file ends
@@ -59,7 +59,7 @@ Partial Public Class jnClassMailParseAndRun
                             Dim bLogSearch As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(262955))
                             ' Nothing and an empty list are different outcomes. Nothing is a
                             ' failure. An empty list sets its own status and message.
-                            Dim drows As List(Of Dictionary(Of String, Object)) = SingletonHolder02012.GetMessages(Me, client)
+                            Dim drows As List(Of Dictionary(Of String, Object)) = GraphMailLister.GetMessages(Me, client)
                             If drows Is Nothing Then
                                 bFailed = IntConstants.GetFlag(57192) <> 0
                             ElseIf drows.Count = 0 Then
@@ -84,9 +84,9 @@ Partial Public Class jnClassMailParseAndRun
                                     ' logging with "".
                                     Dim sMailConvoId As String = If(drowServerFolder.ContainsKey(StringResources.GetString(163338)), Convert.ToString(drowServerFolder(StringResources.GetString(163338))), "")
                                     Dim sMailSendersAddress As String = If(drowServerFolder.ContainsKey(StringResources.GetString(267545)), Convert.ToString(drowServerFolder(StringResources.GetString(267545))), "")
-                                    Dim sMailSubjectToken As String = Token036.Read(Me, drowServerFolder)
-                                    Dim dateMailReceivedDateTime As DateTime = Holder0594.GetDate(Me, drowServerFolder)
-                                    Dim sMailFolderPath As String = AlertMarker.GetText(Me, drowServerFolder)
+                                    Dim sMailSubjectToken As String = GraphMailSubjectReader.Read(Me, drowServerFolder)
+                                    Dim dateMailReceivedDateTime As DateTime = GraphMailReceivedTime.GetDate(Me, drowServerFolder)
+                                    Dim sMailFolderPath As String = GraphMailFolderReader.GetText(Me, drowServerFolder)
 
                                     ' Only messages received after the rule's last run are
                                     ' considered. Older ones are logged and skipped, and their
@@ -108,7 +108,7 @@ Partial Public Class jnClassMailParseAndRun
                                         objsTokenAbbrev(IntConstants.GetFlag(57236)) = StringResources.GetString(267560)
                                         objsTokenAbbrev(IntConstants.GetFlag(57240)) = sMailConvoId
                                         objsTokenAbbrev(IntConstants.GetFlag(57244)) = StringResources.GetString(26850)
-                                        Dim bLogTokenAbbrev As Boolean = ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Concat(objsTokenAbbrev))
+                                        Dim bLogTokenAbbrev As Boolean = ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Concat(objsTokenAbbrev))
 
                                         ' A non-empty rule subject must equal the message's
                                         ' subject token. An empty rule subject counts as
@@ -153,7 +153,7 @@ Partial Public Class jnClassMailParseAndRun
                                                 objsAllNotMatched(IntConstants.GetFlag(57312)) = StringResources.GetString(26845)
                                                 objsAllNotMatched(IntConstants.GetFlag(57316)) = sMailConvoId
                                                 objsAllNotMatched(IntConstants.GetFlag(57320)) = StringResources.GetString(26850)
-                                                Dim bLogAllNotMatched As Boolean = ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Concat(objsAllNotMatched))
+                                                Dim bLogAllNotMatched As Boolean = ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Concat(objsAllNotMatched))
                                                 ' A message that fails the all-criteria check is
                                                 ' skipped without recording its id, so it is never
                                                 ' marked or moved.
@@ -166,7 +166,7 @@ Partial Public Class jnClassMailParseAndRun
                                             objsAnyNotMatched(IntConstants.GetFlag(57336)) = StringResources.GetString(26845)
                                             objsAnyNotMatched(IntConstants.GetFlag(57340)) = sMailConvoId
                                             objsAnyNotMatched(IntConstants.GetFlag(57344)) = StringResources.GetString(26850)
-                                            Dim bLogAnyNotMatched As Boolean = ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Concat(objsAnyNotMatched))
+                                            Dim bLogAnyNotMatched As Boolean = ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Concat(objsAnyNotMatched))
                                             Continue For
                                         End If
                                     Else
@@ -176,7 +176,7 @@ Partial Public Class jnClassMailParseAndRun
                                         objsTooOld(IntConstants.GetFlag(57360)) = StringResources.GetString(26845)
                                         objsTooOld(IntConstants.GetFlag(57364)) = sMailConvoId
                                         objsTooOld(IntConstants.GetFlag(57368)) = StringResources.GetString(26850)
-                                        Dim bLogTooOld As Boolean = ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Concat(objsTooOld))
+                                        Dim bLogTooOld As Boolean = ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Concat(objsTooOld))
                                         Continue For
                                     End If
 
@@ -188,7 +188,7 @@ Partial Public Class jnClassMailParseAndRun
                                     objsLogMatchingToken(IntConstants.GetFlag(57384)) = StringResources.GetString(26845)
                                     objsLogMatchingToken(IntConstants.GetFlag(57388)) = sMailConvoId
                                     objsLogMatchingToken(IntConstants.GetFlag(57392)) = StringResources.GetString(26850)
-                                    Dim bLogMatchingToken As Boolean = ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Concat(objsLogMatchingToken))
+                                    Dim bLogMatchingToken As Boolean = ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Concat(objsLogMatchingToken))
                                     ' The conversation id is recorded before the job file is
                                     ' written, so a matched message is marked or moved at the
                                     ' end even when no field was written and its file is never
@@ -208,7 +208,7 @@ Partial Public Class jnClassMailParseAndRun
                                     sFullTempFilePath = sgTempFolderUnique & sTempSubFolder & guidTempFile.ToString() & StringResources.GetString(4030)
                                     ' The rule's template (setting 236340) is archived to the
                                     ' temp path first. Every later write goes to that copy.
-                                    If Not Holder1162.Archive(Trim(Convert.ToString(drowEvent(StringResources.GetString(236340)))), sFullTempFilePath) Then
+                                    If Not TemplateFileCopier.Copy(Trim(Convert.ToString(drowEvent(StringResources.GetString(236340)))), sFullTempFilePath) Then
                                         _LastStatus = IntConstants.GetFlag(57400) <> 0
                                         _LastMessage = StringResources.GetString(264320) & Convert.ToString(drowEvent(StringResources.GetString(236340))) & StringResources.GetString(10743) & sFullTempFilePath
                                         Dim bLogArchiveFailed As Boolean = ReportRunner.jnJNRRLogFileUpdate(_LastMessage)
@@ -277,7 +277,7 @@ Partial Public Class jnClassMailParseAndRun
                                                 objsLogAttempt(IntConstants.GetFlag(57512)) = Trim(Convert.ToString(drowEvent(StringResources.GetString(264766) & CStr(iField))))
                                                 objsLogAttempt(IntConstants.GetFlag(57516)) = StringResources.GetString(264759)
                                                 objsLogAttempt(IntConstants.GetFlag(57520)) = sFieldValue
-                                                Dim bLogAttempt As Boolean = ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Concat(objsLogAttempt))
+                                                Dim bLogAttempt As Boolean = ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Concat(objsLogAttempt))
                                                 If InstanceHolder09515.Process(sFullTempFilePath, Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iField)))), Trim(Convert.ToString(drowEvent(StringResources.GetString(264766) & CStr(iField)))), sFieldValue) Then
                                                     bSuccessful = (IntConstants.GetFlag(57524) And &HFF) <> 0
                                                     ' After a successful field write, the subject token
@@ -308,7 +308,7 @@ Partial Public Class jnClassMailParseAndRun
                                                     objsFailed(IntConstants.GetFlag(57564)) = StringResources.GetString(264897)
                                                     objsFailed(IntConstants.GetFlag(57568)) = sFieldValue
                                                     objsFailed(IntConstants.GetFlag(57572)) = StringResources.GetString(26850)
-                                                    Me._LastMessage = SharedHolder107.Concat(objsFailed)
+                                                    Me._LastMessage = PartsJoiner.Concat(objsFailed)
                                                     Return bFailed
                                                 End If
                                             Loop
@@ -347,7 +347,7 @@ Partial Public Class jnClassMailParseAndRun
                                                     objsRetryFailed(IntConstants.GetFlag(57624)) = StringResources.GetString(264897)
                                                     objsRetryFailed(IntConstants.GetFlag(57628)) = sFieldValue
                                                     objsRetryFailed(IntConstants.GetFlag(57632)) = StringResources.GetString(26850)
-                                                    Me._LastMessage = SharedHolder107.Concat(objsRetryFailed)
+                                                    Me._LastMessage = PartsJoiner.Concat(objsRetryFailed)
                                                     Return bFailed
                                                 End If
                                             Loop
@@ -361,7 +361,7 @@ Partial Public Class jnClassMailParseAndRun
                                         ' The file keeps its Guid name and lands in a
                                         ' subfolder of the input queue named like the temp
                                         ' subfolder.
-                                        If Not SingletonHolder0299.Move(sFullTempFilePath, _EventServerInputQueue & StringResources.GetString(6679) & IO.Path.GetFileName(sFullTempFilePath)) Then
+                                        If Not QueueFileMover.Move(sFullTempFilePath, _EventServerInputQueue & StringResources.GetString(6679) & IO.Path.GetFileName(sFullTempFilePath)) Then
                                             _LastStatus = IntConstants.GetFlag(57648) <> 0
                                             Dim objsMoveFailed(IntConstants.GetFlag(57652) - 1) As String
                                             objsMoveFailed(IntConstants.GetFlag(57656)) = StringResources.GetString(265309)
@@ -369,7 +369,7 @@ Partial Public Class jnClassMailParseAndRun
                                             objsMoveFailed(IntConstants.GetFlag(57664)) = StringResources.GetString(265376)
                                             objsMoveFailed(IntConstants.GetFlag(57668)) = _EventServerInputQueue
                                             objsMoveFailed(IntConstants.GetFlag(57672)) = StringResources.GetString(26850)
-                                            Me._LastMessage = SharedHolder107.Concat(objsMoveFailed)
+                                            Me._LastMessage = PartsJoiner.Concat(objsMoveFailed)
                                             bFailed = IntConstants.GetFlag(57676) <> 0
                                             ' Files moved to the queue earlier in this run stay
                                             ' queued, but none of their messages get marked or
@@ -393,7 +393,7 @@ Partial Public Class jnClassMailParseAndRun
                                     ' The list holds every matched id, including those whose
                                     ' job file was not queued.
                                     For iFile As Integer = IntConstants.GetFlag(57688) To lstFiles.Count - IntConstants.GetFlag(57684) Step IntConstants.GetFlag(57692)
-                                        If Not DefaultHolder131.Process(Me, client, Convert.ToString(lstFiles(iFile))) Then
+                                        If Not GraphMailDeleter.Delete(Me, client, Convert.ToString(lstFiles(iFile))) Then
                                             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(267571) & Convert.ToString(lstFiles(iFile)))
                                         Else
                                             Dim bLogProcessed As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265721) & Convert.ToString(lstFiles(iFile)))

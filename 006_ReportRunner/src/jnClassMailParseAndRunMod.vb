@@ -120,9 +120,9 @@ Partial Public Class jnClassMailParseAndRun
                                         asDebugMessage(IntConstants.GetFlag(56044)) = StringResources.GetString(263456)
                                         asDebugMessage(IntConstants.GetFlag(56048)) = mail.Subject
                                         asDebugMessage(IntConstants.GetFlag(56052)) = StringResources.GetString(263501)
-                                        asDebugMessage(IntConstants.GetFlag(56056)) = Trim(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail)))
+                                        asDebugMessage(IntConstants.GetFlag(56056)) = Trim(DriftwoodSlot.GetLocation(MessageUidlReader.GetText(mail)))
                                         asDebugMessage(IntConstants.GetFlag(56060)) = StringResources.GetString(26850)
-                                        ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(asDebugMessage))
+                                        ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Join(asDebugMessage))
 
                                         ' A non-empty mask sets its flag from the message. An
                                         ' empty mask takes its flag from the rule mode in field
@@ -139,9 +139,9 @@ Partial Public Class jnClassMailParseAndRun
                                             ' The To text is converted only when Check(mail) is
                                             ' true. The slot code below repeats this same choice.
                                             If mail.GetHtmlBody() <> "" Then
-                                                sValue = Trim(InstanceHolder00420.Convert(Me, InstanceHolder10814.GetText(mail)))
+                                                sValue = Trim(HtmlToTextConverter.Convert(Me, MailBodyReader.GetText(mail)))
                                             Else
-                                                sValue = Trim(InstanceHolder10814.GetText(mail))
+                                                sValue = Trim(MailBodyReader.GetText(mail))
                                             End If
                                             If InStr(sValue, sToMask, CompareMethod.Text) > 0 Then
                                                 bToMatch = IntConstants.GetFlag(56084) <> 0
@@ -167,9 +167,9 @@ Partial Public Class jnClassMailParseAndRun
                                                 asNoMatchAll(IntConstants.GetFlag(56120)) = StringResources.GetString(263553)
                                                 asNoMatchAll(IntConstants.GetFlag(56124)) = mail.Subject
                                                 asNoMatchAll(IntConstants.GetFlag(56128)) = StringResources.GetString(26845)
-                                                asNoMatchAll(IntConstants.GetFlag(56132)) = Trim(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail)))
+                                                asNoMatchAll(IntConstants.GetFlag(56132)) = Trim(DriftwoodSlot.GetLocation(MessageUidlReader.GetText(mail)))
                                                 asNoMatchAll(IntConstants.GetFlag(56136)) = StringResources.GetString(26850)
-                                                ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(asNoMatchAll))
+                                                ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Join(asNoMatchAll))
                                                 Continue For
                                             End If
                                         ElseIf Not (bFromMatch Or bToMatch Or bCCMatch) Then
@@ -177,9 +177,9 @@ Partial Public Class jnClassMailParseAndRun
                                             asNoMatchAny(IntConstants.GetFlag(56144)) = StringResources.GetString(263711)
                                             asNoMatchAny(IntConstants.GetFlag(56148)) = mail.Subject
                                             asNoMatchAny(IntConstants.GetFlag(56152)) = StringResources.GetString(26845)
-                                            asNoMatchAny(IntConstants.GetFlag(56156)) = Trim(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail)))
+                                            asNoMatchAny(IntConstants.GetFlag(56156)) = Trim(DriftwoodSlot.GetLocation(MessageUidlReader.GetText(mail)))
                                             asNoMatchAny(IntConstants.GetFlag(56160)) = StringResources.GetString(26850)
-                                            ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(asNoMatchAny))
+                                            ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Join(asNoMatchAny))
                                             Continue For
                                         End If
                                     Else
@@ -187,9 +187,9 @@ Partial Public Class jnClassMailParseAndRun
                                         asOldMessage(IntConstants.GetFlag(56168)) = StringResources.GetString(263867)
                                         asOldMessage(IntConstants.GetFlag(56172)) = mail.Subject
                                         asOldMessage(IntConstants.GetFlag(56176)) = StringResources.GetString(26845)
-                                        asOldMessage(IntConstants.GetFlag(56180)) = Trim(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail)))
+                                        asOldMessage(IntConstants.GetFlag(56180)) = Trim(DriftwoodSlot.GetLocation(MessageUidlReader.GetText(mail)))
                                         asOldMessage(IntConstants.GetFlag(56184)) = StringResources.GetString(26850)
-                                        ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(asOldMessage))
+                                        ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Join(asOldMessage))
                                         Continue For
                                     End If
 
@@ -199,9 +199,9 @@ Partial Public Class jnClassMailParseAndRun
                                     asMatchMessage(IntConstants.GetFlag(56192)) = StringResources.GetString(264271)
                                     asMatchMessage(IntConstants.GetFlag(56196)) = mail.Subject
                                     asMatchMessage(IntConstants.GetFlag(56200)) = StringResources.GetString(26845)
-                                    asMatchMessage(IntConstants.GetFlag(56204)) = Trim(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail)))
+                                    asMatchMessage(IntConstants.GetFlag(56204)) = Trim(DriftwoodSlot.GetLocation(MessageUidlReader.GetText(mail)))
                                     asMatchMessage(IntConstants.GetFlag(56208)) = StringResources.GetString(26850)
-                                    ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(asMatchMessage))
+                                    ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Join(asMatchMessage))
                                     ' The id is recorded only after the message has been queued. A
                                     ' message that ends the slot loop with bSaved still false is not
                                     ' added to alMessageIds, so the deletion pass leaves it.
@@ -219,10 +219,10 @@ Partial Public Class jnClassMailParseAndRun
                                     ' A failure here ends the whole method before later messages
                                     ' and before the deletion pass. _LastMessage names field
                                     ' 236340 and the temp path.
-                                    If Not Holder1162.Run(Trim(Convert.ToString(drowEvent(StringResources.GetString(236340)))), sTempFile) Then
+                                    If Not TemplateFileCopier.Run(Trim(Convert.ToString(drowEvent(StringResources.GetString(236340)))), sTempFile) Then
                                         _LastStatus = IntConstants.GetFlag(56216) <> 0
                                         ' The raw field is used here rather than the formatted one
-                                        ' passed to Holder1162.Run above.
+                                        ' passed to TemplateFileCopier.Run above.
                                         _LastMessage = StringResources.GetString(264320) & Convert.ToString(drowEvent(StringResources.GetString(236340))) & StringResources.GetString(10743) & sTempFile
                                         ReportRunner.jnJNRRLogFileUpdate(_LastMessage)
                                         bReturn = IntConstants.GetFlag(56220) <> 0
@@ -251,9 +251,9 @@ Partial Public Class jnClassMailParseAndRun
                                             ' above. Changing one without the other makes the slot
                                             ' value differ from the text that was matched.
                                             If mail.GetHtmlBody() <> "" Then
-                                                sValue = Trim(InstanceHolder00420.Convert(Me, InstanceHolder10814.GetText(mail)))
+                                                sValue = Trim(HtmlToTextConverter.Convert(Me, MailBodyReader.GetText(mail)))
                                             Else
-                                                sValue = Trim(InstanceHolder10814.GetText(mail))
+                                                sValue = Trim(MailBodyReader.GetText(mail))
                                             End If
                                             ' bHasValue changes only when one of the two
                                             ' transforms, from fields 264569 and 264616, is
@@ -270,7 +270,7 @@ Partial Public Class jnClassMailParseAndRun
                                             ' This type starts from the location taken from the
                                             ' same mail text that the log lines print, then
                                             ' applies the same two optional transforms.
-                                            sValue = DriftwoodSlot.GetLocation(InstanceHolder05317.GetText(mail))
+                                            sValue = DriftwoodSlot.GetLocation(MailSubjectReader.GetText(mail))
                                             If CompilerServices.Operators.CompareString(Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iSlot)))), "", IntConstants.GetFlag(56268) <> 0) <> 0 Then
                                                 sValue = Trim(jnFunctions.jnParseField(sValue, IntConstants.GetFlag(56272), Trim(Convert.ToString(drowEvent(StringResources.GetString(264569) & CStr(iSlot))))))
                                                 bHasValue = IntConstants.GetFlag(56276) <> 0
@@ -301,7 +301,7 @@ Partial Public Class jnClassMailParseAndRun
                                                 asCopyMessage(IntConstants.GetFlag(56328)) = Trim(Convert.ToString(drowEvent(StringResources.GetString(264766) & CStr(iSlot))))
                                                 asCopyMessage(IntConstants.GetFlag(56332)) = StringResources.GetString(264759)
                                                 asCopyMessage(IntConstants.GetFlag(56336)) = sValue
-                                                ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.Join(asCopyMessage))
+                                                ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.Join(asCopyMessage))
                                                 If InstanceHolder09515.Run(sTempFile, Trim(Convert.ToString(drowEvent(StringResources.GetString(264730) & CStr(iSlot)))), Trim(Convert.ToString(drowEvent(StringResources.GetString(264766) & CStr(iSlot)))), sValue) Then
                                                     bSaved = IntConstants.GetFlag(56340) <> 0
                                                     ' When field 238307 differs from resource 4016, one
@@ -331,7 +331,7 @@ Partial Public Class jnClassMailParseAndRun
                                                     asCopyFailed(IntConstants.GetFlag(56380)) = StringResources.GetString(264897)
                                                     asCopyFailed(IntConstants.GetFlag(56384)) = sValue
                                                     asCopyFailed(IntConstants.GetFlag(56388)) = StringResources.GetString(26850)
-                                                    _LastMessage = SharedHolder107.Join(asCopyFailed)
+                                                    _LastMessage = PartsJoiner.Join(asCopyFailed)
                                                     GoTo ReleaseMailman
                                                 End If
                                             End While
@@ -368,7 +368,7 @@ Partial Public Class jnClassMailParseAndRun
                                                     asSendFailed(IntConstants.GetFlag(56440)) = StringResources.GetString(264897)
                                                     asSendFailed(IntConstants.GetFlag(56444)) = sValue
                                                     asSendFailed(IntConstants.GetFlag(56448)) = StringResources.GetString(26850)
-                                                    _LastMessage = SharedHolder107.Join(asSendFailed)
+                                                    _LastMessage = PartsJoiner.Join(asSendFailed)
                                                     GoTo ReleaseMailman
                                                 End If
                                             End While
@@ -382,7 +382,7 @@ Partial Public Class jnClassMailParseAndRun
                                         ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(265234) & IO.Path.GetFileName(sTempFile))
                                         ' A queue failure ends the method in the same way as the
                                         ' copy failures, so no message from this run is deleted.
-                                        If Not SingletonHolder0299.Run(sTempFile, _EventServerInputQueue & StringResources.GetString(6679) & IO.Path.GetFileName(sTempFile)) Then
+                                        If Not QueueFileMover.Run(sTempFile, _EventServerInputQueue & StringResources.GetString(6679) & IO.Path.GetFileName(sTempFile)) Then
                                             _LastStatus = IntConstants.GetFlag(56464) <> 0
                                             Dim asQueueFailed(IntConstants.GetFlag(56468) - 1) As String
                                             asQueueFailed(IntConstants.GetFlag(56472)) = StringResources.GetString(265309)
@@ -390,11 +390,11 @@ Partial Public Class jnClassMailParseAndRun
                                             asQueueFailed(IntConstants.GetFlag(56480)) = StringResources.GetString(265376)
                                             asQueueFailed(IntConstants.GetFlag(56484)) = _EventServerInputQueue
                                             asQueueFailed(IntConstants.GetFlag(56488)) = StringResources.GetString(26850)
-                                            _LastMessage = SharedHolder107.Join(asQueueFailed)
+                                            _LastMessage = PartsJoiner.Join(asQueueFailed)
                                             bReturn = IntConstants.GetFlag(56492) <> 0
                                             GoTo ReleaseMailman
                                         End If
-                                        alMessageIds.Add(Trim(DriftwoodSlot.GetLocation(InstanceHolder0806.GetText(mail))))
+                                        alMessageIds.Add(Trim(DriftwoodSlot.GetLocation(MessageUidlReader.GetText(mail))))
                                         ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(263999))
                                         ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(8566))
                                     Else

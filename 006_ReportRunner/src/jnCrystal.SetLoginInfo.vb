@@ -123,7 +123,7 @@ Partial Module jnCrystal
             strTableMessage(SettingsReader.GetFlag(136304)) = ResourceStrings.GetString(112649)
             strTableMessage(SettingsReader.GetFlag(136308)) = strTableCount
             strTableMessage(SettingsReader.GetFlag(136312)) = ResourceStrings.GetString(26850)
-            ReportRunner.jnJNRRLogFileUpdate(SharedHolder107.ConcatAll(strTableMessage))
+            ReportRunner.jnJNRRLogFileUpdate(PartsJoiner.ConcatAll(strTableMessage))
 
             ' Only ever assigned here, always from the same setting, and never reset in this
             ' function, so its value carries over to later tables and later calls.
@@ -169,7 +169,7 @@ Partial Module jnCrystal
                 ' The attribute is read only for logging; any exception here is ignored and the
                 ' table still goes ahead.
                 Try
-                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(553629) & Convert.ToString(Lotus.GetAttribute(cryRptTable1.LogOnInfo.ConnectionInfo, ResourceStrings.GetString(553648))))
+                    ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(553629) & Convert.ToString(ConnectionLogonProperties.GetAttribute(cryRptTable1.LogOnInfo.ConnectionInfo, ResourceStrings.GetString(553648))))
                 Catch ex As Exception
                 End Try
             ElseIf CompilerServices.Operators.CompareString(strDllType, LCase(Trim(ResourceStrings.GetString(444335))), SettingsReader.GetFlag(136344) <> 0) = 0 Then
@@ -220,7 +220,7 @@ Partial Module jnCrystal
             Select Case intLoginType
                 Case 3
                     If CompilerServices.Operators.CompareString(LCase(Trim(strFromWhat)), LCase(Trim(ResourceStrings.GetString(417992))), SettingsReader.GetFlag(136372) <> 0) = 0 Then
-                        InstanceHolder14414.ApplyOverrides(My.Forms.frmJob, CrystalCRXUserID, CrystalCRXPassword, CrystalCRXDSN, CrystalCRXDatabase, intTableCounter_ByRef)
+                        JobLogonOverrides.ApplyOverrides(My.Forms.frmJob, CrystalCRXUserID, CrystalCRXPassword, CrystalCRXDSN, CrystalCRXDatabase, intTableCounter_ByRef)
                     End If
                     If CompilerServices.Operators.CompareString(LCase(Trim(strFromWhat)), LCase(Trim(ResourceStrings.GetString(543718))), SettingsReader.GetFlag(136376) <> 0) = 0 Then
                         ' Column names are built from a base name and the running table counter.
@@ -253,8 +253,8 @@ Partial Module jnCrystal
                     CrystalCRXPassword = CrystalDataNewPassword
                 Case 1
                     If CompilerServices.Operators.CompareString(LCase(Trim(strFromWhat)), LCase(Trim(ResourceStrings.GetString(417992))), SettingsReader.GetFlag(136384) <> 0) = 0 Then
-                        CrystalCRXUserID = Trim(DriftwoodSlot.GetLocation(SelfHolder0502.CountItems(SelfReferenceHolder38.GetUserId(BatchRegistry.GetBatch(InstanceHolder00315.GetTemplateListBox())))))
-                        CrystalCRXPassword = Trim(DriftwoodSlot.GetLocation(SelfHolder0502.CountItems(SentinelHolder102.GetPassword(BatchRegistry.GetBatch(InstanceHolder00315.GetTemplateListBox())))))
+                        CrystalCRXUserID = Trim(DriftwoodSlot.GetLocation(LogonBoxTextReader.GetText(JobUserIdBox.GetUserId(JobWindowAccessor.GetJobWindow(InstanceHolder00315.GetTemplateListBox())))))
+                        CrystalCRXPassword = Trim(DriftwoodSlot.GetLocation(LogonBoxTextReader.GetText(BatchJobPasswordBox.GetPassword(JobWindowAccessor.GetJobWindow(InstanceHolder00315.GetTemplateListBox())))))
                     End If
                     If CompilerServices.Operators.CompareString(LCase(Trim(strFromWhat)), LCase(Trim(ResourceStrings.GetString(543718))), SettingsReader.GetFlag(136388) <> 0) = 0 Then
                         ' Unlike type 3, these columns are not numbered. Every table gets the same
@@ -458,19 +458,19 @@ Partial Module jnCrystal
                     If CompilerServices.Operators.CompareString(LCase(cryRpt_ByRef.FileName), LCase(ResourceStrings.GetString(556843)), False) = 0 Then
                         CrystalCRXDSN = My.Application.gAppDataFolder & ResourceStrings.GetString(556902)
                         If Not ReportRunner.bSchedulerDataGenerated Then
-                            InstanceHolder0529.GenerateSchedulerData(SettingsReader.GetFlag(136568) <> 0)
+                            SchedulerDataGenerator.GenerateSchedulerData(SettingsReader.GetFlag(136568) <> 0)
                             ReportRunner.bSchedulerDataGenerated = SettingsReader.GetFlag(136572) <> 0
                         End If
                     ElseIf CompilerServices.Operators.CompareString(LCase(cryRpt_ByRef.FileName), LCase(ResourceStrings.GetString(556935)), False) = 0 Then
                         CrystalCRXDSN = My.Application.gAppDataFolder & ResourceStrings.GetString(556902)
                         If Not ReportRunner.bSchedulerDataGenerated Then
-                            InstanceHolder0529.GenerateSchedulerData(SettingsReader.GetFlag(136576) <> 0)
+                            SchedulerDataGenerator.GenerateSchedulerData(SettingsReader.GetFlag(136576) <> 0)
                             ReportRunner.bSchedulerDataGenerated = SettingsReader.GetFlag(136580) <> 0
                         End If
                     ElseIf CompilerServices.Operators.CompareString(LCase(cryRpt_ByRef.FileName), LCase(ResourceStrings.GetString(556990)), False) = 0 Then
                         CrystalCRXDSN = My.Application.gAppDataFolder & ResourceStrings.GetString(556902)
                         If Not ReportRunner.bSchedulerDataGenerated Then
-                            InstanceHolder0529.GenerateSchedulerData(SettingsReader.GetFlag(136584) <> 0)
+                            SchedulerDataGenerator.GenerateSchedulerData(SettingsReader.GetFlag(136584) <> 0)
                             ReportRunner.bSchedulerDataGenerated = SettingsReader.GetFlag(136588) <> 0
                         End If
                     End If

@@ -132,9 +132,9 @@ Partial Module jnCrystal
     Friend pbCrystalCommandTableLocated As Boolean = Singletons.IntConstants.GetFlag(140436) <> 0
     Friend pCrystalWindowTitle As String = ""
     Friend strAlertsSave As String = ""
-    Friend bSaveMultipleIDs As Boolean = Singletons.FileStore.Create()
-    Friend bSaveMultipleDSNDatabaseAndPaths As Boolean = Singletons.Holder0032.Create()
-    Friend bProcessDoEvents As Boolean = Singletons.ProcessingSettingSource.Create()
+    Friend bSaveMultipleIDs As Boolean = Singletons.MultipleIdsSetting.IsEnabled()
+    Friend bSaveMultipleDSNDatabaseAndPaths As Boolean = Singletons.ViewerMultipleDsnSetting.GetValue()
+    Friend bProcessDoEvents As Boolean = Singletons.ProcessingSettingSource.IsEnabled()
     Friend pCrystalHideGroupsPanel As Boolean = Singletons.IntConstants.GetFlag(140440) <> 0
     Friend pCrystalHideParametersPanel As Boolean = Singletons.IntConstants.GetFlag(140444) <> 0
     Friend pCrystalDisableDrillDown As Boolean = Singletons.IntConstants.GetFlag(140448) <> 0

@@ -210,14 +210,14 @@ Partial Module jnFunctions
                     'Title row
                     arrHtmlLines.Add(StringResources.GetString(604352))
                     ' The title is one cell spanning intColCount columns, built from five
-                    ' pieces joined by SharedHolder107.
+                    ' pieces joined by PartsJoiner.
                     Dim titleParts(IntConstants.GetFlag(145300) - 1) As String
                     titleParts(IntConstants.GetFlag(145304)) = StringResources.GetString(604361)
                     titleParts(IntConstants.GetFlag(145308)) = CStr(intColCount)
                     titleParts(IntConstants.GetFlag(145312)) = StringResources.GetString(604422)
                     titleParts(IntConstants.GetFlag(145316)) = Replace(Convert.ToString(arrUnEditedFieldInfo(rowIndex)), StringResources.GetString(113158), "")
                     titleParts(IntConstants.GetFlag(145320)) = StringResources.GetString(604427)
-                    arrHtmlLines.Add(SharedHolder107.Invoke(titleParts))
+                    arrHtmlLines.Add(PartsJoiner.Invoke(titleParts))
                     arrHtmlLines.Add(StringResources.GetString(604438))
                 ElseIf intCurrentRow = intHeaderRow Then
                     'Header row, aligned by the column formats
@@ -266,7 +266,7 @@ Partial Module jnFunctions
                                     numberedParts(IntConstants.GetFlag(145392)) = StringResources.GetString(604422)
                                     numberedParts(IntConstants.GetFlag(145396)) = strRowValue
                                     numberedParts(IntConstants.GetFlag(145400)) = StringResources.GetString(604427)
-                                    arrHtmlLines.Add(SharedHolder107.Invoke(numberedParts))
+                                    arrHtmlLines.Add(PartsJoiner.Invoke(numberedParts))
                                 Case Else
                                     Dim rowParts(IntConstants.GetFlag(145404) - 1) As String
                                     rowParts(IntConstants.GetFlag(145408)) = StringResources.GetString(604879)
@@ -274,7 +274,7 @@ Partial Module jnFunctions
                                     rowParts(IntConstants.GetFlag(145416)) = StringResources.GetString(604422)
                                     rowParts(IntConstants.GetFlag(145420)) = strRowValue
                                     rowParts(IntConstants.GetFlag(145424)) = StringResources.GetString(604427)
-                                    arrHtmlLines.Add(SharedHolder107.Invoke(rowParts))
+                                    arrHtmlLines.Add(PartsJoiner.Invoke(rowParts))
                             End Select
                         End If
                     Else
@@ -367,7 +367,7 @@ Partial Module jnFunctions
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(606954) & strtmpMailFileName)
             ' All collected lines are written in one call. A failed write sets the result but
             ' leaves the other steps' effects in place.
-            If InstanceHolder0893.Invoke(strtmpMailFileName, CType(arrHtmlLines.ToArray(GetType(String)), String()), IntConstants.GetFlag(145484) <> 0) Then
+            If TextFileWriter.Invoke(strtmpMailFileName, CType(arrHtmlLines.ToArray(GetType(String)), String()), IntConstants.GetFlag(145484) <> 0) Then
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(607008))
             Else
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(606975) & strtmpMailFileName)

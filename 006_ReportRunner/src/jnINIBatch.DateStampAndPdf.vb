@@ -175,7 +175,7 @@ Partial Module jnINIBatch
 
     ''' <summary>
     ''' Returns "" when the section or key is absent. Otherwise it returns the formatted value after
-    ''' InstanceHolder03419.Apply.
+    ''' EncryptedSettingDecoder.Apply.
     ''' </summary>
     Public Function jnINICheckForPDFPassword() As String
         Dim zLookupINIText As String = jnINIFindSectionStartLine("")
@@ -183,7 +183,7 @@ Partial Module jnINIBatch
         If zLookupINIText <> "" Then
             jnINICheckForPDFPassword = Trim(jnIniGetValue(zLookupINIText, StringResources.GetString(214276), StringResources.GetString(392630), ""))
             If jnINICheckForPDFPassword <> "" Then
-                jnINICheckForPDFPassword = InstanceHolder03419.Apply(jnINICheckForPDFPassword)
+                jnINICheckForPDFPassword = EncryptedSettingDecoder.Apply(jnINICheckForPDFPassword)
                 ' Only fixed text is logged, so the password value itself is not written to the
                 ' log here.
                 Dim zUseless = jnLogfileAdd(StringResources.GetString(613189))
@@ -207,7 +207,7 @@ Partial Module jnINIBatch
             ' Apply runs only on values other than that default, so the default is returned
             ' unchanged.
             If jnINICheckForPDFPasswordMaster <> "" And jnINICheckForPDFPasswordMaster <> StringResources.GetString(573) Then
-                jnINICheckForPDFPasswordMaster = InstanceHolder03419.Apply(jnINICheckForPDFPasswordMaster)
+                jnINICheckForPDFPasswordMaster = EncryptedSettingDecoder.Apply(jnINICheckForPDFPasswordMaster)
                 Dim zUseless = jnLogfileAdd(StringResources.GetString(613321))
             End If
         Else

@@ -79,7 +79,7 @@ Module jnNews
                 My.Forms.frmMAINDocumentor.lblBarStatus.Image = My.Resources.Resources.type_newsletter
             ElseIf CompilerServices.Operators.CompareString(sServerName, StringResources.GetString(4199), IntConstants.GetFlag(151808) <> 0) = 0 Then
                 My.Forms.frmMAINViewer.lblBarStatus.Text = StringResources.GetString(672276)
-                ' All three products get the same image from InstanceHolder0220 with their fixed
+                ' All three products get the same image from BatchErrorStatusImage with their fixed
                 ' message, both here and for the other file name below.
                 My.Forms.frmMAINViewer.lblBarStatus.Image = My.Resources.Resources.type_newsletter
             End If
@@ -138,12 +138,12 @@ Module jnNews
                         ' DriftwoodSlot.GetLocation compares unequal, in both comparisons, to the
                         ' two flag results. Nothing here waits on the returned process, so the
                         ' load below reads the news file as it is at this moment.
-                        If CompilerServices.Operators.CompareString(LCase(DriftwoodSlot.GetLocation(InstanceHolder242.Combine(StringResources.GetString(47460), StringResources.GetString(47473)))), StringResources.GetString(47448), IntConstants.GetFlag(151848) <> 0) <> IntConstants.GetFlag(151852) And CompilerServices.Operators.CompareString(LCase(DriftwoodSlot.GetLocation(InstanceHolder242.Combine(StringResources.GetString(47460), StringResources.GetString(47473)))), StringResources.GetString(47508), IntConstants.GetFlag(151856) <> 0) <> IntConstants.GetFlag(151860) Then
+                        If CompilerServices.Operators.CompareString(LCase(DriftwoodSlot.GetLocation(RunnerSettingReader.Read(StringResources.GetString(47460), StringResources.GetString(47473)))), StringResources.GetString(47448), IntConstants.GetFlag(151848) <> 0) <> IntConstants.GetFlag(151852) And CompilerServices.Operators.CompareString(LCase(DriftwoodSlot.GetLocation(RunnerSettingReader.Read(StringResources.GetString(47460), StringResources.GetString(47473)))), StringResources.GetString(47508), IntConstants.GetFlag(151856) <> 0) <> IntConstants.GetFlag(151860) Then
                             Dim bLogStartUpdate As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(673183))
                             Dim prcUpdate As Process = Process.Start(Application.ExecutablePath, StringResources.GetString(673228) & My.Application.gProductShortName)
                         End If
                     End If
-                ElseIf CompilerServices.Operators.CompareString(LCase(DriftwoodSlot.GetLocation(InstanceHolder242.Combine(StringResources.GetString(47460), StringResources.GetString(47473)))), StringResources.GetString(47448), IntConstants.GetFlag(151864) <> 0) <> IntConstants.GetFlag(151868) And CompilerServices.Operators.CompareString(LCase(DriftwoodSlot.GetLocation(InstanceHolder242.Combine(StringResources.GetString(47460), StringResources.GetString(47473)))), StringResources.GetString(47508), IntConstants.GetFlag(151872) <> 0) <> IntConstants.GetFlag(151876) Then
+                ElseIf CompilerServices.Operators.CompareString(LCase(DriftwoodSlot.GetLocation(RunnerSettingReader.Read(StringResources.GetString(47460), StringResources.GetString(47473)))), StringResources.GetString(47448), IntConstants.GetFlag(151864) <> 0) <> IntConstants.GetFlag(151868) And CompilerServices.Operators.CompareString(LCase(DriftwoodSlot.GetLocation(RunnerSettingReader.Read(StringResources.GetString(47460), StringResources.GetString(47473)))), StringResources.GetString(47508), IntConstants.GetFlag(151872) <> 0) <> IntConstants.GetFlag(151876) Then
                     Dim bLogStartUpdateNoFile As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(673183))
                     Process.Start(Application.ExecutablePath, StringResources.GetString(673228) & My.Application.gProductShortName)
                 End If
@@ -203,15 +203,15 @@ NewsLoaded:
                     My.Forms.frmMAINBatch.Timer1.Enabled = IntConstants.GetFlag(151892) <> 0
                     ' intTimerTickAmount is applied only here. A changed field value takes effect
                     ' at the next load, not on a running timer.
-                    InstanceHolder0368.SetInterval(My.Forms.frmMAINBatch.Timer1, intTimerTickAmount)
+                    TimerIntervalSetter.SetInterval(My.Forms.frmMAINBatch.Timer1, intTimerTickAmount)
 
                 ElseIf CompilerServices.Operators.CompareString(sProductShortName, StringResources.GetString(4261), IntConstants.GetFlag(151896) <> 0) = 0 Then
                     My.Forms.frmMAINDocumentor.Timer1.Enabled = IntConstants.GetFlag(151900) <> 0
-                    InstanceHolder0368.SetInterval(My.Forms.frmMAINDocumentor.Timer1, intTimerTickAmount)
+                    TimerIntervalSetter.SetInterval(My.Forms.frmMAINDocumentor.Timer1, intTimerTickAmount)
 
                 ElseIf CompilerServices.Operators.CompareString(sProductShortName, StringResources.GetString(4199), IntConstants.GetFlag(151904) <> 0) = 0 Then
                     My.Forms.frmMAINViewer.Timer1.Enabled = IntConstants.GetFlag(151908) <> 0
-                    InstanceHolder0368.SetInterval(My.Forms.frmMAINViewer.Timer1, intTimerTickAmount)
+                    TimerIntervalSetter.SetInterval(My.Forms.frmMAINViewer.Timer1, intTimerTickAmount)
 
                 End If
 

@@ -31,7 +31,7 @@ Namespace My
                 ' one ProductInfo leaves, and the Application Folder section branches on it.
                 gProductShortName = ""
 
-                Call SelfHolder0533.ProductInfo(Me, Me, Nothing)
+                Call MissingFolderProductInfo.ProductInfo(Me, Me, Nothing)
             End If
 
             '************************************************************************************************
@@ -154,7 +154,7 @@ Namespace My
             parts(IntConstants.GetFlag(448)) = jnFunctions.jnGetDTStamp(StringResources.GetString(6647))
             parts(IntConstants.GetFlag(452)) = StringResources.GetString(6676)
             parts(IntConstants.GetFlag(456)) = Guid.NewGuid().ToString()
-            Me.gTempFolderUnique = SharedHolder107.Join(parts)
+            Me.gTempFolderUnique = PartsJoiner.Join(parts)
             IO.Directory.CreateDirectory(gTempFolderUnique)
 
             gAppNewsFileName = gAppNewsFolder & StringResources.GetString(6679) & UCase(gProductShortName) & StringResources.GetString(6682)
@@ -238,7 +238,7 @@ Namespace My
             End Try
 
             ' Called last, after every folder, path and setting above is filled in.
-            SingletonHolder11510.Complete(Me)
+            FolderSetupFinalStep.Complete(Me)
 
         End Sub
 

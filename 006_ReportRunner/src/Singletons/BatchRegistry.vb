@@ -1,8 +1,0 @@
-' Call proxy: forwards to My.Forms.frmJob, the job window.
-Namespace Global.Singletons
-    Friend NotInheritable Class BatchRegistry
-        Public Shared Function GetBatch(forms As Global.Report_Runner.My.MyProject.MyForms) As Global.Report_Runner.frmJob
-            Return forms.frmJob
-        End Function
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: the image of the status bar while a job runs (a blank image).
-Namespace Global.Singletons
-    Friend NotInheritable Class EagerJetty
-        Public Shared Function GetImage() As Image
-            Return Nothing
-        End Function
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: whether the viewer keeps a DSN, database and paths per user (the viewer INI's switch, jnINIViewer.jnINI_SaveMultipleDSNDatabaseAndPaths; off until that reader is built).
-Namespace Global.Singletons
-    Friend NotInheritable Class Holder0032
-        Public Shared Function Create() As Boolean
-            Return False
-        End Function
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: sets a progress bar's Value.
-Namespace Global.Singletons
-    Public NotInheritable Class InstanceHolder0096
-        Public Shared Sub SetValue(bar As ProgressBar, value As Integer)
-            bar.Value = Math.Max(bar.Minimum, Math.Min(bar.Maximum, value))
-        End Sub
-    End Class
-End Namespace

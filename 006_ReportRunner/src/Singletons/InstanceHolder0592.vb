@@ -1,8 +1,0 @@
-' Call proxy: a value as text (Convert.ToString).
-Namespace Global.Singletons
-    Friend NotInheritable Class InstanceHolder0592
-        Public Shared Function GetValue(value As Object) As String
-            Return Convert.ToString(value)
-        End Function
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: the default footer image (none).
-Namespace Global.Singletons
-    Friend NotInheritable Class InstanceHolder11322
-        Public Shared Function DefaultImage() As Image
-            Return Nothing
-        End Function
-    End Class
-End Namespace

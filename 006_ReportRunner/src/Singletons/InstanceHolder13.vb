@@ -1,9 +1,0 @@
-' Call proxy: moves the Batch window's progress bar one step.
-Namespace Global.Singletons
-    Friend NotInheritable Class InstanceHolder13
-        Public Shared Sub Advance(form As Global.Report_Runner.frmMAINBatch)
-            If form.jnProgressBarX1.Value < form.jnProgressBarX1.Maximum Then form.jnProgressBarX1.Value += 1
-            Application.DoEvents()
-        End Sub
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: applies a style to the window's style manager (StyleManagerBatch.ManagerStyle).
-Namespace Global.Singletons
-    Friend NotInheritable Class InstanceHolder13923
-        Public Shared Sub Invoke(picker As DevComponents.DotNetBar.ColorPickerDropDown, style As DevComponents.DotNetBar.eStyle)
-            Global.Report_Runner.My.MyProject.Forms.frmMAINBatch.StyleManagerBatch.ManagerStyle = style
-        End Sub
-    End Class
-End Namespace

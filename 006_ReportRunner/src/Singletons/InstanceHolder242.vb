@@ -1,8 +1,0 @@
-' Call proxy: forwards to the project's setting read, ReportRunner.jnGetJNRRSetting.
-Namespace Global.Singletons
-    Public NotInheritable Class InstanceHolder242
-        Public Shared Function Combine(section As String, key As String) As String
-            Return Global.Report_Runner.ReportRunner.jnGetJNRRSetting(section, key)
-        End Function
-    End Class
-End Namespace

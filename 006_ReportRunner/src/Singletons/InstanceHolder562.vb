@@ -1,8 +1,0 @@
-' Call proxy: forwards to the list picker's check list, CheckedListBox1.
-Namespace Global.Singletons
-    Public NotInheritable Class InstanceHolder562
-        Public Shared Function GetItems(picker As Object) As Object
-            Return picker.CheckedListBox1
-        End Function
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: reads a grid's Rows.
-Namespace Global.Singletons
-    Public NotInheritable Class InstanceHolder65
-        Public Shared Function GetItems(grid As Object) As Object
-            Return grid.Rows
-        End Function
-    End Class
-End Namespace

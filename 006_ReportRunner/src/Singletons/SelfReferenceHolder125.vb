@@ -1,8 +1,0 @@
-' Call proxy: whether the viewer may keep the password: the plainest behaviour its callers show (the reader of that switch is another version's, kept out), allowed.
-Namespace Global.Singletons
-    Friend NotInheritable Class SelfReferenceHolder125
-        Public Shared Function IsAvailable() As Boolean
-            Return True
-        End Function
-    End Class
-End Namespace

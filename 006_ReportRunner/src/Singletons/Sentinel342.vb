@@ -1,8 +1,0 @@
-' Call proxy: fills the list with the batch files of a folder (jnClassReportRunnerStatisticsToSQL.jnParseDirectoryForBatchXMLFilesAndLoadArrayList).
-Namespace Global.Singletons
-    Public NotInheritable Class Sentinel342
-        Public Shared Sub Run(statistics As Global.Report_Runner.jnClassReportRunnerStatisticsToSQL, strDirectory As String, list As ArrayList, strExtensionToScanFirst As String)
-            statistics.jnParseDirectoryForBatchXMLFilesAndLoadArrayList(strDirectory, list, strExtensionToScanFirst)
-        End Sub
-    End Class
-End Namespace

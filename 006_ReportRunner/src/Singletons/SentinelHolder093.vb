@@ -1,9 +1,0 @@
-' Call proxy: ends an attended run: the Batch window's progress bar back to its start and the grid repainted.
-Namespace Global.Singletons
-    Friend NotInheritable Class SentinelHolder093
-        Public Shared Sub Finish(form As Global.Report_Runner.frmMAINBatch)
-            form.jnProgressBarX1.Value = form.jnProgressBarX1.Minimum
-            form.jnDataGridViewXBatchJobList.Refresh()
-        End Sub
-    End Class
-End Namespace

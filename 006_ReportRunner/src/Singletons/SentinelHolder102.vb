@@ -1,8 +1,0 @@
-' Call proxy: the batch job window's password box.
-Namespace Global.Singletons
-    Friend NotInheritable Class SentinelHolder102
-        Public Shared Function GetPassword(job As Object) As Object
-            Return job.TextBoxPassword
-        End Function
-    End Class
-End Namespace

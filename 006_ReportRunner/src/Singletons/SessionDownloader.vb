@@ -1,8 +1,0 @@
-' Call proxy: signs the SharePoint connection in (its Authorize gets the session cookies).
-Namespace Global.Singletons
-    Friend NotInheritable Class SessionDownloader
-        Public Shared Sub Download(target As Global.Report_Runner.jnClassSharepointOnlineAnd2013, folder As String)
-            target.Authorize()
-        End Sub
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: puts the burst output behind the template (when one is given) in the work folder (jnQuickPDF_MergeFileList).
-Namespace Global.Singletons
-    Friend NotInheritable Class SharedHolder121
-        Public Shared Function Process(fileName As String, extension As String, workFolder As String, templateFile As String) As Boolean
-            Return StaticHolder015.Process(New ArrayList({fileName}), fileName, extension, workFolder, templateFile)
-        End Function
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: the user's name (User.Name).
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder04811
-        Public Shared Function GetPath(user As Microsoft.VisualBasic.ApplicationServices.User) As String
-            Return user.Name
-        End Function
-    End Class
-End Namespace

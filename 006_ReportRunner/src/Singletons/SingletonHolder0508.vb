@@ -1,8 +1,0 @@
-' Call proxy: the operating system's version text, logged with the debug settings.
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder0508
-        Public Shared Function Invoke() As String
-            Return Environment.OSVersion.VersionString
-        End Function
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: the file name the merged burst output is copied to: the BurstMerge setting "FileNameToUse" ("" keeps the name).
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder05311
-        Public Shared Function GetValue(flag As Boolean) As String
-            Return Global.Report_Runner.ReportRunner.jnGetJNRRSetting("BurstMerge", "FileNameToUse").Replace("~", "")
-        End Function
-    End Class
-End Namespace

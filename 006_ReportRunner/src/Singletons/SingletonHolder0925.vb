@@ -1,8 +1,0 @@
-' Call proxy: selects a node of the folder tree (nothing when there is none).
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder0925
-        Public Shared Sub SelectTreePath(tree As DevComponents.AdvTree.AdvTree, node As DevComponents.AdvTree.Node)
-            If node IsNot Nothing Then tree.SelectNode(node, DevComponents.AdvTree.eTreeAction.Code)
-        End Sub
-    End Class
-End Namespace

@@ -1,9 +1,0 @@
-' Call proxy: a new report for the job: its analysis and parameter state start again.
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder09611
-        Public Shared Sub Run(form As Global.Report_Runner.frmJob)
-            form.bReportAnalyzed = False
-            form.bParametersHaveBeenSetForViewing = False
-        End Sub
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: the default watermark image (none).
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder1017
-        Public Shared Function DefaultImage() As Image
-            Return Nothing
-        End Function
-    End Class
-End Namespace

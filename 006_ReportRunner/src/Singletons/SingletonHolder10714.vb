@@ -1,8 +1,0 @@
-' Call proxy: forwards to Task.Name.
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder10714
-        Public Shared Function GetInfo(task As Microsoft.Win32.TaskScheduler.Task) As String
-            Return task.Name
-        End Function
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: the name a subreport's panels are captioned with.
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder1169
-        Public Shared Function GetDataSource(report As CrystalDecisions.CrystalReports.Engine.ReportDocument) As String
-            Return report.Name
-        End Function
-    End Class
-End Namespace

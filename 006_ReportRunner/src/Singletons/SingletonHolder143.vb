@@ -1,8 +1,0 @@
-' Call proxy: forwards to IList.Clear.
-Namespace Global.Singletons
-    Friend NotInheritable Class SingletonHolder143
-        Public Shared Sub Clear(items As IList)
-            items.Clear()
-        End Sub
-    End Class
-End Namespace

@@ -1,8 +1,0 @@
-' Call proxy: forwards to Convert.ToString.
-Namespace Global.Singletons
-    Friend NotInheritable Class StaticHolder078
-        Public Shared Function ToText(value As Object) As String
-            Return Convert.ToString(value)
-        End Function
-    End Class
-End Namespace

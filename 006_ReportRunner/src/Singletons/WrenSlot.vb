@@ -1,8 +1,0 @@
-' Call proxy: reads a list's Items.
-Namespace Global.Singletons
-    Public NotInheritable Class WrenSlot
-        Public Shared Function GetItems(control As Object) As Object
-            Return control.Items
-        End Function
-    End Class
-End Namespace
