@@ -109,7 +109,7 @@ Partial Module NewsXmlLoader
         If strFieldSort = "" Then
             dtTable.DefaultView.Sort = ""
         Else
-            dtTable.DefaultView.Sort = CStr(strFieldSort)
+            dtTable.DefaultView.Sort = strFieldSort
         End If
         Return dtTable.DefaultView.ToTable()
     End Function

@@ -110,8 +110,8 @@ Partial Module ReportRunner
 
         jnJNRRLogFileUpdate("Cleanup Archive Files")
 
-        strFileDirectory = Path.Combine(gc_oCoreProgramGlobalSettings.gOpsFolder, CStr(gc_strOPS_FOLDER_SENT_SUMMARY_FILES))
-        strArchiveFileDirectory = Path.Combine(gc_oCoreProgramGlobalSettings.gOpsFolder, gc_strOPS_FOLDER_HIDDEN + CStr(gc_strOPS_FOLDER_SENT_SUMMARY_FILES))
+        strFileDirectory = Path.Combine(gc_oCoreProgramGlobalSettings.gOpsFolder, gc_strOPS_FOLDER_SENT_SUMMARY_FILES)
+        strArchiveFileDirectory = Path.Combine(gc_oCoreProgramGlobalSettings.gOpsFolder, gc_strOPS_FOLDER_HIDDEN + gc_strOPS_FOLDER_SENT_SUMMARY_FILES)
 
         If InStr(UCase(Path.GetFileName(strFileDirectory)), gc_FILE_CSV_EXTENSION) = False Then
 
@@ -151,7 +151,7 @@ Partial Module ReportRunner
                 Try
                     ' MoveFile without overwrite fails if the name already exists in the archive.
                     ' That failure is logged and the loop goes on.
-                    FileIO.FileSystem.MoveFile(strFileFound, CStr(Path.Combine(strArchiveFileDirectory, Path.GetFileName(strFileFound))))
+                    FileIO.FileSystem.MoveFile(strFileFound, Path.Combine(strArchiveFileDirectory, Path.GetFileName(strFileFound)))
 
                     lngMonthFilesMovedToArchive = lngMonthFilesMovedToArchive + 1
 

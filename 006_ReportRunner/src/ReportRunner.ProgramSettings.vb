@@ -182,10 +182,10 @@ Partial Module ReportRunner
 		'--------------------------------------------------------------------------------------------------
         If pstrMailTypeOrNewsletterID = "EMAIL" Then
             LogJunk("jnSendTheMail: reading the sender address")
-            strFrom = CStr(modApplicationStartup.gCOT.AssignedEmailAddress)
+            strFrom = modApplicationStartup.gCOT.AssignedEmailAddress
             strFrom = DecryptString(strFrom)
             LogJunk("jnSendTheMail: reading the sender name")
-            strFromName = CStr(modApplicationStartup.gCOT.Company)
+            strFromName = modApplicationStartup.gCOT.Company
             strFromName = DecryptString(strFromName)
             ' An empty company name falls back to the address from GetEmailAddress, so the sender
             ' name is not blank.

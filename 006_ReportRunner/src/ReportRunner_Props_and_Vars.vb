@@ -266,7 +266,7 @@ Partial Module ReportRunner
                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(468942) & CStr(intPauseEvery) & StringResources.GetString(468995))
                     AudioContext.Increment(intPauseEvery)
                 End If
-                My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = CInt(My.Forms.frmSplashScreenBatch.ProgressBarX1.Value) + IntConstants.GetFlag(159528)
+                My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = My.Forms.frmSplashScreenBatch.ProgressBarX1.Value + IntConstants.GetFlag(159528)
                 Dim lblStatus As Label = My.Forms.frmSplashScreenBatch.lblStatus
                 Dim strStatusParts As String() = New String(IntConstants.GetFlag(159532) - 1) {}
                 strStatusParts(IntConstants.GetFlag(159536)) = StringResources.GetString(469048)
@@ -280,7 +280,7 @@ Partial Module ReportRunner
                 ' VB's / operator divides as floating point, so the rule position over the
                 ' total is not cut to zero before it is scaled. This code runs only inside the
                 ' loop, where the row count is not zero.
-                intGMProgressValue = CInt(CInt(((i + IntConstants.GetFlag(159568)) / dtBatch.Rows.Count * IntConstants.GetIntFactor(159572))))
+                intGMProgressValue = CInt(((i + IntConstants.GetFlag(159568)) / dtBatch.Rows.Count * IntConstants.GetIntFactor(159572)))
                 strGMProgressText = ""
                 bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(149114))
                 ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(469190))
@@ -459,7 +459,7 @@ RestartGroupScan:
                                         ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(468942) & CStr(intPauseEvery) & StringResources.GetString(468995))
                                         AudioContext.Increment(intPauseEvery)
                                     End If
-                                    My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = CInt(My.Forms.frmSplashScreenBatch.ProgressBarX1.Value) + IntConstants.GetFlag(159716)
+                                    My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = My.Forms.frmSplashScreenBatch.ProgressBarX1.Value + IntConstants.GetFlag(159716)
                                     strBurstAddress = Replace(Convert.ToString(jnRRBatchBurstingGroupValuesArrayList(intBurstIndex)), StringResources.GetString(471452), "")
                                     strBurstAddress = Replace(strBurstAddress, StringResources.GetString(15095), StringResources.GetString(471475))
                                     ' The rewrite applied to the burst address depends on this
@@ -605,7 +605,7 @@ RestartGroupScan:
                                     ' Burst progress is the same ratio taken over the group
                                     ' values, so the shared progress value moves from rule
                                     ' scale to group scale while a group burst runs.
-                                    intGMProgressValue = CInt(CInt(((intBurstIndex + IntConstants.GetFlag(159928)) / jnRRBatchBurstingGroupValuesArrayList.Count * IntConstants.GetIntFactor(159932))))
+                                    intGMProgressValue = CInt(((intBurstIndex + IntConstants.GetFlag(159928)) / jnRRBatchBurstingGroupValuesArrayList.Count * IntConstants.GetIntFactor(159932)))
                                     strGMProgressText = vBurstValue
                                     bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(472425) & strMailAddress)
                                     ' This call gets the address built for this burst value.
@@ -678,7 +678,7 @@ RuleFinished:
                 End If
                 bThereIsMailToSend = IntConstants.GetFlag(159984) <> 0
             End If
-            My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = CInt(My.Forms.frmSplashScreenBatch.ProgressBarX1.Value) + IntConstants.GetFlag(159988)
+            My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = My.Forms.frmSplashScreenBatch.ProgressBarX1.Value + IntConstants.GetFlag(159988)
 
             ' *** PDF merge
             If bPDFMerge Then

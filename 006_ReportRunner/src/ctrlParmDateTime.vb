@@ -53,7 +53,7 @@ Public Class ctrlParmDateTime
             TimeFrom.Enabled = True
             dtFrom.Enabled = False
             ' A special day sets the date and locks dtFrom, leaving only the time editable.
-            dtFrom.Value = CDate(GetSpecialDayFromDate(CStr(cboFrom.SelectedItem)))
+            dtFrom.Value = GetSpecialDayFromDate(CStr(cboFrom.SelectedItem))
         Else
             dtFrom.Text = ""
         End If
@@ -64,7 +64,7 @@ Public Class ctrlParmDateTime
 
         If Not Trim(dtFrom.Value) = "" Then
             ' TimeFrom shows only the time part of this value.
-            TimeFrom.Value = CDate(dtFrom.Value)
+            TimeFrom.Value = dtFrom.Value
         End If
 
         SetChangesMade(Me, Nothing)

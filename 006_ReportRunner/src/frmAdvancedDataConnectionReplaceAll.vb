@@ -43,7 +43,7 @@ Public Class frmAdvancedDataConnectionReplaceAll
         k = My.Settings.lUserIDs.GetEnumerator
         While k.MoveNext()
             Dim sUserID As String
-            sUserID = CStr(k.Current)
+            sUserID = k.Current
             ' Entries are trimmed before they are offered as suggestions.
             txtID.AutoCompleteCustomSource.Add(Trim(sUserID))
         End While
@@ -53,7 +53,7 @@ Public Class frmAdvancedDataConnectionReplaceAll
         k2 = My.Settings.lDatabases.GetEnumerator
         While k2.MoveNext()
             Dim sDB As String
-            sDB = CStr(k2.Current)
+            sDB = k2.Current
             txtDatabase.AutoCompleteCustomSource.Add(Trim(sDB))
         End While
 

@@ -26,7 +26,7 @@ Partial Public Class frmAnalyzeFindReplace
 
     My.Forms.frmProgress.bShowCancelButton = (IntConstants.GetFlag(82040) <> 0)
 
-    My.Forms.frmProgress.Text = CStr(My.Forms.frmProgress.LabelXProgress.Text)
+    My.Forms.frmProgress.Text = My.Forms.frmProgress.LabelXProgress.Text
 
     My.Forms.frmProgress.LabelXProgress.Text = StringResources.GetString(112346)
 
@@ -46,21 +46,21 @@ Partial Public Class frmAnalyzeFindReplace
 
     My.Application.DoEvents()
 
-    If CBool(Me.RadioButtonBatches.Checked) Then
+    If Me.RadioButtonBatches.Checked Then
       Me.jnLoadFilesArray(StringResources.GetString(4030), StringResources.GetString(4030))
     End If
-    If CBool(Me.RadioButtonSettingsINI.Checked) Then
+    If Me.RadioButtonSettingsINI.Checked Then
       Me.jnLoadFilesArray(StringResources.GetString(6699), StringResources.GetString(4030))
     End If
-    If CBool(Me.RadioButtonMailHeader.Checked) Then
+    If Me.RadioButtonMailHeader.Checked Then
       Me.jnLoadFilesArray(StringResources.GetString(9812), StringResources.GetString(4030))
     End If
-    If CBool(Me.RadioButtonMailFooter.Checked) Then
+    If Me.RadioButtonMailFooter.Checked Then
       Me.jnLoadFilesArray(StringResources.GetString(343235), StringResources.GetString(4030))
     End If
     ' This option passes the type that jnLoadFoundFileListIfStringFound takes as a complete file
     ' name rather than combining it with the name.
-    If CBool(Me.RadioButtonALL.Checked) Then
+    If Me.RadioButtonALL.Checked Then
       Me.jnLoadFilesArray(StringResources.GetString(226583), StringResources.GetString(56818))
     End If
 
@@ -163,7 +163,7 @@ Partial Public Class frmAnalyzeFindReplace
 
   Private Sub TextBoxFileName_DoubleClick(sender As Object, e As EventArgs)
     ' The box is changed, the form call made and the text cleared only when this check passes.
-    If CBool(Me.TextBoxFileName.ReadOnly) Then
+    If Me.TextBoxFileName.ReadOnly Then
       Me.TextBoxFileName.ReadOnly = IntConstants.GetFlag(82144) <> 0
       Me.jnReset_frmAnalyzeFindReplace(IntConstants.GetFlag(82148) <> 0)
       Me.TextBoxFileName.Text = ""

@@ -30,7 +30,7 @@ Partial Class frmCrystalViewerSendAMail
 
         ' The picker's item count comes from the form height times a factor, so a taller form
         ' shows more rows.
-        My.Forms.frmActiveDirectoryGroups.Height = CInt(CInt((Me.Height * IntConstants.GetIntFactor(132764))))
+        My.Forms.frmActiveDirectoryGroups.Height = (Me.Height * IntConstants.GetIntFactor(132764))
         My.Forms.frmActiveDirectoryGroups.BindList(fileNameList)
         My.Forms.frmActiveDirectoryGroups.CheckedListBox1.SelectionMode = CType(IntConstants.GetFlag(132772), SelectionMode)
         My.Forms.frmActiveDirectoryGroups.CheckedListBox1.CheckOnClick = IntConstants.GetFlag(132776) <> 0

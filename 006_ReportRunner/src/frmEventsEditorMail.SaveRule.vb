@@ -73,9 +73,9 @@ Partial Public Class frmEventsEditorMail
         ' CStr of a Boolean gives "True" or "False", unlike the "TRUE"/"FALSE" stored for
         ' auto-reply and delete. Under Option Compare Text, "=" comparisons in this file ignore
         ' that case difference.
-        frmEventsListMail.strMailSSL = Trim(CStr(ComboBoxUseSSL.Text))
+        frmEventsListMail.strMailSSL = Trim(ComboBoxUseSSL.Text)
         frmEventsListMail.strMailPort = Trim(DataFunctions.EscapeSQL(TextBoxPort.Text))
-        frmEventsListMail.strMailSearchAndOr = Trim(CStr(ComboBoxSearchAndOr.Text))
+        frmEventsListMail.strMailSearchAndOr = Trim(ComboBoxSearchAndOr.Text)
         frmEventsListMail.strMailFromAddressContains = Trim(DataFunctions.EscapeSQL(TextBoxAddressContains.Text))
         frmEventsListMail.strMailMessageContains = Trim(DataFunctions.EscapeSQL(TextBoxMessageContains.Text))
         frmEventsListMail.strMailSubjectContains = Trim(DataFunctions.EscapeSQL(TextBoxSubjectContains.Text))
@@ -84,7 +84,7 @@ Partial Public Class frmEventsEditorMail
         
         ' Each of the ten slots writes the same five fields. The VariableName box goes to
         ' strEditThisRecord, and the FieldName box goes to strEditThisField.
-        frmEventsListMail.strMailParseThisPart1 = Trim(CStr(ComboBoxParse1MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart1 = Trim(ComboBoxParse1MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText1 = Trim(DataFunctions.EscapeSQL(TextBox1After.Text))
         frmEventsListMail.strMailParseBeforeThisText1 = Trim(DataFunctions.EscapeSQL(TextBox1Before.Text))
         ' For slots 1 to 3 this value has passed the IsNumeric check above. Because the check ran
@@ -92,55 +92,55 @@ Partial Public Class frmEventsEditorMail
         frmEventsListMail.strEditThisRecord1 = Trim(DataFunctions.EscapeSQL(TextBox1RecordNumber.Text))
         frmEventsListMail.strEditThisField1 = Trim(DataFunctions.EscapeSQL(TextBox1Field.Text))
         
-        frmEventsListMail.strMailParseThisPart2 = Trim(CStr(ComboBoxParse2MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart2 = Trim(ComboBoxParse2MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText2 = Trim(DataFunctions.EscapeSQL(TextBox2After.Text))
         frmEventsListMail.strMailParseBeforeThisText2 = Trim(DataFunctions.EscapeSQL(TextBox2Before.Text))
         frmEventsListMail.strEditThisRecord2 = Trim(DataFunctions.EscapeSQL(TextBox2RecordNumber.Text))
         frmEventsListMail.strEditThisField2 = Trim(DataFunctions.EscapeSQL(TextBox2Field.Text))
         
-        frmEventsListMail.strMailParseThisPart3 = Trim(CStr(ComboBoxParse3MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart3 = Trim(ComboBoxParse3MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText3 = Trim(DataFunctions.EscapeSQL(TextBox3After.Text))
         frmEventsListMail.strMailParseBeforeThisText3 = Trim(DataFunctions.EscapeSQL(TextBox3Before.Text))
         frmEventsListMail.strEditThisRecord3 = Trim(DataFunctions.EscapeSQL(TextBox3RecordNumber.Text))
         frmEventsListMail.strEditThisField3 = Trim(DataFunctions.EscapeSQL(TextBox3Field.Text))
         
-        frmEventsListMail.strMailParseThisPart4 = Trim(CStr(ComboBoxParse4MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart4 = Trim(ComboBoxParse4MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText4 = Trim(DataFunctions.EscapeSQL(TextBox4After.Text))
         frmEventsListMail.strMailParseBeforeThisText4 = Trim(DataFunctions.EscapeSQL(TextBox4Before.Text))
         frmEventsListMail.strEditThisRecord4 = Trim(DataFunctions.EscapeSQL(TextBox4RecordNumber.Text))
         frmEventsListMail.strEditThisField4 = Trim(DataFunctions.EscapeSQL(TextBox4Field.Text))
         
-        frmEventsListMail.strMailParseThisPart5 = Trim(CStr(ComboBoxParse5MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart5 = Trim(ComboBoxParse5MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText5 = Trim(DataFunctions.EscapeSQL(TextBox5After.Text))
         frmEventsListMail.strMailParseBeforeThisText5 = Trim(DataFunctions.EscapeSQL(TextBox5Before.Text))
         frmEventsListMail.strEditThisRecord5 = Trim(DataFunctions.EscapeSQL(TextBox5RecordNumber.Text))
         frmEventsListMail.strEditThisField5 = Trim(DataFunctions.EscapeSQL(TextBox5Field.Text))
         
-        frmEventsListMail.strMailParseThisPart6 = Trim(CStr(ComboBoxParse6MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart6 = Trim(ComboBoxParse6MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText6 = Trim(DataFunctions.EscapeSQL(TextBox6After.Text))
         frmEventsListMail.strMailParseBeforeThisText6 = Trim(DataFunctions.EscapeSQL(TextBox6Before.Text))
         frmEventsListMail.strEditThisRecord6 = Trim(DataFunctions.EscapeSQL(TextBox6RecordNumber.Text))
         frmEventsListMail.strEditThisField6 = Trim(DataFunctions.EscapeSQL(TextBox6Field.Text))
         
-        frmEventsListMail.strMailParseThisPart7 = Trim(CStr(ComboBoxParse7MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart7 = Trim(ComboBoxParse7MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText7 = Trim(DataFunctions.EscapeSQL(TextBox7After.Text))
         frmEventsListMail.strMailParseBeforeThisText7 = Trim(DataFunctions.EscapeSQL(TextBox7Before.Text))
         frmEventsListMail.strEditThisRecord7 = Trim(DataFunctions.EscapeSQL(TextBox7RecordNumber.Text))
         frmEventsListMail.strEditThisField7 = Trim(DataFunctions.EscapeSQL(TextBox7Field.Text))
         
-        frmEventsListMail.strMailParseThisPart8 = Trim(CStr(ComboBoxParse8MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart8 = Trim(ComboBoxParse8MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText8 = Trim(DataFunctions.EscapeSQL(TextBox8After.Text))
         frmEventsListMail.strMailParseBeforeThisText8 = Trim(DataFunctions.EscapeSQL(TextBox8Before.Text))
         frmEventsListMail.strEditThisRecord8 = Trim(DataFunctions.EscapeSQL(TextBox8RecordNumber.Text))
         frmEventsListMail.strEditThisField8 = Trim(DataFunctions.EscapeSQL(TextBox8Field.Text))
         
-        frmEventsListMail.strMailParseThisPart9 = Trim(CStr(ComboBoxParse9MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart9 = Trim(ComboBoxParse9MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText9 = Trim(DataFunctions.EscapeSQL(TextBox9After.Text))
         frmEventsListMail.strMailParseBeforeThisText9 = Trim(DataFunctions.EscapeSQL(TextBox9Before.Text))
         frmEventsListMail.strEditThisRecord9 = Trim(DataFunctions.EscapeSQL(TextBox9RecordNumber.Text))
         frmEventsListMail.strEditThisField9 = Trim(DataFunctions.EscapeSQL(TextBox9Field.Text))
         
-        frmEventsListMail.strMailParseThisPart10 = Trim(CStr(ComboBoxParse10MessageOrSubject.Text))
+        frmEventsListMail.strMailParseThisPart10 = Trim(ComboBoxParse10MessageOrSubject.Text)
         frmEventsListMail.strMailParseAfterThisText10 = Trim(DataFunctions.EscapeSQL(TextBox10After.Text))
         frmEventsListMail.strMailParseBeforeThisText10 = Trim(DataFunctions.EscapeSQL(TextBox10Before.Text))
         frmEventsListMail.strEditThisRecord10 = Trim(DataFunctions.EscapeSQL(TextBox10RecordNumber.Text))

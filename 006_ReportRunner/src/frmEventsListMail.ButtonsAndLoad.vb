@@ -14,7 +14,7 @@ Partial Public Class frmEventsListMail
 
         jnConfirmDeleteKey(Me, Me, Nothing)
 
-        If BindingSourceEventsMailRules.Position >= 0 AndAlso CInt(jnDisplayMessageForm(StringResources.GetString(234174) & CStr(jnDataView.Item(BindingSourceEventsMailRules.Position)(StringResources.GetString(233972))) & StringResources.GetString(110980))) = IntConstants.GetFlag(48084) Then
+        If BindingSourceEventsMailRules.Position >= 0 AndAlso jnDisplayMessageForm(StringResources.GetString(234174) & CStr(jnDataView.Item(BindingSourceEventsMailRules.Position)(StringResources.GetString(233972))) & StringResources.GetString(110980)) = IntConstants.GetFlag(48084) Then
 
             ' Commits any pending edit before the current row's key is read.
             BindingSourceEventsMailRules.EndEdit()

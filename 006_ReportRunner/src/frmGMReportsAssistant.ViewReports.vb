@@ -21,12 +21,12 @@ Partial Public Class frmGMReportsAssistant
         ' This reads the same selection that the first report block tests later, but it is
         ' compared against a separate flag value. Changing one of the two flag keys without
         ' the other can make the gate and the block disagree.
-        If CInt((If(CBool(Me.CheckBoxReportsViewed.Checked), 1, 0))) = SettingsReader.GetFlag(15364) Then
+        If If(Me.CheckBoxReportsViewed.Checked, 1, 0) = SettingsReader.GetFlag(15364) Then
             vFormState += SettingsReader.GetFlag(15368)
         End If
         ' This reads the same selection that the second report block tests later, again with
         ' its own flag key.
-        If CInt((If(CBool(Me.CheckBoxBatchesProcessed.Checked), 1, 0))) = SettingsReader.GetFlag(15372) Then
+        If If(Me.CheckBoxBatchesProcessed.Checked, 1, 0) = SettingsReader.GetFlag(15372) Then
             vFormState += SettingsReader.GetFlag(15376)
         End If
         ' If neither selection adds enough to reach the threshold, a message is shown and the
@@ -56,7 +56,7 @@ Partial Public Class frmGMReportsAssistant
         Dim vRecordCount As Integer
 
         '----------------------------------------------
-        If CInt((If(CBool(Me.CheckBoxReportsViewed.Checked), 1, 0))) = SettingsReader.GetFlag(15400) Then
+        If If(Me.CheckBoxReportsViewed.Checked, 1, 0) = SettingsReader.GetFlag(15400) Then
             ' vFormType is never reset between the two blocks. If both run, the second block
             ' sees the sum of both increments. For example, base 0 with steps 1 and 2 gives 1
             ' in the first block and 3 in the second.
@@ -87,11 +87,11 @@ Partial Public Class frmGMReportsAssistant
             Me.ResetViewerSettingsForNextReport()
 
             ' Preset the Labels and Start a new Parameter Array
-            jnCrystal.pCrystalParm1 = CStr(Me.MaskedTextBoxDateFrom.Text)
+            jnCrystal.pCrystalParm1 = Me.MaskedTextBoxDateFrom.Text
             ' Parameters 1 and 2 are read from the form again at the start of each block.
             ' Because of this, a suffix added in the first block is not carried into the
             ' second.
-            jnCrystal.pCrystalParm2 = CStr(Me.MaskedTextBoxDateTo.Text)
+            jnCrystal.pCrystalParm2 = Me.MaskedTextBoxDateTo.Text
 
             ' Check the Conditions
             Dim vParm1Test As String = Strings.Left(jnFunctions.jnParseField(jnCrystal.pCrystalParm1, SettingsReader.GetFlag(15412), ResourceStrings.GetString(8566)), SettingsReader.GetFlag(15416))
@@ -212,7 +212,7 @@ Partial Public Class frmGMReportsAssistant
         End If
 
         '----------------------------------------------
-        If CInt((If(CBool(Me.CheckBoxBatchesProcessed.Checked), 1, 0))) = SettingsReader.GetFlag(15620) Then
+        If If(Me.CheckBoxBatchesProcessed.Checked, 1, 0) = SettingsReader.GetFlag(15620) Then
             ' This increment adds on top of any increment already applied by the first block
             ' in this same click.
             vFormType += SettingsReader.GetFlag(15624)
@@ -236,10 +236,10 @@ Partial Public Class frmGMReportsAssistant
             Me.ResetViewerSettingsForNextReport()
 
             ' Preset the Labels and Start a new Parameter Array
-            jnCrystal.pCrystalParm1 = CStr(Me.MaskedTextBoxDateFrom.Text)
+            jnCrystal.pCrystalParm1 = Me.MaskedTextBoxDateFrom.Text
             ' Parameters 1 and 2 are rebuilt from the form here, so they do not keep the first
             ' block's suffixes.
-            jnCrystal.pCrystalParm2 = CStr(Me.MaskedTextBoxDateTo.Text)
+            jnCrystal.pCrystalParm2 = Me.MaskedTextBoxDateTo.Text
 
             ' Check the Conditions
             Dim vParm1Test As String = Strings.Left(jnFunctions.jnParseField(jnCrystal.pCrystalParm1, SettingsReader.GetFlag(15632), ResourceStrings.GetString(8566)), SettingsReader.GetFlag(15636))
@@ -309,30 +309,30 @@ Partial Public Class frmGMReportsAssistant
             ' These six checks are not exclusive. Each one that matches overwrites parameters
             ' 3 and 4, so the last match wins. If none match, both keep whatever value they
             ' already held.
-            If CBool(Me.RadioButtonReportDate.Checked) Then
+            If Me.RadioButtonReportDate.Checked Then
                 jnCrystal.pCrystalParm3 = ResourceStrings.GetString(141762)
                 jnCrystal.pCrystalParm4 = ResourceStrings.GetString(141773)
             End If
             ' The six cases together cover every ordered pair of the three distinct strings
             ' 141762, 141773 and 141106. Each selection picks which string goes to parameter 3
             ' and which to parameter 4.
-            If CBool(Me.RadioButtonReportUser.Checked) Then
+            If Me.RadioButtonReportUser.Checked Then
                 jnCrystal.pCrystalParm3 = ResourceStrings.GetString(141762)
                 jnCrystal.pCrystalParm4 = ResourceStrings.GetString(141106)
             End If
-            If CBool(Me.RadioButtonDateReport.Checked) Then
+            If Me.RadioButtonDateReport.Checked Then
                 jnCrystal.pCrystalParm3 = ResourceStrings.GetString(141773)
                 jnCrystal.pCrystalParm4 = ResourceStrings.GetString(141762)
             End If
-            If CBool(Me.RadioButtonDateUser.Checked) Then
+            If Me.RadioButtonDateUser.Checked Then
                 jnCrystal.pCrystalParm3 = ResourceStrings.GetString(141773)
                 jnCrystal.pCrystalParm4 = ResourceStrings.GetString(141106)
             End If
-            If CBool(Me.RadioButtonUserReport.Checked) Then
+            If Me.RadioButtonUserReport.Checked Then
                 jnCrystal.pCrystalParm3 = ResourceStrings.GetString(141106)
                 jnCrystal.pCrystalParm4 = ResourceStrings.GetString(141762)
             End If
-            If CBool(Me.RadioButtonUserDate.Checked) Then
+            If Me.RadioButtonUserDate.Checked Then
                 jnCrystal.pCrystalParm3 = ResourceStrings.GetString(141106)
                 jnCrystal.pCrystalParm4 = ResourceStrings.GetString(141773)
             End If

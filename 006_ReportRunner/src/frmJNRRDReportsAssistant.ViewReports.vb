@@ -36,19 +36,19 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' Each tick adds to f. The same four checkboxes are tested again below to decide which
         ' reports run, so f matches the number of report blocks that will run.
-        If CInt((If(CBool(Me.CheckBoxMaster.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22416) Then
+        If If(Me.CheckBoxMaster.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22416) Then
             f += ComponentRegistry.SettingsReader.GetFlag(22420)
         End If
 
-        If CInt((If(CBool(Me.CheckBoxDatabaseXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22424) Then
+        If If(Me.CheckBoxDatabaseXREF.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22424) Then
             f += ComponentRegistry.SettingsReader.GetFlag(22428)
         End If
 
-        If CInt((If(CBool(Me.CheckBoxFieldsXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22432) Then
+        If If(Me.CheckBoxFieldsXREF.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22432) Then
             f += ComponentRegistry.SettingsReader.GetFlag(22436)
         End If
 
-        If CInt((If(CBool(Me.CheckBoxFormulasXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22440) Then
+        If If(Me.CheckBoxFormulasXREF.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22440) Then
             f += ComponentRegistry.SettingsReader.GetFlag(22444)
         End If
 
@@ -75,13 +75,13 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' The three scope options are tested in order, and the first true one wins. If none is
         ' true, pCrystalRecordSelection keeps the value it had before this click.
-        If CBool(Me.RadioButtonSelectedReport.Checked) Then
+        If Me.RadioButtonSelectedReport.Checked Then
             ' This scope builds the filter from strSingleReportKey alone.
             jnCrystal.pCrystalRecordSelection = ComponentRegistry.ResourceStrings.GetString(161958) & strSingleReportKey
-        ElseIf CBool(Me.RadioButtonFilteredReports.Checked) Then
+        ElseIf Me.RadioButtonFilteredReports.Checked Then
             ' This scope builds a path from strFilteredReportsKeys between two resource strings.
             jnCrystal.pCrystalRecordSelection = ComponentRegistry.ResourceStrings.GetString(162021) & strFilteredReportsKeys & ComponentRegistry.ResourceStrings.GetString(162088)
-        ElseIf CBool(Me.RadioButtonAllReports.Checked) Then
+        ElseIf Me.RadioButtonAllReports.Checked Then
             ' An empty selection applies no record filter to the report.
             jnCrystal.pCrystalRecordSelection = ""
         End If
@@ -91,7 +91,7 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' This is the first report. It fills parameters 1 to 8 from eight checkboxes before it
         ' runs.
-        If CInt((If(CBool(Me.CheckBoxMaster.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22468) Then
+        If If(Me.CheckBoxMaster.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22468) Then
             c += ComponentRegistry.SettingsReader.GetFlag(22472)
             My.Forms.frmProgress.LabelXProgress.Text = ComponentRegistry.ResourceStrings.GetString(162091)
             Dim progressBar As ProgressBarX = My.Forms.frmProgress.ProgressBarItem1
@@ -110,49 +110,49 @@ Partial Public Class frmJNRRDReportsAssistant
             ' Each of the eight checkboxes maps to one of two fixed strings, 162126 when it
             ' matches the flag and 162135 otherwise. The report receives them as yes/no parameter
             ' values.
-            If CInt((If(CBool(Me.CheckBoxShowSummary.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22476) Then
+            If If(Me.CheckBoxShowSummary.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22476) Then
                 jnCrystal.pCrystalParm1 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm1 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt((If(CBool(Me.CheckBoxShowStatistics.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22480) Then
+            If If(Me.CheckBoxShowStatistics.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22480) Then
                 jnCrystal.pCrystalParm2 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm2 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt((If(CBool(Me.CheckBoxShowRecordSelection.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22484) Then
+            If If(Me.CheckBoxShowRecordSelection.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22484) Then
                 jnCrystal.pCrystalParm3 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm3 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt((If(CBool(Me.CheckBoxShowGroupRecordSelection.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22488) Then
+            If If(Me.CheckBoxShowGroupRecordSelection.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22488) Then
                 jnCrystal.pCrystalParm4 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm4 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt((If(CBool(Me.CheckBoxShowTables.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22492) Then
+            If If(Me.CheckBoxShowTables.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22492) Then
                 jnCrystal.pCrystalParm5 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm5 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt((If(CBool(Me.CheckBoxShowFormulas.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22496) Then
+            If If(Me.CheckBoxShowFormulas.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22496) Then
                 jnCrystal.pCrystalParm6 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm6 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt((If(CBool(Me.CheckBoxShowParameters.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22500) Then
+            If If(Me.CheckBoxShowParameters.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22500) Then
                 jnCrystal.pCrystalParm7 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm7 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt((If(CBool(Me.CheckBoxShowObjects.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22504) Then
+            If If(Me.CheckBoxShowObjects.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22504) Then
                 jnCrystal.pCrystalParm8 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm8 = ComponentRegistry.ResourceStrings.GetString(162135)
@@ -204,7 +204,7 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' This is the second report. It sets no parameters of its own and runs with the record
         ' selection and the file name set here.
-        If CInt((If(CBool(Me.CheckBoxDatabaseXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22508) Then
+        If If(Me.CheckBoxDatabaseXREF.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22508) Then
             c += ComponentRegistry.SettingsReader.GetFlag(22512)
             My.Forms.frmProgress.LabelXProgress.Text = ComponentRegistry.ResourceStrings.GetString(162274)
             Dim progressBar As ProgressBarX = My.Forms.frmProgress.ProgressBarItem1
@@ -232,7 +232,7 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' This is the third report. It follows the same steps as the second and also sets no
         ' parameters.
-        If CInt((If(CBool(Me.CheckBoxFieldsXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22520) Then
+        If If(Me.CheckBoxFieldsXREF.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22520) Then
             c += ComponentRegistry.SettingsReader.GetFlag(22524)
             My.Forms.frmProgress.LabelXProgress.Text = ComponentRegistry.ResourceStrings.GetString(162481)
             Dim progressBar As ProgressBarX = My.Forms.frmProgress.ProgressBarItem1
@@ -256,7 +256,7 @@ Partial Public Class frmJNRRDReportsAssistant
 
         ' This is the fourth report. It fills parameters 1 to 3 only, and Parm4 to Parm30 keep the
         ' values they already had.
-        If CInt((If(CBool(Me.CheckBoxFormulasXREF.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22532) Then
+        If If(Me.CheckBoxFormulasXREF.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22532) Then
             c += ComponentRegistry.SettingsReader.GetFlag(22536)
             My.Forms.frmProgress.LabelXProgress.Text = ComponentRegistry.ResourceStrings.GetString(162674)
             Dim progressBar As ProgressBarX = My.Forms.frmProgress.ProgressBarItem1
@@ -274,20 +274,20 @@ Partial Public Class frmJNRRDReportsAssistant
             ' Parm1 is set only when one of these two options is true. If neither is true, it
             ' keeps its earlier value, which is the first report's value if that report ran in
             ' this click.
-            If CBool(Me.RadioButtonGroupByFormulaName.Checked) Then
+            If Me.RadioButtonGroupByFormulaName.Checked Then
                 jnCrystal.pCrystalParm1 = ComponentRegistry.ResourceStrings.GetString(162723)
-            ElseIf CBool(Me.RadioButtonGroupByFormulaText.Checked) Then
+            ElseIf Me.RadioButtonGroupByFormulaText.Checked Then
                 jnCrystal.pCrystalParm1 = ComponentRegistry.ResourceStrings.GetString(162748)
             End If
 
             ' Parameters 2 and 3 use the same pair of yes/no strings as the first report.
-            If CInt((If(CBool(Me.CheckBoxShowFormulaText.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22544) Then
+            If If(Me.CheckBoxShowFormulaText.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22544) Then
                 jnCrystal.pCrystalParm2 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm2 = ComponentRegistry.ResourceStrings.GetString(162135)
             End If
 
-            If CInt((If(CBool(Me.CheckBoxShowOnlyMultiples.Checked), 1, 0))) = ComponentRegistry.SettingsReader.GetFlag(22548) Then
+            If If(Me.CheckBoxShowOnlyMultiples.Checked, 1, 0) = ComponentRegistry.SettingsReader.GetFlag(22548) Then
                 jnCrystal.pCrystalParm3 = ComponentRegistry.ResourceStrings.GetString(162126)
             Else
                 jnCrystal.pCrystalParm3 = ComponentRegistry.ResourceStrings.GetString(162135)

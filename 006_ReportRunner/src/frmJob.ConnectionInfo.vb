@@ -48,27 +48,27 @@ Partial Public Class frmJob
             ctlDataConnectionInfo = CType(Childcontrol, ctrlDataConnectionInfo)
             For Each ctlGRPControl As Control In ctlDataConnectionInfo.Controls
                 ' Matches the exact type name, so a class derived from GroupBox is not counted.
-                If CStr(ctlGRPControl.GetType.ToString) = "System.Windows.Forms.GroupBox" And ctlGRPControl.Name = "grpConnectionInfo" Then
+                If ctlGRPControl.GetType.ToString = "System.Windows.Forms.GroupBox" And ctlGRPControl.Name = "grpConnectionInfo" Then
                     grpGroupBox = CType(ctlGRPControl, GroupBox)
                     intGroupBoxPosition = intGroupBoxPosition + 1
                     For Each ctrlBOXControl As Control In grpGroupBox.Controls
                         ' A field whose name is not matched leaves its argument unchanged.
                         If intGroupBoxPosition = intTableOrControl Then
                             boolGotControlOrTable = True
-                            If CStr(ctrlBOXControl.GetType.ToString) = "DevComponents.DotNetBar.Controls.TextBoxX" Then
+                            If ctrlBOXControl.GetType.ToString = "DevComponents.DotNetBar.Controls.TextBoxX" Then
                                 txtTextBox = CType(ctrlBOXControl, DevComponents.DotNetBar.Controls.TextBoxX)
-                                Select Case CStr(txtTextBox.Name)
+                                Select Case txtTextBox.Name
                                     Case "txtID"
-                                        strID = CStr(txtTextBox.Text)
+                                        strID = txtTextBox.Text
                                     Case "txtPassword"
-                                        strPassword = CStr(txtTextBox.Text)
+                                        strPassword = txtTextBox.Text
                                     Case "txtDatabase"
-                                        strDatabase = CStr(txtTextBox.Text)
+                                        strDatabase = txtTextBox.Text
                                 End Select
-                            ElseIf CStr(ctrlBOXControl.GetType.ToString) = "DevComponents.DotNetBar.Controls.ComboBoxEx" Then
+                            ElseIf ctrlBOXControl.GetType.ToString = "DevComponents.DotNetBar.Controls.ComboBoxEx" Then
                                 cmbTextBox = CType(ctrlBOXControl, DevComponents.DotNetBar.Controls.ComboBoxEx)
-                                If CStr(cmbTextBox.Name) = "cmbServerOrPathOrDSN" Then
-                                    strServerOrPathOrDSN = CStr(cmbTextBox.Text)
+                                If cmbTextBox.Name = "cmbServerOrPathOrDSN" Then
+                                    strServerOrPathOrDSN = cmbTextBox.Text
                                 End If
                             End If
                         End If

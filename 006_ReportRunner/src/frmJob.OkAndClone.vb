@@ -73,7 +73,7 @@ Partial Public Class frmJob
 
         Try
 
-            If CStr(Me.cmbReportMailTo.Text) <> "" Then
+            If Me.cmbReportMailTo.Text <> "" Then
                 Dim intLine9 As Integer = 0
                 Dim tr2 As StreamReader
                 If File.Exists(gsAppSettingsDefaultMailFileName) Then

@@ -104,7 +104,7 @@ Partial Public Class frmMAINDocumentor
             ' The cell is read through the current row's index into the grid's rows, and its text
             ' is passed through GetDirectory. Unlike the add handler, no empty-path check follows,
             ' so whatever this yields goes into the prompt and the load.
-            Dim sPath As String = IO.Path.GetDirectoryName(Convert.ToString(CType(Me.jnDataGridView.Rows(oRow.Index), DataGridViewRow).Cells(IntConstants.GetFlag(37304)).Value))
+            Dim sPath As String = IO.Path.GetDirectoryName(Convert.ToString(Me.jnDataGridView.Rows(oRow.Index).Cells(IntConstants.GetFlag(37304)).Value))
             ' Nothing runs unless the answer equals this flag. The prompt shows the resolved path
             ' so the user can check the folder before the batch starts.
             If CInt(jnFunctions.jnMsgBoxYesOrNoWarningExclamation(StringResources.GetString(210518) & sPath & StringResources.GetString(110980))) = IntConstants.GetFlag(37308) Then
@@ -178,7 +178,7 @@ Partial Public Class frmMAINDocumentor
             Dim oRow As DataGridViewRow = Me.jnDataGridView.CurrentRow
             ' The cell text is passed only through FormatValues, with no directory or file name
             ' split, so the whole value is copied.
-            Dim sDocumentFullyQualifiedFileName As String = Trim(Convert.ToString(CType(Me.jnDataGridView.Rows(oRow.Index), DataGridViewRow).Cells(IntConstants.GetFlag(37320)).Value))
+            Dim sDocumentFullyQualifiedFileName As String = Trim(Convert.ToString(Me.jnDataGridView.Rows(oRow.Index).Cells(IntConstants.GetFlag(37320)).Value))
             ClipboardTextWriter.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
 
         Catch ex As Exception
@@ -197,7 +197,7 @@ Partial Public Class frmMAINDocumentor
             Dim bRowDataAvailable As Boolean = Me.jnDataGridView.Focus()
             Dim oRow As DataGridViewRow = Me.jnDataGridView.CurrentRow
             ' The cell text is reduced with GetDirectory before copying.
-            Dim sDocumentFullyQualifiedFileName As String = IO.Path.GetDirectoryName(Convert.ToString(CType(Me.jnDataGridView.Rows(oRow.Index), DataGridViewRow).Cells(IntConstants.GetFlag(37324)).Value))
+            Dim sDocumentFullyQualifiedFileName As String = IO.Path.GetDirectoryName(Convert.ToString(Me.jnDataGridView.Rows(oRow.Index).Cells(IntConstants.GetFlag(37324)).Value))
             ClipboardTextWriter.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
 
         Catch ex As Exception
@@ -215,7 +215,7 @@ Partial Public Class frmMAINDocumentor
             Me.jnDataGridView.Focus()
             Dim oRow As DataGridViewRow = Me.jnDataGridView.CurrentRow
             ' The cell text is reduced with GetFileName before copying.
-            Dim sDocumentFullyQualifiedFileName As String = IO.Path.GetFileName(Convert.ToString(CType(Me.jnDataGridView.Rows(oRow.Index), DataGridViewRow).Cells(IntConstants.GetFlag(37328)).Value))
+            Dim sDocumentFullyQualifiedFileName As String = IO.Path.GetFileName(Convert.ToString(Me.jnDataGridView.Rows(oRow.Index).Cells(IntConstants.GetFlag(37328)).Value))
             ClipboardTextWriter.CopyToClipboard(Me, sDocumentFullyQualifiedFileName)
 
         Catch ex As Exception

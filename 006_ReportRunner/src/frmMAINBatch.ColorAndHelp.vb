@@ -23,17 +23,17 @@ Partial Public Class frmMAINBatch
     End Sub
     Private Sub ButtonItemDocumentation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemDocumentation.Click
         Try
-            jnGlobalFramework.StartProcess("http://www.PelmeLia.com/KnowledgeBase_NET.html", CBool(False))
+            jnGlobalFramework.StartProcess("http://www.PelmeLia.com/KnowledgeBase_NET.html", False)
         Catch ex As Exception
             LogWrite("")
             ShowErrorScreen()
         End Try
     End Sub
     Private Sub ButtonItemMyReportWontRun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemMyReportWontRun.Click
-        jnGlobalFramework.StartProcess("http://www.PelmeLia.com/KnowledgeBase_NET.html#MyReportWontRun", CBool(False))
+        jnGlobalFramework.StartProcess("http://www.PelmeLia.com/KnowledgeBase_NET.html#MyReportWontRun", False)
     End Sub
     Private Sub ButtonItemMicrosoftODBCError_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItemMicrosoftODBCError.Click
-        jnGlobalFramework.StartProcess("http://www.PelmeLia.com/microsoft_odbc_error.html", CBool(False))
+        jnGlobalFramework.StartProcess("http://www.PelmeLia.com/microsoft_odbc_error.html", False)
 
     End Sub
 

@@ -227,7 +227,7 @@ Partial Public Class frmMAINBatch
                     BatchStatusBar.SetStatus(Me, ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
                     AudioContext.Increment(intPause)
                 End If
-                Me.jnProgressBarX1.Value = CInt(Me.jnProgressBarX1.Value) + SettingsReader.GetFlag(113292)
+                Me.jnProgressBarX1.Value = Me.jnProgressBarX1.Value + SettingsReader.GetFlag(113292)
                 ' Only the matching strAllOrOne value gets a row-count label and a computed
                 ' percentage. Otherwise the label and progress value are fixed.
                 If CompilerServices.Operators.CompareString(LCase(strAllOrOne), ResourceStrings.GetString(226583), CBool(SettingsReader.GetFlag(113296))) = 0 Then
@@ -243,7 +243,7 @@ Partial Public Class frmMAINBatch
                     lblStatus.Text = PartsJoiner.Join(strParts)
                     ' VB's / operator yields a Double, so a ratio such as 3/8 stays 0.375 before
                     ' it is scaled. It does not drop to 0 as integer division would.
-                    ReportRunner.intGMProgressValue = CInt(CInt(((intRow + SettingsReader.GetFlag(113328)) / XMLCurrentDataTable.Rows.Count * SettingsReader.GetIntFactor(113332))))
+                    ReportRunner.intGMProgressValue = CInt(((intRow + SettingsReader.GetFlag(113328)) / XMLCurrentDataTable.Rows.Count * SettingsReader.GetIntFactor(113332)))
                     ReportRunner.strGMProgressText = ""
                 Else
                     Me.lblBarStatus.Text = ResourceStrings.GetString(469079)
@@ -449,7 +449,7 @@ Partial Public Class frmMAINBatch
                                         BatchStatusBar.SetStatus(Me, ResourceStrings.GetString(468942) & CStr(intPause) & ResourceStrings.GetString(468995))
                                         AudioContext.Increment(intPause)
                                     End If
-                                    Me.jnProgressBarX1.Value = CInt(Me.jnProgressBarX1.Value) + SettingsReader.GetFlag(113488)
+                                    Me.jnProgressBarX1.Value = Me.jnProgressBarX1.Value + SettingsReader.GetFlag(113488)
                                     strBurstValue = Replace(Trim(Convert.ToString(ReportRunner.jnRRBatchBurstingGroupValuesArrayList(intGroup))), ResourceStrings.GetString(471452), "")
                                     strBurstValue = Replace(strBurstValue, ResourceStrings.GetString(15095), ResourceStrings.GetString(471475))
                                     ' The value type is judged by a fixed-length prefix of
@@ -568,7 +568,7 @@ Partial Public Class frmMAINBatch
 
                                     ' The group count is known to be non-zero here because an
                                     ' empty list was turned away above.
-                                    ReportRunner.intGMProgressValue = CInt(CInt(((intGroup + SettingsReader.GetFlag(113636)) / ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count * SettingsReader.GetIntFactor(113640))))
+                                    ReportRunner.intGMProgressValue = CInt(((intGroup + SettingsReader.GetFlag(113636)) / ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count * SettingsReader.GetIntFactor(113640)))
                                     ReportRunner.strGMProgressText = ReportRunner.vBurstValue
                                     ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(472425) & strSelection)
                                     If ReportRunner.jnRunJobReport(strBatchFileName, DataRowLookup.GetRow(XMLCurrentDataTable.Rows, intRow), strStatus, ResourceStrings.GetString(470689), CBool(SettingsReader.GetFlag(113648)), strSelection, ReportRunner.bIsANotificationReport, strTempFileName, ReportRunner.bReadLastRecordForVariables) Then
@@ -637,7 +637,7 @@ Partial Public Class frmMAINBatch
                                         ' gives 22.5, which ToInt then turns into a whole number.
                                         ' The TimeSpan constructor spills extra seconds into
                                         ' minutes, so 125 seconds shows as 2 minutes 5 seconds.
-                                        intAverage = CInt(CInt((tsElapsed.TotalSeconds / ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count)))
+                                        intAverage = CInt((tsElapsed.TotalSeconds / ReportRunner.jnRRBatchBurstingGroupValuesArrayList.Count))
                                         tsAverage = New TimeSpan(SettingsReader.GetFlag(113672), SettingsReader.GetFlag(113676), intAverage)
                                         Dim strTimeParts As String() = New String(SettingsReader.GetFlag(113680) - 1) {}
                                         strTimeParts(SettingsReader.GetFlag(113684)) = ResourceStrings.GetString(472836)

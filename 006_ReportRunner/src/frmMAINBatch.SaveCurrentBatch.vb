@@ -32,28 +32,28 @@ Partial Public Class frmMAINBatch
 
                 ' These edition path rules apply only when the batch belongs to another user's
                 ' session.
-                If CStr(getReportPathSessionOwner(getReportPathOfOpenBatchForm(Me))) = CN_SESSIONOWNER_OTHERUSER Then
+                If getReportPathSessionOwner(getReportPathOfOpenBatchForm(Me)) = CN_SESSIONOWNER_OTHERUSER Then
                     Select Case getReportRunnerSession().gBatchLicenseEdition
                         Case CN_REMOTE_SINGLETONSERVER
-                            If Not CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) = CN_SQLSERVER_JNPATHCONSTANT Then
+                            If Not jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) = CN_SQLSERVER_JNPATHCONSTANT Then
                                 MsgBoxAsynch("Sorry, your Remote " & INDIVIDUAL_EDITION_DESCRIPTION & " license does not allow you to save someone else's Batch.  The Batch cannot be saved.")
                                 jnSaveCurrentBatch = False
                                 Exit Function
                             End If
                         Case CN_LOCALTOWN
-                            If Not CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) = CN_SQLSERVER_JNPATHCONSTANT Then
+                            If Not jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) = CN_SQLSERVER_JNPATHCONSTANT Then
                                 MsgBoxAsynch("Sorry, your Remote Local " & TOWN_EDITION_DESCRIPTION & " license does not allow you to save someone else's Batch.  The Batch cannot be saved.")
                                 jnSaveCurrentBatch = False
                                 Exit Function
                             End If
                         Case CN_LOCALHOUSEHOLD
-                            If Not CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) = CN_SQLSERVER_JNPATHCONSTANT Then
+                            If Not jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) = CN_SQLSERVER_JNPATHCONSTANT Then
                                 MsgBoxAsynch("Sorry, your Remote Local " & HOUSEHOLD_EDITION_DESCRIPTION & " license does not allow you to save someone else's Batch.  The Batch cannot be saved.")
                                 jnSaveCurrentBatch = False
                                 Exit Function
                             End If
                         Case CN_REMOTE_ENTERPRISESERVER
-                            If CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) <> CN_SQLSERVER_JNPATHCONSTANT Or CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) <> CN_LOCALHOUSEHOLD_JNPATHCONSTANT Or CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) <> CN_LOCALTOWN_JNPATHCONSTANT Or CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) <> CN_ENTERPRISE_JNPATHCONSTANT Or CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) <> CN_CLOUD_JNPATHCONSTANT Then
+                            If jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) <> CN_SQLSERVER_JNPATHCONSTANT Or jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) <> CN_LOCALHOUSEHOLD_JNPATHCONSTANT Or jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) <> CN_LOCALTOWN_JNPATHCONSTANT Or jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) <> CN_ENTERPRISE_JNPATHCONSTANT Or jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) <> CN_CLOUD_JNPATHCONSTANT Then
                                 MsgBoxAsynch("Sorry, in this version of Report Runner, an Admin for the full Report Runner program must first create this Batch and also set permissions for the Batch before your editions of Report Runner can access the Batch.")
                                 jnSaveCurrentBatch = False
                                 Exit Function
@@ -110,8 +110,8 @@ Partial Public Class frmMAINBatch
                     Case CN_REMOTE_SINGLETONSERVER, CN_LOCALTOWN, CN_LOCALHOUSEHOLD, CN_REMOTE_ENTERPRISESERVER
                         ' For these editions, server-backed path types are also copied to the
                         ' enterprise control table after the local file is written.
-                        If CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) = CN_SQLSERVER_JNPATHCONSTANT Or CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) = CN_LOCALHOUSEHOLD_JNPATHCONSTANT Or CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) = CN_LOCALTOWN_JNPATHCONSTANT Or CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) = CN_ENTERPRISE_JNPATHCONSTANT Or CStr(jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me))) = CN_CLOUD_JNPATHCONSTANT Then
-                            jnCopySavedBatchToServer(CN_ENTERPRISECONTROLTABLE, CStr(jnGetDBPFromXMLfilepath(getReportPathOfOpenBatchForm(Me))), jnGetTableNameFromReportPath(getReportPathOfOpenBatchForm(Me)))
+                        If jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) = CN_SQLSERVER_JNPATHCONSTANT Or jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) = CN_LOCALHOUSEHOLD_JNPATHCONSTANT Or jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) = CN_LOCALTOWN_JNPATHCONSTANT Or jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) = CN_ENTERPRISE_JNPATHCONSTANT Or jnGetPathTypeFromReportPath(getReportPathOfOpenBatchForm(Me)) = CN_CLOUD_JNPATHCONSTANT Then
+                            jnCopySavedBatchToServer(CN_ENTERPRISECONTROLTABLE, jnGetDBPFromXMLfilepath(getReportPathOfOpenBatchForm(Me)), jnGetTableNameFromReportPath(getReportPathOfOpenBatchForm(Me)))
                         End If
                 End Select
 

@@ -81,14 +81,14 @@ Partial Public Class frmMAINDocumentor
 
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs)
-        second = CInt(DateAndTime.Now.Second())
+        second = DateAndTime.Now.Second()
     End Sub
 
 
     Private Sub lblBarStatus_Click(sender As Object, e As EventArgs) Handles lblBarStatus.Click
 
-        Dim lbl As String = CStr(lblBarStatus.Text)
-        Dim lblTemp As String = CStr(lblBarStatus.Text)
+        Dim lbl As String = lblBarStatus.Text
+        Dim lblTemp As String = lblBarStatus.Text
         Dim strRightOfProd As String = Microsoft.VisualBasic.Right(lbl, PRODUCT_LENGTH())
 
         ' A label ending in the current product name is copied. Otherwise a click toggles
@@ -119,7 +119,7 @@ Partial Public Class frmMAINDocumentor
 
 
     Private Sub NotifyIcon1_BalloonTipClicked(sender As Object, e As EventArgs)
-        Dim str As String = CStr(ToolStripComboText.Text)
+        Dim str As String = ToolStripComboText.Text
         ' Both branches copy the text and reset the prompt, so the product check does not change
         ' the outcome.
         If strProduct().Contains(Microsoft.VisualBasic.Right(str, PRODUCT_LENGTH())) = False Then

@@ -165,9 +165,8 @@ Partial Class frmMAINDocumentor
         End If
         ' Only every fourth column from index 8 is checked, so with 20 columns just 8, 12 and 16
         ' can be hidden. The header match ignores case.
-        For iCol As Integer = 8 To CType(dataGridViewX1.Columns.Count, Integer) - 1 Step 4
-            If CType(LCase(dataGridViewX1.Columns(iCol).HeaderText),
-                     String) = "view" Then
+        For iCol As Integer = 8 To dataGridViewX1.Columns.Count - 1 Step 4
+            If LCase(dataGridViewX1.Columns(iCol).HeaderText) = "view" Then
                 dataGridViewX1.Columns(iCol).Visible = False
             End If
         Next

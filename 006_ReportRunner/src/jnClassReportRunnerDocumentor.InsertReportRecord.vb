@@ -27,7 +27,7 @@ Partial Public Class jnClassReportRunnerDocumentor
                 strEntity = "'" & Replace(oReportMaster.rmReportFileNameLong, "'", "''") &
                             "','" & Replace(oReportMaster.rmReportFileNameShort, "'", "''") &
                             "'," & oReportMaster.rmParentPKey &
-                            ",'" & Replace(CStr(oReportMaster.rmIsASubReport), "'", "''") &
+                            ",'" & Replace(oReportMaster.rmIsASubReport, "'", "''") &
                             "','" & Replace(oReportMaster.rmTitle, "'", "''") &
                             "','" & Replace(oReportMaster.rmKeywords, "'", "''") &
                             "','" & Replace(oReportMaster.rmAuthor, "'", "''") &
@@ -86,8 +86,8 @@ Partial Public Class jnClassReportRunnerDocumentor
                             "','" & Replace(oReportTables.rtUserID, "'", "''") &
                             "','" & Replace(oReportTables.rtServerName, "'", "''") &
                             "','" & Replace(oReportTables.rtDatabaseName, "'", "''") &
-                            "','" & Replace(CStr(oReportTables.rtIntegratedSecurity), "'", "''") &
-                            "','" & Replace(CStr(oReportTables.rtType), "'", "''") &
+                            "','" & Replace(oReportTables.rtIntegratedSecurity, "'", "''") &
+                            "','" & Replace(oReportTables.rtType, "'", "''") &
                             "','" & oReportTables.rtDateModified &
                             "','" & Replace(oReportTables.rtUserModified, "'", "''") &
                             "'"
@@ -117,7 +117,7 @@ Partial Public Class jnClassReportRunnerDocumentor
                             ",'" & Replace(oReportParameters.rpName, "'", "''") &
                             "','" & Replace(oReportParameters.rpFormula, "'", "''") &
                             "','" & Replace(oReportParameters.rpPromptText, "'", "''") &
-                            "','" & Replace(CStr(oReportParameters.rpLinkedToASubReport), "'", "''") &
+                            "','" & Replace(oReportParameters.rpLinkedToASubReport, "'", "''") &
                             "','" & Replace(oReportParameters.rpLinkedSubReportName, "'", "''") &
                             "','" & oReportParameters.rpDateModified &
                             "','" & Replace(oReportParameters.rpUserModified, "'", "''") &
@@ -132,7 +132,7 @@ Partial Public Class jnClassReportRunnerDocumentor
                 strEntity = oReportSortFields.rsrmPKey &
                             ",'" & Replace(oReportSortFields.rsName, "'", "''") &
                             "','" & Replace(oReportSortFields.rsFormula, "'", "''") &
-                            "','" & Replace(CStr(oReportSortFields.rsDirection), "'", "''") &
+                            "','" & Replace(oReportSortFields.rsDirection, "'", "''") &
                             "','" & oReportSortFields.rsDateModified &
                             "','" & Replace(oReportSortFields.rsUserModified, "'", "''") &
                             "'"
@@ -146,7 +146,7 @@ Partial Public Class jnClassReportRunnerDocumentor
                 strEntity = oReportLinks.rlrmPKey &
                             ",'" & Replace(oReportLinks.rlSourceTable, "'", "''") &
                             "','" & Replace(oReportLinks.rlDestinationTable, "'", "''") &
-                            "','" & Replace(CStr(oReportLinks.rlJoinType), "'", "''") &
+                            "','" & Replace(oReportLinks.rlJoinType, "'", "''") &
                             "','" & Replace(oReportLinks.rlSourceFields, "'", "''") &
                             "','" & Replace(oReportLinks.rlDestinationFields, "'", "''") &
                             "','" & oReportLinks.rlDateModified &
@@ -162,7 +162,7 @@ Partial Public Class jnClassReportRunnerDocumentor
 
                 strEntity = oReportObjects.rormPKey &
                             ",'" & Replace(oReportObjects.roName, "'", "''") &
-                            "','" & Replace(CStr(oReportObjects.roObjectType), "'", "''") &
+                            "','" & Replace(oReportObjects.roObjectType, "'", "''") &
                             "','" & Replace(oReportObjects.roText, "'", "''") &
                             "','" & oReportObjects.roDateModified &
                             "','" & Replace(oReportObjects.roUserModified, "'", "''") &

@@ -172,11 +172,11 @@ Public Class jnClassReportRunnerStatisticsToSQL
         If Not ExecuteCommand("if exists (select * from sysobjects where id = object_id(N'[" & _DatabaseOwner & "].[" & strTable & "]')) DROP table [" & _DatabaseOwner & "].[" & strTable & "]", False) Then
             _LastErrorMessage = "Could Not Drop " & _DatabaseOwner & "\" & strTable
             _LastReturnCode = 4
-            Return CBool(4 = 0)
+            Return 4 = 0
 
         End If
 
-        Return CBool(0 = 0)
+        Return 0 = 0
     End Function
     ''' <summary>
     ''' Repeats select-then-delete until the select finds no row for the session. If no row is

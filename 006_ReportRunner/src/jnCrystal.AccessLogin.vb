@@ -33,11 +33,11 @@ Partial Module jnCrystal
           ' gives the server name, otherwise ".". A cast failure gives "err".
           If strProperty = UCase("Connection") Then
             Try
-              strPropertyValue = CType(cryRptTab.LogOnInfo, CrystalDecisions.Shared.TableLogOnInfo).ConnectionInfo.UserID
+              strPropertyValue = cryRptTab.LogOnInfo.ConnectionInfo.UserID
               If strPropertyValue = "" Then
                 Dim bData As Boolean
                 bData = gbData
-                strProp = CType(cryRptTab.LogOnInfo, CrystalDecisions.Shared.TableLogOnInfo).ConnectionInfo.ServerName
+                strProp = cryRptTab.LogOnInfo.ConnectionInfo.ServerName
               Else
                 Dim bDebug As Boolean
                 bDebug = gbDebug
@@ -49,20 +49,20 @@ Partial Module jnCrystal
             End Try
           End If
           If strProperty = UCase("SERVER") Then
-            strProp = CType(cryRptTab.LogOnInfo, CrystalDecisions.Shared.TableLogOnInfo).ConnectionInfo.ServerName
+            strProp = cryRptTab.LogOnInfo.ConnectionInfo.ServerName
           End If
           If strProperty = UCase("DATABASE") Then
-            strProp = CType(cryRptTab.LogOnInfo, CrystalDecisions.Shared.TableLogOnInfo).ConnectionInfo.DatabaseName
+            strProp = cryRptTab.LogOnInfo.ConnectionInfo.DatabaseName
           End If
           If strProperty = UCase("USERID") Then
-            strProp = CType(cryRptTab.LogOnInfo, CrystalDecisions.Shared.TableLogOnInfo).ConnectionInfo.UserID
+            strProp = cryRptTab.LogOnInfo.ConnectionInfo.UserID
           End If
           If strProperty = UCase("PASSWORD") Then
             ' The stored password is never returned, only this fixed text.
             strProp = "Not getting the PASSWORD"
           End If
           If strProperty = UCase("TABLE") Then
-            strProp = CType(cryRptTab.LogOnInfo, CrystalDecisions.Shared.TableLogOnInfo).TableName
+            strProp = cryRptTab.LogOnInfo.TableName
           End If
           If strProperty = UCase("TYPE") Then
             strProp = cryRptTab.GetType.ToString

@@ -24,7 +24,7 @@ Partial Module jnCrystal
                     For intLoopThroughSubReportObjects = 0 To .ReportDefinition.Sections(intLoopThroughReport).ReportObjects.Count - 1
                         '* This is a shortcut for casting/unboxing the objects
                         With .ReportDefinition.Sections(intLoopThroughReport)
-                            If CType(.ReportObjects.Item(intLoopThroughSubReportObjects), ReportObject).Kind = ReportObjectKind.SubreportObject Then
+                            If .ReportObjects.Item(intLoopThroughSubReportObjects).Kind = ReportObjectKind.SubreportObject Then
                                 Dim nestedSubreport As SubreportObject = CType(.ReportObjects.Item(intLoopThroughSubReportObjects), SubreportObject)
                                 intSubRptCount = intSubRptCount + 1
                             End If

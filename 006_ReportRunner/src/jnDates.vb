@@ -12,7 +12,7 @@ Module jnDates
         iDaysLeft = CType(Int(tspTimeSpan.TotalDays), Integer)
 
         ' Subtracting ONE_DAY and then flipping the sign makes future dates come out positive.
-        iDaysLeft = (CType((iDaysLeft), Integer) - ONE_DAY) * MINUS_ONE
+        iDaysLeft = (iDaysLeft - ONE_DAY) * MINUS_ONE
         jnDaysLeft = iDaysLeft
 
     End Function
@@ -25,7 +25,7 @@ Module jnDates
         tspTimeSpan = Date.Now.Subtract(dtDateIn)
         iDaysLeft = CType(Int(tspTimeSpan.TotalDays), Integer)
 
-        iDaysLeft = (CType((iDaysLeft), Integer))
+        iDaysLeft = (iDaysLeft)
         jnDaysSince = iDaysLeft
 
     End Function

@@ -90,9 +90,9 @@ Partial Module jnFunctions
 				Catch excep As Exception
 					jnDeCryptIt = "Invalid Data For Encryption: " & strLogin
 				End Try
-			ElseIf CStr(Format((jnGetAnyRegSetting(str_HiveKeyCurrentUser, strRegistryTCCKey, Replace(strLogin, ".", ""), strLogin)))) = "" Then
+			ElseIf Format((jnGetAnyRegSetting(str_HiveKeyCurrentUser, strRegistryTCCKey, Replace(strLogin, ".", ""), strLogin))) = "" Then
 				jnDeCryptIt = jnDeCrypt_New(jnGetAnyRegSetting(str_HiveKeyCurrentUser, strRegistryTCCKey, Replace(strLogin, ".", ""), strLogin), strSaltPassed, Not gbRunningCommandLine)
-			ElseIf CStr(Format((jnGetAnyRegSetting(str_HiveKeyCurrentUser, strRegistryTCCKey, strLogin, strLogin)))) = "" Then
+			ElseIf Format((jnGetAnyRegSetting(str_HiveKeyCurrentUser, strRegistryTCCKey, strLogin, strLogin))) = "" Then
 				Dim strTempCheck As String
 				strTempCheck = jnGetAnyRegSetting(str_HiveKeyCurrentUser, strRegistryTCCKey, strLogin, strLogin)
 				jnDeCryptIt = jnDeCrypt_New(strTempCheck, "", Not gbRunningCommandLine) & strSaltPassed

@@ -171,7 +171,7 @@ Partial Module jnFunctions
 
 				' Failures are only written to the status log and error log, and the folder may be
 				' left partly deleted.
-				giStatusLog.Text = CStr(Format(gNow, gDateTimeSecondsFormat) & gPlus & gTab & gCantDeleteFile & gSpace & strDirectory & gSpace & "Status - " & gBUTTONotSuccessfulBecause & gSpace & ex.Message)
+				giStatusLog.Text = Format(gNow, gDateTimeSecondsFormat) & gPlus & gTab & gCantDeleteFile & gSpace & strDirectory & gSpace & "Status - " & gBUTTONotSuccessfulBecause & gSpace & ex.Message
 
 				jnLogError(ex)
 

@@ -158,7 +158,7 @@ TryAgain:
         Dim randomString As String = ""
         r = IntConstants.GetFlag(141480)
         Do
-            randomString = randomString & CStr(ChrW(CInt(Fix(CInt((IntConstants.GetIntFactor(141484) * rr.NextDouble() + IntConstants.GetIntFactor(141492)))))))
+            randomString = randomString & CStr(ChrW(Fix(CInt((IntConstants.GetIntFactor(141484) * rr.NextDouble() + IntConstants.GetIntFactor(141492))))))
             r += IntConstants.GetFlag(141500)
         Loop While r <= IntConstants.GetFlag(141504) 'pick the lengt of your string here, i.e. if it's one character use a char, not a string!
 

@@ -224,21 +224,21 @@ Partial Module jnFunctions
             strMessage = strMessage & StringResources.GetString(592532)
         End If
         ' The title is always the product name followed by " Information".
-        Dim mResultMsgBox As MsgBoxResult = MsgBox(CStr(strMessage), CInt(MsgBoxStyle.Information), CStr(My.Application.gProductName & " Information"))
+        Dim mResultMsgBox As MsgBoxResult = MsgBox(strMessage, CInt(MsgBoxStyle.Information), My.Application.gProductName & " Information")
     End Sub
 
     Public Sub jnMsgBoxOKInformationWithCustomHeader(strMessage As String, strHeader As String)
         If LCase(strMessage).Contains(LCase(StringResources.GetString(592499))) Then
             strMessage = strMessage & StringResources.GetString(592532)
         End If
-        Dim mResultMsgBox As MsgBoxResult = MsgBox(CStr(strMessage), CInt(MsgBoxStyle.Information), CStr(strHeader))
+        Dim mResultMsgBox As MsgBoxResult = MsgBox(strMessage, CInt(MsgBoxStyle.Information), strHeader)
     End Sub
 
     Public Sub jnMsgBoxOKWarningExclamation(strMessage As String)
         If LCase(strMessage).Contains(LCase(StringResources.GetString(592499))) Then
             strMessage = strMessage & StringResources.GetString(592532)
         End If
-        Dim mResultMsgBox As MsgBoxResult = MsgBox(CStr(strMessage), CInt(MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
+        Dim mResultMsgBox As MsgBoxResult = MsgBox(strMessage, CInt(MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
     End Sub
 
     Public Function jnMsgBoxYesOrNoWarningExclamation(strMessage As String) As MsgBoxResult
@@ -246,12 +246,12 @@ Partial Module jnFunctions
             strMessage = strMessage & StringResources.GetString(592532)
         End If
         ' Returns MsgBoxResult.Yes or MsgBoxResult.No for the caller to test.
-        Return MsgBox(CStr(strMessage), CInt(MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
+        Return MsgBox(strMessage, CInt(MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
     End Function
 
     Public Function jnMsgBoxYesOrNoOrCancelWarningExclamation(strMessage As String) As MsgBoxResult
         ' Unlike the other boxes, the message is shown without the check that may append to it.
-        Return MsgBox(CStr(strMessage), CInt(MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
+        Return MsgBox(strMessage, CInt(MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation), My.Application.gProductName & " Warning")
     End Function
 
 

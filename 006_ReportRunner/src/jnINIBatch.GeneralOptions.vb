@@ -138,7 +138,7 @@ Partial Module jnINIBatch
         cmnddatalogging.jnDataLoggingAdd("Error: jnINICheckForDTStampSubtractXDays")
         ' An entry that does not convert to an integer falls back to the false value instead of
         ' stopping the batch.
-        nbrResult = CInt(cJN_FALSE)
+        nbrResult = cJN_FALSE
       End Try
 
       ' Only a non-zero offset is logged, so a normal run with no offset adds no log line.
@@ -161,7 +161,7 @@ Partial Module jnINIBatch
     ' Any value other than the zero string, including a missing entry, counts as disabled and
     ' returns true.
     If cui.CleanStringUI(jnINIGetStringSetting(cJN_INI_SETTINGS, cJN_DISABLE_NEWS_AND_UPDATES_CHECK)) <> cJN_STRING_ZERO Then
-      blnResult = CBool(cJN_TRUE)
+      blnResult = cJN_TRUE
     Else
       blnResult = CBool(cJN_FALSE)
     End If
@@ -175,7 +175,7 @@ Partial Module jnINIBatch
     If cui.CleanStringUI(jnINIGetStringSetting(cJN_INI_SETTINGS, cJN_DISABLE_TEST_BUTTON_CONFIRMATION)) <> cJN_STRING_ZERO Then
       blnResult = CBool(cJN_FALSE)
     Else
-      blnResult = CBool(cJN_TRUE)
+      blnResult = cJN_TRUE
     End If
     Return blnResult
   End Function

@@ -137,7 +137,7 @@ Partial Module jnINIViewer
                 If FileIO.FileSystem.FileExists(strPrototype) Then
                     ' The target was just found missing, so overwriting only matters if another
                     ' process creates it in between.
-                    FileIO.FileSystem.CopyFile(strPrototype, strTemp, CBool(VARIABLE_FILES_OVERWRITE_YES))
+                    FileIO.FileSystem.CopyFile(strPrototype, strTemp, VARIABLE_FILES_OVERWRITE_YES)
                 End If
             Else
                 'File already exists.

@@ -46,9 +46,9 @@ Partial Module jnQuickPDF
                             Dim runCmd As New System.Diagnostics.ProcessStartInfo(strcmd)
                             ' The PDF path is quoted so spaces stay one argument, e.g. "C:\My
                             ' Reports\a.pdf" -q.
-                            runCmd.Arguments = CStr("""" & jnStr(strPDFFileName) & """ " & jnStr(strParameters))
+                            runCmd.Arguments = """" & jnStr(strPDFFileName) & """ " & jnStr(strParameters)
                             runCmd.WindowStyle = System.Diagnostics.ProcessWindowStyle.Normal
-                            runCmd.CreateNoWindow = CBool(False)
+                            runCmd.CreateNoWindow = False
                             runCommand = System.Diagnostics.Process.Start(runCmd)
                             ' No timeout: a program that never exits blocks this call.
                             runCommand.WaitForExit()

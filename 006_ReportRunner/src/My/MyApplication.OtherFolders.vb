@@ -54,9 +54,9 @@ Namespace My
                 End If
                 ' Both files must exist; otherwise the connection string and schema keep whatever
                 ' they held before.
-                If jnFileExists(CType(My.Application, MyApplication).gViewerEnterpriseReportsFile) And jnFileExists(CType(My.Application, MyApplication).gViewerEnterpriseUsersFile) Then
-                    CType(My.Application, MyApplication).gEnterpriseViewerConnectionString = GetXMLValue(GetXMLValue(gViewerEnterpriseReportsFile, "connectionString", gXML_Tabs_Reports, ""), "")
-                    CType(My.Application, MyApplication).gEnterpriseViewerSchema = GetXMLValue(GetXMLValue(gViewerEnterpriseReportsFile, "connectionString", gXML_Tabs_Reports, "Rage3DataViewer"), "")
+                If jnFileExists(My.Application.gViewerEnterpriseReportsFile) And jnFileExists(My.Application.gViewerEnterpriseUsersFile) Then
+                    My.Application.gEnterpriseViewerConnectionString = GetXMLValue(GetXMLValue(gViewerEnterpriseReportsFile, "connectionString", gXML_Tabs_Reports, ""), "")
+                    My.Application.gEnterpriseViewerSchema = GetXMLValue(GetXMLValue(gViewerEnterpriseReportsFile, "connectionString", gXML_Tabs_Reports, "Rage3DataViewer"), "")
                 End If
                 If Path.Combine(gRAIDEnvVar, gEnterpriseViewerAutoFillADID) <> gEnterpriseViewerAutoFillADIDDefaultON Then
                     ' These flags are only ever set to True here, never cleared.
@@ -105,12 +105,12 @@ Namespace My
                 End If
                 ' The flag is set only when the reports file path starts with the directory-server
                 ' path, and it is never cleared here.
-                If Trim(gViewerEnterpriseADPath) <> "" And Trim(gViewerEnterpriseReportsFile) <> "" And CStr(gViewerEnterpriseADPath) = Left(CStr(gViewerEnterpriseReportsFile), Len(CStr(gViewerEnterpriseADPath))) Then
+                If Trim(gViewerEnterpriseADPath) <> "" And Trim(gViewerEnterpriseReportsFile) <> "" And gViewerEnterpriseADPath = Left(gViewerEnterpriseReportsFile, Len(gViewerEnterpriseADPath)) Then
                     gbViewerEnterpriseUsesActiveDirectory = True
                 End If
             End If
             ' SMS authorization depends only on whether this file exists.
-            gIsSMSAuthorized = CBool(gFileExists(Path.Combine(gRAIDEnvVar, gSMSAuthorized)))
+            gIsSMSAuthorized = gFileExists(Path.Combine(gRAIDEnvVar, gSMSAuthorized))
         End Sub
 
     End Class

@@ -135,7 +135,7 @@ Namespace My
                             Catch ex1 As Exception
                                 ' Per-module failures are shown only when DEBUGGING is set;
                                 ' otherwise they are dropped silently.
-                                If CBool(ReportRunner.DEBUGGING) Then
+                                If ReportRunner.DEBUGGING Then
                                     jnCommon().MsgInfo("Error = " & ex1.Message & "file name = " & strMod)
                                 End If
                             End Try
