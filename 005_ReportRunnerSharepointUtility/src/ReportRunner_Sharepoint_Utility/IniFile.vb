@@ -23,7 +23,7 @@ Module IniFile
     Dim Cnt As Integer
     Dim strTemp As String
     Dim strReturn As String
-    strReturn = SingletonHolder077.Invoke(ConstantPool.ReadInt32(3604))
+    strReturn = Space(ConstantPool.ReadInt32(3604))
 
     ' The API fills the preallocated buffer and returns the number of characters copied, not
     ' counting the terminating null, so Substring drops the unused padding. Values longer than the

@@ -19,7 +19,7 @@ Module RunnerSettings
 
     Try
       Dim b_Wait As Boolean = CBool(ConstantPool.ReadInt32(3608) And &HFF)
-      Dim myJNMuxtex As jnClassMutex = SingletonHolder016.Invoke()
+      Dim myJNMuxtex As jnClassMutex = New jnClassMutex()
       Do
         myJNMuxtex._MutexName = StringPool.ReadString(9102)
         myJNMuxtex._WaitTimeInSeconds = ConstantPool.ReadInt32(3612)
@@ -32,19 +32,19 @@ Module RunnerSettings
           End If
 
           ' The lock is released only on the branch where it was acquired.
-          InstanceHolder39.Execute(myJNMuxtex, ConstantPool.ReadInt32(3620) <> 0)
+          myJNMuxtex.jnReleaseLock(ConstantPool.ReadInt32(3620) <> 0)
         Else
           b_Wait = CBool(ConstantPool.ReadInt32(3624) And &HFF)
         End If
 
         ' The mutex object is disposed on every pass, so each retry starts from a new instance.
-        SingletonHolder0502.Execute(myJNMuxtex)
+        myJNMuxtex.jnClose()
         myJNMuxtex = Nothing
         If (b_Wait) Then
           jnSleepSeconds(ConstantPool.ReadSingle(3628))
           ' Loop While tests this value, so it decides whether another attempt follows the sleep.
           b_Wait = CBool(ConstantPool.ReadInt32(3632) And &HFF)
-          myJNMuxtex = SingletonHolder016.Invoke()
+          myJNMuxtex = New jnClassMutex()
         Else
 
           Exit Do
@@ -54,7 +54,7 @@ Module RunnerSettings
       Loop While (b_Wait)
 
     Catch ex As Exception
-      InstanceHolder99.Invoke(SingletonHolder1292.Invoke().strGlobalLogFilePath, InstanceHolder102.Invoke(StringPool.ReadString(22266), strSection, StringPool.ReadString(1416), strKey))
+      InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22266) & strSection & StringPool.ReadString(1416) & strKey)
       value = StringPool.ReadString(1)
 
       Return value
@@ -71,7 +71,7 @@ Module RunnerSettings
   Friend Sub jnSetJNRRSetting(ByVal strSection As String, ByVal strKey As String, ByVal strValue As String)
 
     Dim b_Wait As Boolean = CBool(ConstantPool.ReadInt32(3636) And &HFF)
-    Dim myJNMuxtex As jnClassMutex = SingletonHolder016.Invoke()
+    Dim myJNMuxtex As jnClassMutex = New jnClassMutex()
     Do
       myJNMuxtex._MutexName = StringPool.ReadString(9102)
       myJNMuxtex._WaitTimeInSeconds = ConstantPool.ReadInt32(3640)
@@ -83,17 +83,17 @@ Module RunnerSettings
           IniFile.jnWriteINI(RunnerSettings.str_JNRR_Custom_INI_Path, strSection, strKey, strValue)
         End If
 
-        InstanceHolder39.Execute(myJNMuxtex, ConstantPool.ReadInt32(3648) <> 0)
+        myJNMuxtex.jnReleaseLock(ConstantPool.ReadInt32(3648) <> 0)
       Else
         b_Wait = CBool(ConstantPool.ReadInt32(3652) And &HFF)
       End If
 
-      SingletonHolder0502.Execute(myJNMuxtex)
+      myJNMuxtex.jnClose()
       myJNMuxtex = Nothing
       If (b_Wait) Then
         jnSleepSeconds(ConstantPool.ReadSingle(3656))
         b_Wait = CBool(ConstantPool.ReadInt32(3660) And &HFF)
-        myJNMuxtex = SingletonHolder016.Invoke()
+        myJNMuxtex = New jnClassMutex()
       Else
 
         Exit Do
@@ -120,7 +120,7 @@ Module RunnerSettings
       ' This happens before the lock is taken, so it runs even when renewal is skipped.
       jnAppendDateToFile(strTokenFile)
 
-      Dim myJNMuxtex As jnClassMutex = SingletonHolder016.Invoke()
+      Dim myJNMuxtex As jnClassMutex = New jnClassMutex()
       Try
       myJNMuxtex._MutexName = StringPool.ReadString(22412)
       myJNMuxtex._WaitTimeInSeconds = ConstantPool.ReadInt32(3664)
@@ -129,44 +129,44 @@ Module RunnerSettings
 
         Dim lngResult As Long
 
-        InstanceHolder99.Invoke(SingletonHolder1292.Invoke().strGlobalLogFilePath, StringPool.ReadString(22455))
+        InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22455))
 
         'Refresh Token
-        InstanceHolder99.Invoke(SingletonHolder1292.Invoke().strGlobalLogFilePath, StringPool.ReadString(22597))
-        Dim lngThreads As String = SingletonHolder1192.Invoke(SingletonHolder1292.Invoke().strGlobalMireNiaFolder, StringPool.ReadString(22720))
-        Dim strPythonExePath As String = SingletonHolder1152.Invoke(InstanceHolder016.Invoke())
-        Dim strPythonRootPath As String = SingletonHolder0542.Invoke(strPythonExePath)
-        strPythonExePath = InstanceHolder064.Invoke(strPythonExePath, SingletonHolder1192.Invoke(StringPool.ReadString(1848), strPythonRootPath), StringPool.ReadString(22741))
-        Dim str_IAMRefresh As String = SingletonHolder057.Invoke(New String() {StringPool.ReadString(22875), lngThreads, StringPool.ReadString(22910), strTokenFile, StringPool.ReadString(23003), SingletonHolder1292.Invoke().strGlobalLogFilePath})
+        InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22597))
+        Dim lngThreads As String = RunnerGlobals.Instance.strGlobalMireNiaFolder & StringPool.ReadString(22720)
+        Dim strPythonExePath As String = Reflection.Assembly.GetEntryAssembly().Location
+        Dim strPythonRootPath As String = IO.Path.GetDirectoryName(strPythonExePath)
+        strPythonExePath = Replace(strPythonExePath, StringPool.ReadString(1848) & strPythonRootPath, StringPool.ReadString(22741))
+        Dim str_IAMRefresh As String = String.Concat(New String() {StringPool.ReadString(22875), lngThreads, StringPool.ReadString(22910), strTokenFile, StringPool.ReadString(23003), RunnerGlobals.Instance.strGlobalLogFilePath})
 
-        Dim pythonProcess As Process = SingletonHolder1372.Invoke()
-        pythonProcess = InstanceHolder144.Invoke(strPythonExePath, str_IAMRefresh)
-        SharedHolder097.Execute(pythonProcess)
+        Dim pythonProcess As Process = New Process()
+        pythonProcess = Process.Start(strPythonExePath, str_IAMRefresh)
+        pythonProcess.WaitForExit()
 
-        lngResult = SingletonHolder1272.Execute(pythonProcess)
-        SharedHolder058.Execute(pythonProcess)
-        SingletonHolder0242.Execute(pythonProcess)
+        lngResult = pythonProcess.ExitCode
+        pythonProcess.Close()
+        pythonProcess.Dispose()
         ' Only a zero exit code is logged as success. Both outcomes log the token file path.
         If lngResult = 0 Then
-          InstanceHolder99.Invoke(SingletonHolder1292.Invoke().strGlobalLogFilePath, SingletonHolder109.Invoke(StringPool.ReadString(23040), strTokenFile, StringPool.ReadString(23061)))
-          InstanceHolder99.Invoke(SingletonHolder1292.Invoke().strGlobalLogFilePath, StringPool.ReadString(23106))
+          InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23040) & strTokenFile & StringPool.ReadString(23061))
+          InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23106))
         Else
-          InstanceHolder99.Invoke(SingletonHolder1292.Invoke().strGlobalLogFilePath, SingletonHolder1192.Invoke(StringPool.ReadString(23248), strTokenFile))
-          InstanceHolder99.Invoke(SingletonHolder1292.Invoke().strGlobalLogFilePath, StringPool.ReadString(23106))
+          InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23248) & strTokenFile)
+          InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23106))
         End If
 
-        InstanceHolder99.Invoke(SingletonHolder1292.Invoke().strGlobalLogFilePath, StringPool.ReadString(22455))
+        InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22455))
 
         ' The lock is released only when it was acquired, but the mutex is disposed on both
         ' branches.
         Finally
-        InstanceHolder39.Execute(myJNMuxtex, ConstantPool.ReadInt32(3696) <> 0)
+        myJNMuxtex.jnReleaseLock(ConstantPool.ReadInt32(3696) <> 0)
         End Try
       Else
         jnSleepSeconds(jnGetRandomSecondsOr5())
       End If
       Finally
-      SingletonHolder0502.Execute(myJNMuxtex)
+      myJNMuxtex.jnClose()
       myJNMuxtex = Nothing
       End Try
 
@@ -183,7 +183,7 @@ Module RunnerSettings
 
     Try
 
-      intSeconds = RandomNext.Execute(InstanceHolder02.Invoke(), ConstantPool.ReadInt32(3704), ConstantPool.ReadInt32(3708))
+      intSeconds = (New Random()).Next(ConstantPool.ReadInt32(3704), ConstantPool.ReadInt32(3708))
       ' Results outside the bounds are replaced, so the caller never sleeps outside the range.
       If intSeconds < ConstantPool.ReadInt32(3712) Then 'rnd function returned random seconds
         intSeconds = ConstantPool.ReadInt32(3716)

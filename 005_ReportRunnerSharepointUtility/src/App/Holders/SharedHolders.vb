@@ -6,18 +6,6 @@ Imports System.Reflection
 
 Namespace App.Holders
 
-Friend NotInheritable Class SharedHolder058
-  Friend Shared Sub Execute(ByVal process As Process)
-    process.Close()
-  End Sub
-End Class
-
-Friend NotInheritable Class SharedHolder097
-  Friend Shared Sub Execute(ByVal process As Process)
-    process.WaitForExit()
-  End Sub
-End Class
-
 Friend NotInheritable Class SharedHolder136
   Friend Shared Function Execute(ByVal program As Assembly, ByVal resourceName As String) As Stream
     Return program.GetManifestResourceStream(resourceName)
@@ -27,12 +15,6 @@ End Class
 Friend NotInheritable Class ApplicationPathProvider
   Friend Shared Function Invoke() As Assembly
     Return GetType(ApplicationPathProvider).Assembly
-  End Function
-End Class
-
-Friend NotInheritable Class RandomNext
-  Friend Shared Function Execute(ByVal generator As Random, ByVal minValue As Int32, ByVal maxValue As Int32) As Int32
-    Return generator.Next(minValue, maxValue)
   End Function
 End Class
 

@@ -20,45 +20,9 @@ Friend NotInheritable Class SingletonHolder010
   End Function
 End Class
 
-Friend NotInheritable Class SingletonHolder016
-  Friend Shared Function Invoke() As jnClassMutex
-    Return New jnClassMutex()
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder0242
-  Friend Shared Sub Execute(ByVal process As Process)
-    process.Dispose()
-  End Sub
-End Class
-
 Friend NotInheritable Class SingletonHolder0462
   Friend Shared Function Invoke(ByVal text As String) As String
     Return String.Intern(text)
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder0502
-  Friend Shared Sub Execute(ByVal mutex As jnClassMutex)
-    mutex.jnClose()
-  End Sub
-End Class
-
-Friend NotInheritable Class SingletonHolder0542
-  Friend Shared Function Invoke(ByVal fileName As String) As String
-    Return Path.GetDirectoryName(fileName)
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder057
-  Friend Shared Function Invoke(ByVal parts As String()) As String
-    Return String.Concat(parts)
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder077
-  Friend Shared Function Invoke(ByVal length As Int32) As String
-    Return Space(length)
   End Function
 End Class
 
@@ -81,45 +45,9 @@ Friend NotInheritable Class SingletonHolder1042
   End Function
 End Class
 
-Friend NotInheritable Class SingletonHolder109
-  Friend Shared Function Invoke(ByVal first As String, ByVal second As String, ByVal third As String) As String
-    Return String.Concat(first, second, third)
-  End Function
-End Class
-
 Friend NotInheritable Class SingletonHolder112
   Friend Shared Function Invoke(ByVal data As Byte(), ByVal offset As Int32) As Int64
     Return If(data Is Nothing, 0L, BitConverter.ToInt64(data, offset))
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder1152
-  Friend Shared Function Invoke(ByVal program As Reflection.Assembly) As String
-    Return program.Location
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder1192
-  Friend Shared Function Invoke(ByVal first As String, ByVal second As String) As String
-    Return String.Concat(first, second)
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder1272
-  Friend Shared Function Execute(ByVal process As Process) As Int32
-    Return process.ExitCode
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder1292
-  Friend Shared Function Invoke() As RunnerGlobals
-    Return RunnerGlobals.Instance
-  End Function
-End Class
-
-Friend NotInheritable Class SingletonHolder1372
-  Friend Shared Function Invoke() As Process
-    Return New Process()
   End Function
 End Class
 
