@@ -54,7 +54,7 @@ Module RunnerSettings
       Loop While (b_Wait)
 
     Catch ex As Exception
-      InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22266) & strSection & StringPool.ReadString(1416) & strKey)
+      LogLineWriter.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22266) & strSection & StringPool.ReadString(1416) & strKey)
       value = StringPool.ReadString(1)
 
       Return value
@@ -129,10 +129,10 @@ Module RunnerSettings
 
         Dim lngResult As Long
 
-        InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22455))
+        LogLineWriter.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22455))
 
         'Refresh Token
-        InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22597))
+        LogLineWriter.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22597))
         Dim lngThreads As String = RunnerGlobals.Instance.strGlobalMireNiaFolder & StringPool.ReadString(22720)
         Dim strPythonExePath As String = Reflection.Assembly.GetEntryAssembly().Location
         Dim strPythonRootPath As String = IO.Path.GetDirectoryName(strPythonExePath)
@@ -148,14 +148,14 @@ Module RunnerSettings
         pythonProcess.Dispose()
         ' Only a zero exit code is logged as success. Both outcomes log the token file path.
         If lngResult = 0 Then
-          InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23040) & strTokenFile & StringPool.ReadString(23061))
-          InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23106))
+          LogLineWriter.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23040) & strTokenFile & StringPool.ReadString(23061))
+          LogLineWriter.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23106))
         Else
-          InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23248) & strTokenFile)
-          InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23106))
+          LogLineWriter.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23248) & strTokenFile)
+          LogLineWriter.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(23106))
         End If
 
-        InstanceHolder99.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22455))
+        LogLineWriter.Invoke(RunnerGlobals.Instance.strGlobalLogFilePath, StringPool.ReadString(22455))
 
         ' The lock is released only when it was acquired, but the mutex is disposed on both
         ' branches.

@@ -13,7 +13,7 @@ Friend NotInheritable Class InstanceHolder067
 End Class
 
 ' A dated line of the utility's log file; without a log file there is nowhere to write it.
-Friend NotInheritable Class InstanceHolder99
+Friend NotInheritable Class LogLineWriter
   Friend Shared Sub Invoke(ByVal logFile As String, ByVal message As String)
     If String.IsNullOrEmpty(logFile) Then Return
     File.AppendAllText(logFile, Now.ToString("yyyy-MM-dd HH:mm:ss") & " " & message & vbCrLf)
