@@ -18,12 +18,12 @@ Partial Public Class frmMonitor
 
         ' Use the executable in the bin folder if it exists there. Otherwise drop the bin folder's
         ' own name and the suffix after it from the path and look one level up.
-        If File.Exists(CStr(jnGetBinDirectory()) & Singletons.StringConstantResolver.GetString(10795)) Then
-            ExeDirectory = CStr(jnGetBinDirectory()) & Singletons.StringConstantResolver.GetString(10795)
+        If File.Exists(jnGetBinDirectory() & Singletons.StringConstantResolver.GetString(10795)) Then
+            ExeDirectory = jnGetBinDirectory() & Singletons.StringConstantResolver.GetString(10795)
         Else
             ' Replace removes every occurrence of that name-plus-suffix text in the path, not only
             ' a trailing one.
-            ExeDirectory = CStr(jnGetBinDirectory()).Replace(Path.GetFileName(CStr(jnGetBinDirectory())) & Singletons.StringConstantResolver.GetString(10812), "") & Singletons.StringConstantResolver.GetString(10795)
+            ExeDirectory = jnGetBinDirectory().Replace(Path.GetFileName(jnGetBinDirectory()) & Singletons.StringConstantResolver.GetString(10812), "") & Singletons.StringConstantResolver.GetString(10795)
         End If
 
         ' This shows the parent folder of ExeDirectory, not ExeDirectory itself.

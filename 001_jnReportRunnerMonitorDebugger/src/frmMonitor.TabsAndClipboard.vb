@@ -264,7 +264,7 @@ Partial Public Class frmMonitor
                 ' Path.Combine with an empty second part returns the path unchanged. Only the trim
                 ' of spaces and quotes has any effect, and repeating it on each pass leaves the
                 ' value the same after the first.
-                strBatchLogFileDirectory = CStr(Path.Combine(strBatchLogFileDirectory, "").Trim(" "c, Chr(34)))
+                strBatchLogFileDirectory = Path.Combine(strBatchLogFileDirectory, "").Trim(" "c, Chr(34))
                 If Not jnDirectoryExists(Path.Combine(strBatchLogFileDirectory, CStr(aArrayListGoodBadBatch(iValidateXmlRowIndex)))) Then
                     strItemText = UCase(strBatchLogFileDirectory)
 
