@@ -50,7 +50,7 @@ Partial Public Class frmJob
         ' The first matching comparison wins, so the order of these tests decides which branch
         ' handles a value.
         If CompilerServices.Operators.CompareString(strDestination, StringResources.GetString(420692), IntConstants.GetFlag(107880) <> 0) = 0 Then
-            If CompilerServices.Operators.CompareString(LCase(My.Application.gBatchLicenseEdition), StringResources.GetString(253323), IntConstants.GetFlag(107884) <> 0) = 0 Then
+            If SelfHolder0193.Compare(Marker0202.GetTypeName(InstanceHolder1208.Current().gBatchLicenseEdition), StringResources.GetString(253323), IntConstants.GetFlag(107884) <> 0) = 0 Then
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(435044))
                 SelectedIndexSetter.Apply(DestinationListAccess.GetControl(Me), IntConstants.GetFlag(107888))
                 Exit Sub
@@ -294,7 +294,7 @@ Partial Public Class frmJob
         ElseIf CompilerServices.Operators.CompareString(strDestination, StringResources.GetString(7886), IntConstants.GetFlag(108432) <> 0) = 0 Then
             ' Two gates are checked in order: gBatchLicenseEdition first, then gIsSMSAuthorized.
             ' When both fail, only the first message is shown.
-            If Not (InStr(LCase(StringResources.GetString(436192)), LCase(My.Application.gBatchLicenseEdition), CompareMethod.Text) > 0) Then
+            If Not Sentinel85.AreEqual(Marker0202.GetTypeByName(StringResources.GetString(436192)), Marker0202.GetTypeName(InstanceHolder1208.Current().gBatchLicenseEdition)) Then
                 jnFunctions.jnMsgBoxOKInformation(StringResources.GetString(436227))
                 SelectedIndexSetter.Apply(DestinationListAccess.GetControl(Me), IntConstants.GetFlag(108436))
                 Exit Sub

@@ -23,7 +23,7 @@ Partial Public Class frmMAINDocumentor
 
         ' VB's Or does not short-circuit, so the license check runs even when the row-count test
         ' already matches.
-        If oCurrentDataTable.Rows.Count = IntConstants.GetFlag(36400) Or If(My.Application.gLicenseCanRunBatchesOrViewReports, 1, 0) = IntConstants.GetFlag(36404) Then
+        If RowCounter.GetCount(Ipe.GetValue(oCurrentDataTable)) = IntConstants.GetFlag(36400) Or If(InstanceHolder1208.Current().gLicenseCanRunBatchesOrViewReports, 1, 0) = IntConstants.GetFlag(36404) Then
 
             ' Clears the grid's bound source with the same setter that later takes the table, then
             ' skips the rest of the setup.

@@ -57,8 +57,8 @@ Partial Public Class frmMAINBatch
         End If
 
         ' Without this licence right, nothing in the form is changed before the method returns.
-        If Not My.Application.gLicenseCanRunBatchesOrViewReports Then
-            jnFunctions.jnMsgBoxOKInformation(My.Application.gLicenseErrorMessage & ResourceStrings.GetString(456816))
+        If Not SessionState.Current().gLicenseCanRunBatchesOrViewReports Then
+            SingletonHolder10611.ShowMessage(InstanceHolder06410.Build(SessionState.Current().gLicenseErrorMessage, ResourceStrings.GetString(456816)))
             Exit Sub
         End If
 
@@ -71,7 +71,7 @@ Partial Public Class frmMAINBatch
             ReportRunner.jnJNRRLogFileUpdate(ResourceStrings.GetString(466507))
         End If
 
-        Dim strEdition As String = My.Application.gBatchLicenseEdition
+        Dim strEdition As String = SessionState.Current().gBatchLicenseEdition
         ' These three editions may only run one batch file name. Any other name stops with a
         ' message before any UI state is changed.
         If CompilerServices.Operators.CompareString(strEdition, ResourceStrings.GetString(2253), CBool(SettingsReader.GetFlag(113148))) = 0 OrElse (CompilerServices.Operators.CompareString(strEdition, ResourceStrings.GetString(253282), CBool(SettingsReader.GetFlag(113152))) = 0 OrElse CompilerServices.Operators.CompareString(strEdition, ResourceStrings.GetString(50072), CBool(SettingsReader.GetFlag(113156))) = 0) Then

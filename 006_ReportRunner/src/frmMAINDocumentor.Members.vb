@@ -355,7 +355,7 @@ Partial Public Class frmMAINDocumentor
     End Sub
 
     Private Sub jnStartAutoEmailExecNow(ByVal oForm As frmMAINDocumentor)
-        If gb_AutoEmailALLOnPersonalEvent AndAlso gLicenseCanViewDocumentor Then ReportRunner.jnJNRRLogFileUpdate("Automatic e-mail started")
+        If gb_AutoEmailALLOnPersonalEvent AndAlso gLicenseCanViewDocumentor Then Singletons.SelfReferenceHolder70.Log("Automatic e-mail started")
     End Sub
 
     Private Sub jnSQLConnectionStringNetworkEnvCheck()

@@ -25,13 +25,13 @@ Partial Public Class frmMAINViewer
         Me.LabelItemCustomerName.Enabled = IntConstants.GetFlag(75048) <> 0
         Me.LabelItem2.Text = StringResources.GetString(326667)
 
-        Me.LabelItemEdition.Text = My.Application.gViewerLicenseEdition
+        Holder055.SetText(SingletonHolder1475.GetControl(Me), InstanceHolder1208.Current().gViewerLicenseEdition)
         Me.LabelItemUserIDLoggedIn.Text = StringResources.GetString(200021)
         Me.LabelItemMachineTypeConRdpIcaOth.Text = LCase(Mid(My.Application.gServerMachineTypeConRdpIcaOth, Math.Max(1, IntConstants.GetFlag(75052)), Math.Max(0, IntConstants.GetFlag(75056))))
         Me.LabelItemMachineTypeConRdpIcaOth.Tooltip = My.Application.gServerMachineTypeConRdpIcaOth
 
         '---Enterprise edition started with batch report and user files.
-        If CompilerServices.Operators.CompareString(My.Application.gViewerLicenseEdition, StringResources.GetString(2232), IntConstants.GetFlag(75060) <> 0) = IntConstants.GetFlag(75064) And CompilerServices.Operators.CompareString(My.Application.gViewerEnterpriseReportsFile, StringResources.GetString(573), IntConstants.GetFlag(75068) <> 0) <> IntConstants.GetFlag(75072) And CompilerServices.Operators.CompareString(My.Application.gViewerEnterpriseUsersFile, StringResources.GetString(573), IntConstants.GetFlag(75076) <> 0) <> IntConstants.GetFlag(75080) Then
+        If SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerLicenseEdition, StringResources.GetString(2232), IntConstants.GetFlag(75060) <> 0) = IntConstants.GetFlag(75064) And SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerEnterpriseReportsFile, StringResources.GetString(573), IntConstants.GetFlag(75068) <> 0) <> IntConstants.GetFlag(75072) And SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerEnterpriseUsersFile, StringResources.GetString(573), IntConstants.GetFlag(75076) <> 0) <> IntConstants.GetFlag(75080) Then
 
             Dim bLogEnterprise As Boolean = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(326724))
 
@@ -106,7 +106,7 @@ Partial Public Class frmMAINViewer
         ' This is the same three-part test as the first enterprise block and the hide step further
         ' down. Change all three together, or the template form may be shown but never hidden and
         ' disposed.
-        If CompilerServices.Operators.CompareString(My.Application.gViewerLicenseEdition, StringResources.GetString(2232), IntConstants.GetFlag(75152) <> 0) = IntConstants.GetFlag(75156) And CompilerServices.Operators.CompareString(My.Application.gViewerEnterpriseReportsFile, StringResources.GetString(573), IntConstants.GetFlag(75160) <> 0) <> IntConstants.GetFlag(75164) And CompilerServices.Operators.CompareString(My.Application.gViewerEnterpriseUsersFile, StringResources.GetString(573), IntConstants.GetFlag(75168) <> 0) <> IntConstants.GetFlag(75172) Then
+        If SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerLicenseEdition, StringResources.GetString(2232), IntConstants.GetFlag(75152) <> 0) = IntConstants.GetFlag(75156) And SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerEnterpriseReportsFile, StringResources.GetString(573), IntConstants.GetFlag(75160) <> 0) <> IntConstants.GetFlag(75164) And SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerEnterpriseUsersFile, StringResources.GetString(573), IntConstants.GetFlag(75168) <> 0) <> IntConstants.GetFlag(75172) Then
 
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(327984))
             Me.BarRightDataConnection.Visible = IntConstants.GetFlag(75176) <> 0
@@ -202,7 +202,7 @@ Partial Public Class frmMAINViewer
 
         ' The template list form was shown in the first enterprise block. It is hidden and
         ' disposed here, and no later step in this method uses it.
-        If CompilerServices.Operators.CompareString(My.Application.gViewerLicenseEdition, StringResources.GetString(2232), IntConstants.GetFlag(75248) <> 0) = IntConstants.GetFlag(75252) And CompilerServices.Operators.CompareString(My.Application.gViewerEnterpriseReportsFile, StringResources.GetString(573), IntConstants.GetFlag(75256) <> 0) <> IntConstants.GetFlag(75260) And CompilerServices.Operators.CompareString(My.Application.gViewerEnterpriseUsersFile, StringResources.GetString(573), IntConstants.GetFlag(75264) <> 0) <> IntConstants.GetFlag(75268) Then
+        If SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerLicenseEdition, StringResources.GetString(2232), IntConstants.GetFlag(75248) <> 0) = IntConstants.GetFlag(75252) And SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerEnterpriseReportsFile, StringResources.GetString(573), IntConstants.GetFlag(75256) <> 0) <> IntConstants.GetFlag(75260) And SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerEnterpriseUsersFile, StringResources.GetString(573), IntConstants.GetFlag(75264) <> 0) <> IntConstants.GetFlag(75268) Then
             My.Forms.frmSplashScreenViewer.Hide()
             My.Forms.frmSplashScreenViewer.Dispose()
         End If
@@ -229,22 +229,22 @@ Partial Public Class frmMAINViewer
 
         ' This runs only when the edition does not match. The enterprise block calls Update before
         ' its dialog.
-        If CompilerServices.Operators.CompareString(My.Application.gViewerLicenseEdition, StringResources.GetString(2232), IntConstants.GetFlag(75292) <> 0) <> 0 Then
+        If SelfHolder0193.Compare(InstanceHolder1208.Current().gViewerLicenseEdition, StringResources.GetString(2232), IntConstants.GetFlag(75292) <> 0) <> 0 Then
             My.Application.DoEvents()
         End If
 
         ' The licence error takes priority. The expiry and other notices are considered only when
         ' the licence allows running batches or viewing reports.
-        If Not My.Application.gLicenseCanRunBatchesOrViewReports Then
-            jnFunctions.jnMsgBoxOKInformation(My.Application.gLicenseErrorMessage & StringResources.GetString(328604))
+        If Not InstanceHolder1208.Current().gLicenseCanRunBatchesOrViewReports Then
+            SingletonHolder10611.ShowMessage(InstanceHolder06410.Build(InstanceHolder1208.Current().gLicenseErrorMessage, StringResources.GetString(328604)))
         ElseIf (If(My.Application.gbRunningCommandLine, 1, 0) = IntConstants.GetFlag(75296)) And (If(Len(Trim(My.Application.gCustomerName)) < IntConstants.GetFlag(75300), 1, 0) = IntConstants.GetFlag(75304)) Then
             If CompilerServices.Operators.CompareString(LCase(Strings.Left(My.Application.gCustomerName, IntConstants.GetFlag(75308))), StringResources.GetString(203087), IntConstants.GetFlag(75312) <> 0) = 0 Then
                 jnMedia.jnPlayWAV(jnMedia.Sound_Batch_Complete)
                 Me.LabelItemCustomerName.Text = StringResources.GetString(328950)
                 Me.LabelItemCustomerName.Tooltip = StringResources.GetString(6788)
                 ButtonColorTableSetter.SetColor(ViewerCustomerNameLabel.GetControl(Me), IntConstants.GetFlag(75316))
-            ElseIf CompilerServices.Operators.CompareString(My.Application.gLicenseExpiresWhenMessage, "", IntConstants.GetFlag(75320) <> 0) <> 0 Then
-                jnFunctions.jnMsgBoxOKInformation(My.Application.gLicenseExpiresWhenMessage)
+            ElseIf SelfHolder0193.Compare(InstanceHolder1208.Current().gLicenseExpiresWhenMessage, "", IntConstants.GetFlag(75320) <> 0) <> 0 Then
+                SingletonHolder10611.ShowMessage(InstanceHolder1208.Current().gLicenseExpiresWhenMessage)
             End If
         End If
 

@@ -349,7 +349,7 @@ Partial Public Class frmMAINViewer
 
     ''' <summary>True for the enterprise edition of the Viewer (the edition the window's load tests for it).</summary>
     Private Function IsEnterpriseEdition() As Boolean
-        Return CompilerServices.Operators.CompareString(My.Application.gViewerLicenseEdition, Singletons.StringResources.GetString(2232), True) = 0
+        Return Singletons.SelfHolder0193.Compare(My.Application.gViewerLicenseEdition, Singletons.StringResources.GetString(2232), True) = 0
     End Function
 
     Private Sub jnRefreshStyle()

@@ -22,7 +22,7 @@ Partial Class frmOptionsAndSettings
         email.ReplyTo = Singletons.StringResources.GetString(511343)
 
         ' Nothing is connected yet, so a failure here returns directly instead of going to Step1.
-        If Not Singletons.ImapUnlocker.Invoke(imap, My.Application.gChilkatUnlockCode) Then
+        If Not Singletons.InstanceHolder09219.Invoke(imap, Singletons.InstanceHolder1208.Current().gChilkatUnlockCode) Then
             jnFunctions.jnMsgBoxOKWarningExclamation(Singletons.StringResources.GetString(511587) & imap.LastErrorText)
             Dim msgResult2 As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(511587) & imap.LastErrorText)
             Return

@@ -11,7 +11,7 @@ Partial Public Class frmSplashScreenBatch
     Friend Function CheckXMLFile(ByVal strXMLFile As String) As Boolean
         If Not My.Application.gLicenseCanRunBatchesOrViewReports Then
             jnRefreshBatchStatus(My.Application.gLicenseErrorMessage)
-            ReportRunner.jnJNRRLogFileUpdate(My.Application.gLicenseErrorMessage)
+            SelfReferenceHolder70.Log(My.Application.gLicenseErrorMessage)
             Funcs_CommandLine.CommandLine_Message(My.Application.gLicenseErrorMessage)
             Return False
         End If

@@ -17,7 +17,7 @@ Partial Public Class jnClassMailParseAndRun
 
         ' If unlock fails, nothing else runs. The release steps at the end sit inside the Else, so
         ' they are skipped as well.
-        _LastStatus = FrostedEmblem.Unlock(mailman, My.Application.gChilkatUnlockCode)
+        _LastStatus = FrostedEmblem.Unlock(mailman, InstanceHolder1208.Current().gChilkatUnlockCode)
         If Not _LastStatus Then
             _LastMessage = StringResources.GetString(262301)
             bReturn = IntConstants.GetFlag(55948) <> 0

@@ -223,7 +223,7 @@ Partial Module jnINIBatch
     Public Function jnINICheckForPDFPermissions() As String
         Dim zLookupINIText As String = jnINIFindSectionStartLine("")
         Dim zDefaultPermissions As String = ""
-        If LCase(My.Application.gBatchLicenseEdition) = StringResources.GetString(253323) Then
+        If Marker0202.GetTypeName(InstanceHolder1208.Current().gBatchLicenseEdition) = StringResources.GetString(253323) Then
             zDefaultPermissions = StringResources.GetString(613408)
         Else
             zDefaultPermissions = StringResources.GetString(613425)

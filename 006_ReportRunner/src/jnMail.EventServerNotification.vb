@@ -27,7 +27,7 @@ Partial Module jnMail
             strChilkatForm = StringResources.GetString(668264)
 
             ' If the unlock fails, nothing is sent and nothing is logged about it.
-            If Not FrostedEmblem.Unlock(jnNetwork.objMailMan, My.Application.gChilkatUnlockCode) Then
+            If Not FrostedEmblem.Unlock(Sentinel149.Instance(), InstanceHolder1208.Current().gChilkatUnlockCode) Then
                 Return
             End If
 

@@ -62,7 +62,7 @@ Namespace My
                     If CompilerServices.Operators.CompareString(UCase(Strings.Left(IO.Path.GetFileName(strPath), IntConstants.GetFlag(352))), StringResources.GetString(5671), IntConstants.GetFlag(356) <> 0) = IntConstants.GetFlag(360) And CompilerServices.Operators.CompareString(UCase(IO.Path.GetExtension(strPath)), StringResources.GetString(5696), IntConstants.GetFlag(364) <> 0) = IntConstants.GetFlag(368) Then
                         If CompilerServices.Operators.CompareString(UCase(IO.Path.GetFileName(strPath)), UCase(StringResources.GetString(5705)), IntConstants.GetFlag(372) <> 0) <> 0 Then
 
-                            My.Application.gReportRunner2030LicensingFileName = strPath
+                            InstanceHolder1208.Current().gReportRunner2030LicensingFileName = strPath
                             Exit Do
                         End If
                     End If
@@ -71,13 +71,13 @@ Namespace My
                 Loop
 
             Catch ex As Exception
-                My.Application.gReportRunner2030LicensingFileName = My.Application.gMireNiaFolder & StringResources.GetString(5738)
+                InstanceHolder1208.Current().gReportRunner2030LicensingFileName = InstanceHolder06410.Build(InstanceHolder1208.Current().gMireNiaFolder, StringResources.GetString(5738))
             End Try
 
             ' Covers the case where the loop ran without error but picked nothing, leaving the
             ' name empty; the fallback is the same as in the Catch.
-            If CompilerServices.Operators.CompareString(Trim(My.Application.gReportRunner2030LicensingFileName), "", IntConstants.GetFlag(380) <> 0) = 0 Then
-                My.Application.gReportRunner2030LicensingFileName = My.Application.gMireNiaFolder & StringResources.GetString(5738)
+            If SelfHolder0193.Compare(SelfHolder0773.FormatValues(InstanceHolder1208.Current().gReportRunner2030LicensingFileName), "", IntConstants.GetFlag(380) <> 0) = 0 Then
+                InstanceHolder1208.Current().gReportRunner2030LicensingFileName = InstanceHolder06410.Build(InstanceHolder1208.Current().gMireNiaFolder, StringResources.GetString(5738))
             End If
 
             '************************************************************************************************
