@@ -137,7 +137,7 @@ Partial Public Class frmTextEditor
     Private Sub PDFBurstMergeAppendCurrentReportFirstOrLastLASTDefaultToolStripMenuItem_Click(sender As Object, e As EventArgs)
         ' Unlike its siblings, the item's text first goes through SelfHolder1352.Format with
         ' resource 398559 and an empty string, so the inserted text can differ from the item.
-        Me.TextBoxFileContents.SelectedText = Replace(Convert.ToString(sender), StringResources.GetString(398559), "") & StringResources.GetString(207922)
+        Me.TextBoxFileContents.SelectedText = SelfHolder1352.Format(Convert.ToString(sender), StringResources.GetString(398559), "") & StringResources.GetString(207922)
     End Sub
 
     Private Sub ToolStripMenuItem12_Click(sender As Object, e As EventArgs)
