@@ -219,7 +219,7 @@ Partial Module jnFunctions
 
         'NOW WE CAN USE JNMSGBOXXXXXX BANKED FUNCTIONS OR WE CAN PASS A MSGBOXSTYLE AND A TITLE (OR NOT)
         'TO USE JNMSGBOX() ONLY.  EFFICIENT CODE (RELATIVELY SPEAKING).
-        strMessage = SentinelHolder050.Transform(strMessage, StringResources.GetString(592494), StringResources.GetString(242549))
+        strMessage = SelfHolder1352.Format(strMessage, StringResources.GetString(592494), StringResources.GetString(242549))
         If LCase(strMessage).Contains(LCase(StringResources.GetString(592499))) Then
             strMessage = strMessage & StringResources.GetString(592532)
         End If
