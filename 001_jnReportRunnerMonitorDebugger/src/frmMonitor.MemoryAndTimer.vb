@@ -86,7 +86,7 @@ Partial Public Class frmMonitor
             Call UpdateViewer()
             Call ProcessStatusReporting(Me)
             Call jnLoadAndSortDirectoryFiles(FolderBrowserSessionLogs0.DirectoryPath, True)
-            If Not ((jnPleaseWaitForm Is Nothing) OrElse (jnPleaseWaitForm.IsDisposed)) OrElse (jnPleaseWait.PleaseWaitVisible) Then
+            If Not ((jnPleaseWaitForm Is Nothing) OrElse (jnPleaseWaitForm.IsDisposed)) AndAlso (jnPleaseWait.PleaseWaitVisible) Then
                 jnPleaseWaitForm.Hide()
                 jnPleaseWait.PleaseWaitVisible = False
                 jnPleaseWaitForm = Nothing
@@ -95,7 +95,7 @@ Partial Public Class frmMonitor
             Call jnTraceError(ex, jnResLoadString(9669) & Me.Text)
             ' The please-wait form is dismissed on failure too, so an error does not leave it on
             ' screen.
-            If Not ((jnPleaseWaitForm Is Nothing) OrElse (jnPleaseWaitForm.IsDisposed)) OrElse (jnPleaseWait.PleaseWaitVisible) Then
+            If Not ((jnPleaseWaitForm Is Nothing) OrElse (jnPleaseWaitForm.IsDisposed)) AndAlso (jnPleaseWait.PleaseWaitVisible) Then
                 jnPleaseWaitForm.Hide()
                 jnPleaseWait.PleaseWaitVisible = False
                 jnPleaseWaitForm = Nothing

@@ -31,6 +31,22 @@ Public Class StartAndRefreshTests
     End Sub
 
     <Fact>
+    Public Sub ARefreshWithThePleaseWaitFlagSetButNoPleaseWaitWindowGoesOn()
+        Dim flag As Reflection.FieldInfo = GetType(frmMonitor).Assembly.GetType("jnReportRunnerMonitorDebugger.jnPleaseWait").GetField("PleaseWaitVisible", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic)
+        Using m As New Monitor()
+            Dim log As TextBox = m.Control(Of TextBox)("TextBoxLog")
+            Dim iLines As Integer = log.Lines.Count(Function(l) l <> "")
+            flag.SetValue(Nothing, True)
+            Try
+                m.Handle("TimerUpdate_Tick")
+            Finally
+                flag.SetValue(Nothing, False)
+            End Try
+            Assert.Equal(iLines + 1, log.Lines.Count(Function(l) l <> ""))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TheSliderSetsTheRefreshIntervalInSeconds()
         Using m As New Monitor()
             m.Control(Of TrackBar)("Slider1TimerValue").Value = 12
