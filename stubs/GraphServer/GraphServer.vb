@@ -176,6 +176,9 @@ Public Class GraphServer
                 Case "PUT content"
                     If itemPath = "" OrElse Not Directory.Exists(Path.GetDirectoryName(fullPath)) Then Throw NotFound()
                     Dim created As Boolean = Not File.Exists(fullPath)
+                    If Not created AndAlso If(context.Request.QueryString("@microsoft.graph.conflictBehavior"), "replace") = "fail" Then
+                        Throw New GraphError(409, "nameAlreadyExists", "The specified item name already exists.")
+                    End If
                     File.WriteAllBytes(fullPath, content)
                     Return New KeyValuePair(Of Integer, JObject)(If(created, 201, 200), DriveItem(driveFolder, itemPath))
                 Case "PATCH "

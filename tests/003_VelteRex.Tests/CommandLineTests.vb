@@ -23,10 +23,10 @@ Public Class CommandLineTests
 
     ' Starts the program's Startup handler with the settings as one encrypted argument, as the caller makes it with
     ' the program's own jnEncryptIt; gives back the window it logs to (frmDebug).
-    Private Function RunCommandLine(ByVal list As String, ByVal uploadFile As String, ByVal fields As String) As VelteRex.frmDebug
+    Private Function RunCommandLine(ByVal list As String, ByVal uploadFile As String, ByVal fields As String, Optional ByVal overwrite As String = "YES") As VelteRex.frmDebug
         Dim program As Assembly = GetType(VelteRex.frmDebug).Assembly
         Dim settings As String = String.Join(vbCrLf, {"URL=" & GraphSite.SiteUrl, "PROFILE=" & _site.TokenFile, "PASSWORD=unused", "LIST=" & list,
-                                                      "OVERWRITE=YES", "UPLOADFILE=" & uploadFile, "FIELDS=" & fields, "LOGFILE=" & _logFile})
+                                                      "OVERWRITE=" & overwrite, "UPLOADFILE=" & uploadFile, "FIELDS=" & fields, "LOGFILE=" & _logFile})
         Dim argument As String = CStr(program.GetType("VelteRex.jnFunctions").GetMethod("jnEncryptIt").Invoke(Nothing, {settings, ""}))
         Dim applicationType As Type = program.GetType("VelteRex.My.MyApplication")
         Dim application As Object = Activator.CreateInstance(applicationType)
@@ -55,6 +55,18 @@ Public Class CommandLineTests
         Assert.Contains("cannot logon to list - Drive 'Invoices' not found. Available drives: Documents, Shared", File.ReadAllText(_logFile))
         Assert.DoesNotContain("Sending file", File.ReadAllText(_logFile))
         Assert.Empty(Directory.GetFileSystemEntries(_site.LibraryFolder))
+    End Sub
+
+    <Fact>
+    Public Sub AFileThatIsThereIsReplacedOnlyWithOverwriteYes()
+        Dim remoteFile As String = Path.Combine(_site.LibraryFolder, "nightly.csv")
+        File.WriteAllText(remoteFile, "old")
+        Dim window As VelteRex.frmDebug = RunCommandLine("Documents", _site.LocalFile("nightly.csv", "a;b"), "", "NO")
+        Assert.Equal("old", File.ReadAllText(remoteFile))
+        Assert.Equal(1, window.bMinimized)
+        Assert.Contains(".....Error encountered processing file - HTTP error Conflict", File.ReadAllText(_logFile))
+        RunCommandLine("Documents", _site.LocalFile("nightly.csv", "a;b"), "", "YES")
+        Assert.Equal("a;b", File.ReadAllText(remoteFile))
     End Sub
 
     <Fact>

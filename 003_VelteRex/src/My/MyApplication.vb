@@ -68,6 +68,7 @@ Namespace My
                     Dim bFileSent As Boolean = False
                     frmDebug.add(sFile, ".....Sending file to sharepoint list...")
                     If UCase(sOverwrite) = UCase("YES") Then
+                        sSharepoint2018.OverwriteExisting = True
                         ' The file name alone names the item in the list; the full path is the
                         ' local source.
                         bFileSent = jnSharepoint_CheckFileForDownloadSend(sSharepoint2018, sList, IO.Path.GetFileName(sUploadFile), sUploadFile)

@@ -945,8 +945,9 @@ Namespace ReportRunner_Sharepoint_Utility
                 End If
 
                 ' Example: folder "Reports/Monthly" with file "sales.pdf" gives
-                ' ".../drives/{id}/root:/Reports/Monthly/sales.pdf:/content".
-                Dim url As String = String.Format("{0}/drives/{1}/root:/{2}:/content", _GRAPH_API_BASE, _driveId, EscapePath(remoteFilePath))
+                ' ".../drives/{id}/root:/Reports/Monthly/sales.pdf:/content?@microsoft.graph.conflictBehavior=fail".
+                ' Without OverwriteExisting a file of the same name already there is kept and the PUT fails.
+                Dim url As String = String.Format("{0}/drives/{1}/root:/{2}:/content?@microsoft.graph.conflictBehavior={3}", _GRAPH_API_BASE, _driveId, EscapePath(remoteFilePath), If(_overwriteExisting, "replace", "fail"))
                 ' The whole file is read into memory and sent as one PUT body.
                 Dim uploadBytes As Byte() = File.ReadAllBytes(_uploadFilePath)
                 '
