@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 Imports ReportRunner_Sharepoint_Utility
 Imports Xunit
 
@@ -112,6 +113,20 @@ Public Class WindowTests
         Click("ButtonUploadOnly")
         Assert.Equal("daily figures", File.ReadAllText(Path.Combine(_site.LibraryFolder, "Daily", "daily.txt")))
         Assert.Equal("Daily report", _site.FieldsOf("Daily/daily.txt")("Title").ToString())
+    End Sub
+
+    ' The window's upload routine (UploadFile), on a connected session whose upload folder is missing.
+    <Fact>
+    Public Sub AFailedUploadIsReportedAsAnErrorAndKeepsTheLastSettings()
+        OpenWindow()
+        Box("TextBoxLocalFileToUpload").Text = _site.LocalFile("daily.txt", "daily figures")
+        Box("TextBoxUploadFolderName").Text = "Daily"
+        Click("ButtonUploadOnly")
+        Box("TextBoxUploadFolderName").Text = "Weekly"
+        _window.GetType().GetMethod("UploadFile", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(_window, Nothing)
+        Assert.Contains("SharePoint error: 49162 Folder does not exist: Daily", Log)
+        Assert.DoesNotContain("File uploaded", Log)
+        Assert.Equal("/Daily", CType(Member(_window, "objKKClassMSALTokenSharepoint"), kkClassMSALTokenSharepoint).DestinationFolder)
     End Sub
 
     <Fact>

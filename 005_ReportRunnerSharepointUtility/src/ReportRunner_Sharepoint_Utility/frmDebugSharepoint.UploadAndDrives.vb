@@ -39,9 +39,11 @@ Partial Public Class frmDebugSharepoint
             bResultCode = SaveLastSelectedSharepointURLSetting(objKKClassMSALTokenSharepoint, Trim(TextBoxSharePointSite.Text))
             objCollection = New ArrayList
             iResultCode = SaveFileToSharePoint(objKKClassMSALTokenSharepoint, Trim(TextBoxSharePointSite.Text), objCollection, False)
+            ' A failed upload (-1) on a connected session is reported by the Catch, as an exception is.
+            If iResultCode = -1 AndAlso IsConnectedToSharepoint(objKKClassMSALTokenSharepoint) <> 0 Then Throw New Exception(ErrToString(objKKClassMSALTokenSharepoint))
 
-            ' These settings are saved only when the upload call returns; an exception skips to
-            ' the Catch and leaves them unchanged.
+            ' These settings are saved only when the upload call returns without that failure; an
+            ' exception skips to the Catch and leaves them unchanged.
             Call SaveLastSelectedLocalFileSetting(objKKClassMSALTokenSharepoint, Trim(TextBoxLocalFile.Text))
             Call SaveLastSelectedFolderSetting(objKKClassMSALTokenSharepoint, Trim(TextBoxSharePointFolder.Text))
             Call SaveLastSelectedFileNameSetting(objKKClassMSALTokenSharepoint, getFileName(Trim(TextBoxLocalFile.Text)))
