@@ -138,8 +138,8 @@ Public Class kkClassChilkatTokens
         ' StartAuth returned the authorization URL. Process.Start opens it in the default browser.
         Dim browserProcess As Process = Process.Start(myShell)
         Dim requestCount As Integer = 0
-        ' Waits at most 5 × 100 ms = 500 ms for the flow to reach state 3 or higher.
-        Do While (requestCount < 5 And OAuth2Thing.AuthFlowState < 3)
+        ' Waits at most 300 × 100 ms = 30 s for the sign-in, until the flow reaches state 3 or higher.
+        Do While (requestCount < 300 And OAuth2Thing.AuthFlowState < 3)
             OAuth2Thing.SleepMs(100)
             requestCount = requestCount + 1
         Loop
