@@ -85,7 +85,7 @@ Partial Public Class ctrlDataConnectionInfo
 
 
     Private Sub CustomValidator1_ValidateValue(ByVal sender As Object, ByVal e As DevComponents.DotNetBar.Validator.ValidateValueEventArgs) Handles CustomValidator2.ValidateValue
-        e.IsValid = (Not 0 = 0)
+        e.IsValid = (Trim(e.ControlToValidate.Text) <> "")
     End Sub
 
  

@@ -133,4 +133,25 @@ Public Class HelperJobsTests
         Assert.False(File.Exists(Path.Combine(folder, "c.txt")))
     End Sub
 
+    <Fact>
+    Public Sub DataConnectionPanel_AServerGiven_PassesItsRequiredCheck_ABlankOneIsMarked()
+        Dim window As New Form
+        Dim panel As New ctrlDataConnectionInfo
+        Try
+            window.Controls.Add(panel)
+            window.Show()
+            Dim server As Control = CType(Member(panel, "cboDSN"), Control)
+            Dim errors As ErrorProvider = CType(Member(panel, "ErrorProvider1"), ErrorProvider)
+            For Each value As String In {"ReportsDSN", ""}
+                server.Text = value
+                server.Focus()
+                CType(Member(panel, "txtID"), Control).Focus()
+                Windows.Forms.Application.DoEvents()
+                Assert.Equal(If(value = "", "This field is required", ""), errors.GetError(server))
+            Next
+        Finally
+            window.Dispose()
+        End Try
+    End Sub
+
 End Class
