@@ -94,7 +94,7 @@ Partial Public Class frmMAINViewer
                 ldvLooker = New DataView(xmlFile)
                 ldvLooker.RowFilter = "UserID = '" & Replace(pstrID, "'", "''") & "'"
                 If ldvLooker.Count > 0 Then
-                    If UCase(Trim(CStr(ldvLooker(0)("Password")))) = UCase(Trim(pstrPassword)) And Not goGlobalOptions.gbViewerEnterpriseUsesActiveDirectory Then
+                    If Trim(CStr(ldvLooker(0)("Password"))) = Trim(pstrPassword) And Not goGlobalOptions.gbViewerEnterpriseUsesActiveDirectory Then
                         lstrReportTags = CStr(ldvLooker(0)("AccessReportTags"))
                         strEnterpriseHideLeft = CStr(ldvLooker(0)("EnterpriseHideLeft"))
                         strEnterpriseHideRight = CStr(ldvLooker(0)("EnterpriseHideRight"))

@@ -275,7 +275,7 @@ Partial Public Class frmMAINViewer
         If Not dtUsers.Columns.Contains("UserID") OrElse Not dtUsers.Columns.Contains("AccessReportTags") Then Return ""
         For Each oRow As DataRow In dtUsers.Rows
             If UCase(Trim(Convert.ToString(oRow("UserID")))) = UCase(Trim(strID)) Then
-                If goGlobalOptions.gbViewerEnterpriseUsesActiveDirectory OrElse (dtUsers.Columns.Contains("Password") AndAlso UCase(Trim(Convert.ToString(oRow("Password")))) = UCase(Trim(strPassword))) Then
+                If goGlobalOptions.gbViewerEnterpriseUsesActiveDirectory OrElse (dtUsers.Columns.Contains("Password") AndAlso Trim(Convert.ToString(oRow("Password"))) = Trim(strPassword)) Then
                     Return Convert.ToString(oRow("AccessReportTags"))
                 End If
             End If

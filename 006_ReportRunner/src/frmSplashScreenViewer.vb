@@ -223,7 +223,7 @@ Public Class frmSplashScreenViewer
                         oDataView.RowFilter = GlobalConstants.BASE_STRING_335375 & My.Forms.frmEnterpriseChangePassword.TextBoxUserID.Text.Trim().Replace("'", "''") & GlobalConstants.BASE_STRING_15095
 
                         If oDataView.Count > 0 Then
-                            If oDataView.Item(0).Item(GlobalConstants.BASE_STRING_9164).ToString().Trim().ToUpper() = My.Forms.frmEnterpriseChangePassword.TextBoxOldPassword.Text.Trim().ToUpper() Then
+                            If oDataView.Item(0).Item(GlobalConstants.BASE_STRING_9164).ToString().Trim() = My.Forms.frmEnterpriseChangePassword.TextBoxOldPassword.Text.Trim() Then
                                 oDataView.Item(0).Item(GlobalConstants.BASE_STRING_9164) = My.Forms.frmEnterpriseChangePassword.TextBoxNewPassword.Text.Trim()
                                 oDataView.RowFilter = ""
                                 Me.Enabled = False

@@ -459,4 +459,29 @@ Public Class ViewerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub EnterpriseLogon_TakesThePasswordAsStored_AndRefusesItInOtherLetterCase()
+        Dim usersFile As String = Path.Combine(NewFolder("viewer"), "ReportsUsers.xml")
+        Dim users As New DataTable("User")
+        For Each column As String In {"UserID", "Password", "AccessReportTags", "EnterpriseHideLeft", "EnterpriseHideRight", "EnterpriseHideBottom", "EnterpriseReportParameters"}
+            users.Columns.Add(column)
+        Next
+        users.Rows.Add("alice", "Secret1", "[SALES]", "False", "False", "False", "NO")
+        users.WriteXml(usersFile)
+        Dim usersFileBefore As Object = Member(MyApplication, "gViewerEnterpriseUsersFile")
+        Dim modeBefore As Object = Member(MyApplication, "gViewerEnterprise_LMODE")
+        SetMember(MyApplication, "gViewerEnterpriseUsersFile", usersFile)
+        ' the users file, not the enterprise database
+        SetMember(MyApplication, "gViewerEnterprise_LMODE", "True")
+        Try
+            Using window As Form = CType(Activator.CreateInstance(Program.GetType("Report_Runner.frmMAINViewer"), True), Form)
+                Assert.Equal("[SALES]", CStr(CallMember(window, "EnterpriseLogon", "alice", "Secret1")))
+                Assert.Equal("", CStr(CallMember(window, "EnterpriseLogon", "alice", "SECRET1")))
+            End Using
+        Finally
+            SetMember(MyApplication, "gViewerEnterpriseUsersFile", usersFileBefore)
+            SetMember(MyApplication, "gViewerEnterprise_LMODE", modeBefore)
+        End Try
+    End Sub
+
 End Class
