@@ -20,14 +20,14 @@ Partial Public Class frmOptionsAndSettings
             'First write current UserID and Password to the registry
 
             WriteValue("Online", "ZentalinUserID", TextBoxZentalinUserID.Text)
-            ' The "Online" section always gets these values as typed, whatever the storage
-            ' flag below.
-            WriteValue("Online", "ZentalinPassword", TextBoxZentalinPassword.Text)
+            ' The "Online" section always gets these values, whatever the storage flag below;
+            ' the passwords and the client secret encrypted.
+            WriteValue("Online", "ZentalinPassword", mobjCryptography.Encrypt(TextBoxZentalinPassword.Text))
             WriteValue("Online", "JurisWebAPIAddress", TextBoxJurisWebAPIAddress.Text)
             WriteValue("Online", "LEOID", TextBoxWebUserID.Text)
-            WriteValue("Online", "LEOPassword", TextBoxWebPassword.Text)
+            WriteValue("Online", "LEOPassword", mobjCryptography.Encrypt(TextBoxWebPassword.Text))
             WriteValue("NetDocuments", "Client Id", TextBoxNetDocumentsClientId.Text)
-            WriteValue("NetDocuments", "Client Secret", TextBoxNetDocumentsClientSecret.Text)
+            WriteValue("NetDocuments", "Client Secret", mobjCryptography.Encrypt(TextBoxNetDocumentsClientSecret.Text))
 
             ' Real Zentalin credentials and the API address go into this section only when the
             ' flag is True. Otherwise placeholders overwrite whatever was stored there before.

@@ -84,6 +84,33 @@ Public Class AdminTests
     End Sub
 
     <Fact>
+    Public Sub ViewerOption_PasswordsAndClientSecret_AreNotStoredAsTyped_AndAreThereWhenTheWindowOpensAgain()
+        Dim secret As String = "pw-" & Guid.NewGuid().ToString("N")
+        Dim boxes As String() = {"TextBoxZentalinPassword", "TextBoxWebPassword", "TextBoxNetDocumentsClientSecret"}
+        Program.GetType("Report_Runner.CRViewer+Environment").GetField("gnOptionsAndSettingsMode", AnyMember).SetValue(Nothing, 0)
+        Try
+            Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
+                options.Show()
+                For Each box As String In boxes
+                    Member(options, box).Text = secret
+                Next
+                Invoke(options, "JnButtonOK_Click", options, EventArgs.Empty)
+            End Using
+
+            Dim store As String = CStr(Program.GetType("Report_Runner.frmOptionsAndSettings").GetProperty("strSettingsApplication", AnyMember).GetValue(Nothing))
+            Assert.DoesNotContain(secret, {GetSetting(store, "Online", "ZentalinPassword"), GetSetting(store, "Online", "LEOPassword"), GetSetting(store, "NetDocuments", "Client Secret")})
+
+            Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
+                options.Show()
+                Assert.Equal({secret, secret, secret}, boxes.Select(Function(box) CStr(Member(options, box).Text)).ToArray())
+                options.Close()
+            End Using
+        Finally
+            Program.GetType("Report_Runner.CRViewer+Environment").GetField("gnOptionsAndSettingsMode", AnyMember).SetValue(Nothing, 1)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Dashboard_ColoursOverdueAndStuckReports_AndSendsTheStuckOnesAlert()
         Dim folder As String = NewFolder("admin")
         Dim port As Integer = FreePort()
