@@ -26,7 +26,7 @@ Partial Public Class frmMAINViewer
     Friend strEnterpriseHideBottom As String = "" '10/24/2009 - added for ENTERPRISE HIDE
 
     Friend strEnterpriseID As String = "ruser"
-    Friend strEnterprisePassword As String = "ruser"
+    Friend strEnterprisePassword As String = ""
 
     Private XMLReportsDataFile As String = ""
 
