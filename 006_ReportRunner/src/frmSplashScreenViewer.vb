@@ -288,7 +288,13 @@ Public Class frmSplashScreenViewer
                                     Dim bDoneLogged = jnWriteToLog(GlobalConstants.BASE_STRING_309954 & strEnterpriseViewerFileName & GlobalConstants.BASE_STRING_10752)
                                 End If
 
+                                Dim nSaveAttempts As Integer = 0
                                 Do
+                                    nSaveAttempts += 1
+                                    If nSaveAttempts > 5 Then
+                                        bErrorOccurred = True
+                                        Exit Do
+                                    End If
                                     Dim bWriteLogged = jnWriteToLog(GlobalConstants.BASE_STRING_310057)
                                     Dim bTempDeleted = jnDeleteFile(strEnterpriseViewerFileName & GlobalConstants.BASE_STRING_17040)
                                     Try
