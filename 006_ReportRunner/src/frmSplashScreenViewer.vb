@@ -319,11 +319,14 @@ Public Class frmSplashScreenViewer
                                     End If
                                 Loop
 
-                                Dim bTempRemoved = jnDeleteFile(strEnterpriseViewerFileName & GlobalConstants.BASE_STRING_17040)
+                                ' After a save that gave up, the temporary copy is kept, as the users file may be gone.
+                                If Not bErrorOccurred Then
+                                    Dim bTempRemoved = jnDeleteFile(strEnterpriseViewerFileName & GlobalConstants.BASE_STRING_17040)
+                                End If
                                 dt.Dispose()
                                 Dim bSavedLogged = jnWriteToLog(GlobalConstants.BASE_STRING_309977 & strEnterpriseViewerFileName & GlobalConstants.BASE_STRING_10752)
 
-                                If bUsingEnterpriseDatabase Then
+                                If bUsingEnterpriseDatabase AndAlso Not bErrorOccurred Then
                                     jnWriteToLog(GlobalConstants.BASE_STRING_145269)
                                     My.Forms.frmProgress.lblStatus.Text = GlobalConstants.BASE_STRING_145310
                                     GlobalDataClass.GetGlobalDataClassPtr.DoEvents()
