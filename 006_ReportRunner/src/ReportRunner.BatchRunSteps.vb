@@ -49,8 +49,9 @@ Partial Module ReportRunner
         Dim strBaseFileName As String = IO.Path.GetDirectoryName(strEventServerBatchFileName) & StringResources.GetString(6679) & IO.Path.GetFileNameWithoutExtension(strEventServerBatchFileName)
         Dim strMoveToFolder As String = IniFileAccess.ReadValue(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & StringResources.GetString(664), StringResources.GetString(5960), strQueue & StringResources.GetString(720153), "")
         ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720164))
-        ' The loop has no attempt limit. It ends only when the batch file is no longer in the
-        ' queue or the move reports success.
+        ' The loop ends when the batch file is no longer in the queue, when the move reports
+        ' success, or after 10 failed moves.
+        Dim iMoveAttempts As Integer = 0
         Do
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720296) & strQueue & StringResources.GetString(720355))
             If Not IO.File.Exists(strEventServerBatchFileName) Then
@@ -64,10 +65,11 @@ Partial Module ReportRunner
             End If
             ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(720368))
             AudioContext.Increment(IntConstants.GetFloat(160212))
-        Loop
+            iMoveAttempts += 1
+        Loop While iMoveAttempts < 10
 
         ' These deletes run only after the loop above has ended. At that point the batch file has
-        ' been moved or was already absent.
+        ' been moved, was already absent, or could not be moved.
         Dim strHeaderFile As String = strBaseFileName & StringResources.GetString(388538)
         Dim strFooterFile As String = strBaseFileName & StringResources.GetString(476546)
         Dim strIniFile As String = strBaseFileName & StringResources.GetString(476555)

@@ -380,4 +380,32 @@ Public Class BatchTests
         Assert.Empty(opened)
     End Sub
 
+    <Fact>
+    Public Sub EventServerCleanup_BatchFileThatCannotBeMoved_EndsAndDeletesItsHeaderFooterAndSettingsFiles()
+        Dim folder As String = NewFolder("queue")
+        Dim batchFile As String = Path.Combine(folder, "Orders.xml")
+        File.WriteAllText(batchFile, "<NewDataSet />")
+        ' The batch's header, footer and settings files beside it, named as the cleanup names them.
+        Dim baseName As String = folder & Singletons.StringResources.GetString(6679) & "Orders"
+        Dim companions As String() = {388538, 476546, 476555}.Select(Function(id) baseName & Singletons.StringResources.GetString(id)).ToArray()
+        For Each companion As String In companions
+            File.WriteAllText(companion, "")
+        Next
+        ' No move folder is set, so the batch file is moved into the current folder, where an earlier run's file of
+        ' that name already is.
+        Dim current As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = NewFolder("moved")
+        File.WriteAllText(Singletons.StringResources.GetString(6679) & "Orders.xml", "<NewDataSet />")
+        Try
+            Dim cleanup As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() RR("jnCleanupEventServerBatchHeaderFooterAndINIFilesAndMoveXMLFileFromInputQueue", batchFile, "Queue"))
+            Assert.True(cleanup.Wait(TimeSpan.FromSeconds(30)))
+        Finally
+            Environment.CurrentDirectory = current
+        End Try
+        Assert.True(File.Exists(batchFile))
+        For Each companion As String In companions
+            Assert.False(File.Exists(companion), companion)
+        Next
+    End Sub
+
 End Class
