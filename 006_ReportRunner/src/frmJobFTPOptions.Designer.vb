@@ -265,7 +265,7 @@ Partial Class frmJobFTPOptions
         Me.GroupBox4.ForeColor = System.Drawing.Color.FromArgb(CType(CType(21, Byte), Integer), CType(CType(66, Byte), Integer), CType(CType(139, Byte), Integer))
         Me.GroupBox4.Location = New System.Drawing.Point(131, 117)
         Me.GroupBox4.Name = "GroupBox4"
-        Me.GroupBox4.Size = New System.Drawing.Size(402, 162)
+        Me.GroupBox4.Size = New System.Drawing.Size(402, 108)
         Me.GroupBox4.TabIndex = 11
         Me.GroupBox4.TabStop = False
         Me.GroupBox4.Text = "SSL (Optional):"
@@ -340,7 +340,7 @@ Partial Class frmJobFTPOptions
         '
         Me.GroupBox5.Controls.Add(Me.TextBoxX1KeyFile)
         Me.GroupBox5.Controls.Add(Me.JnButtonBrowseKeyFiles)
-        Me.GroupBox5.Location = New System.Drawing.Point(9, 174)
+        Me.GroupBox5.Location = New System.Drawing.Point(9, 230)
         Me.GroupBox5.Name = "GroupBox5"
         Me.GroupBox5.Size = New System.Drawing.Size(524, 54)
         Me.GroupBox5.TabIndex = 12
@@ -375,7 +375,7 @@ Partial Class frmJobFTPOptions
         Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(194, Byte), Integer), CType(CType(217, Byte), Integer), CType(CType(247, Byte), Integer))
         Me.CancelButton = Me.JnButtonCancel
         Me.CaptionFont = New System.Drawing.Font("Segoe UI", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.ClientSize = New System.Drawing.Size(266, 280)
+        Me.ClientSize = New System.Drawing.Size(542, 336)
         Me.ControlBox = False
         Me.Controls.Add(Me.GroupBox5)
         Me.Controls.Add(Me.GroupBox4)

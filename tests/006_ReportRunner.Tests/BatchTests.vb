@@ -408,4 +408,24 @@ Public Class BatchTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub FtpOptionsDialog_ShowsEachOptionAndButtonWhereItCanBeClicked()
+        Using window As Form = NewWindow("frmJobFTPOptions")
+            window.Show()
+            Application.DoEvents()
+            For Each name As String In {"RadioButtonActive", "RadioButtonPassive", "TextBoxPort", "TextBoxXProtocol", "TextBoxXAllowedCiphers",
+                                        "TextBoxDataProtection", "TextBoxX1KeyFile", "JnButtonOK", "JnButtonCancel"}
+                Dim control As Control = CType(Member(window, name), Control)
+                Dim centre As Drawing.Point = control.PointToScreen(New Drawing.Point(control.Width \ 2, control.Height \ 2))
+                Assert.True(window.ClientRectangle.Contains(window.PointToClient(centre)), name)
+                ' The control a click on its centre reaches, from the window down.
+                Dim hit As Control = window.GetChildAtPoint(window.PointToClient(centre))
+                While hit IsNot Nothing AndAlso hit IsNot control AndAlso hit.GetChildAtPoint(hit.PointToClient(centre)) IsNot Nothing
+                    hit = hit.GetChildAtPoint(hit.PointToClient(centre))
+                End While
+                Assert.True(hit Is control, name)
+            Next
+        End Using
+    End Sub
+
 End Class
