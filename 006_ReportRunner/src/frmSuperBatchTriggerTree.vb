@@ -63,7 +63,7 @@ Public Class frmSuperBatchTriggerTree
                 jnReturnNodeGood = parentNodeIn.Nodes.Add(jnTreeViewNode)
                 childNodeGood = jnTreeViewNode
                 strPreviousXMLFileName = strFullPathFileNameReturnGOOD
-                lCounterGood = lCounterGood + 1
+                lCounterGood = lCounterGood - 1
             Else
                 strFullPathFileNameReturnGOOD = ""
             End If
@@ -81,14 +81,14 @@ Public Class frmSuperBatchTriggerTree
                 jnReturnNodeBad = parentNodeIn.Nodes.Add(jnTreeViewNode)
                 childNodeBad = jnTreeViewNode
                 strPreviousBADXMLFileName = strFullPathFileNameReturnBad
-                lCounterBad = lCounterBad + 1
+                lCounterBad = lCounterBad - 1
             Else
                 strFullPathFileNameReturnBad = ""
             End If
         End If
 
-        ' The chain stops only when jnGetNextNode returns "", meaning there is no next job or the
-        ' lookup failed.
+        ' The chain stops when jnGetNextNode returns "", meaning there is no next job or the
+        ' lookup failed, or when its counter has run down to 0.
         If strFullPathFileNameReturnGOOD <> "" And lCounterGood > 0 Then
 
             jnAddNodes(strFullPathFileNameReturnGOOD, childNodeGood, strAllGoodOrBad)

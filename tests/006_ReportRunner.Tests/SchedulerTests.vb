@@ -80,7 +80,7 @@ Public Class SchedulerTests
     End Sub
 
     <Fact>
-    Public Sub TriggerTree_ShowsEachFollowUpBatchUnderTheBatchThatTriggersIt()
+    Public Sub TriggerTree_ShowsEachFollowUpBatchUnderTheBatchThatTriggersIt_AsFarAsItsCounterAllows()
         Dim folder As String = NewFolder("trigger")
         For Each batch As String In {"A", "B", "C"}
             File.WriteAllText(Path.Combine(folder, batch & ".xml"), "<NewDataSet />")
@@ -95,6 +95,15 @@ Public Class SchedulerTests
             Assert.Equal(1, nodes(0).Nodes.Count)
             Assert.Equal(1, nodes(0).Nodes(0).Nodes.Count)
             Assert.Equal(0, nodes(0).Nodes(0).Nodes(0).Nodes.Count)
+        End Using
+        ' With a counter of 1 the tree follows the chain one batch deep only.
+        Using tree As Form = CType(Activator.CreateInstance(Program.GetType("Report_Runner.frmSuperBatchTriggerTree"), True), Form)
+            SetMember(tree, "strStartingBatchXML", Path.Combine(folder, "A.xml"))
+            SetMember(tree, "lCounterGood", 1L)
+            tree.Show()
+            Dim nodes As TreeNodeCollection = CType(Member(tree, "TreeGX1"), TreeView).Nodes
+            Assert.Equal(1, nodes(0).Nodes.Count)
+            Assert.Equal(0, nodes(0).Nodes(0).Nodes.Count)
         End Using
     End Sub
 
