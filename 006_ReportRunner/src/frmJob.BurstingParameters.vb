@@ -156,9 +156,10 @@ Partial Public Class frmJob
                         If Not Singletons.DataViewColumnSearch.ContainsValue(jnBurstDataView, Singletons.StringResources.GetString(425420), sBurstKeyValue) Then
 
                             Dim bNewRow As Boolean = ReportRunner.jnJNRRLogFileUpdate(Singletons.StringResources.GetString(425441))
-                            ' Every write below targets the row at the grid's current row index,
-                            ' not a row found by key.
+                            ' The new row is made the current one, so every write below targets
+                            ' it at the grid's current row index.
                             Dim oRow As Object = Me.jnBurstBindingSource.AddNew()
+                            Me.jnBurstBindingSource.Position = Me.jnBurstBindingSource.IndexOf(oRow)
                             ' Each new row gets a fresh identifier. After the dialog, this column
                             ' is read back as sFileName to build the row filter.
                             Singletons.RowViewValueSetter.SetItem(jnBurstDataView(Me.jnBurstBindingSource.Position), Singletons.StringResources.GetString(111163), Guid.NewGuid())
