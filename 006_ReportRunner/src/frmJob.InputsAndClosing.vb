@@ -33,8 +33,9 @@ Partial Public Class frmJob
     End Sub
 
     Private Sub RadioButtonSpecify_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonSpecify.CheckedChanged
-        ' Each option handler does its work only while General.IsLoading(Me) returns True.
-        If General.IsLoading(Me) = False Then Return
+        ' Each option handler returns at once while General.IsLoading(Me) returns True, so it
+        ' does its work only on the user's changes.
+        If General.IsLoading(Me) = True Then Return
 
         ' The Oracle private button is enabled exactly when Specify is checked and disabled
         ' otherwise.
@@ -45,20 +46,20 @@ Partial Public Class frmJob
 
     End Sub
     Private Sub RadioButtonNotRequired_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonNotRequired.CheckedChanged
-        If General.IsLoading(Me) = False Then Return
+        If General.IsLoading(Me) = True Then Return
 
         EventHandler_of_UserInputs_For_ReportFile_Flag(Me, TabGeneral)
 
         EventHandler_of_BrandLevels_First_Button_Group(Me)
     End Sub
     Private Sub RadioButtonAdvancedTCU_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonAdvancedTCU.CheckedChanged
-        If General.IsLoading(Me) = False Then Return
+        If General.IsLoading(Me) = True Then Return
         EventHandler_of_UserInputs_For_ReportFile_Flag(Me, TabGeneral)
 
         EventHandler_of_BrandLevels_First_Button_Group(Me)
     End Sub
     Private Sub RadioButtonUseGlobal_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButtonUseGlobal.CheckedChanged
-        If General.IsLoading(Me) = False Then Return
+        If General.IsLoading(Me) = True Then Return
         EventHandler_of_UserInputs_For_ReportFile_Flag(Me, TabGeneral)
 
         EventHandler_of_BrandLevels_First_Button_Group(Me)
