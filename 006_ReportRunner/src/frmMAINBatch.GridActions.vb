@@ -12,24 +12,24 @@ Partial Public Class frmMAINBatch
 
     ''' <summary>
     ''' The optional argument picks the action, and a plain double-click means EDIT. A selected cell
-    ''' is required, and the grid row's position is used as the DataTable row index, so grid order
-    ''' and table order must match.
+    ''' is required, and the DataTable row used is the one bound to the selected grid row, so a
+    ''' sorted grid still reaches the record the user picked.
     ''' </summary>
     Private Sub jnDataGridViewX1_DoubleClick(sender As Object, e As EventArgs, Optional ByVal strRunOrOfforEdit As String = "EDIT")
         Dim XMLCurrentDataGridRow As DataGridViewRow = jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex)
-        strCurrentRecordGUID = XMLCurrentDataTable.Rows(Me.jnDataGridViewX1.Rows.IndexOf(XMLCurrentDataGridRow))("RecordGUID")
+        strCurrentRecordGUID = CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row("RecordGUID")
         ShowStatus(Me, strCurrentRecordGUID)
         UpdateDashboard(Me, strCurrentRecordGUID)
 
         Select Case strRunOrOfforEdit
             Case "EDIT"
                 ' A row whose State is "Running" cannot be opened for editing.
-                If CStr(NullCheck(XMLCurrentDataTable.Rows(jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex)))("State"))) = "Running" Then
+                If CStr(NullCheck(CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row("State"))) = "Running" Then
                     ShowErrorMessage("Report Is Currently Running!")
                     Exit Sub
                 End If
 
-                UpdateAnyRow(XMLCurrentDataTable.Rows(jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex))), "State", "Editing")
+                UpdateAnyRow(CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row, "State", "Editing")
 
                 ' Committing at once marks the row Unchanged, so the state flag never counts as a
                 ' pending edit.
@@ -37,7 +37,7 @@ Partial Public Class frmMAINBatch
 
                 ' A row without a RecordGUID opens the recipients view and stops here instead of
                 ' the report view.
-                If CStr(NullCheck(XMLCurrentDataTable.Rows(jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex)))("RecordGUID"))) = "" Then
+                If CStr(NullCheck(CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row("RecordGUID"))) = "" Then
                     CadenceNotification(Me, Me, Nothing, "recipients")
                     Exit Sub
                 Else
@@ -46,19 +46,19 @@ Partial Public Class frmMAINBatch
 
 
             Case "RUN"
-                ShowErrorMessage(Trim(CStr(NullCheck(XMLCurrentDataTable.Rows(jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex)))("State")))))
+                ShowErrorMessage(Trim(CStr(NullCheck(CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row("State")))))
 
             Case "RUNNOPDF"
-                UpdateAnyRow(XMLCurrentDataTable.Rows(jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex))), "State", "Running")
+                UpdateAnyRow(CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row, "State", "Running")
                 XMLCurrentDataTable.AcceptChanges()
 
             Case "RUNTEXT"
-                UpdateAnyRow(XMLCurrentDataTable.Rows(jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex))), "State", "Text")
+                UpdateAnyRow(CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row, "State", "Text")
                 XMLCurrentDataTable.AcceptChanges()
 
             Case "RUNRAW"
                 ' RUNRAW stores strFlagCharacters itself as the State.
-                UpdateAnyRow(XMLCurrentDataTable.Rows(jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex))), "State", strFlagCharacters)
+                UpdateAnyRow(CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row, "State", strFlagCharacters)
                 XMLCurrentDataTable.AcceptChanges()
 
             Case "STAT"
@@ -66,7 +66,7 @@ Partial Public Class frmMAINBatch
                 ' Cancel or blank input leaves the row untouched. Otherwise the value is prefixed,
                 ' so "hold" is stored as "State: hold".
                 If Trim(strState) <> "" Then
-                    UpdateAnyRow(XMLCurrentDataTable.Rows(jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(jnDataGridViewX1.SelectedCells(0).RowIndex))), "State", "State: " & strState)
+                    UpdateAnyRow(CType(XMLCurrentDataGridRow.DataBoundItem, DataRowView).Row, "State", "State: " & strState)
                     XMLCurrentDataTable.AcceptChanges()
                     Exit Sub
                 End If
@@ -89,7 +89,7 @@ Partial Public Class frmMAINBatch
                     jnDataGridViewX1.Rows(selectedRowIndex.RowIndex).Selected = True
                 End If
 
-                Me.strCurrentRecordGUID = Me.XMLCurrentDataTable.Rows(Me.jnDataGridViewX1.Rows.IndexOf(jnDataGridViewX1.Rows(selectedRowIndex.RowIndex)))("RecordGUID")
+                Me.strCurrentRecordGUID = CType(jnDataGridViewX1.Rows(selectedRowIndex.RowIndex).DataBoundItem, DataRowView).Row("RecordGUID")
                 UpdateDashboard(Me, Me.strCurrentRecordGUID)
             End If
         End If
