@@ -18,8 +18,8 @@ Partial Public Class frmScheduler
     ''' </summary>
     Private Sub LabelStart_Click(sender As Object, e As EventArgs)
 
-        ' A Date that no branch assigns keeps its default of 1/1/0001 12:00:00 AM, and that value
-        ' is what gets displayed.
+        ' Every branch below assigns this Date, so its default of 1/1/0001 12:00:00 AM is never
+        ' displayed.
         Dim TimeStart As Date
         ' LabelInterval.Text is converted to a number implicitly, so text that isn't numeric
         ' throws and ends up in the Catch below. In the fallback branch, "30" + 1 adds
@@ -37,8 +37,8 @@ Partial Public Class frmScheduler
                 LabelNextTime.Text = "Weekly (Sun-Thu 8am)" And TextBoxNext.Text.Contains("Weekly (Sun-Thu 8am)") Then
 
                 ' Any TextBoxNext text containing "Weekly" lands here, except the Sunday 7pm
-                ' option, which has its own branch below. Wednesday has no Case, so on Wednesdays
-                ' TimeStart keeps its default.
+                ' option, which has its own branch below. Wednesday has no Case of its own, so on
+                ' Wednesdays TimeStart takes the fallback interval.
                 Select Case Now.DayOfWeek
 
                     Case DayOfWeek.Sunday
@@ -145,6 +145,9 @@ Partial Public Class frmScheduler
                         Else
                             TimeStart = DateAdd(DateInterval.Minute, 30, Now)
                         End If
+
+                    Case Else
+                        TimeStart = DateAdd(DateInterval.Minute, LabelInterval.Text + 1, Now)
                 End Select
             ElseIf LabelNextTime.Text = "Weekly (Sunday 7pm)" And TextBoxNext.Text.Contains("Weekly (Sunday 7pm)") Then
                 'If Option is Specified as Sunday
