@@ -193,7 +193,7 @@ Partial Module ReportRunner
     ''' records are reset so nothing carries over from the previous run.
     ''' </summary>
     Public Sub jn_Do_New_Batch_RUN__Initialize()
-        Environment.Exit(IntConstants.GetFlag(160316))
+        Environment.ExitCode = IntConstants.GetFlag(160316)
         IO.Directory.CreateDirectory(My.Application.gTempFolderUnique)
         bIsANotificationReport = IntConstants.GetFlag(160320) <> 0
         strNotificationReportXMLFileSaveAs = ""

@@ -381,6 +381,16 @@ Public Class BatchTests
     End Sub
 
     <Fact>
+    Public Sub NewBatchRunInitialize_BehindTheLicenceCheck_ClearsTheMailQueueAndKeepsTheProgramRunning()
+        Dim modul As Type = Program.GetType("Report_Runner.ReportRunner")
+        SetMember(modul, "bThereIsMailToSend", True)
+        ' The run's own temporary folder, as the program's start names it.
+        SetGlobal("gTempFolderUnique", Path.Combine(NewFolder("run"), "unique") & Path.DirectorySeparatorChar)
+        RR("jn_Do_New_Batch_RUN__Initialize")
+        Assert.False(CBool(Member(modul, "bThereIsMailToSend")))
+    End Sub
+
+    <Fact>
     Public Sub EventServerCleanup_BatchFileThatCannotBeMoved_EndsAndDeletesItsHeaderFooterAndSettingsFiles()
         Dim folder As String = NewFolder("queue")
         Dim batchFile As String = Path.Combine(folder, "Orders.xml")
