@@ -717,7 +717,7 @@ RuleFinished:
             If CompilerServices.Operators.CompareString(strPostBatchFile, "", IntConstants.GetFlag(160020) <> 0) <> 0 AndAlso Not FileLauncher.Run(strPostBatchFile) Then
                 RowFieldSetter.SetField(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160024)), StringResources.GetString(455967), StringResources.GetString(719235))
                 bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473423) & Convert.ToString(DataRowLookup.GetRow(dtBatch.Rows, i - IntConstants.GetFlag(160028))(StringResources.GetString(455967))))
-                Environment.Exit(IntConstants.GetFlag(160032))
+                Environment.ExitCode = IntConstants.GetFlag(160032)
             End If
             My.Forms.frmSplashScreenBatch.ProgressBarX1.Value = My.Forms.frmSplashScreenBatch.ProgressBarX1.Maximum
             bLastReturnCode = ReportRunner.jnJNRRLogFileUpdate(StringResources.GetString(473862) & CStr(ReportRunner.intBatchRunStatus))
