@@ -63,34 +63,15 @@ Public Class AdminTests
     End Sub
 
     <Fact>
-    Public Sub ViewerOption_SavedByOK_IsThereWhenTheWindowOpensAgain()
+    Public Sub ViewerOption_SavedByOK_IsThereWhenTheWindowOpensAgain_AndItsSecretsAreNotStoredAsTyped()
         Dim userID As String = "user-" & Guid.NewGuid().ToString("N")
-        Program.GetType("Report_Runner.CRViewer+Environment").GetField("gnOptionsAndSettingsMode", AnyMember).SetValue(Nothing, 0)
-        Try
-            Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
-                options.Show()
-                Member(options, "TextBoxZentalinUserID").Text = userID
-                Invoke(options, "JnButtonOK_Click", options, EventArgs.Empty)
-            End Using
-
-            Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
-                options.Show()
-                Assert.Equal(userID, CStr(Member(options, "TextBoxZentalinUserID").Text))
-                options.Close()
-            End Using
-        Finally
-            Program.GetType("Report_Runner.CRViewer+Environment").GetField("gnOptionsAndSettingsMode", AnyMember).SetValue(Nothing, 1)
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub ViewerOption_PasswordsAndClientSecret_AreNotStoredAsTyped_AndAreThereWhenTheWindowOpensAgain()
         Dim secret As String = "pw-" & Guid.NewGuid().ToString("N")
         Dim boxes As String() = {"TextBoxZentalinPassword", "TextBoxWebPassword", "TextBoxNetDocumentsClientSecret"}
         Program.GetType("Report_Runner.CRViewer+Environment").GetField("gnOptionsAndSettingsMode", AnyMember).SetValue(Nothing, 0)
         Try
             Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
                 options.Show()
+                Member(options, "TextBoxZentalinUserID").Text = userID
                 For Each box As String In boxes
                     Member(options, box).Text = secret
                 Next
@@ -102,6 +83,7 @@ Public Class AdminTests
 
             Using options As Windows.Forms.Form = NewWindow("frmOptionsAndSettings")
                 options.Show()
+                Assert.Equal(userID, CStr(Member(options, "TextBoxZentalinUserID").Text))
                 Assert.Equal({secret, secret, secret}, boxes.Select(Function(box) CStr(Member(options, box).Text)).ToArray())
                 options.Close()
             End Using
