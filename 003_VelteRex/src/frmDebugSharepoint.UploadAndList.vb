@@ -155,7 +155,7 @@ Partial Public Class frmDebugSharepoint
 
             Call ShowStatusWorking()
 
-            If objJNClassSharepoint.GetFolderFiles(TextBoxLibraryName.Text, "AlertMe") Then
+            If objJNClassSharepoint.ListFolderContents(TextBoxLibraryName.Text, "Folders") Then
                 ShowDebugInfo(objJNClassSharepoint.LastValue)
 
                 Call ShowStatusSuccess()

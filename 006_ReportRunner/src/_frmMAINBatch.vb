@@ -68,6 +68,7 @@ Partial Public Class frmMAINBatch
             Exit Sub
         End If
 
+        If oBatchFileLock IsNot Nothing Then oBatchFileLock.jnCloseMutex()
         UnInitMasterFile()
 
         'SAVE READY QUEUE

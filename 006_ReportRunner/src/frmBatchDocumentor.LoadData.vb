@@ -182,7 +182,8 @@ Partial Public Class frmBatchDocumentor
             Dim tempCSVDataTable As System.Data.DataTable = Nothing
             Dim sDataDefinitionDataSourceLocationTail As String
 
-            Dim strDataSourceLocation As String
+            ' The fields are looked up in the OLE PDS set up above until the loop ends.
+            Dim strDataSourceLocation As String = "OLE PDS"
 
             ' Set up Microsoft Access Record Selection Formula.
             ' This field is stored in a binary table within Access so there is no need to open crystal reports

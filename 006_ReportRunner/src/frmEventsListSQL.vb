@@ -148,6 +148,7 @@ Public Class frmEventsListSQL
                 ' row.
                 jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("DateCreated") = strDateCreated
                 jnDataView.Item(DataGridViewEvents.CurrentRow.Index).Item("DateLastUpdated") = strDateLastUpdated
+                jnDataView.Item(DataGridViewEvents.CurrentRow.Index).EndEdit()
 
             End If
         End If

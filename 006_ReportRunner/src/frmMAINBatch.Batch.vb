@@ -339,6 +339,7 @@ Partial Class frmMAINBatch
         bNewBatchThatNeedsToBeSaved = False
         bNewBatchStarted = False
         clsMutex.jnCloseMutex()
+        If oBatchFileLock IsNot Nothing Then oBatchFileLock.jnCloseMutex() : oBatchFileLock = Nothing
         jnEnableDisableButtons(False)
         jnRefreshBatchStatus()
         Return True

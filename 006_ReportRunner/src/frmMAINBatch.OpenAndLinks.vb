@@ -21,6 +21,9 @@ Imports DevComponents.DotNetBar.Rendering
 Partial Public Class frmMAINBatch
     Inherits DevComponents.DotNetBar.Office2007RibbonForm
 
+    ' The lock of the batch file open in this window.
+    Private oBatchFileLock As jnClassMutex
+
     Private Sub ButtonItemOpen_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItemOpen.Click
 
         bThisIsAPDFBoardBatch = False
@@ -99,9 +102,10 @@ JustLockFile:
                 ' The next open or save dialog starts in this batch's folder.
                 OpenFileDialogBATCH.InitialDirectory = Path.GetDirectoryName(strFile)
                 SaveFileDialogBATCH.InitialDirectory = Path.GetDirectoryName(strFile)
-                ' The lock is dropped once the batch has loaded.
-                c.bGotLock = False
-                c.jnCloseMutex()
+                ' The lock is held while the batch stays open here, so a second editor is refused. Closing the
+                ' batch or the window, or opening another batch here, releases it.
+                If oBatchFileLock IsNot Nothing Then oBatchFileLock.jnCloseMutex()
+                oBatchFileLock = c
             Else
                 MessageBox.Show(c.strLockMessage)
             End If

@@ -182,9 +182,9 @@ Partial Public Class frmMAINDocumentor
         Next
     End Sub
 
-    ''' <summary>The filter's value pattern: rows whose column holds the text.</summary>
+    ''' <summary>The column the filter searches, as the filter expression names it.</summary>
     Private Function CreateColumnNamesForFilter(ByVal strText As String) As String
-        Return "'%" & Replace(strText, "'", "''") & "%'"
+        Return "[" & Trim(strText) & "]"
     End Function
 
     Private Function jnRRDCellClick(ByVal oGrid As DataGridView) As Boolean

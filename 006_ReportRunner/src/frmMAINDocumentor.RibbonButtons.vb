@@ -259,10 +259,11 @@ Partial Public Class frmMAINDocumentor
     Private Sub TextBoxXFilterFindValue_TextChanged(sender As Object, e As EventArgs)
 
         Dim strFilterOperator As String = ""
-        ' When checked, the filter expression starts with SQLAND; otherwise it has no prefix.
+        ' When checked, the filter is joined by SQLAND to the list's own filter (sub-reports hidden), where it has one;
+        ' otherwise it has no prefix.
         If TextBoxXFilterFindValueOption.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            strFilterOperator = SQLAND
+            strFilterOperator = If(CheckBoxHideSubReports.Checked, "rmIsASubReport = '0' " & SQLAND, "")
         Else
 
             strFilterOperator = ""
@@ -272,7 +273,7 @@ Partial Public Class frmMAINDocumentor
         Try
             If TextBoxXFilterFindValue.Text.GetType() = Type.GetType("System.String") Then
 
-                oCurrentDataTable.DefaultView.RowFilter = strFilterOperator & " Convert(" & TextBoxXFilterFindValue.Text & ",'System.String') like " & CreateColumnNamesForFilter(TextBoxXFilterColumns.Text)
+                oCurrentDataTable.DefaultView.RowFilter = strFilterOperator & " Convert(" & CreateColumnNamesForFilter(TextBoxXFilterColumns.Text) & ",'System.String') like '%" & Replace(TextBoxXFilterFindValue.Text, "'", "''") & "%'"
             Else
 
                 oCurrentDataTable.DefaultView.RowFilter = strFilterOperator & " Convert(" & TextBoxXFilterFindValue.Text & ",'System.String') like '" & CreateColumnNamesForFilter(TextBoxXFilterColumns.Text) & "%'"

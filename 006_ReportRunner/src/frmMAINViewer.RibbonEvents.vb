@@ -182,8 +182,8 @@ Partial Public Class frmMAINViewer
         ' Date.now on end of file so we know date and time xrf failed
         Dim strXREFLogFileName As String = Replace(gXREFLogFileName, ".json", "")
         ' Only today's file matches. For example, "XrefLog.json" becomes "XrefLog" plus
-        ' today's short date plus ".json", and the date format follows the current culture.
-        Dim strXREFLogFile As String = jnCheckIfFileExists(strLogFileFolder, strXREFLogFileName & Date.Now.ToShortDateString.ToString & ".json", "")
+        ' today's date as the XREF log names it (yyyyMMdd, no path separators) plus ".json".
+        Dim strXREFLogFile As String = jnCheckIfFileExists(strLogFileFolder, strXREFLogFileName & Date.Now.ToString("yyyyMMdd") & ".json", "")
         If Not String.IsNullOrEmpty(strXREFLogFile) Then
             ' Opens the file with the program Windows associates with .json.
             Process.Start(strXREFLogFile)

@@ -19,9 +19,9 @@ Partial Public Class frmMireNiaAdminReportsList
 
             frmNewCustomReport.TextBoxXFileName.Text = CStr(jnDataView(BindingSourceReports.Position)("ReportFileName"))
             frmNewCustomReport.TextBoxXReportName.Text = CStr(jnDataView(BindingSourceReports.Position)("ReportName"))
-            frmNewCustomReport.TextBoxXDescription.Text = CStr(jnDataView(BindingSourceReports.Position)("ReportDescription"))
+            frmNewCustomReport.TextBoxXDescription.Text = Convert.ToString(jnDataView(BindingSourceReports.Position)("ReportDescription"))
             frmNewCustomReport.ComboBoxXReportType.Text = CStr(jnDataView(BindingSourceReports.Position)("ReportType"))
-            frmNewCustomReport.TextBoxXReportTags.Text = CStr(jnDataView(BindingSourceReports.Position)("ReportTags"))
+            frmNewCustomReport.TextBoxXReportTags.Text = Convert.ToString(jnDataView(BindingSourceReports.Position)("ReportTags"))
 
             frmNewCustomReport.bIsCloned = True
             ' The list is dimmed while the dialog is open and set back to full opacity after it is
@@ -105,14 +105,14 @@ Partial Public Class frmMireNiaAdminReportsList
 
             For intRow As Integer = 0 To jnDataView.Count - 1
 
-                ' Numbering starts at 1. A null field makes CStr throw, which is caught below and
-                ' ends the export.
+                ' Numbering starts at 1. A null description or tags field lists as empty; another
+                ' null field makes CStr throw, which is caught below and ends the export.
                 strLine = Trim((intRow + 1).ToString()) & " - " &
                           Trim(CStr(jnDataView(intRow)("ReportType"))) & " - " &
                           Trim(CStr(jnDataView(intRow)("ReportName"))) & " - " &
                           Trim(CStr(jnDataView(intRow)("ReportFileName"))) & " - " &
-                          Trim(CStr(jnDataView(intRow)("ReportDescription"))) & " - " &
-                          Trim(CStr(jnDataView(intRow)("ReportTags")))
+                          Trim(Convert.ToString(jnDataView(intRow)("ReportDescription"))) & " - " &
+                          Trim(Convert.ToString(jnDataView(intRow)("ReportTags")))
 
                 strOutput = strOutput & strLine & vbCrLf
 

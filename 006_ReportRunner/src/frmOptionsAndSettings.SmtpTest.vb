@@ -144,6 +144,7 @@ Partial Public Class frmOptionsAndSettings
 
             Case UCase(My.Resources.send_system_logs)
                 Email.Body = "The system logs for today are attached."
+                Email.AddFileAttachment(ReportRunner.strProductLogFileName)
 
         End Select
 

@@ -32,6 +32,7 @@ Partial Public Class jnClassReportRunnerDocumentor
         ' to close and the Finally block is not entered. An existing file with the same name is
         ' overwritten.
         Dim xmlOutput As XmlWriter = XmlWriter.Create(strReportFileNameLong & ".xml", xmlSettings)
+        Dim rptReportBeingAnalyzed As ReportDocument = Nothing
 
         Try
 
@@ -47,7 +48,6 @@ Partial Public Class jnClassReportRunnerDocumentor
 
             'open a report
 
-            Dim rptReportBeingAnalyzed As ReportDocument = Nothing
             rptReportBeingAnalyzed = New ReportDocument
             ' Loading happens inside the Try, so if the report fails to load, the XML writer is
             ' still closed and an incomplete .xml file remains on disk.
@@ -728,9 +728,10 @@ Partial Public Class jnClassReportRunnerDocumentor
 
         Finally
 
-            ' This runs whether the method finished or threw, so the .xml file handle is always
-            ' released. After an exception the partly written file stays on disk, and nothing here
-            ' deletes it.
+            ' This runs whether the method finished or threw, so the .xml file handle and the
+            ' report are always released. After an exception the partly written file stays on
+            ' disk, and nothing here deletes it.
+            If rptReportBeingAnalyzed IsNot Nothing Then rptReportBeingAnalyzed.Dispose()
             If xmlOutput IsNot Nothing Then
 
                 xmlOutput.Close()

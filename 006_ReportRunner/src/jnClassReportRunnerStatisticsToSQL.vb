@@ -292,15 +292,14 @@ Public Class jnClassReportRunnerStatisticsToSQL
 
     End Function
     ''' <summary>
-    ''' The monitor table is always dropped and recreated, which loses any live progress rows. The
-    ''' other three tables are not dropped. If one already exists, its create fails and the method
-    ''' exits before the monitor table is recreated, leaving it missing.
+    ''' The monitor table is dropped and recreated, which loses any live progress rows. The other
+    ''' three tables are not dropped. If one already exists, its create fails and the method exits
+    ''' before the monitor table is dropped, so it stays as it was.
     ''' </summary>
     Friend Function CreateReportRunnerStatisticsToSQLDatabaseAndTables(ByVal bOnlyWhatsRunningMonitorTable As Boolean) As Boolean
 
         Dim strMessageString As String = ""
 
-        Dim bResult As Boolean = DropTable("jncclstWhatsRunningMonitor")
         If Not bOnlyWhatsRunningMonitorTable Then
             ' Widths here limit what an insert can store. For example, a user ID longer than 10
             ' characters or a session ID longer than 20 makes SQL Server reject the insert with a
@@ -332,6 +331,7 @@ Public Class jnClassReportRunnerStatisticsToSQL
             If Not ExecuteCommand(strMessageString, False) Then Exit Function
         End If
 
+        Dim bResult As Boolean = DropTable("jncclstWhatsRunningMonitor")
         strMessageString = "create table [" & _DatabaseOwner & "].[jncclstWhatsRunningMonitor] (wrmSessionID varchar(20),wrmLastSQLRuleNameRun varchar(50),wrmLastSQLCommandRun varchar(50),wrmLastFileRuleNameRun varchar(50),wrmLastFileNameRun varchar(255),wrmLastMailRuleNameRun varchar(50),wrmLastMailSubjectRun varchar(50),wrmBatchFileName varchar(255),wrmBatchProgress varchar(10),wrmBatchProgressText varchar(128),wrmReportFileName varchar(255),wrmUserID varchar(10),wrmLogFileData varchar(255),wrmDateTimeStart varchar(20),wrmDateTimeLastUpdated varchar(20))"
         If Not ExecuteCommand(strMessageString, False) Then Exit Function
         ' This index keeps one row per session, which is why Insert removes the old row first.

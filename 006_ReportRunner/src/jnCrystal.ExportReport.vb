@@ -109,12 +109,11 @@ Partial Module jnCrystal
                 Try
                     Dim bLanguageLogged As Boolean = WriteAllLogFiles("Trying to set the Crystal Report Language to Key " & pCrystalLanguageID)
                     Dim cel As Array = System.Enum.GetValues(GetType(CeLocale))
-                    ' Maps the numeric language ID onto a CeLocale by position. It starts at 1033
-                    ' and steps by 16 for each enum value in declaration order. ID 1033 picks the
-                    ' first value, 1049 the second and 1065 the third. An ID that is not 1033 plus
-                    ' a multiple of 16, or that runs past the last value, leaves the locale
+                    ' The language ID is a 1-based position in the CeLocale values as GetValues
+                    ' returns them, the numbers of the viewer's language list: ID 1 picks the
+                    ' first value, 2 the second. An ID past the last value leaves the locale
                     ' unchanged.
-                    Dim ncounter As Integer = 1033
+                    Dim ncounter As Integer = 1
                     Dim selectedLocale As CeLocale
                     For Each cl As Object In cel
                         If ncounter = CInt(pCrystalLanguageID) Then
@@ -122,7 +121,7 @@ Partial Module jnCrystal
                             thisReportDocument.ReportClientDocument.LocaleID = selectedLocale
                             Exit For
                         End If
-                        ncounter += &H10
+                        ncounter += 1
                     Next
                 Catch ex As Exception
                     WriteAllLogFiles("*Note: Unable to set the Crystal Reports language to ID: " & pCrystalLanguageID & ", please check your Crystal Reports RPT files to make sure you have the necessary DLL language support files installed.  Exception is " & ex.Message)

@@ -106,8 +106,9 @@ Partial Module jnCrystal
         Return IsNumeric(strValue)
     End Function
 
+    ' The run's log as it stands; with logging off there is no log file, and no text.
     Private Function ReadTextFromFile(ByVal strFileName As String) As String
-        Return File.ReadAllText(strFileName)
+        Return If(File.Exists(strFileName), File.ReadAllText(strFileName), "")
     End Function
 
     Private Function jnReadDataTableFromXMLFile(ByVal strFileName As String) As DataTable

@@ -693,7 +693,7 @@ GoHere3:
             crClassRRSTS.oViewerMaster.vmReportMessage = strPrintMessage
             crClassRRSTS._ConnectionString = gGlobalMonitoringConnectionString
             crClassRRSTS._DatabaseOwner = gGlobalMonitoringSchema
-            crClassRRSTS.oWhatsRunningMonitorSQLInsert()
+            If crClassRRSTS.ConnectToServer() Then crClassRRSTS.InsertAReportRunnerStatisticsToSQLRecord("jncclstViewerMaster")
             If crClassRRSTS._IsConnected = True And crClassRRSTS._LastReturnCode = 0 Then
                 crClassRRSTS.oWhatsRunningMonitorSQLUpdateBatchProgressText("Done")
                 If crClassRRSTS._LastReturnCode = 0 Then

@@ -167,7 +167,7 @@ Partial Module jnINIBatch
         Try
             If jnStringHasLength(strInputToTest:=strFilename) = False Then
                 ' 8.0.714 27-SEP-2021
-                Return jnPathCombine(strDirectoryIn:=jnRR_GetTempDirectoryFullPathMandatory(), strFileNameIn:=ReportRunner.jnRRBatchOutputFilesArrayList(ReportRunner.strPDFMegeFileListNameAndExtension))
+                Return jnPathCombine(strDirectoryIn:=jnRR_GetTempDirectoryFullPathMandatory(), strFileNameIn:=ReportRunner.strPDFMegeFileListNameAndExtension)
             End If
             Return jnPathCombine(strDirectoryIn:=jnRR_GetTempDirectoryFullPathMandatory(), strFileNameIn:=strFilename)
         Catch ex As Exception

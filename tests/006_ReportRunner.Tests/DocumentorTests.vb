@@ -95,7 +95,7 @@ Public Class DocumentorTests
         Dim folder As String = NewFolder("documentor")
         File.Copy(SampleReport, Path.Combine(folder, "Orders.rpt"))
         File.Copy(SampleReport, Path.Combine(folder, "Returns.rpt"))
-        Dim keys As String() = Nothing
+        Dim keys As String() = Nothing, shown As String() = Nothing
         Dim messages As List(Of String) = Nothing
         WithDocumentorWindow(folder, Sub(window)
                                          ' The folder documented as Add Folder by Name does it, the list shown in the grid, the second report chosen.
@@ -108,12 +108,18 @@ Public Class DocumentorTests
                                                                   If f.Name = "frmJNRRDReportsAssistant" Then keys = {CStr(Member(f, "strSingleReportKey")), CStr(Member(f, "strFilteredReportsKeys"))}
                                                                   f.Close()
                                                               End Sub, Sub() Click(window, "ButtonItemReports_Click"))
+                                         ' The Find box keeps the reports whose column named in Columns to filter holds its text, with subreports hidden.
+                                         CType(Member(window, "CheckBoxHideSubReports"), Windows.Forms.CheckBox).Checked = True
+                                         CType(Member(window, "TextBoxXFilterColumns"), Windows.Forms.Control).Text = "rmReportFileNameShort"
+                                         CType(Member(window, "TextBoxXFilterFindValue"), Windows.Forms.Control).Text = "turn"
+                                         shown = CType(Member(window, "oCurrentDataTable"), Data.DataTable).DefaultView.Cast(Of Data.DataRowView)().Select(Function(row) CStr(row("rmReportFileNameShort"))).ToArray()
                                      End Sub)
 
         Assert.Empty(messages)
         Assert.Equal(Path.Combine(folder, "Returns.rpt"), keys(0))
         Assert.Contains(Path.Combine(folder, "Orders.rpt"), keys(1))
         Assert.Contains(Path.Combine(folder, "Returns.rpt"), keys(1))
+        Assert.Equal({"Returns.rpt"}, shown)
     End Sub
 
     <Fact>

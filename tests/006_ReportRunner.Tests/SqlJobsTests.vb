@@ -218,6 +218,10 @@ Public Class SqlJobsTests
                 Assert.Contains(statements, Function(s) s.StartsWith("create table [dbo].[" & table & "] ("))
             Next
             Assert.Contains("create unique index whatsrunningmaster1 on [dbo].[jncclstWhatsRunningMonitor] (wrmSessionID)", statements)
+            ' The running-reports table is dropped only after the other three are made (a create that fails ends the
+            ' run before it), just before it is made again.
+            Dim drop As Integer = Array.FindIndex(statements, Function(s) s.Contains("DROP table [dbo].[jncclstWhatsRunningMonitor]"))
+            Assert.InRange(drop, Array.FindIndex(statements, Function(s) s.StartsWith("create table [dbo].[jncclstViewerMaster]")) + 1, Integer.MaxValue)
         End Using
     End Sub
 

@@ -58,11 +58,11 @@ Namespace My
                     My.Application.gEnterpriseViewerConnectionString = GetXMLValue(GetXMLValue(gViewerEnterpriseReportsFile, "connectionString", gXML_Tabs_Reports, ""), "")
                     My.Application.gEnterpriseViewerSchema = GetXMLValue(GetXMLValue(gViewerEnterpriseReportsFile, "connectionString", gXML_Tabs_Reports, "Rage3DataViewer"), "")
                 End If
-                If Path.Combine(gRAIDEnvVar, gEnterpriseViewerAutoFillADID) <> gEnterpriseViewerAutoFillADIDDefaultON Then
+                If gEnterpriseViewerAutoFillADID <> gEnterpriseViewerAutoFillADIDDefaultON Then
                     ' These flags are only ever set to True here, never cleared.
                     gbADAutoFillID = True
                 End If
-                If Path.Combine(gRAIDEnvVar, gEnterpriseViewerAutoFillADPW) <> gEnterpriseViewerAutoFillADPWDefaultON Then
+                If gEnterpriseViewerAutoFillADPW <> gEnterpriseViewerAutoFillADPWDefaultON Then
                     gbADAutoFillPW = True
                 End If
                 ' Any LMODE other than the directory-server type, including a missing one, falls
