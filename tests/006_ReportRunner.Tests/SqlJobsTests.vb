@@ -14,7 +14,7 @@ Public Class SqlJobsTests
     Private Shared ReadOnly Program As Assembly = GetType(jnClassTwilio).Assembly
 
     ''' <summary>A stand-in on a free port, its record file and the connection string that reaches it.</summary>
-    Private NotInheritable Class StandIn
+    Friend NotInheritable Class StandIn
         Implements IDisposable
         Friend ReadOnly Record As String = Path.Combine(NewFolder("sql"), "statements.txt")
         Friend ReadOnly ConnectionString As String

@@ -173,23 +173,20 @@ Public Class ViewerTests
             SetMember(Crystal, "pCrystalPrinterCopies", "1")
             CType(Member(window, "RunReportPrintOnlyToolStripMenuItem"), ToolStripMenuItem).Checked = True
             ' With global monitoring on, the run's statistics row goes to the monitoring database.
-            Dim record As String = Path.Combine(NewFolder("monitor"), "statements.txt")
-            Dim port As Integer = FreePort()
-            Dim monitor As New SqlServer.SqlServer(port, record)
-            monitor.Start()
+            Dim monitor As New SqlJobsTests.StandIn()
             SetMember(MyApplication, "gbGlobalMonitorFlag", 2)
-            SetMember(MyApplication, "gGlobalMonitoringConnectionString", "Server=127.0.0.1," & port & ";User ID=sa;Password=any;Connect Timeout=5")
+            SetMember(MyApplication, "gGlobalMonitoringConnectionString", monitor.ConnectionString)
             SetMember(MyApplication, "gGlobalMonitoringSchema", "dbo")
             Try
                 Assert.Null(ViewTheReport(window, SampleReport))
             Finally
                 SetMember(MyApplication, "gbGlobalMonitorFlag", 0)
-                monitor.Stop()
+                monitor.Dispose()
             End Try
             Dim newFiles As String() = Directory.GetFiles(printed).Except(before).ToArray()
             Assert.Single(newFiles)
             Assert.Contains("East", PdfText(newFiles(0)))
-            Assert.Contains(File.ReadAllLines(record), Function(statement) statement.StartsWith("insert into [dbo].[jncclstViewerMaster] values("))
+            Assert.Contains(monitor.Statements(), Function(statement) statement.StartsWith("insert into [dbo].[jncclstViewerMaster] values("))
         Finally
             CloseWindows()
         End Try
