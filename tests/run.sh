@@ -10,6 +10,8 @@ fi
 pkgs=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: *//')
 runner="$pkgs/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 pass=0; fail=0
+# the machine registry (HKLM) of the test runs: a new folder, writable without root
+export MONO_REGISTRY_PATH="$(mktemp -d)"
 for proj in $(dotnet sln ReportRunnerSuite.sln list | grep -E '^tests/.*\.Tests\.vbproj$'); do
   name=$(basename "$proj" .vbproj)
   dll="$(dirname "$proj")/bin/Debug/net48/$name.dll"

@@ -301,14 +301,13 @@ Public Class jnClassReportRunnerStatisticsToSQL
         Dim strMessageString As String = ""
 
         If Not bOnlyWhatsRunningMonitorTable Then
-            ' Widths here limit what an insert can store. For example, a user ID longer than 10
-            ' characters or a session ID longer than 20 makes SQL Server reject the insert with a
-            ' truncation error.
+            ' Widths here limit what an insert can store. For example, a session ID longer than 20
+            ' characters makes SQL Server reject the insert with a truncation error.
             strMessageString = "create table [" & _DatabaseOwner & "].[jncclstBatchMaster] (bmBatchSessionID varchar(20),bmBatchFileName varchar(255),bmManualScheduledEventServer varchar(10),bmIsAGH1Burst varchar(10),bmIsAParameterBurst varchar(10),bmBurstCount varchar(10)," _
                                            & "bmBatchMessage varchar(255)," _
                                            & "bmBatchExitReturnCode varchar(10)," _
                                            & "bmBatchLogFileName varchar(255)," _
-                                           & "bmUserID varchar(10)," _
+                                           & "bmUserID varchar(255)," _
                                            & "bmDateTimeStart varchar(20)," _
                                            & "bmDateTimeEnd varchar(20)," _
                                            & "bmMireNiaAlertHasBeenSent varchar(1))"
@@ -321,7 +320,7 @@ Public Class jnClassReportRunnerStatisticsToSQL
                                            & "bjmDateTimeEnd varchar(20))"
             If Not ExecuteCommand(strMessageString, False) Then Exit Function
 
-            strMessageString = "create table [" & _DatabaseOwner & "].[jncclstViewerMaster] (vmSessionID varchar(20),vmReportFileName varchar(255),vmRunViaCommandLine varchar(10),vmUsingSavedData varchar(10),vmUserID varchar(10)," _
+            strMessageString = "create table [" & _DatabaseOwner & "].[jncclstViewerMaster] (vmSessionID varchar(20),vmReportFileName varchar(255),vmRunViaCommandLine varchar(10),vmUsingSavedData varchar(10),vmUserID varchar(255)," _
                                            & "vmReportMessage varchar(255)," _
                                            & "vmReportExitReturnCode varchar(10)," _
                                            & "vmReportLogFileName varchar(255)," _
@@ -332,7 +331,7 @@ Public Class jnClassReportRunnerStatisticsToSQL
         End If
 
         Dim bResult As Boolean = DropTable("jncclstWhatsRunningMonitor")
-        strMessageString = "create table [" & _DatabaseOwner & "].[jncclstWhatsRunningMonitor] (wrmSessionID varchar(20),wrmLastSQLRuleNameRun varchar(50),wrmLastSQLCommandRun varchar(50),wrmLastFileRuleNameRun varchar(50),wrmLastFileNameRun varchar(255),wrmLastMailRuleNameRun varchar(50),wrmLastMailSubjectRun varchar(50),wrmBatchFileName varchar(255),wrmBatchProgress varchar(10),wrmBatchProgressText varchar(128),wrmReportFileName varchar(255),wrmUserID varchar(10),wrmLogFileData varchar(255),wrmDateTimeStart varchar(20),wrmDateTimeLastUpdated varchar(20))"
+        strMessageString = "create table [" & _DatabaseOwner & "].[jncclstWhatsRunningMonitor] (wrmSessionID varchar(20),wrmLastSQLRuleNameRun varchar(50),wrmLastSQLCommandRun varchar(max),wrmLastFileRuleNameRun varchar(50),wrmLastFileNameRun varchar(255),wrmLastMailRuleNameRun varchar(50),wrmLastMailSubjectRun varchar(50),wrmBatchFileName varchar(255),wrmBatchProgress varchar(10),wrmBatchProgressText varchar(128),wrmReportFileName varchar(255),wrmUserID varchar(255),wrmLogFileData varchar(255),wrmDateTimeStart varchar(20),wrmDateTimeLastUpdated varchar(20))"
         If Not ExecuteCommand(strMessageString, False) Then Exit Function
         ' This index keeps one row per session, which is why Insert removes the old row first.
         strMessageString = "create unique index whatsrunningmaster1 on [" & _DatabaseOwner & "].[jncclstWhatsRunningMonitor] (wrmSessionID)"

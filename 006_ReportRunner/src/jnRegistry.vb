@@ -12,7 +12,6 @@ Module jnRegistry
     End Sub
     Public Sub jnDeleteRegistryLocalMachineKey(ByVal strPath As String, ByVal strKey As String)
         strPath = String.Concat(strPath, vbNullString)
-        strPath = Replace(strPath, "\", vbNullString)
         ' OpenSubKey returns Nothing when the key is absent, and DeleteValue then throws, so
         ' callers must handle that. Opening HKLM for writing needs rights the process may lack.
         ' With False, a missing value is not an error.
@@ -30,7 +29,6 @@ Module jnRegistry
     End Sub
     Public Sub jnDeleteRegistryCurrentUserKey(ByVal strPath As String, ByVal strKey As String)
         strPath = String.Concat(strPath, vbNullString)
-        strPath = Replace(strPath, "\", vbNullString)
         ' OpenSubKey returns Nothing when the key is absent, so DeleteValue throws here. With
         ' False, a missing value is ignored.
         My.Computer.Registry.CurrentUser.OpenSubKey(strPath, True).DeleteValue(strKey, False)
@@ -120,7 +118,7 @@ Module jnRegistry
                 If regSoftware IsNot Nothing Then
                     For Each subKey As String In regSoftware.GetSubKeyNames()
                         Dim strDescription As String = CStr(regSoftware.GetValue(subKey))
-                        Dim rs As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(subKeys(i) & subKey)
+                        Dim rs As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(keys(i) & subKey)
                         Dim strValue As String = ""
                         If rs IsNot Nothing Then
                             str32or64 = CStr(rs.GetValue("", ""))
@@ -180,7 +178,7 @@ Module jnRegistry
                         'List each value
                         For Each subKey As String In regSoftware.GetSubKeyNames()
                             Dim strDescription As String = CStr(regSoftware.GetValue(subKey))
-                            Dim rs As Microsoft.Win32.RegistryKey = regKey.OpenSubKey(subKeys(i) & subKey)
+                            Dim rs As Microsoft.Win32.RegistryKey = regKey.OpenSubKey(keys(i) & subKey)
                             Dim strValue As String = ""
                             If rs IsNot Nothing Then
                                 str32or64 = CStr(rs.GetValue("", ""))
@@ -273,7 +271,7 @@ Module jnRegistry
         Dim sVersion As String = ""
 
         Try
-            sVersion = jnGetRegistryLocalMachineKeyValue("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\", "Version")
+            sVersion = jnGetRegistryLocalMachineKeyValue("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full\", "Release")
             If jnStringIsNumeric(sVersion) = True Then
                 ' The first matching threshold wins. For example, 378675 is below 379893 but meets
                 ' 378675, giving "4.5.1 (378675)". A number below 377389 matches no case, so the
@@ -368,7 +366,7 @@ Module jnRegistry
                 If str32or64 = "64 Bit" Then
                     jnShowDriverINFOInLogFileForRegistryKey(Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\ODBC\ODBCINST.INI\" & s, False))
                 Else
-                    jnShowDriverINFOInLogFileForRegistryKey(Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WoW6432\ODBC\ODBCINST.INI\" & s, False))
+                    jnShowDriverINFOInLogFileForRegistryKey(Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\WoW6432Node\ODBC\ODBCINST.INI\" & s, False))
                 End If
             Next
         Catch ex As Exception
@@ -384,17 +382,16 @@ Module jnRegistry
         'Purpose is to show each driver in the log file.
         Try
             ' A Nothing key throws here and is reported by the catch, not skipped.
-            If pRegistryKeyInfo.GetSubKeyNames().Count < 1 Then
+            If pRegistryKeyInfo.GetValueNames().Count < 1 Then
                 Exit Sub            'Registry was empty leave
             End If
             Dim iCounter As Integer = 0
-            For Each s As String In pRegistryKeyInfo.GetSubKeyNames
+            For Each s As String In pRegistryKeyInfo.GetValueNames
                 iCounter = iCounter + 1
                 If iCounter >= 100 Then Exit For
-                If s = "ODBC Drivers" Then
-                    ' The value is read from this key itself by its full name. It is only read
-                    ' when a subkey with the same name exists.
-                    Dim sDriverName As Object = My.Computer.Registry.GetValue(pRegistryKeyInfo.Name, "ODBC Drivers", Nothing)
+                If s = "Driver" Then
+                    ' The value is read from this key itself by its full name.
+                    Dim sDriverName As Object = My.Computer.Registry.GetValue(pRegistryKeyInfo.Name, "Driver", Nothing)
                     jnLog.Add("Driver Installed: " & CStr(sDriverName) & ", Driver File: " & jnReadRegistryKeyValue(CStr(sDriverName)))
                 End If
             Next
@@ -473,9 +470,8 @@ Module jnRegistry
     Private Sub jnShowAppINFOInLogFileForRegistryKey(ByVal pRegistryKeyInfo As Microsoft.Win32.RegistryKey)
         'Purpose is to show each app in the log file.
         Try
-            ' An entry with no subkeys of its own leaves before any value is read, so nothing is
-            ' logged for it.
-            If pRegistryKeyInfo.GetSubKeyNames().Count < 1 Then
+            ' An entry with no values leaves before any value is read, so nothing is logged for it.
+            If pRegistryKeyInfo IsNot Nothing AndAlso pRegistryKeyInfo.GetValueNames().Count < 1 Then
                 Exit Sub            'Registry was empty leave
             End If
             Dim InstallLocation As String = ""

@@ -133,6 +133,37 @@ Public Class HelperJobsTests
         Assert.False(File.Exists(Path.Combine(folder, "c.txt")))
     End Sub
 
+    ''' <summary>jnRegistry's value helpers and log listings (the machine hive is MONO_REGISTRY_PATH's folder, tests/run.sh).</summary>
+    <Fact>
+    Public Sub Registry_DeletesANestedValue_ListsTheOdbcEntries_AndReadsTheDotNetRelease()
+        Dim log As String = Path.Combine(NewFolder("registry"), "product.log")
+        File.WriteAllText(log, "")
+        SetMember(Program.GetType("Report_Runner.ReportRunner"), "bDebugLogOn", True)
+        SetMember(Program.GetType("Report_Runner.ReportRunner"), "strProductLogFileName", log)
+        Dim odbc As String = "SYSTEM\CurrentControlSet\Control\ODBC\ODBCINST.INI\"
+        Dim version As String = FileVersionInfo.GetVersionInfo(Program.Location).FileVersion
+        Try
+            ModuleCall("jnRegistry", "jnSetRegistryCurrentUserKeyValue", "Software\RegistryTest\Nested", "Value", "1")
+            ModuleCall("jnRegistry", "jnDeleteRegistryCurrentUserKey", "Software\RegistryTest\Nested", "Value")
+            Assert.Null(ModuleCall("jnRegistry", "jnGetRegistryCurrentUserKeyValue", "Software\RegistryTest\Nested", "Value"))
+
+            Microsoft.Win32.Registry.LocalMachine.CreateSubKey(odbc & "systemdriver").SetValue("", Program.Location)
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey(odbc & "userdriver").SetValue("", Program.Location)
+            ModuleCall("jnRegistry", "jnShowDSNsInLogFile")
+            Dim listing As String = File.ReadAllText(log)
+            Assert.Contains("systemdriver, ," & Program.Location & "," & version, listing.Substring(0, listing.IndexOf("USER ENTRIES")))
+            Assert.Contains("userdriver, ," & Program.Location & "," & version, listing)
+
+            Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Microsoft\NET Framework Setup\NDP\v4\Full").SetValue("Release", 528040)
+            Assert.Equal("4.5.2 or higher (528040)", ModuleCall("jnRegistry", "jnGetDotNet4Version"))
+        Finally
+            SetMember(Program.GetType("Report_Runner.ReportRunner"), "bDebugLogOn", False)
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree("Software\RegistryTest", False)
+            Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(odbc & "userdriver", False)
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree(odbc & "systemdriver", False)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub DataConnectionPanel_AServerGiven_PassesItsRequiredCheck_ABlankOneIsMarked()
         Dim window As New Form
